@@ -1,0 +1,2 @@
+Public Class ClsTestUser
+End Class

@@ -1,0 +1,14 @@
+Namespace CHFilerClasses
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+    System.SerializableAttribute(), _
+    System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://xmlgw.companieshouse.gov.uk")> _
+    Public Enum ChangeAccountingReferenceDateChangeToPeriod
+
+        ''' <summary>
+        ''' Brackets escape SHORT, a keyword, so it can name a member.
+        ''' </summary>
+        [SHORT]
+
+        EXTEND
+    End Enum
+End Namespace

@@ -1,0 +1,5 @@
+Namespace CHOutputClasses
+    Public Class CompanyData
+
+    End Class
+End Namespace

@@ -1,0 +1,62 @@
+Partial Class FrmPersonMaintain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboUType As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents cboStatus As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents pnlIndividual As System.Windows.Forms.Panel
+    Friend WithEvents lblAccOffRef As System.Windows.Forms.Label
+    Friend WithEvents lblUTR As System.Windows.Forms.Label
+    Friend WithEvents lblPAYEDist As System.Windows.Forms.Label
+    Friend WithEvents lblPAYERef As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxDistrict As System.Windows.Forms.Label
+    Friend WithEvents tb_DeceasedDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents chkDeceased As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents tb_AccountsOfficeRef As System.Windows.Forms.TextBox
+    Friend WithEvents tb_UTR As System.Windows.Forms.TextBox
+    Friend WithEvents tb_PAYEDistrict As System.Windows.Forms.TextBox
+    Friend WithEvents tb_PAYERef As System.Windows.Forms.TextBox
+    Friend WithEvents tb_EmployerRef As System.Windows.Forms.TextBox
+    Friend WithEvents tb_TaxDistrict As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents lnk_Dod As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents cboGender As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents cmdLocked As Janus.Windows.EditControls.UIButton
+    Friend WithEvents tb_Mobile2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents tb_Premise2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents tb_Street2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents tb_Town2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents tb_County2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents tb_Postcode2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents MCountryCombo2 As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents tb_ContactFax2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents tb_ContactTelephone2 As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Salutation2 As System.Windows.Forms.TextBox
+    Friend WithEvents tb_ContactName2 As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Mobile3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents tb_Premise3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents tb_Street3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents tb_Town3 As System.Windows.Forms.TextBox
+    Friend WithEvents tb_EmailAddress3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents tb_County3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+
+End Class

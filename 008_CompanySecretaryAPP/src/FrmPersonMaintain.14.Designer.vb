@@ -1,0 +1,50 @@
+Partial Class FrmPersonMaintain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ddc_PrintForm As Janus.Windows.Ribbon.DropDownCommand
+    Friend WithEvents pnlCharity As System.Windows.Forms.Panel
+    Friend WithEvents lblCountryOfLegislation As System.Windows.Forms.Label
+    Friend WithEvents cboCountryOfLegislation As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents lblCharityRegNo As System.Windows.Forms.Label
+    Friend WithEvents tb_CharityRegno As System.Windows.Forms.TextBox
+    Friend WithEvents cbo_CharityOfficerType As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents lblCharityOfficerType As System.Windows.Forms.Label
+    Friend WithEvents cb_ConsentGiven As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents lbl_OSUsername As System.Windows.Forms.Label
+    Friend WithEvents lbl_OS As System.Windows.Forms.Label
+    Friend WithEvents tb_OSUsername As System.Windows.Forms.TextBox
+    Friend WithEvents cb_ConsentToAct As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents rgrp_Openspace As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents rbtn_Openspace As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btn_SelectOpenSpaceClient As System.Windows.Forms.Button
+    Friend WithEvents lblServicesWarn As System.Windows.Forms.Label
+    Friend WithEvents GrdAllocated As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblSharesWarn As System.Windows.Forms.Label
+    Friend WithEvents grd_JobsAndServices As Janus.Windows.GridEX.GridEX
+    Friend WithEvents grd_Comms As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblCommunicationsWarn As System.Windows.Forms.Label
+    Friend WithEvents GrdAllRoles As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblAllRolesWarn As System.Windows.Forms.Label
+    Friend WithEvents grd_PartnershipMembers As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblPartnersWarn As System.Windows.Forms.Label
+    Friend WithEvents grd_Links As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblLinksWarn As System.Windows.Forms.Label
+    Friend WithEvents GrdDocuments As Janus.Windows.GridEX.GridEX
+    Friend WithEvents lblDocumentsWarn As System.Windows.Forms.Label
+    Friend WithEvents rGrp_Reports As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents rbtn_ClientReports As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents jst_PSCCon As Janus.Windows.Common.JanusSuperTip
+    Friend WithEvents tp_PSC As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents pnlPSCConditions As System.Windows.Forms.Panel
+    Friend WithEvents cbo_PSCStatus As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents cb_Condition4 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Condition3 As System.Windows.Forms.CheckBox
+    Friend WithEvents cc_ConditionsFrom As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents cbo_Condition2 As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents cbo_Condition1 As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents lblConditions As System.Windows.Forms.Label
+    Friend WithEvents lblConditionHeader2 As System.Windows.Forms.Label
+    Friend WithEvents lblConditionHeader1 As System.Windows.Forms.Label
+    Friend WithEvents PnlServiceAddressPSC As System.Windows.Forms.Panel
+End Class

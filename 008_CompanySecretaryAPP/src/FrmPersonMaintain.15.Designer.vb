@@ -1,0 +1,52 @@
+Partial Class FrmPersonMaintain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents MServiceCountryPSC As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents tb_ServicePostcodePSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_ServiceCountyPSC As System.Windows.Forms.TextBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents tb_ServiceAdd2PSC As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents tb_ServiceTownPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_ServiceAdd1PSC As System.Windows.Forms.TextBox
+    Friend WithEvents gp_ServiceAddressPSC As System.Windows.Forms.GroupBox
+    Friend WithEvents rb_RegisteredOfficeAddressPSC As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_ResidentialAddressPSC As System.Windows.Forms.RadioButton
+    Friend WithEvents cc_PSCTo As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents cc_PSCFrom As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents cbo_TrustOrFirm As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents lbl_TrustOrFirm As System.Windows.Forms.Label
+    Friend WithEvents cb_PSCFor As System.Windows.Forms.CheckBox
+    Friend WithEvents rgrp_AdditionalTypes As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents rbtn_AddTPSC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents gb_Conditions As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents rbtn_ReappPSC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents UiCHData As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents tp_CHOfficer As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents tp_CHPSC As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents pnlIndChangesPSC As System.Windows.Forms.Panel
+    Friend WithEvents tb_CountryOfRes_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_ResAddress_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Nationality_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Name_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents cb_CountryOfRes_DataChangedPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ResAddress_DataChangedPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Nationality_DataChangedPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Name_DataChangedPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Name_FiledPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ResAddress_FiledPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Nationality_FiledPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents cb_CountryOfRes_FiledPSC As System.Windows.Forms.CheckBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents PnlCorpChangesPSC As System.Windows.Forms.Panel
+    Friend WithEvents tb_GovLaw_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_LegalForm_DateFiledPSC As System.Windows.Forms.TextBox
+    Friend WithEvents tb_PlaceOfReg_DateFiledPSC As System.Windows.Forms.TextBox
+End Class

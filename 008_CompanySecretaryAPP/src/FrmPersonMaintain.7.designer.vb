@@ -1,0 +1,52 @@
+Partial Class FrmPersonMaintain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tb_Forenames As System.Windows.Forms.TextBox
+    Friend WithEvents lb_RequiredFileds As System.Windows.Forms.Label
+    Friend WithEvents tb_Surname As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Forenames As System.Windows.Forms.Label
+    Friend WithEvents lb_Surname As System.Windows.Forms.Label
+    Friend WithEvents lb_TitlePerson As System.Windows.Forms.Label
+    Friend WithEvents tb_Reference As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Reference As System.Windows.Forms.Label
+    Friend WithEvents bt_PrevName As System.Windows.Forms.Button
+    Friend WithEvents UiLinks As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiTabPerson As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabOfficer As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabShare As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiStatus As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents tb_NINO As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Nationality As System.Windows.Forms.Label
+    Friend WithEvents tb_DefaultOccupation As System.Windows.Forms.TextBox
+    Friend WithEvents dd_Auth1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lb_NINO As System.Windows.Forms.Label
+    Friend WithEvents lb_Dob As System.Windows.Forms.Label
+    Friend WithEvents lb_DefaultOccupation As System.Windows.Forms.Label
+    Friend WithEvents tb_Auth3 As System.Windows.Forms.TextBox
+    Friend WithEvents dd_Auth3 As System.Windows.Forms.ComboBox
+    Friend WithEvents tb_Auth2 As System.Windows.Forms.TextBox
+    Friend WithEvents dd_Auth2 As System.Windows.Forms.ComboBox
+    Friend WithEvents tb_Auth1 As System.Windows.Forms.TextBox
+    Friend WithEvents MCountryCombo As Janus.Windows.GridEX.EditControls.MultiColumnCombo
+    Friend WithEvents tb_EmailAddress As System.Windows.Forms.TextBox
+    Friend WithEvents lb_ResidentialAddress As System.Windows.Forms.Label
+    Friend WithEvents lb_CountryOfResidence As System.Windows.Forms.Label
+    Friend WithEvents tb_Postcode As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Postcode As System.Windows.Forms.Label
+    Friend WithEvents tb_County As System.Windows.Forms.TextBox
+    Friend WithEvents lb_County As System.Windows.Forms.Label
+    Friend WithEvents tb_Town As System.Windows.Forms.TextBox
+    Friend WithEvents lb_Town As System.Windows.Forms.Label
+    Friend WithEvents tb_Street As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Premise As System.Windows.Forms.TextBox
+    Friend WithEvents lb_AddressType As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+End Class

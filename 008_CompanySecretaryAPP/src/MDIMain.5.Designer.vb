@@ -1,0 +1,59 @@
+Partial Class MDIMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbtn_P11DC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents rbtn_TaxC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents rbtn_TrustsC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents RibbonGroup1 As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents RibbonGroup2 As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents RibbonGroup3 As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents rbtn_PayrollC As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents UpgradeWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ButtonCommand1 As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents img_Tasks As System.Windows.Forms.ImageList
+    Friend WithEvents ButtonCommand2 As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents rtabCommunications As Janus.Windows.Ribbon.RibbonTab
+    Friend WithEvents rb_User_Comms As System.Windows.Forms.RadioButton
+    Friend WithEvents bg_ShowReminder As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ReminderTimer As System.Windows.Forms.Timer
+    Friend WithEvents bt_Agreement As Janus.Windows.EditControls.UIButton
+    Friend WithEvents tb_OSPassword As System.Windows.Forms.TextBox
+    Friend WithEvents tb_OSUsername As System.Windows.Forms.TextBox
+    Friend WithEvents lblOSPass As System.Windows.Forms.Label
+    Friend WithEvents lblOSName As System.Windows.Forms.Label
+    Friend WithEvents lblOpenspaceHeader As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents btn_TestBRAROZOCredentials As System.Windows.Forms.Button
+    Friend WithEvents ep_Main As System.Windows.Forms.ErrorProvider
+    Friend WithEvents lbl_TestMaxMessage As System.Windows.Forms.Label
+    Friend WithEvents lnk_BRAROZOOpenSpace As System.Windows.Forms.LinkLabel
+    Friend WithEvents grp_User_DayShift As System.Windows.Forms.GroupBox
+    Friend WithEvents cb_User_rdo_Friday As System.Windows.Forms.RadioButton
+    Friend WithEvents cb_User_rdo_Leave As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl_User_DayShift As System.Windows.Forms.Label
+    Friend WithEvents bsbtn_LogMeIn As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents ButtonCommand3 As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents ButtonCommand4 As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btn_Support As Janus.Windows.Ribbon.BackstageTab
+    Friend WithEvents BackstageTabControl8 As Janus.Windows.Ribbon.BackstageTabControl
+    Friend WithEvents btn_ImportComp As System.Windows.Forms.Button
+    Friend WithEvents btn_ImportIndy As System.Windows.Forms.Button
+    Friend WithEvents btn_ImportCSVLanviria As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btn_ImportLanviria As System.Windows.Forms.Button
+    Private WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents btn_ImportXML As System.Windows.Forms.Button
+    Friend WithEvents lbl_ImportCSV As System.Windows.Forms.Label
+    Friend WithEvents lbl_ImportComp As System.Windows.Forms.Label
+    Friend WithEvents lbl_ImportIndy As System.Windows.Forms.Label
+    Friend WithEvents lbl_ImportLanviria As System.Windows.Forms.Label
+    Friend WithEvents lbl_ImportXML As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents btn_ImportCSVCustom As System.Windows.Forms.Button
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents btn_ImportCSVBrarozo As System.Windows.Forms.Button
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,42 @@
+Partial Class frmSAIL
+	Inherits CompanySecretary_APP.frm_Master_Basic
+    Friend WithEvents Tab_Sail As System.Windows.Forms.TabControl
+    Friend WithEvents tp_SailAddress As System.Windows.Forms.TabPage
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lb_mandatory As System.Windows.Forms.Label
+    Friend WithEvents tb_Premisex As System.Windows.Forms.TextBox
+    Friend WithEvents tb_PostCodex As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Countyx As System.Windows.Forms.TextBox
+    Friend WithEvents tb_PostTownx As System.Windows.Forms.TextBox
+    Friend WithEvents tb_Streetx As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents lb_Premise As System.Windows.Forms.Label
+    Friend WithEvents tp_RecordsAtSail As System.Windows.Forms.TabPage
+    Friend WithEvents cb_Debentures As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_IstrScotland As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_IstrEngland As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_OwnSharesPrivateCo As System.Windows.Forms.CheckBox
+    Friend WithEvents bt_EditFiledStatus As System.Windows.Forms.Button
+    Friend WithEvents cb_IstrScotland_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_IstrScotland_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_IstrEngland_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_IstrEngland_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_RegisterOfInterests_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_RegisterOfInterests_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ReportToMembers_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ReportToMembers_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Debentures_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Debentures_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_OwnSharesPrivateCo_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_OwnSharesPrivateCo_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox24 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_PurchOwnShares_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_PurchOwnShares_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_PurchOwnShares As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Resolutions_AD04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Resolutions_AD03 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_Resolutions As System.Windows.Forms.CheckBox
+End Class

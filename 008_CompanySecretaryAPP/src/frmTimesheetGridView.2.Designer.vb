@@ -1,0 +1,51 @@
+Partial Class frmTimesheetGridView
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grdTimesheets As Janus.Windows.GridEX.GridEX
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblTotalAmt As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents lblNonChargeableAmt As System.Windows.Forms.Label
+    Friend WithEvents lblChargeableAmt As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblWorkSummary As System.Windows.Forms.Label
+    Friend WithEvents ribTimesheets As Janus.Windows.Ribbon.Ribbon
+    Friend WithEvents rbtTimesheets As Janus.Windows.Ribbon.RibbonTab
+    Friend WithEvents grpEdit As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents btnChargeableEntry As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btnNonChargeable As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btnDisbursementEntry As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btnSave As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents grpPrint As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents btn_PrintPreview As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btnPassTimesheets As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents btnUnpassTimesheets As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents GridEXPrintDocument1 As Janus.Windows.GridEX.GridEXPrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents btnDeleteTimesheet As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents DateTimePicker2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents pnlDateRange As System.Windows.Forms.Panel
+    Friend WithEvents lblEndTime As System.Windows.Forms.Label
+    Friend WithEvents lblStartTime As System.Windows.Forms.Label
+    Friend WithEvents calEndDate As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents calStartDate As Janus.Windows.CalendarCombo.CalendarCombo
+    Friend WithEvents cboWeekly2 As Janus.Windows.Ribbon.ComboBoxCommand
+    Friend WithEvents chkWeeklyTimesheets2 As Janus.Windows.Ribbon.CheckBoxCommand
+    Friend WithEvents grpDateRange As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents cboView As Janus.Windows.Ribbon.ComboBoxCommand
+    Friend WithEvents SeparatorCommand2 As Janus.Windows.Ribbon.SeparatorCommand
+    Friend WithEvents cboWeekNos As Janus.Windows.Ribbon.ComboBoxCommand
+    Friend WithEvents pnlDates As System.Windows.Forms.Panel
+    Friend WithEvents contDates As Janus.Windows.Ribbon.ContainerControlCommand
+    Friend WithEvents grpFilter As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents cboStaff As Janus.Windows.Ribbon.ComboBoxCommand
+    Friend WithEvents ribView As Janus.Windows.Ribbon.RibbonGroup
+    Friend WithEvents btn_NewEntry As Janus.Windows.Ribbon.ButtonCommand
+    Friend WithEvents lbl_StaffFilter As Janus.Windows.Ribbon.LabelCommand
+    Friend WithEvents cboYears As Janus.Windows.Ribbon.ComboBoxCommand
+End Class
