@@ -1,0 +1,51 @@
+Imports System.IO
+Imports System.Reflection
+Imports WebClientProgress
+
+Public Class DownloadTests
+
+    ''' <summary>
+    ''' The program's command line "1|Setup" as Populatefromcmdargs reads it: the test host's own command line
+    ''' can't carry it, so the two fields it sets are given the same values.
+    ''' </summary>
+    Private Shared Sub GiveCommandLine(form As WebClientProgressForm, version As Integer, name As String)
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+        GetType(WebClientProgressForm).GetField("dVersion", flags).SetValue(form, version)
+        GetType(WebClientProgressForm).GetField("sfilename", flags).SetValue(form, name)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadsTheUpdateIntoDataPathUpdateWithItsProgressShown()
+        Dim root = Path.Combine(Path.GetTempPath(), "t011-" & Guid.NewGuid().ToString("N"))
+        Dim dataPath = Path.Combine(root, "data")
+        Directory.CreateDirectory(dataPath)
+        Directory.CreateDirectory(Path.Combine(root, "temp"))
+        Dim payload = New Byte(299999) {}
+        payload(0) = AscW("M"c)
+        Using server As New LocalHttpServer(Function(target) New LocalHttpServer.Reply With {.Body = payload})
+            Environment.SetEnvironmentVariable("http_proxy", server.BaseUrl)
+            Environment.SetEnvironmentVariable("TEMP", Path.Combine(root, "temp"))
+            SaveSetting("CM+", "controls", "Datapath", dataPath)
+            ' The form tells "Download Complete" in a message box; close each box as a user would.
+            Dim closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            If open.GetType().Name.Contains("MessageBox") Then open.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Dim form As New WebClientProgressForm()
+            GiveCommandLine(form, 1, "Setup")
+            form.Show()
+            Dim target = Path.Combine(dataPath, "Update", "Setup1.exe")
+            Assert.True(LocalHttpServer.WaitFor(Function() File.Exists(target), 30), "no file in DataPath\Update")
+            closer.Stop()
+            Assert.Equal(payload.Length, New FileInfo(target).Length)
+            Assert.Contains("http://updates.example/registrations/Docs/Setup.exe", server.Requests)
+            Dim bar = CType(form.Controls.Find("downloadProgressBar", True)(0), ProgressBar)
+            Assert.Equal(100, bar.Value)
+            Assert.Equal("Run Update", form.Controls.Find("downloadButton", True)(0).Text)
+            form.Close()
+        End Using
+    End Sub
+End Class
