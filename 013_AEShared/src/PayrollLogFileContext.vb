@@ -107,7 +107,7 @@ Public Class PayrollLogFileContext
         prms(5) = Dac.Parameter("@StageNum", pLogfileEntry.StageNumber)
         sbp.Append("@StageNum, ")
         sb.Append("[StageText], ")
-        prms(6) = Dac.Parameter("@StageText", pLogfileEntry.StageNumber)
+        prms(6) = Dac.Parameter("@StageText", pLogfileEntry.StageText)
         sbp.Append("@StageText, ")
         sb.Append("[FileName]) ")
         prms(7) = Dac.Parameter("@Filename", pLogfileEntry.sFilename)
