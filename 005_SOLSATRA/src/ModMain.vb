@@ -107,8 +107,8 @@ Module ModMain
     ''' Config key must exist, otherwise key2 is Nothing.
     ''' </summary>
     Private Function TestMode() As Boolean
-        Dim Regkey As New RegistryPermission(Security.Permissions.RegistryPermissionAccess.Read, "HKEY_CURRENT_USER\\SOFTWARE\\")
-        Regkey.AddPathList(Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
+        Dim Regkey As New RegistryPermission(System.Security.Permissions.RegistryPermissionAccess.Read, "HKEY_CURRENT_USER\\SOFTWARE\\")
+        Regkey.AddPathList(System.Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         ' Throws an exception if the current permissions do not allow write access to HKEY_CURRENT_USER\\SOFTWARE\\.
         Regkey.Demand()
         Dim key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", True)
@@ -126,8 +126,8 @@ Module ModMain
     ''' Same rules as TestMode, for MTDTEST2. It is consulted only when MTDTEST is "TRUE".
     ''' </summary>
     Private Function TestMode2() As Boolean
-        Dim Regkey As New RegistryPermission(Security.Permissions.RegistryPermissionAccess.Read, "HKEY_CURRENT_USER\\SOFTWARE\\")
-        Regkey.AddPathList(Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
+        Dim Regkey As New RegistryPermission(System.Security.Permissions.RegistryPermissionAccess.Read, "HKEY_CURRENT_USER\\SOFTWARE\\")
+        Regkey.AddPathList(System.Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         ' Throws an exception if the current permissions do not allow write access to HKEY_CURRENT_USER\\SOFTWARE\\.
         Regkey.Demand()
         Dim key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", True)
