@@ -304,7 +304,7 @@ namespace Brarozo.Lanviria
             {
                 get
                 {
-                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Brarozo.IfxLite.RegistryUtils.RegistryEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"Tax 2018\paths"));
+                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Framework.LocalRegEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"Tax 2018\paths"));
                 }
             }
 
@@ -312,7 +312,7 @@ namespace Brarozo.Lanviria
             {
                 get
                 {
-                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Brarozo.IfxLite.RegistryUtils.RegistryEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"CM+\Controls"));
+                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Framework.LocalRegEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"CM+\Controls"));
                 }
             }
 
@@ -320,7 +320,7 @@ namespace Brarozo.Lanviria
             {
                 get
                 {
-                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Brarozo.IfxLite.RegistryUtils.RegistryEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"Payroll\Controls"));
+                    return Brarozo.Lanviria.Common.Reg.RegPathItem.CreateRegPathItem(Framework.LocalRegEx.HKCU, System.IO.Path.Combine(OLD_STYLE_REG_CU_ROOT, @"Payroll\Controls"));
                 }
             }
 

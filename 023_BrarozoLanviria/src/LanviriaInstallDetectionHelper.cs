@@ -5,7 +5,7 @@ using System.Text;
 using Brarozo.Generic;
 using Brarozo.Generic.Model;
 using Brarozo.IfxLite;
-using Brarozo.IfxLite.RegistryUtils;
+using Brarozo.Lanviria.Framework;
 using Brarozo.Lanviria.Detection;
 
 namespace Brarozo.Lanviria
@@ -41,9 +41,9 @@ namespace Brarozo.Lanviria
 
             // The key root must be set before GetRegistryManager is called, so the manager and the
             // old-style registry paths resolve under this sub type's root.
-            RegistryEx.SetKeyRoot(subType.RegInstallPropertiesRootKey);
+            LocalRegEx.SetKeyRoot(subType.RegInstallPropertiesRootKey);
 
-            var regMgr = RegistryEx.GetRegistryManager();
+            var regMgr = LocalRegEx.GetRegistryManager();
 
             //While we no longer want to scan for old style installs when the system attributes don't exist,
             //it is still useful to do in case an install has some errors that cause us to not detect it properly at system attrib level.

@@ -23,7 +23,7 @@ namespace Brarozo.Lanviria
             {
                 throw new ArgumentNullException("item", "Null IRegPathItem item in DoesRegistryKeyExist");
             }
-            return IfxLite.RegistryUtils.RegistryEx.DoesRegistryKeyExist(item.HIVE, item.RegPath);
+            return Framework.LocalRegEx.DoesRegistryKeyExist(item.HIVE, item.RegPath);
         }
 
         public static bool DoesRegistryValueExist(this IRegPathItem item)
@@ -32,7 +32,7 @@ namespace Brarozo.Lanviria
             {
                 throw new ArgumentNullException("item", "Null IRegPathItem item in DoesRegistryValueExist");
             }
-            return IfxLite.RegistryUtils.RegistryEx.DoesRegistryValueExist(item.HIVE, item.RegPath);
+            return Framework.LocalRegEx.DoesRegistryValueExist(item.HIVE, item.RegPath);
         }
 
         /// <summary>
@@ -47,7 +47,7 @@ namespace Brarozo.Lanviria
             string ret = defaultValue;
             if (DoesRegistryValueExist(item))
             {
-                ret = Brarozo.IfxLite.RegistryUtils.RegistryEx.GetRegistryValueString(item.HIVE, item.RegPath);
+                ret = Framework.LocalRegEx.GetRegistryValueString(item.HIVE, item.RegPath);
             }
 
             return ret;
@@ -62,7 +62,7 @@ namespace Brarozo.Lanviria
             {
                 throw new ArgumentNullException("item", "Null IRegPathItem item in SetRegistryValue");
             }
-            Brarozo.IfxLite.RegistryUtils.RegistryEx.SetRegistryValue(item.HIVE, item.RegPath, value, canCreateKey);
+            Framework.LocalRegEx.SetRegistryValue(item.HIVE, item.RegPath, value, canCreateKey);
         }
 
         public static void DeleteRegistryValue(this IRegPathItem item)
@@ -71,7 +71,7 @@ namespace Brarozo.Lanviria
             {
                 throw new ArgumentNullException("item", "Null IRegPathItem item in DeleteRegistryValue");
             }
-            Brarozo.IfxLite.RegistryUtils.RegistryEx.DeleteRegistryValue(item.HIVE, item.RegPath);
+            Framework.LocalRegEx.DeleteRegistryValue(item.HIVE, item.RegPath);
         }
 
         public static void DeleteRegistryKey(this IRegPathItem item)
@@ -80,7 +80,7 @@ namespace Brarozo.Lanviria
             {
                 throw new ArgumentNullException("item", "Null IRegPathItem item in DeleteRegistryKey");
             }
-            Brarozo.IfxLite.RegistryUtils.RegistryEx.DeleteRegistryKey(item.HIVE, item.RegPath);
+            Framework.LocalRegEx.DeleteRegistryKey(item.HIVE, item.RegPath);
         }
     }
 }

@@ -10,7 +10,7 @@ namespace Brarozo.Lanviria.Framework
     /// <summary>
     /// Represents LocalRegEx Class
     /// </summary>
-    public static class LocalRegEx
+    public static partial class LocalRegEx
     {
         #region public static fields (enum types)
 
