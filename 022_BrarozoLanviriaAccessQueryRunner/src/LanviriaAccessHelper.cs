@@ -36,7 +36,7 @@ namespace Brarozo.Lanviria.AccessQueryRunner
 
             string clientId = string.Empty;
 
-            string dbFileName = Brarozo.Lanviria.Common.LanviriaGlobal.AccessGlobal.ClientId.ClientIdAccessDatabase;
+            string dbFileName = Brarozo.Lanviria.LanviriaGlobal.AccessGlobal.ClientId.ClientIdAccessDatabase;
 
             string dbPath = Path.Combine(dataFolder, dbFileName);
 
@@ -112,7 +112,7 @@ namespace Brarozo.Lanviria.AccessQueryRunner
         {
             // This routine writes to the Lanviria / Viewer Config.mdb file
 
-            string dbFileName = Brarozo.Lanviria.Common.LanviriaGlobal.AccessGlobal.ClientId.ClientIdAccessDatabase;
+            string dbFileName = Brarozo.Lanviria.LanviriaGlobal.AccessGlobal.ClientId.ClientIdAccessDatabase;
 
             string dbPath = Path.Combine(dataFolder, dbFileName);
 
