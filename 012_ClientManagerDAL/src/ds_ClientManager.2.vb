@@ -4,7 +4,7 @@ Partial Class ds_ClientManager
         ''' <summary>
         ''' As a ColumnChanging handler, e.ProposedValue holds the value before it is stored.
         ''' </summary>
-        Private Sub CVOfficersDataTable_ColumnChanging(ByVal sender As System.Object, ByVal e As System.Data.DataColumnChangeEventArgs)
+        Private Sub CVOfficersDataTable_ColumnChanging(ByVal sender As System.Object, ByVal e As System.Data.DataColumnChangeEventArgs) Handles Me.ColumnChanging
             If (e.Column.ColumnName = Me.CountryOfRes_DataChangedColumn.ColumnName) Then
             End If
 
