@@ -1,0 +1,33 @@
+-- CHHistory.mdb (filing history database, CH FILER\Paths\DBPATH) for a new installation; Jet-style column types as in ClientDB09A.sql, YESNO stored as 0/1.
+CREATE TABLE History (
+  REFNO INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Date] DATETIME,
+  FORM_NAME TEXT(160) COLLATE NOCASE,
+  LOADED YESNO DEFAULT 0,
+  STATUS YESNO DEFAULT 0,
+  [PASSWORD] TEXT(255) COLLATE NOCASE,
+  PASSWORDENC TEXT(255) COLLATE NOCASE,
+  USERID TEXT(255) COLLATE NOCASE,
+  Authorisation TEXT(255) COLLATE NOCASE,
+  [LOG] MEMO COLLATE NOCASE,
+  PERSONNO LONG,
+  IRMARK TEXT(255) COLLATE NOCASE,
+  AMENDED YESNO DEFAULT 0,
+  PERIOD TEXT(50) COLLATE NOCASE,
+  IF_AMEND_NO LONG,
+  FilePath TEXT(255) COLLATE NOCASE,
+  SubmissionNO LONG,
+  TransactionID LONG,
+  SubType TEXT(50) COLLATE NOCASE,
+  LATESTCOMMENT MEMO COLLATE NOCASE,
+  RegistrationNo TEXT(50) COLLATE NOCASE,
+  PeriodEnd DATETIME,
+  CoSec YESNO DEFAULT 0,
+  CoSecSubNo VARCHAR(6) COLLATE NOCASE
+);
+
+-- The last submission number used (one row, read and incremented by the filer).
+CREATE TABLE SubmissionNo (
+  SubmissionNO LONG
+);
+INSERT INTO SubmissionNo (SubmissionNO) VALUES (0);
