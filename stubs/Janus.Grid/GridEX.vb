@@ -1,0 +1,1597 @@
+' Stand-in for the Janus Windows Forms grid (Janus.Windows.GridEX.GridEX), written from the callers in this
+' repository. It shows its rows through a Windows Forms DataGridView in virtual mode and keeps its own row list:
+' it binds to a DataTable, DataView, DataSet with DataMember, or a list; filters and sorts the rows by its table's
+' FilterCondition and SortKeys (a click on a header sorts); edits write straight back to the bound items; it keeps
+' each row's check state (the ActAsSelector column) and the values of unbound columns; and it raises the events the
+' callers handle. Look-only settings (styles, themes, group settings) keep their value.
+
+Namespace Janus.Windows.GridEX
+
+    <DefaultEvent("FormattingRow")>
+    Public Class GridEX
+        Inherits Control
+        Implements ISupportInitialize
+
+        Friend ReadOnly View As GridView
+        Private mRoot As GridEXTable
+        Private mDataSource As Object
+        Private mDataMember As String = ""
+        Private mList As IList
+        Private mProps As PropertyDescriptorCollection
+        Private ReadOnly mPropOf As New Dictionary(Of GridEXColumn, PropertyDescriptor)
+        Private ReadOnly mRows As New List(Of GridEXRow)
+        Private ReadOnly mRowOf As New Dictionary(Of Object, GridEXRow)(New IdentityComparer)
+        Private ReadOnly mUnbound As New List(Of UnboundItem)
+        Private ReadOnly mShown As New List(Of GridEXColumn)
+        Private mAutoColumns As Boolean
+        Private mInit As Boolean
+        Private mSuspendView As Integer
+        Private mFilterRow As GridEXRow
+        Private mOnFilterRow As Boolean
+        Private mDesignTimeLayout As GridEXLayout
+        Private mCurrentLayout As GridEXLayout
+        Private ReadOnly mBindingList As New List(Of IBindingList)
+
+        Public Sub New()
+            View = New GridView(Me)
+            Controls.Add(View)
+            mRoot = New GridEXTable With {.Owner = Me}
+            Layouts = New GridEXLayoutCollection(Me)
+            mFilterRow = New GridEXRow(Me, New UnboundItem, RowType.FilterRow)
+            SetStyle(ControlStyles.Selectable, True)
+        End Sub
+
+#Region "Look-only settings"
+        Public Property AllowAddNew As InheritableBoolean = InheritableBoolean.False
+        Public Property AllowColumnDrag As Boolean = True
+        Public Property AllowRemoveColumns As InheritableBoolean = InheritableBoolean.False
+        Public Property AlternatingColors As Boolean
+        Public ReadOnly Property AlternatingRowFormatStyle As New GridEXFormatStyle
+        Public Property AutomaticSort As Boolean = True
+        Public Property BorderStyle As BorderStyle = BorderStyle.FixedSingle
+        Public Property BoundMode As BoundMode = BoundMode.Bound
+        Public Property CellToolTip As CellToolTip = CellToolTip.Default
+        Public Property ColumnAutoResize As Boolean
+        Public Property ColumnAutoSizeMode As ColumnAutoSizeMode = ColumnAutoSizeMode.None
+        Public Property DynamicFiltering As Boolean
+        Public Property EditMode As Integer
+        Public Property EnterKeyBehavior As EnterKeyBehavior = EnterKeyBehavior.None
+        Public Property ExpandableGroups As InheritableBoolean = InheritableBoolean.Default
+        Public Property FilterMode As FilterMode = FilterMode.None
+        Public Property FilterRowButtonStyle As FilterRowButtonStyle = FilterRowButtonStyle.None
+        Public Property FilterRowUpdateMode As FilterRowUpdateMode = FilterRowUpdateMode.WhenValueChanges
+        Public ReadOnly Property FocusCellFormatStyle As New GridEXFormatStyle
+        Public Property FocusCellDisplayMode As FocusCellDisplayMode = FocusCellDisplayMode.Highlight
+        Public Property FocusStyle As FocusStyle = FocusStyle.Solid
+        Public Property GridLineStyle As GridLineStyle = GridLineStyle.Solid
+        Public Property GroupByBoxVisible As Boolean
+        Public Property GroupExpandBoxStyle As ExpandBoxStyle = ExpandBoxStyle.Default
+        Public Property GroupRowVisualStyle As GroupRowVisualStyle = GroupRowVisualStyle.UseControlStyle
+        Public Property GroupTotals As GroupTotals = GroupTotals.Default
+        Public Property HideColumnsWhenGrouped As InheritableBoolean = InheritableBoolean.Default
+        Public Property HideSelection As HideSelection = HideSelection.Highlight
+        Public Property Hierarchical As Boolean
+        Public Property ImageList As ImageList
+        Public Property KeepRowSettings As Boolean
+        Public Property NewRowEnterKeyBehavior As NewRowEnterKeyBehavior = NewRowEnterKeyBehavior.AddRowAndMoveToAddedRow
+        Public Property NewRowPosition As NewRowPosition = NewRowPosition.BottomRow
+        Public Property OfficeColorScheme As OfficeColorScheme = OfficeColorScheme.Blue
+        Public Property RecordNavigator As Boolean
+        Public Property RepeatHeaders As InheritableBoolean = InheritableBoolean.Default
+        Public ReadOnly Property RowFormatStyle As New GridEXFormatStyle
+        Public ReadOnly Property RowHeaderFormatStyle As New GridEXFormatStyle
+        Public ReadOnly Property SelectedFormatStyle As New GridEXFormatStyle
+        Public ReadOnly Property SelectedInactiveFormatStyle As New GridEXFormatStyle
+        Public ReadOnly Property HeaderFormatStyle As New GridEXFormatStyle
+        Public Property SaveSettings As Boolean
+        Public Property SettingsKey As String = ""
+        Public Property ScrollBars As ScrollBars = ScrollBars.Automatic
+        Public Property TabKeyBehavior As TabKeyBehavior = TabKeyBehavior.ControlNavigation
+        Public Property TableHeaders As InheritableBoolean = InheritableBoolean.Default
+        Public Property ThemedAreas As ThemedArea = ThemedArea.All
+        Public Property ControlThemedAreas As ControlThemedAreas = ControlThemedAreas.All
+        Public Property UpdateOnLeave As Boolean = True
+        Public Property VisualStyle As VisualStyle = VisualStyle.Standard
+        Public Property VisualStyleManager As Janus.Windows.Common.VisualStyleManager
+        Public Property ColumnHeaders As InheritableBoolean = InheritableBoolean.Default
+        Public Property GroupByBoxInfoText As String = ""
+        Public Property TotalRow As InheritableBoolean = InheritableBoolean.Default
+        Public Property RowHeaders As InheritableBoolean = InheritableBoolean.Default
+        Public Property DefaultFilterRowComparison As FilterConditionOperator = FilterConditionOperator.None
+        Public ReadOnly Property DropDowns As New GridEXDropDownCollection
+        Public ReadOnly Property Layouts As GridEXLayoutCollection
+#End Region
+
+#Region "Settings the grid acts on"
+        Public Property AllowEdit As InheritableBoolean
+            Get
+                Return mAllowEdit
+            End Get
+            Set(value As InheritableBoolean)
+                mAllowEdit = value
+                RebuildColumns()
+            End Set
+        End Property
+        Private mAllowEdit As InheritableBoolean = InheritableBoolean.Default
+
+        Public Property AllowDelete As InheritableBoolean = InheritableBoolean.False
+
+        Public Property SelectionMode As SelectionMode
+            Get
+                Return mSelectionMode
+            End Get
+            Set(value As SelectionMode)
+                mSelectionMode = value
+                View.MultiSelect = (value = SelectionMode.MultipleSelection)
+            End Set
+        End Property
+        Private mSelectionMode As SelectionMode = SelectionMode.SingleSelection
+
+        Public Overrides Property ContextMenuStrip As ContextMenuStrip
+            Get
+                Return MyBase.ContextMenuStrip
+            End Get
+            Set(value As ContextMenuStrip)
+                MyBase.ContextMenuStrip = value
+                View.ContextMenuStrip = value
+            End Set
+        End Property
+
+        Public Property RootTable As GridEXTable
+            Get
+                Return mRoot
+            End Get
+            Set(value As GridEXTable)
+                If value Is Nothing Then value = New GridEXTable
+                value.Owner = Me
+                mRoot = value
+                mAutoColumns = False
+                Rebind()
+            End Set
+        End Property
+
+        ''' <summary>The root table and its child tables, root first.</summary>
+        Public ReadOnly Property Tables As GridEXTable()
+            Get
+                Dim l As New List(Of GridEXTable) From {mRoot}
+                l.AddRange(mRoot.ChildTables)
+                Return l.ToArray()
+            End Get
+        End Property
+
+        Public Property DataSource As Object
+            Get
+                Return mDataSource
+            End Get
+            Set(value As Object)
+                mDataSource = value
+                Rebind()
+            End Set
+        End Property
+
+        Public Property DataMember As String
+            Get
+                Return mDataMember
+            End Get
+            Set(value As String)
+                mDataMember = If(value, "")
+                Rebind()
+            End Set
+        End Property
+
+        ''' <summary>The layout the designer gave the grid; its columns apply when the layout string is of this
+        ''' stand-in's form.</summary>
+        Public Property DesignTimeLayout As GridEXLayout
+            Get
+                Return mDesignTimeLayout
+            End Get
+            Set(value As GridEXLayout)
+                mDesignTimeLayout = value
+                If value IsNot Nothing Then ApplyLayout(value)
+            End Set
+        End Property
+
+        Public Property CurrentLayout As GridEXLayout
+            Get
+                Return mCurrentLayout
+            End Get
+            Set(value As GridEXLayout)
+                If value Is mCurrentLayout Then Return
+                Dim e As New CancelEventArgs
+                RaiseEvent CurrentLayoutChanging(Me, e)
+                If e.Cancel Then Return
+                If mCurrentLayout IsNot Nothing Then mCurrentLayout.IsCurrentLayout = False
+                mCurrentLayout = value
+                If value IsNot Nothing Then
+                    value.IsCurrentLayout = True
+                    value.Owner = Me
+                    ApplyLayout(value)
+                End If
+            End Set
+        End Property
+
+        Private Sub ApplyLayout(layout As GridEXLayout)
+            If GridEXLayout.Read(layout.LayoutString, mRoot) Then
+                mAutoColumns = False
+                Rebind()
+            End If
+        End Sub
+#End Region
+
+#Region "Events"
+        Public Event FormattingRow As RowLoadEventHandler
+        Public Event LoadingRow As RowLoadEventHandler
+        Public Event RowDoubleClick As RowActionEventHandler
+        Public Event SelectionChanged As EventHandler
+        Public Event CurrentCellChanged As EventHandler
+        Public Event CurrentCellChanging As CurrentCellChangingEventHandler
+        Public Event CellUpdated As ColumnActionEventHandler
+        Public Event CellValueChanged As ColumnActionEventHandler
+        Public Event UpdatingCell As UpdatingCellEventHandler
+        Public Event EditingCell As EditingCellEventHandler
+        Public Event ColumnButtonClick As ColumnActionEventHandler
+        Public Event ColumnHeaderClick As ColumnActionEventHandler
+        Public Event ColumnMoved As ColumnActionEventHandler
+        Public Event ClearFilterButtonClick As ColumnActionEventHandler
+        Public Event LinkClicked As ColumnActionEventHandler
+        Public Event DropDown As ColumnActionEventHandler
+        Public Event RowCheckStateChanged As RowCheckStateChangeEventHandler
+        Public Event FetchCellToolTipText As FetchCellToolTipTextEventHandler
+        Public Event CreateMultipleValueItem As CreateMultipleValueItemEventHandler
+        Public Event SizingColumn As SizingColumnEventHandler
+        Public Event GroupsChanged As GroupsChangedEventHandler
+        Public Event SortKeysChanged As EventHandler
+        Public Event FilterApplied As EventHandler
+        Public Event CurrentLayoutChanging As CancelEventHandler
+        Public Event AddingRecord As CancelEventHandler
+        Public Event RecordAdded As EventHandler
+        Public Event UpdatingRecord As CancelEventHandler
+        Public Event RecordUpdated As EventHandler
+        Public Event DeletingRecords As CancelEventHandler
+        Public Event RecordsDeleted As EventHandler
+#End Region
+
+#Region "Binding"
+        ''' <summary>The list a data source and member stand for (a DataView for a DataTable).</summary>
+        Friend Shared Function ResolveList(source As Object, member As String) As IList
+            If source Is Nothing Then Return Nothing
+            Dim o As Object
+            Try
+                o = ListBindingHelper.GetList(source, If(member, ""))
+            Catch ex As ArgumentException
+                o = ListBindingHelper.GetList(source)
+            End Try
+            If TypeOf o Is IList Then Return DirectCast(o, IList)
+            If TypeOf o Is IEnumerable Then
+                Dim l As New ArrayList
+                For Each x As Object In DirectCast(o, IEnumerable)
+                    l.Add(x)
+                Next
+                Return l
+            End If
+            Return New ArrayList From {o}
+        End Function
+
+        Private Sub Rebind()
+            For Each b As IBindingList In mBindingList
+                RemoveHandler b.ListChanged, AddressOf SourceListChanged
+            Next
+            mBindingList.Clear()
+            mList = ResolveList(mDataSource, mDataMember)
+            mProps = Nothing
+            If mList IsNot Nothing Then
+                mProps = ListBindingHelper.GetListItemProperties(mList)
+                Dim b As IBindingList = TryCast(mList, IBindingList)
+                If b IsNot Nothing Then
+                    AddHandler b.ListChanged, AddressOf SourceListChanged
+                    mBindingList.Add(b)
+                End If
+                Dim anyBound As Boolean = mRoot.Columns.Any(Function(c) FindProp(c) IsNot Nothing)
+                If mAutoColumns OrElse Not anyBound Then
+                    RetrieveStructureCore()
+                    mAutoColumns = True
+                End If
+            End If
+            mPropOf.Clear()
+            RebuildColumns()
+        End Sub
+
+        Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
+            Select Case e.ListChangedType
+                Case ListChangedType.ItemChanged
+                    If mSuspendView = 0 Then View.Invalidate()
+                Case ListChangedType.PropertyDescriptorAdded, ListChangedType.PropertyDescriptorDeleted, ListChangedType.PropertyDescriptorChanged
+                    Rebind()
+                Case Else
+                    If mSuspendView = 0 Then ApplyView()
+            End Select
+        End Sub
+
+        Private Function FindProp(c As GridEXColumn) As PropertyDescriptor
+            If mProps Is Nothing OrElse c Is Nothing Then Return Nothing
+            Dim name As String = If(String.IsNullOrEmpty(c.DataMember), c.Key, c.DataMember)
+            If String.IsNullOrEmpty(name) Then Return Nothing
+            Return mProps.Find(name, True)
+        End Function
+
+        Friend Function PropOf(c As GridEXColumn) As PropertyDescriptor
+            Dim p As PropertyDescriptor = Nothing
+            If mPropOf.TryGetValue(c, p) Then Return p
+            p = FindProp(c)
+            If p IsNot Nothing AndAlso GetType(IList).IsAssignableFrom(p.PropertyType) AndAlso Not GetType(Array).IsAssignableFrom(p.PropertyType) Then p = Nothing
+            mPropOf(c) = p
+            Return p
+        End Function
+
+        ''' <summary>Makes the root table's columns from the fields of the bound list.</summary>
+        Public Sub RetrieveStructure()
+            RetrieveStructureCore()
+            mAutoColumns = False
+            mPropOf.Clear()
+            RebuildColumns()
+        End Sub
+
+        Private Sub RetrieveStructureCore()
+            mSuspendView += 1
+            Try
+                Dim cols As New List(Of GridEXColumn)
+                Dim keep As New List(Of GridEXColumn)
+                For Each c As GridEXColumn In mRoot.Columns
+                    If Not c.Bound AndAlso FindProp(c) Is Nothing AndAlso Not c.MadeOnRequest Then keep.Add(c)
+                Next
+                If mProps IsNot Nothing Then
+                    Dim dt As DataTable = TableOf(mList)
+                    For Each p As PropertyDescriptor In mProps
+                        If GetType(IList).IsAssignableFrom(p.PropertyType) AndAlso Not GetType(Array).IsAssignableFrom(p.PropertyType) Then
+                            If mRoot.ChildTables.All(Function(ct) Not String.Equals(ct.Key, p.Name, StringComparison.OrdinalIgnoreCase)) Then
+                                mRoot.ChildTables.Add(New GridEXTable With {.Key = p.Name, .DataMember = p.Name})
+                            End If
+                            Continue For
+                        End If
+                        Dim c As New GridEXColumn(p.Name) With {.DataMember = p.Name, .DataType = p.PropertyType}
+                        Dim t As Type = If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)
+                        If t Is GetType(Boolean) Then
+                            c.ColumnType = ColumnType.CheckBox
+                            c.EditType = EditType.CheckBox
+                        End If
+                        If dt IsNot Nothing AndAlso dt.Columns.Contains(p.Name) Then c.Caption = dt.Columns(p.Name).Caption
+                        If p.IsReadOnly Then c.EditType = EditType.NoEdit
+                        cols.Add(c)
+                    Next
+                End If
+                mRoot.Columns.Clear()
+                mRoot.Columns.AddRange(keep.ToArray())
+                mRoot.Columns.AddRange(cols.ToArray())
+            Finally
+                mSuspendView -= 1
+            End Try
+        End Sub
+
+        Private Shared Function TableOf(list As IList) As DataTable
+            Dim dv As DataView = TryCast(list, DataView)
+            If dv IsNot Nothing Then Return dv.Table
+            Return Nothing
+        End Function
+
+        ''' <summary>Reads the bound list again.</summary>
+        Public Sub Refetch()
+            Rebind()
+        End Sub
+
+        Public Overrides Sub Refresh()
+            ApplyView()
+            MyBase.Refresh()
+        End Sub
+#End Region
+
+#Region "Unbound rows"
+        ''' <summary>Adds an unbound row; the values fill the columns in order.</summary>
+        Public Function AddItem(ParamArray values As Object()) As GridEXRow
+            Dim it As New UnboundItem
+            mUnbound.Add(it)
+            Dim r As GridEXRow = RowFor(it)
+            If values IsNot Nothing Then
+                For i As Integer = 0 To Math.Min(values.Length, mRoot.Columns.Count) - 1
+                    r.OwnValues(mRoot.Columns(i)) = values(i)
+                Next
+            End If
+            ApplyView()
+            Return r
+        End Function
+
+        Public Sub ClearItems()
+            mUnbound.Clear()
+            ApplyView()
+        End Sub
+#End Region
+
+#Region "Rows"
+        Private Function RowFor(item As Object) As GridEXRow
+            Dim key As Object = KeyOf(item)
+            Dim r As GridEXRow = Nothing
+            If Not mRowOf.TryGetValue(key, r) OrElse Not (r.Item Is item OrElse KeyOf(r.Item) Is key) Then
+                r = New GridEXRow(Me, item, RowType.Record)
+                mRowOf(key) = r
+                RaiseEvent LoadingRow(Me, New RowLoadEventArgs(r))
+            End If
+            Return r
+        End Function
+
+        Private Shared Function KeyOf(item As Object) As Object
+            Dim drv As DataRowView = TryCast(item, DataRowView)
+            If drv IsNot Nothing Then Return drv.Row
+            Return item
+        End Function
+
+        ''' <summary>Builds the list of shown rows: the bound items (or unbound rows) that meet the filter, in sort order.</summary>
+        Friend Sub ApplyView()
+            If mSuspendView > 0 Then Return
+            Dim current As GridEXRow = CurrentRecord()
+            Dim items As New List(Of Object)
+            If mList IsNot Nothing Then
+                For Each o As Object In mList
+                    items.Add(o)
+                Next
+            End If
+            items.AddRange(mUnbound)
+            Dim rows As New List(Of GridEXRow)
+            Dim live As New HashSet(Of Object)(New IdentityComparer)
+            For Each o As Object In items
+                Dim r As GridEXRow = RowFor(o)
+                live.Add(KeyOf(o))
+                If Not PassesFilters(r) Then Continue For
+                rows.Add(r)
+            Next
+            For Each k As Object In mRowOf.Keys.ToList()
+                If Not live.Contains(k) Then mRowOf.Remove(k)
+            Next
+            Dim keys As New List(Of GridEXSortKey)
+            For Each g As GridEXGroup In mRoot.Groups
+                If g.Column IsNot Nothing Then keys.Add(New GridEXSortKey(g.Column, g.SortOrder))
+            Next
+            keys.AddRange(mRoot.SortKeys.Where(Function(k) k.Column IsNot Nothing))
+            If keys.Count > 0 Then
+                Dim idx As New Dictionary(Of GridEXRow, Integer)
+                For i As Integer = 0 To rows.Count - 1
+                    idx(rows(i)) = i
+                Next
+                rows.Sort(Function(a, b)
+                              For Each k As GridEXSortKey In keys
+                                  Dim c As Integer = CompareValues(GetItemValue(a, k.Column), GetItemValue(b, k.Column))
+                                  If c <> 0 Then Return If(k.SortOrder = SortOrder.Descending, -c, c)
+                              Next
+                              Return idx(a).CompareTo(idx(b))
+                          End Function)
+            End If
+            mRows.Clear()
+            mRows.AddRange(rows)
+            For i As Integer = 0 To mRows.Count - 1
+                mRows(i).ViewIndex = i
+            Next
+            mSuspendView += 1
+            Try
+                If View.IsCurrentCellInEditMode Then View.CancelEdit()
+                View.RowCount = 0
+                View.RowCount = mRows.Count
+                If current IsNot Nothing AndAlso current.ViewIndex >= 0 AndAlso current.ViewIndex < mRows.Count AndAlso mRows(current.ViewIndex) Is current Then
+                    MoveToIndex(current.ViewIndex)
+                End If
+            Finally
+                mSuspendView -= 1
+            End Try
+            View.Invalidate()
+        End Sub
+
+        Private Function PassesFilters(r As GridEXRow) As Boolean
+            If mRoot.FilterCondition IsNot Nothing AndAlso Not mRoot.FilterCondition.Evaluate(r) Then Return False
+            For Each kv As KeyValuePair(Of GridEXColumn, Object) In mFilterRow.OwnValues
+                If kv.Value Is Nothing OrElse kv.Value Is DBNull.Value OrElse kv.Value.ToString() = "" Then Continue For
+                If kv.Key.Table IsNot mRoot Then Continue For
+                Dim op As ConditionOperator = FilterOperator(kv.Key)
+                If Not GridEXFilterCondition.Matches(GetItemValue(r, kv.Key), op, kv.Value, Nothing, kv.Key) Then Return False
+            Next
+            Return True
+        End Function
+
+        Private Shared Function FilterOperator(c As GridEXColumn) As ConditionOperator
+            Select Case c.FilterRowComparison
+                Case FilterConditionOperator.Equal : Return ConditionOperator.Equal
+                Case FilterConditionOperator.NotEqual : Return ConditionOperator.NotEqual
+                Case FilterConditionOperator.GreaterThan : Return ConditionOperator.GreaterThan
+                Case FilterConditionOperator.GreaterThanOrEqual : Return ConditionOperator.GreaterThanOrEqualTo
+                Case FilterConditionOperator.LessThan : Return ConditionOperator.LessThan
+                Case FilterConditionOperator.LessThanOrEqualTo : Return ConditionOperator.LessThanOrEqualTo
+                Case FilterConditionOperator.BeginsWith : Return ConditionOperator.BeginsWith
+                Case FilterConditionOperator.EndsWith : Return ConditionOperator.EndsWith
+                Case FilterConditionOperator.NotContains : Return ConditionOperator.NotContains
+                Case FilterConditionOperator.IsEmpty : Return ConditionOperator.IsEmpty
+                Case FilterConditionOperator.NotIsEmpty : Return ConditionOperator.NotIsEmpty
+            End Select
+            Return ConditionOperator.Contains
+        End Function
+
+        ''' <summary>The filter row: values set in its cells filter the rows when the data is updated.</summary>
+        Public ReadOnly Property FilterRow As GridEXRow
+            Get
+                Return mFilterRow
+            End Get
+        End Property
+
+        Public Sub RemoveFilters()
+            mFilterRow.OwnValues.Clear()
+            mRoot.FilterCondition = Nothing
+            ApplyView()
+            RaiseEvent FilterApplied(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Function ChildItems(row As GridEXRow) As IList
+            Dim drv As DataRowView = TryCast(row.DataRow, DataRowView)
+            If drv Is Nothing OrElse mRoot.ChildTables.Count = 0 Then Return New ArrayList
+            Dim t As GridEXTable = mRoot.ChildTables(0)
+            Dim rel As DataRelation = Nothing
+            If drv.Row.Table.ChildRelations.Contains(t.DataMember) Then rel = drv.Row.Table.ChildRelations(t.DataMember)
+            If rel Is Nothing Then Return New ArrayList
+            Return drv.CreateChildView(rel)
+        End Function
+
+        Friend Function GetItemValue(row As GridEXRow, column As GridEXColumn) As Object
+            If column Is Nothing OrElse row Is Nothing Then Return Nothing
+            If column.ActAsSelector AndAlso row.RowType = RowType.Record Then Return row.IsChecked
+            If row.RowType = RowType.FilterRow OrElse TypeOf row.Item Is UnboundItem Then
+                Dim v As Object = Nothing
+                If row.OwnValues.TryGetValue(column, v) Then Return v
+                Return column.DefaultValue
+            End If
+            Dim p As PropertyDescriptor = PropOf(column)
+            If p IsNot Nothing Then
+                Try
+                    Return p.GetValue(row.Item)
+                Catch ex As Exception When TypeOf ex Is DeletedRowInaccessibleException OrElse TypeOf ex Is RowNotInTableException
+                    Return Nothing
+                End Try
+            End If
+            Dim own As Object = Nothing
+            If row.OwnValues.TryGetValue(column, own) Then Return own
+            Return column.DefaultValue
+        End Function
+
+        ''' <summary>Writes a value to a row: to the bound field of its item, or to the unbound column.</summary>
+        Friend Sub SetItemValue(row As GridEXRow, column As GridEXColumn, value As Object, byUser As Boolean)
+            If column Is Nothing OrElse row Is Nothing Then Return
+            If row.RowType = RowType.FilterRow Then
+                row.OwnValues(column) = value
+                Return
+            End If
+            If byUser Then
+                Dim u As New UpdatingCellEventArgs(column, GetItemValue(row, column), value)
+                RaiseEvent UpdatingCell(Me, u)
+                If u.Cancel Then Return
+                value = u.Value
+            End If
+            If column.ActAsSelector Then
+                row.IsChecked = ToBoolean(value)
+            Else
+                Dim p As PropertyDescriptor = If(TypeOf row.Item Is UnboundItem, Nothing, PropOf(column))
+                If p Is Nothing Then
+                    row.OwnValues(column) = value
+                    If column.MadeOnRequest AndAlso TypeOf value Is Boolean AndAlso column.ColumnType <> ColumnType.CheckBox Then
+                        column.ColumnType = ColumnType.CheckBox
+                        RebuildColumns()
+                    End If
+                Else
+                    Dim drv As DataRowView = TryCast(row.Item, DataRowView)
+                    mSuspendView += 1
+                    Try
+                        If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(p.Name) Then
+                            Dim dc As DataColumn = drv.Row.Table.Columns(p.Name)
+                            drv.Row(dc) = ConvertTo(value, dc.DataType, True)
+                        Else
+                            p.SetValue(row.Item, ConvertTo(value, p.PropertyType, False))
+                        End If
+                    Finally
+                        mSuspendView -= 1
+                    End Try
+                End If
+            End If
+            RefreshRow(row)
+            If byUser Then
+                RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(column))
+                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
+                Dim ur As New CancelEventArgs
+                RaiseEvent UpdatingRecord(Me, ur)
+                RaiseEvent RecordUpdated(Me, EventArgs.Empty)
+            End If
+        End Sub
+
+        Private Shared Function ToBoolean(value As Object) As Boolean
+            If value Is Nothing OrElse value Is DBNull.Value Then Return False
+            If TypeOf value Is CheckState Then Return DirectCast(value, CheckState) = CheckState.Checked
+            Dim b As Boolean
+            If Boolean.TryParse(value.ToString(), b) Then Return b
+            Try
+                Return Convert.ToBoolean(value)
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException
+                Return False
+            End Try
+        End Function
+
+        Friend Shared Function ConvertTo(value As Object, t As Type, dbNull As Boolean) As Object
+            If value Is Nothing OrElse value Is System.DBNull.Value OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso t IsNot GetType(String)) Then
+                If dbNull Then Return System.DBNull.Value
+                If t.IsValueType AndAlso Nullable.GetUnderlyingType(t) Is Nothing Then Return Activator.CreateInstance(t)
+                Return Nothing
+            End If
+            Dim u As Type = If(Nullable.GetUnderlyingType(t), t)
+            If u.IsInstanceOfType(value) OrElse u Is GetType(Object) Then Return value
+            If u Is GetType(Boolean) Then Return ToBoolean(value)
+            If u.IsEnum Then Return [Enum].ToObject(u, Convert.ChangeType(value, [Enum].GetUnderlyingType(u)))
+            Return Convert.ChangeType(value, u, Globalization.CultureInfo.CurrentCulture)
+        End Function
+
+        Friend Sub DeleteItem(row As GridEXRow)
+            If TypeOf row.Item Is UnboundItem Then
+                mUnbound.Remove(DirectCast(row.Item, UnboundItem))
+            Else
+                Dim drv As DataRowView = TryCast(row.Item, DataRowView)
+                If drv IsNot Nothing Then
+                    drv.Delete()
+                ElseIf mList IsNot Nothing AndAlso Not mList.IsFixedSize Then
+                    mList.Remove(row.Item)
+                End If
+            End If
+            ApplyView()
+        End Sub
+
+        Friend Sub RefreshRow(row As GridEXRow)
+            If row.ViewIndex >= 0 AndAlso row.ViewIndex < View.RowCount Then View.InvalidateRow(row.ViewIndex)
+        End Sub
+
+        Friend Sub OnRowCheckChanged(row As GridEXRow)
+            RefreshRow(row)
+            RaiseEvent RowCheckStateChanged(Me, New RowCheckStateChangeEventArgs(row, row.CheckState))
+        End Sub
+
+        ''' <summary>The number of rows shown.</summary>
+        Public ReadOnly Property RowCount As Integer
+            Get
+                Return mRows.Count
+            End Get
+        End Property
+
+        ''' <summary>The number of records shown (after the filter).</summary>
+        Public ReadOnly Property RecordCount As Integer
+            Get
+                Return mRows.Count
+            End Get
+        End Property
+
+        Private Function CurrentRecord() As GridEXRow
+            Dim c As DataGridViewCell = View.CurrentCell
+            If c Is Nothing OrElse c.RowIndex < 0 OrElse c.RowIndex >= mRows.Count Then Return Nothing
+            Return mRows(c.RowIndex)
+        End Function
+
+        ''' <summary>The current row (the filter row after Row = -2), or Nothing.</summary>
+        Public ReadOnly Property CurrentRow As GridEXRow
+            Get
+                If mOnFilterRow Then Return mFilterRow
+                Return CurrentRecord()
+            End Get
+        End Property
+
+        ''' <summary>The position of the current row; setting it moves to that row (-2: the filter row).</summary>
+        Public Property Row As Integer
+            Get
+                If mOnFilterRow Then Return -2
+                Dim r As GridEXRow = CurrentRecord()
+                Return If(r Is Nothing, -1, r.ViewIndex)
+            End Get
+            Set(value As Integer)
+                If value = -2 Then
+                    mOnFilterRow = True
+                    Return
+                End If
+                MoveToIndex(value)
+            End Set
+        End Property
+
+        Public Property CurrentColumn As GridEXColumn
+            Get
+                Dim c As DataGridViewCell = View.CurrentCell
+                If c Is Nothing OrElse c.ColumnIndex < 0 OrElse c.ColumnIndex >= mShown.Count Then
+                    Return If(mShown.Count > 0, mShown(0), Nothing)
+                End If
+                Return mShown(c.ColumnIndex)
+            End Get
+            Set(value As GridEXColumn)
+                Dim i As Integer = mShown.IndexOf(value)
+                Dim r As GridEXRow = CurrentRecord()
+                If i >= 0 AndAlso r IsNot Nothing Then View.CurrentCell = View.Rows(r.ViewIndex).Cells(i)
+            End Set
+        End Property
+
+        Public Property FirstRow As Integer
+            Get
+                Return Math.Max(View.FirstDisplayedScrollingRowIndex, 0)
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < View.RowCount Then View.FirstDisplayedScrollingRowIndex = value
+            End Set
+        End Property
+
+        Private Sub MoveToIndex(index As Integer)
+            mOnFilterRow = False
+            If index < 0 OrElse index >= mRows.Count Then
+                If index < 0 Then View.CurrentCell = Nothing
+                Return
+            End If
+            Dim col As Integer = If(View.CurrentCell IsNot Nothing, View.CurrentCell.ColumnIndex, -1)
+            If col < 0 OrElse col >= View.ColumnCount OrElse Not View.Columns(col).Visible Then
+                col = -1
+                For i As Integer = 0 To View.ColumnCount - 1
+                    If View.Columns(i).Visible Then col = i : Exit For
+                Next
+            End If
+            If col < 0 Then
+                mHeadlessCurrent = index
+                Return
+            End If
+            View.CurrentCell = View.Rows(index).Cells(col)
+        End Sub
+        Private mHeadlessCurrent As Integer = -1
+
+        Public Function GetRow() As GridEXRow
+            Return CurrentRow
+        End Function
+
+        Public Function GetRow(index As Integer) As GridEXRow
+            If index = -2 Then Return mFilterRow
+            If index < 0 OrElse index >= mRows.Count Then Return Nothing
+            Return mRows(index)
+        End Function
+
+        ''' <summary>The rows shown, in order.</summary>
+        Public Function GetRows() As GridEXRow()
+            Return mRows.ToArray()
+        End Function
+
+        ''' <summary>The record rows shown, in order.</summary>
+        Public Function GetDataRows() As GridEXRow()
+            Return mRows.Where(Function(r) r.RowType = RowType.Record).ToArray()
+        End Function
+
+        Public Function GetCheckedRows() As GridEXRow()
+            Return mRows.Where(Function(r) r.IsChecked).ToArray()
+        End Function
+
+        Public Function GetUncheckedRows() As GridEXRow()
+            Return mRows.Where(Function(r) Not r.IsChecked).ToArray()
+        End Function
+
+        Public Sub CheckAllRecords()
+            SetAllChecks(True)
+        End Sub
+
+        Public Sub UnCheckAllRecords()
+            SetAllChecks(False)
+        End Sub
+
+        Private Sub SetAllChecks(value As Boolean)
+            For Each r As GridEXRow In mRows
+                If r.IsChecked <> value Then r.IsChecked = value
+            Next
+            View.Invalidate()
+        End Sub
+
+        ''' <summary>The rows that are selected (the current row when none is).</summary>
+        Public ReadOnly Property SelectedItems As GridEXRow()
+            Get
+                Dim l As New List(Of GridEXRow)
+                For Each r As DataGridViewRow In View.SelectedRows
+                    If r.Index >= 0 AndAlso r.Index < mRows.Count Then l.Add(mRows(r.Index))
+                Next
+                If l.Count = 0 Then
+                    For Each c As DataGridViewCell In View.SelectedCells
+                        If c.RowIndex >= 0 AndAlso c.RowIndex < mRows.Count AndAlso Not l.Contains(mRows(c.RowIndex)) Then l.Add(mRows(c.RowIndex))
+                    Next
+                End If
+                l.Sort(Function(a, b) a.ViewIndex.CompareTo(b.ViewIndex))
+                Return l.ToArray()
+            End Get
+        End Property
+
+        Public Function GetValue(column As GridEXColumn) As Object
+            Return GetItemValue(CurrentRow, column)
+        End Function
+
+        Public Function GetValue(key As String) As Object
+            Return GetItemValue(CurrentRow, mRoot.Columns(key))
+        End Function
+
+        Public Function GetValue(index As Integer) As Object
+            Return GetItemValue(CurrentRow, mRoot.Columns(index))
+        End Function
+
+        Public Sub SetValue(column As GridEXColumn, value As Object)
+            SetItemValue(CurrentRow, column, value, False)
+        End Sub
+
+        Public Sub SetValue(key As String, value As Object)
+            SetItemValue(CurrentRow, mRoot.Columns(key), value, False)
+        End Sub
+
+        Public Sub SetValue(index As Integer, value As Object)
+            SetItemValue(CurrentRow, mRoot.Columns(index), value, False)
+        End Sub
+
+        Public Sub MoveFirst()
+            MoveToIndex(0)
+        End Sub
+
+        Public Sub MoveLast()
+            MoveToIndex(mRows.Count - 1)
+        End Sub
+
+        Public Sub MoveNext()
+            Dim i As Integer = Row
+            If i + 1 < mRows.Count Then MoveToIndex(i + 1)
+        End Sub
+
+        Public Sub MovePrevious()
+            Dim i As Integer = Row
+            If i > 0 Then MoveToIndex(i - 1)
+        End Sub
+
+        Public Sub MoveTo(row As GridEXRow)
+            If row Is Nothing Then Return
+            If row.RowType = RowType.FilterRow Then
+                mOnFilterRow = True
+            Else
+                Dim i As Integer = mRows.IndexOf(row)
+                If i >= 0 Then MoveToIndex(i)
+            End If
+        End Sub
+
+        Public Sub MoveToRowIndex(index As Integer)
+            MoveToIndex(index)
+        End Sub
+
+        ''' <summary>Adds a new record to the bound list (when it can make one) and moves to it.</summary>
+        Public Sub MoveToNewRecord()
+            Dim e As New CancelEventArgs
+            RaiseEvent AddingRecord(Me, e)
+            If e.Cancel Then Return
+            Dim b As IBindingList = TryCast(mList, IBindingList)
+            If b Is Nothing OrElse Not b.AllowNew Then Return
+            Dim item As Object = b.AddNew()
+            Dim ie As IEditableObject = TryCast(item, IEditableObject)
+            If ie IsNot Nothing Then ie.EndEdit()
+            ApplyView()
+            Dim r As GridEXRow = Nothing
+            If mRowOf.TryGetValue(KeyOf(item), r) Then MoveToIndex(r.ViewIndex)
+            RaiseEvent RecordAdded(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>Moves to the next row meeting the condition, from startRow in the direction (1 down, -1 up).</summary>
+        Public Function Find(condition As GridEXFilterCondition, startRow As Integer, direction As Integer) As Boolean
+            If condition Is Nothing OrElse mRows.Count = 0 Then Return False
+            Dim stp As Integer = If(direction < 0, -1, 1)
+            Dim i As Integer = If(startRow < 0, If(stp > 0, 0, mRows.Count - 1), startRow)
+            While i >= 0 AndAlso i < mRows.Count
+                If condition.Evaluate(mRows(i)) Then
+                    MoveToIndex(i)
+                    If i < View.RowCount AndAlso View.RowCount > 0 Then
+                        Try
+                            If Not View.Rows(i).Displayed Then View.FirstDisplayedScrollingRowIndex = i
+                        Catch ex As InvalidOperationException
+                        End Try
+                    End If
+                    Return True
+                End If
+                i += stp
+            End While
+            Return False
+        End Function
+
+        ''' <summary>The number of rows meeting the condition.</summary>
+        Public Function FindAll(condition As GridEXFilterCondition) As Integer
+            If condition Is Nothing Then Return 0
+            Return mRows.Where(Function(r) condition.Evaluate(r)).Count()
+        End Function
+
+        Public Function GetTotal(column As GridEXColumn, aggregateFunction As AggregateFunction) As Object
+            Return GetTotal(column, aggregateFunction, Nothing)
+        End Function
+
+        ''' <summary>The sum, count, average, minimum or maximum of a column over the rows shown that meet the condition.</summary>
+        Public Function GetTotal(column As GridEXColumn, aggregateFunction As AggregateFunction, condition As GridEXFilterCondition) As Object
+            Dim vals As New List(Of Decimal)
+            Dim n As Integer = 0
+            For Each r As GridEXRow In mRows
+                If condition IsNot Nothing AndAlso Not condition.Evaluate(r) Then Continue For
+                n += 1
+                Dim v As Object = GetItemValue(r, column)
+                Dim d As Decimal
+                If v IsNot Nothing AndAlso v IsNot DBNull.Value AndAlso Decimal.TryParse(v.ToString(), d) Then vals.Add(d)
+            Next
+            Select Case aggregateFunction
+                Case AggregateFunction.Count : Return n
+                Case AggregateFunction.Sum : Return vals.Sum()
+                Case AggregateFunction.Average : Return If(vals.Count = 0, 0D, vals.Average())
+                Case AggregateFunction.Min : Return If(vals.Count = 0, 0D, vals.Min())
+                Case AggregateFunction.Max : Return If(vals.Count = 0, 0D, vals.Max())
+            End Select
+            Return Nothing
+        End Function
+
+        ''' <summary>Ends the edit in progress and applies the filter row.</summary>
+        Public Sub UpdateData()
+            If View.IsCurrentCellInEditMode Then View.EndEdit()
+            ApplyView()
+            RaiseEvent FilterApplied(Me, EventArgs.Empty)
+        End Sub
+
+        Public Function Update() As Boolean
+            UpdateData()
+            Return True
+        End Function
+
+        Public Sub CancelCurrentEdit()
+            If View.IsCurrentCellInEditMode Then View.CancelEdit()
+        End Sub
+
+        ''' <summary>Deletes the selected rows (the current row when none is selected).</summary>
+        Public Sub Delete()
+            Dim e As New CancelEventArgs
+            RaiseEvent DeletingRecords(Me, e)
+            If e.Cancel Then Return
+            Dim rows As GridEXRow() = SelectedItems
+            If rows.Length = 0 AndAlso CurrentRecord() IsNot Nothing Then rows = {CurrentRecord()}
+            mSuspendView += 1
+            Try
+                For Each r As GridEXRow In rows
+                    DeleteItem(r)
+                Next
+            Finally
+                mSuspendView -= 1
+            End Try
+            ApplyView()
+            RaiseEvent RecordsDeleted(Me, EventArgs.Empty)
+        End Sub
+
+        Public Sub ExpandRecords()
+        End Sub
+
+        Public Sub CollapseRecords()
+        End Sub
+
+        Public Sub ExpandGroups()
+        End Sub
+
+        Public Sub CollapseGroups()
+        End Sub
+
+        Public Sub AutoSizeColumns()
+            View.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+        End Sub
+
+        Friend Sub AutoSizeColumn(c As GridEXColumn)
+            Dim i As Integer = mShown.IndexOf(c)
+            If i >= 0 Then View.AutoResizeColumn(i, DataGridViewAutoSizeColumnMode.AllCells)
+        End Sub
+#End Region
+
+#Region "Layout files and settings"
+        Public Sub SaveLayoutFile(stream As IO.Stream)
+            Dim bytes As Byte() = System.Text.Encoding.UTF8.GetBytes(GridEXLayout.Write(mRoot))
+            stream.Write(bytes, 0, bytes.Length)
+        End Sub
+
+        Public Sub LoadLayoutFile(stream As IO.Stream)
+            Dim text As String
+            Using r As New IO.StreamReader(stream, System.Text.Encoding.UTF8, True, 4096, True)
+                text = r.ReadToEnd()
+            End Using
+            If GridEXLayout.Read(text, mRoot) Then
+                mAutoColumns = False
+                mPropOf.Clear()
+                Rebind()
+            End If
+        End Sub
+
+        Private Function SettingsFile() As String
+            Dim dir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "JanusGridSettings")
+            Dim key As String = If(String.IsNullOrEmpty(SettingsKey), Name, SettingsKey)
+            For Each ch As Char In IO.Path.GetInvalidFileNameChars()
+                key = key.Replace(ch, "_"c)
+            Next
+            Return IO.Path.Combine(dir, key & ".xml")
+        End Function
+
+        ''' <summary>Keeps the grid's columns in the user's settings under SettingsKey (or the grid's name).</summary>
+        Public Sub SaveComponentSettings()
+            Dim f As String = SettingsFile()
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(f))
+            IO.File.WriteAllText(f, GridEXLayout.Write(mRoot))
+        End Sub
+
+        Public Sub LoadComponentSettings()
+            Dim f As String = SettingsFile()
+            If Not IO.File.Exists(f) Then Return
+            If GridEXLayout.Read(IO.File.ReadAllText(f), mRoot) Then
+                mAutoColumns = False
+                mPropOf.Clear()
+                Rebind()
+            End If
+        End Sub
+#End Region
+
+#Region "Shown columns"
+        Friend Sub OnColumnChanged(column As GridEXColumn, structural As Boolean)
+            If structural OrElse column Is Nothing Then
+                mPropOf.Clear()
+                RebuildColumns()
+                Return
+            End If
+            Dim i As Integer = mShown.IndexOf(column)
+            If i < 0 OrElse i >= View.ColumnCount Then Return
+            mSuspendView += 1
+            Try
+                View.Columns(i).HeaderText = column.Caption
+                View.Columns(i).Width = Math.Max(column.Width, 5)
+            Finally
+                mSuspendView -= 1
+            End Try
+        End Sub
+
+        Private Function Editable(c As GridEXColumn) As Boolean
+            If c.ActAsSelector Then Return True
+            If c.EditType = EditType.NoEdit Then Return False
+            If mAllowEdit = InheritableBoolean.False Then Return False
+            Dim p As PropertyDescriptor = PropOf(c)
+            If p IsNot Nothing AndAlso p.IsReadOnly Then Return False
+            Return True
+        End Function
+
+        ''' <summary>Makes the DataGridView's columns from the root table's visible columns.</summary>
+        Friend Sub RebuildColumns()
+            If mInit OrElse mSuspendView > 0 Then Return
+            mSuspendView += 1
+            Try
+                If View.IsCurrentCellInEditMode Then View.CancelEdit()
+                View.CurrentCell = Nothing
+                View.RowCount = 0
+                View.Columns.Clear()
+                mShown.Clear()
+                Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Visible).ToList()
+                Dim selector As GridEXColumn = ordered.FirstOrDefault(Function(c) c.ActAsSelector)
+                For Each c As GridEXColumn In ordered
+                    Dim dc As DataGridViewColumn
+                    Select Case c.ColumnType
+                        Case ColumnType.CheckBox
+                            dc = New DataGridViewCheckBoxColumn()
+                        Case ColumnType.Link
+                            dc = New DataGridViewLinkColumn() With {.TrackVisitedState = False}
+                        Case ColumnType.Image
+                            dc = New DataGridViewImageColumn() With {.ValuesAreIcons = False}
+                            DirectCast(dc, DataGridViewImageColumn).DefaultCellStyle.NullValue = Nothing
+                        Case Else
+                            If c.ButtonStyle = ButtonStyle.TextButton OrElse c.ButtonStyle = ButtonStyle.EllipsisButton Then
+                                dc = New DataGridViewButtonColumn() With {.UseColumnTextForButtonValue = False}
+                            ElseIf c.ActAsSelector Then
+                                dc = New DataGridViewCheckBoxColumn()
+                            Else
+                                dc = New DataGridViewTextBoxColumn()
+                            End If
+                    End Select
+                    dc.Name = c.Key
+                    dc.HeaderText = c.Caption
+                    dc.Width = Math.Max(c.Width, 5)
+                    dc.SortMode = DataGridViewColumnSortMode.Programmatic
+                    dc.ReadOnly = Not Editable(c)
+                    Select Case c.TextAlignment
+                        Case TextAlignment.Center : dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                        Case TextAlignment.Far : dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    End Select
+                    Select Case c.HeaderAlignment
+                        Case TextAlignment.Center : dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                        Case TextAlignment.Far : dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
+                    End Select
+                    mShown.Add(c)
+                    View.Columns.Add(dc)
+                Next
+                If ColumnAutoResize AndAlso View.ColumnCount > 0 Then
+                    View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+                Else
+                    View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+                End If
+                ShowSortGlyphs()
+            Finally
+                mSuspendView -= 1
+            End Try
+            ApplyView()
+        End Sub
+
+        Private Sub ShowSortGlyphs()
+            For i As Integer = 0 To mShown.Count - 1
+                Dim k As GridEXSortKey = mRoot.SortKeys.FirstOrDefault(Function(s) s.Column Is mShown(i))
+                View.Columns(i).HeaderCell.SortGlyphDirection = If(k Is Nothing, Global.System.Windows.Forms.SortOrder.None,
+                    If(k.SortOrder = SortOrder.Descending, Global.System.Windows.Forms.SortOrder.Descending, Global.System.Windows.Forms.SortOrder.Ascending))
+            Next
+        End Sub
+#End Region
+
+#Region "The DataGridView's events"
+        Friend Function ShownColumn(index As Integer) As GridEXColumn
+            If index < 0 OrElse index >= mShown.Count Then Return Nothing
+            Return mShown(index)
+        End Function
+
+        Friend Function ShownRow(index As Integer) As GridEXRow
+            If index < 0 OrElse index >= mRows.Count Then Return Nothing
+            Return mRows(index)
+        End Function
+
+        Friend Sub ViewCellValueNeeded(e As DataGridViewCellValueEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If r Is Nothing OrElse c Is Nothing Then Return
+            Dim v As Object = GetItemValue(r, c)
+            Dim cell As GridEXCell = r.FindCell(c)
+            Select Case True
+                Case c.ColumnType = ColumnType.CheckBox OrElse (c.ActAsSelector AndAlso c.ColumnType <> ColumnType.Image)
+                    e.Value = ToBoolean(v)
+                Case c.ColumnType = ColumnType.Image
+                    If cell IsNot Nothing AndAlso cell.Image IsNot Nothing Then
+                        e.Value = cell.Image
+                    ElseIf cell IsNot Nothing AndAlso cell.ImageIndex >= 0 AndAlso ImageList IsNot Nothing AndAlso cell.ImageIndex < ImageList.Images.Count Then
+                        e.Value = ImageList.Images(cell.ImageIndex)
+                    ElseIf TypeOf v Is Image Then
+                        e.Value = v
+                    ElseIf TypeOf v Is Byte() Then
+                        Try
+                            e.Value = Image.FromStream(New IO.MemoryStream(DirectCast(v, Byte())))
+                        Catch ex As ArgumentException
+                            e.Value = Nothing
+                        End Try
+                    Else
+                        e.Value = Nothing
+                    End If
+                Case Else
+                    e.Value = c.FormatValue(v)
+            End Select
+        End Sub
+
+        Friend Sub ViewCellValuePushed(e As DataGridViewCellValueEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If r Is Nothing OrElse c Is Nothing Then Return
+            Dim v As Object = e.Value
+            If c.HasValueList OrElse c.ValueList.Count > 0 Then
+                For Each it As GridEXValueListItem In c.ValueList
+                    If v IsNot Nothing AndAlso String.Equals(it.Text, v.ToString(), StringComparison.CurrentCultureIgnoreCase) Then v = it.Value : Exit For
+                Next
+            End If
+            Try
+                SetItemValue(r, c, v, True)
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is ArgumentException
+                MessageBox.Show(Me, ex.Message, Name, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End Try
+        End Sub
+
+        Friend Sub ViewCellBeginEdit(e As DataGridViewCellCancelEventArgs)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            If c Is Nothing OrElse r Is Nothing Then Return
+            Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
+            RaiseEvent EditingCell(Me, a)
+            e.Cancel = a.Cancel
+        End Sub
+
+        Friend Sub ViewCellContentClick(e As DataGridViewCellEventArgs)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            If c Is Nothing OrElse r Is Nothing Then Return
+            Select Case True
+                Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn
+                    If Not View.Columns(e.ColumnIndex).ReadOnly Then View.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewLinkColumn
+                    RaiseEvent LinkClicked(Me, New ColumnActionEventArgs(c))
+                Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewButtonColumn
+                    Dim cell As GridEXCell = r.FindCell(c)
+                    If cell Is Nothing OrElse cell.ButtonEnabled Then RaiseEvent ColumnButtonClick(Me, New ColumnActionEventArgs(c))
+            End Select
+        End Sub
+
+        Friend Sub ViewHeaderClick(e As DataGridViewCellMouseEventArgs)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If c Is Nothing OrElse e.Button <> MouseButtons.Left Then Return
+            Dim a As New ColumnActionEventArgs(c)
+            RaiseEvent ColumnHeaderClick(Me, a)
+            If a.Cancel OrElse Not AutomaticSort OrElse Not c.AllowSort Then Return
+            Dim k As GridEXSortKey = mRoot.SortKeys.FirstOrDefault(Function(s) s.Column Is c)
+            Dim order As SortOrder = If(k IsNot Nothing AndAlso k.SortOrder = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
+            mSuspendView += 1
+            Try
+                mRoot.SortKeys.Clear()
+                mRoot.SortKeys.Add(c, order)
+            Finally
+                mSuspendView -= 1
+            End Try
+            ShowSortGlyphs()
+            ApplyView()
+            RaiseEvent SortKeysChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub ViewRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            If r IsNot Nothing Then RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
+        End Sub
+
+        Friend Sub ViewCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If r Is Nothing OrElse c Is Nothing Then Return
+            Dim styles As New List(Of GridEXFormatStyle)
+            If AlternatingColors AndAlso (e.RowIndex Mod 2 = 1) Then styles.Add(AlternatingRowFormatStyle)
+            styles.Add(c.CellStyle)
+            For Each fc As GridEXFormatCondition In mRoot.FormatConditions
+                If fc.Column IsNot Nothing AndAlso GridEXFilterCondition.Matches(GetItemValue(r, fc.Column), fc.ConditionOperator, fc.Value1, fc.Value2) Then styles.Add(fc.FormatStyle)
+            Next
+            If r.RowStyle IsNot Nothing Then styles.Add(r.RowStyle)
+            Dim cell As GridEXCell = r.FindCell(c)
+            If cell IsNot Nothing AndAlso cell.FormatStyle IsNot Nothing Then styles.Add(cell.FormatStyle)
+            For Each s As GridEXFormatStyle In styles
+                If Not s.BackColor.IsEmpty Then e.CellStyle.BackColor = s.BackColor
+                If Not s.ForeColor.IsEmpty Then e.CellStyle.ForeColor = s.ForeColor
+                If s.ChangesFont Then e.CellStyle.Font = s.ApplyFont(If(e.CellStyle.Font, Font))
+            Next
+        End Sub
+
+        Friend Sub ViewToolTipNeeded(e As DataGridViewCellToolTipTextNeededEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If r Is Nothing OrElse c Is Nothing Then Return
+            Dim a As New FetchCellToolTipTextEventArgs(r.Cell(c), r.Cell(c).ToolTipText)
+            RaiseEvent FetchCellToolTipText(Me, a)
+            If Not String.IsNullOrEmpty(a.ToolTipText) Then e.ToolTipText = a.ToolTipText
+        End Sub
+
+        Friend Sub ViewCurrentCellChanged()
+            If mSuspendView > 0 Then Return
+            mOnFilterRow = False
+            RaiseEvent CurrentCellChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub ViewSelectionChanged()
+            If mSuspendView > 0 Then Return
+            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub ViewColumnWidthChanged(e As DataGridViewColumnEventArgs)
+            If mSuspendView > 0 Then Return
+            Dim c As GridEXColumn = ShownColumn(e.Column.Index)
+            If c Is Nothing Then Return
+            Dim a As New SizingColumnEventArgs(c, e.Column.Width)
+            RaiseEvent SizingColumn(Me, a)
+            mSuspendView += 1
+            Try
+                If a.Cancel Then e.Column.Width = Math.Max(c.Width, 5) Else c.Width = e.Column.Width
+            Finally
+                mSuspendView -= 1
+            End Try
+        End Sub
+
+        Friend Sub ViewColumnMoved(e As DataGridViewColumnEventArgs)
+            If mSuspendView > 0 Then Return
+            Dim c As GridEXColumn = ShownColumn(e.Column.Index)
+            If c IsNot Nothing Then RaiseEvent ColumnMoved(Me, New ColumnActionEventArgs(c))
+        End Sub
+
+        Friend Sub ViewRowDoubleClick(rowIndex As Integer)
+            Dim r As GridEXRow = ShownRow(rowIndex)
+            If r IsNot Nothing Then RaiseEvent RowDoubleClick(Me, New RowActionEventArgs(r))
+        End Sub
+
+        Friend Sub ViewDeletingRow(e As DataGridViewRowCancelEventArgs)
+            e.Cancel = True
+            If AllowDelete = InheritableBoolean.True Then Delete()
+        End Sub
+
+        Friend Sub RaiseGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+        End Sub
+
+        Friend Sub RaiseMouse(kind As Integer, e As MouseEventArgs)
+            Dim p As Point = PointToClient(View.PointToScreen(e.Location))
+            Dim m As New MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta)
+            Select Case kind
+                Case 0 : OnMouseDown(m)
+                Case 1 : OnMouseUp(m)
+                Case 2 : OnMouseMove(m)
+                Case 3 : OnMouseClick(m)
+                Case 4 : OnMouseDoubleClick(m)
+            End Select
+        End Sub
+
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            If Not View.Focused Then View.Focus()
+            MyBase.OnGotFocus(e)
+        End Sub
+#End Region
+
+#Region "ISupportInitialize"
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            mInit = True
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            mInit = False
+            RebuildColumns()
+        End Sub
+#End Region
+
+#Region "Value helpers"
+        Friend Shared Function ValuesEqual(a As Object, b As Object) As Boolean
+            Return CompareValues(a, b) = 0
+        End Function
+
+        ''' <summary>Compares two cell values: empty first, numbers and dates by value, text without case.</summary>
+        Friend Shared Function CompareValues(a As Object, b As Object) As Integer
+            Dim an As Boolean = a Is Nothing OrElse a Is DBNull.Value
+            Dim bn As Boolean = b Is Nothing OrElse b Is DBNull.Value
+            If an OrElse bn Then Return If(an AndAlso bn, 0, If(an, -1, 1))
+            If IsNumber(a) AndAlso IsNumber(b) Then Return Convert.ToDecimal(a).CompareTo(Convert.ToDecimal(b))
+            If IsNumber(a) OrElse IsNumber(b) Then
+                Dim da, db As Decimal
+                If Decimal.TryParse(a.ToString(), da) AndAlso Decimal.TryParse(b.ToString(), db) Then Return da.CompareTo(db)
+            End If
+            If TypeOf a Is Date OrElse TypeOf b Is Date Then
+                Dim x, y As Date
+                If Date.TryParse(a.ToString(), x) AndAlso Date.TryParse(b.ToString(), y) Then Return x.CompareTo(y)
+            End If
+            If TypeOf a Is Boolean OrElse TypeOf b Is Boolean Then
+                Return ToBoolean(a).CompareTo(ToBoolean(b))
+            End If
+            If a.GetType() Is b.GetType() AndAlso TypeOf a Is IComparable AndAlso Not TypeOf a Is String Then
+                Return DirectCast(a, IComparable).CompareTo(b)
+            End If
+            Return String.Compare(a.ToString(), b.ToString(), StringComparison.CurrentCultureIgnoreCase)
+        End Function
+
+        Private Shared Function IsNumber(o As Object) As Boolean
+            Select Case Type.GetTypeCode(o.GetType())
+                Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32, TypeCode.UInt32,
+                     TypeCode.Int64, TypeCode.UInt64, TypeCode.Single, TypeCode.Double, TypeCode.Decimal
+                    Return True
+            End Select
+            Return False
+        End Function
+
+        ''' <summary>Compares keys by reference (bound items and DataRows).</summary>
+        Private Class IdentityComparer
+            Implements IEqualityComparer(Of Object)
+
+            Public Shadows Function Equals(x As Object, y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+                Return x Is y
+            End Function
+
+            Public Shadows Function GetHashCode(obj As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+                Return Runtime.CompilerServices.RuntimeHelpers.GetHashCode(obj)
+            End Function
+        End Class
+#End Region
+
+    End Class
+
+    ''' <summary>The DataGridView that shows a GridEX's rows; it passes its events to the grid.</summary>
+    Friend Class GridView
+        Inherits DataGridView
+
+        Private ReadOnly mGrid As GridEX
+
+        Public Sub New(grid As GridEX)
+            mGrid = grid
+            Dock = DockStyle.Fill
+            VirtualMode = True
+            AllowUserToAddRows = False
+            AllowUserToDeleteRows = True
+            AllowUserToResizeRows = False
+            AutoGenerateColumns = False
+            RowHeadersWidth = 24
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            MultiSelect = False
+            BackgroundColor = SystemColors.Window
+            DoubleBuffered = True
+            ShowCellToolTips = True
+        End Sub
+
+        Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
+            mGrid.ViewCellValueNeeded(e)
+            MyBase.OnCellValueNeeded(e)
+        End Sub
+
+        Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
+            mGrid.ViewCellValuePushed(e)
+            MyBase.OnCellValuePushed(e)
+        End Sub
+
+        Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
+            mGrid.ViewCellBeginEdit(e)
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            mGrid.ViewCellContentClick(e)
+        End Sub
+
+        Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnColumnHeaderMouseClick(e)
+            mGrid.ViewHeaderClick(e)
+        End Sub
+
+        Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
+            mGrid.ViewRowPrePaint(e)
+            MyBase.OnRowPrePaint(e)
+        End Sub
+
+        Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            MyBase.OnCellFormatting(e)
+            mGrid.ViewCellFormatting(e)
+        End Sub
+
+        Protected Overrides Sub OnCellToolTipTextNeeded(e As DataGridViewCellToolTipTextNeededEventArgs)
+            MyBase.OnCellToolTipTextNeeded(e)
+            mGrid.ViewToolTipNeeded(e)
+        End Sub
+
+        Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            mGrid.ViewCurrentCellChanged()
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            mGrid.ViewSelectionChanged()
+        End Sub
+
+        Protected Overrides Sub OnColumnWidthChanged(e As DataGridViewColumnEventArgs)
+            MyBase.OnColumnWidthChanged(e)
+            mGrid.ViewColumnWidthChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnColumnDisplayIndexChanged(e As DataGridViewColumnEventArgs)
+            MyBase.OnColumnDisplayIndexChanged(e)
+            mGrid.ViewColumnMoved(e)
+        End Sub
+
+        Protected Overrides Sub OnUserDeletingRow(e As DataGridViewRowCancelEventArgs)
+            mGrid.ViewDeletingRow(e)
+            MyBase.OnUserDeletingRow(e)
+        End Sub
+
+        Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
+            e.ThrowException = False
+        End Sub
+
+        Protected Overrides Sub OnCellDoubleClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellDoubleClick(e)
+            If e.RowIndex >= 0 Then mGrid.ViewRowDoubleClick(e.RowIndex)
+        End Sub
+
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            mGrid.InvokeOnClick(mGrid, e)
+        End Sub
+
+        Protected Overrides Sub OnDoubleClick(e As EventArgs)
+            MyBase.OnDoubleClick(e)
+            mGrid.RaiseDoubleClick(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            mGrid.RaiseKey(0, e)
+        End Sub
+
+        Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
+            MyBase.OnKeyUp(e)
+            mGrid.RaiseKey(1, e)
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            mGrid.RaiseKeyPress(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button = MouseButtons.Right Then
+                Dim h As HitTestInfo = HitTest(e.X, e.Y)
+                If h.RowIndex >= 0 AndAlso h.ColumnIndex >= 0 AndAlso Not Rows(h.RowIndex).Selected Then CurrentCell = Rows(h.RowIndex).Cells(h.ColumnIndex)
+            End If
+            MyBase.OnMouseDown(e)
+            mGrid.RaiseMouse(0, e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            mGrid.RaiseMouse(1, e)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            mGrid.RaiseMouse(2, e)
+        End Sub
+
+        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            mGrid.RaiseMouse(3, e)
+        End Sub
+
+        Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
+            MyBase.OnMouseDoubleClick(e)
+            mGrid.RaiseMouse(4, e)
+        End Sub
+
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            mGrid.RaiseGotFocus(e)
+        End Sub
+    End Class
+
+    Partial Public Class GridEX
+        Friend Sub RaiseDoubleClick(e As EventArgs)
+            OnDoubleClick(e)
+        End Sub
+
+        Friend Sub RaiseKey(kind As Integer, e As KeyEventArgs)
+            If kind = 0 Then OnKeyDown(e) Else OnKeyUp(e)
+        End Sub
+
+        Friend Sub RaiseKeyPress(e As KeyPressEventArgs)
+            OnKeyPress(e)
+        End Sub
+
+        Friend Shadows Sub InvokeOnClick(c As Control, e As EventArgs)
+            OnClick(e)
+        End Sub
+    End Class
+
+    ''' <summary>The drop-downs a grid's columns use, found by key.</summary>
+    Public Class GridEXDropDownCollection
+        Inherits System.Collections.ObjectModel.Collection(Of GridEXDropDown)
+
+        Default Public Overloads ReadOnly Property Item(key As String) As GridEXDropDown
+            Get
+                For Each d As GridEXDropDown In Me
+                    If String.Equals(d.Key, key, StringComparison.OrdinalIgnoreCase) Then Return d
+                Next
+                Dim n As New GridEXDropDown With {.Key = key}
+                Add(n)
+                Return n
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>A drop-down list in grid form (the list of a MultiColumnCombo, or a column's drop-down).</summary>
+    Public Class GridEXDropDown
+        Inherits GridEX
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Property Key As String = ""
+        Public Property DisplayMember As String = ""
+        Public Property ValueMember As String = ""
+
+        ''' <summary>The columns of the drop-down's table.</summary>
+        Public ReadOnly Property Columns As GridEXColumnCollection
+            Get
+                Return RootTable.Columns
+            End Get
+        End Property
+    End Class
+
+End Namespace
