@@ -1,0 +1,70 @@
+#!/usr/bin/env bash
+# Start script: does the installer's part on this machine (data folders, databases from 015_DACDAL/schema, registry values) and then starts the program under Mono.
+#
+# Usage: 008_CompanySecretaryAPP/start.sh [--install-only] [path/to/Program.exe] [program arguments...]
+#   LANVIRIA_DATA  data folder (DataPath), default $HOME/LanviriaData
+#   LANVIRIA_EXE   program to start when no path is given, default 008's CompanySecretaryAPP.exe
+#   --install-only does everything but start the program (for other programs' owners and tests).
+set -euo pipefail
+
+HERE="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
+SCHEMA="$HERE/../015_DACDAL/schema"
+
+INSTALL_ONLY=0
+if [ "${1:-}" = "--install-only" ]; then INSTALL_ONLY=1; shift; fi
+EXE="${LANVIRIA_EXE:-$HERE/src/bin/Debug/net48/CompanySecretaryAPP.exe}"
+if [ $# -gt 0 ] && [[ "$1" == *.exe ]]; then EXE="$1"; shift; fi
+
+DATA="${LANVIRIA_DATA:-$HOME/LanviriaData}"
+mkdir -p "$DATA"
+DATA="$(cd "$DATA" && pwd)"
+EXEDIR="$(cd "$(dirname "$EXE")" 2>/dev/null && pwd || dirname "$EXE")"
+
+# Data folders, in the case the code names them.
+for d in LOCKS XML PDF XSL CHFiler ORGFILES DataMineOutputLayouts \
+         minutesDocuments minutesTemplates ShareCertificateTemplates ShareCertificateDocuments; do
+    mkdir -p "$DATA/$d"
+done
+
+# A database file is made from its schema only where it is missing.
+make_db() {  # schema file, database file
+    if [ ! -f "$2" ]; then
+        rm -f "$2.tmp"
+        sqlite3 -bail "$2.tmp" < "$1"
+        mv "$2.tmp" "$2"
+        echo "made $2"
+    fi
+}
+make_db "$SCHEMA/ClientDB09A.sql" "$DATA/ClientDB09A.mdb"
+make_db "$SCHEMA/LOGS.sql" "$DATA/LOGS.mdb"
+make_db "$SCHEMA/CHHistory.sql" "$DATA/CHFiler/CHHistory.mdb"
+make_db "$SCHEMA/CHHistory.sql" "$DATA/ORGFILES/Chhistory.mdb"
+
+# Registry values the code reads (HKCU\Software\VB and VBA Program Settings\<app>\<section>), written
+# through Mono's own registry (~/.mono/registry). Mono matches value names by case, so each name is
+# written in every case the code reads it in.
+VB='Software\VB and VBA Program Settings'
+{
+    for n in DataPath Datapath datapath dataPath; do
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" "$n" "$DATA/"
+    done
+    printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" exePath "$EXEDIR/"
+    printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" InstallPath "$EXEDIR/"
+    printf '%s\t%s\t%s\n' "$VB\\CM+\\Paths" ReportPath "$EXEDIR/Reports/"
+    for n in DBPATH DBPath dbpath; do
+        printf '%s\t%s\t%s\n' "$VB\\CH FILER\\Paths" "$n" "$DATA/CHFiler"
+    done
+    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
+    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
+    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
+    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" exepath "$EXEDIR/"
+    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
+    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
+    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
+    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
+} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
+echo "data folder $DATA; program folder $EXEDIR"
+if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
+
+MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"
