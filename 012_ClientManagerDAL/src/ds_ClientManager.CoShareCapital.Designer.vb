@@ -19,7 +19,7 @@ Partial Public Class ds_ClientManager
                     ByVal _Class As String,  _
                     ByVal client_no As Integer,  _
                     ByVal NominalValue As Double,  _
-                    ByVal AuthSharecapital As Double,  _
+                    ByVal AuthSharecapital As String,  _
                     ByVal Share_Type As String,  _
                     ByVal OtherShareDesc As String,  _
                     ByVal Currency As String,  _
@@ -82,7 +82,7 @@ Partial Public Class ds_ClientManager
             MyBase.Columns.Add(Me.columnclient_no)
             Me.columnNominalValue = New Global.System.Data.DataColumn("NominalValue", GetType(Double), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNominalValue)
-            Me.columnAuthSharecapital = New Global.System.Data.DataColumn("AuthSharecapital", GetType(Double), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAuthSharecapital = New Global.System.Data.DataColumn("AuthSharecapital", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAuthSharecapital)
             Me.columnShare_Type = New Global.System.Data.DataColumn("Share_Type", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnShare_Type)
@@ -299,10 +299,10 @@ Partial Public Class ds_ClientManager
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Public Property AuthSharecapital() As Double
+        Public Property AuthSharecapital() As String
             Get
                 Try 
-                    Return CType(Me(Me.tableCoShareCapital.AuthSharecapitalColumn),Double)
+                    Return CType(Me(Me.tableCoShareCapital.AuthSharecapitalColumn),String)
                 Catch e As Global.System.InvalidCastException
                     Throw New Global.System.Data.StrongTypingException("The value for column 'AuthSharecapital' in table 'CoShareCapital' is DBNull.", e)
                 End Try

@@ -12,6 +12,8 @@ Partial Public Class ds_ClientManager
     Partial Public Class UKAddressDataTable
         Inherits Global.System.Data.TypedTableBase(Of UKAddressRow)
         
+        Private columnId As Global.System.Data.DataColumn
+        
         Private columnPremise As Global.System.Data.DataColumn
         
         Private columnStreet As Global.System.Data.DataColumn
@@ -80,6 +82,14 @@ Partial Public Class ds_ClientManager
             MyBase.New(info, context)
             Me.InitVars
         End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public ReadOnly Property IdColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnId
+            End Get
+        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
@@ -195,6 +205,7 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Overloads Function AddUKAddressRow( _
+                    ByVal Id As String,  _
                     ByVal Premise As String,  _
                     ByVal Street As String,  _
                     ByVal Thoroughfare As String,  _
@@ -207,10 +218,16 @@ Partial Public Class ds_ClientManager
                     ByVal Client_Id As String,  _
                     ByVal AddressType As String) As UKAddressRow
             Dim rowUKAddressRow As UKAddressRow = CType(Me.NewRow,UKAddressRow)
-            Dim columnValuesArray() As Object = New Object() {Premise, Street, Thoroughfare, PostTown, County, Country, Postcode, CareOfName, PoBox, Client_Id, AddressType}
+            Dim columnValuesArray() As Object = New Object() {Id, Premise, Street, Thoroughfare, PostTown, County, Country, Postcode, CareOfName, PoBox, Client_Id, AddressType}
             rowUKAddressRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowUKAddressRow)
             Return rowUKAddressRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Function FindById(ByVal Id As String) As UKAddressRow
+            Return CType(Me.Rows.Find(New Object() {Id}),UKAddressRow)
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -230,6 +247,7 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Friend Sub InitVars()
+            Me.columnId = MyBase.Columns("Id")
             Me.columnPremise = MyBase.Columns("Premise")
             Me.columnStreet = MyBase.Columns("Street")
             Me.columnThoroughfare = MyBase.Columns("Thoroughfare")
@@ -246,6 +264,8 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitClass()
+            Me.columnId = New Global.System.Data.DataColumn("Id", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnId)
             Me.columnPremise = New Global.System.Data.DataColumn("Premise", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPremise)
             Me.columnStreet = New Global.System.Data.DataColumn("Street", GetType(String), Nothing, Global.System.Data.MappingType.Element)
@@ -268,6 +288,9 @@ Partial Public Class ds_ClientManager
             MyBase.Columns.Add(Me.columnClient_Id)
             Me.columnAddressType = New Global.System.Data.DataColumn("AddressType", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAddressType)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnId}, true))
+            Me.columnId.AllowDBNull = false
+            Me.columnId.Unique = true
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -406,6 +429,17 @@ Partial Public Class ds_ClientManager
             MyBase.New(rb)
             Me.tableUKAddress = CType(Me.Table,UKAddressDataTable)
         End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Property Id() As String
+            Get
+                Return CType(Me(Me.tableUKAddress.IdColumn),String)
+            End Get
+            Set
+                Me(Me.tableUKAddress.IdColumn) = value
+            End Set
+        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _

@@ -652,12 +652,12 @@ Namespace ds_ClientManagerTableAdapters
             Me._commandCollection(0) = New Global.System.Data.OleDb.OleDbCommand
             Me._commandCollection(0).Connection = Me.Connection
             Me._commandCollection(0).CommandText = "SELECT Refno, Clientno, GUIDTAX, GUIDP11D, GUIDCT, GUIDAP, GUIDPay, GUIDTRUSTS, "& _ 
-                "`1Contact`, `1Address1`, `1Address2`, `1Address3`, `1Address4`, `1Postcode`, `1T"& _ 
-                "elephone`, `1Fax`, `1Email`, `1Salutation`, `2Contact`, `2Address1`, `2Address2`"& _ 
-                ", `2Address3`, `2Address4`, `2Postcode`, `2Telephone`, `2Fax`, `2Email`, `2Salut"& _ 
-                "ation`, `3Contact`, `3Address1`, `3Address2`, `3Address3`, `3Address4`, `3Postco"& _ 
-                "de`, `3Telephone`, `3Fax`, `3Email`, `3Salutation`, `1Mobile`, `2Mobile`, `3Mobi"& _ 
-                "le`, `1Country`, `2Country`, `3Country`, padd1_cosec, padd2_cosec, padd3_cosec, "& _ 
+                "[1Contact], [1Address1], [1Address2], [1Address3], [1Address4], [1Postcode], [1T"& _ 
+                "elephone], [1Fax], [1Email], [1Salutation], [2Contact], [2Address1], [2Address2]"& _ 
+                ", [2Address3], [2Address4], [2Postcode], [2Telephone], [2Fax], [2Email], [2Salut"& _ 
+                "ation], [3Contact], [3Address1], [3Address2], [3Address3], [3Address4], [3Postco"& _ 
+                "de], [3Telephone], [3Fax], [3Email], [3Salutation], [1Mobile], [2Mobile], [3Mobi"& _ 
+                "le], [1Country], [2Country], [3Country], padd1_cosec, padd2_cosec, padd3_cosec, "& _ 
                 "padd4_cosec, padd_cosec_change, ppcode_cosec, regadd1_cosec, regadd2_cosec, rega"& _ 
                 "dd3_cosec, regadd4_cosec, regadd_cosec_change, regpcode_cosec FROM Contact"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text

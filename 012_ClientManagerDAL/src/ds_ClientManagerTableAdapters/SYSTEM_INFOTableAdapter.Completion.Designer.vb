@@ -215,49 +215,48 @@ Namespace ds_ClientManagerTableAdapters
                 "? = 1 AND `TELNO` IS NULL) OR (`TELNO` = ?)) AND ((? = 1 AND `FAXNO` IS NULL) OR"& _ 
                 " (`FAXNO` = ?)) AND ((? = 1 AND `SigningName` IS NULL) OR (`SigningName` = ?)) A"& _ 
                 "ND ((? = 1 AND `TAXYEAR` IS NULL) OR (`TAXYEAR` = ?)) AND ((? = 1 AND `E-mail` I"& _ 
-                "S NULL) OR (`E-mail` = ?)) AND ((? = 1 AND `Information` IS NULL) OR (`Informati"& _ 
-                "on` = ?)) AND ((? = 1 AND `ForeName` IS NULL) OR (`ForeName` = ?)) AND ((? = 1 A"& _ 
-                "ND `Surname` IS NULL) OR (`Surname` = ?)) AND ((? = 1 AND `User` IS NULL) OR (`U"& _ 
-                "ser` = ?)) AND ((? = 1 AND `BuildNumber` IS NULL) OR (`BuildNumber` = ?)) AND (("& _ 
-                "? = 1 AND `DownloadingUpdate` IS NULL) OR (`DownloadingUpdate` = ?)) AND ((? = 1"& _ 
-                " AND `DownloadingMachine` IS NULL) OR (`DownloadingMachine` = ?)) AND ((? = 1 AN"& _ 
-                "D `CheckNewCT` IS NULL) OR (`CheckNewCT` = ?)) AND ((? = 1 AND `CheckNewTax` IS "& _ 
-                "NULL) OR (`CheckNewTax` = ?)) AND ((? = 1 AND `CheckNewPayroll` IS NULL) OR (`Ch"& _ 
-                "eckNewPayroll` = ?)) AND ((? = 1 AND `CheckNewFA` IS NULL) OR (`CheckNewFA` = ?)"& _ 
-                ") AND ((? = 1 AND `CheckNewP11` IS NULL) OR (`CheckNewP11` = ?)) AND ((? = 1 AND"& _ 
-                " `CheckPDFLink` IS NULL) OR (`CheckPDFLink` = ?)) AND ((? = 1 AND `CheckNewTrust"& _ 
-                "s` IS NULL) OR (`CheckNewTrusts` = ?)) AND ((? = 1 AND `FirstRun` IS NULL) OR (`"& _ 
-                "FirstRun` = ?)) AND ((? = 1 AND `Registered` IS NULL) OR (`Registered` = ?)) AND"& _ 
-                " ((? = 1 AND `Staff` IS NULL) OR (`Staff` = ?)) AND ((? = 1 AND `DefaultLink` IS"& _ 
-                " NULL) OR (`DefaultLink` = ?)) AND ((? = 1 AND `NewJob` IS NULL) OR (`NewJob` = "& _ 
-                "?)) AND ((? = 1 AND `NewGroup` IS NULL) OR (`NewGroup` = ?)) AND ((? = 1 AND `Wo"& _ 
-                "rkflow` IS NULL) OR (`Workflow` = ?)) AND ((? = 1 AND `Group` IS NULL) OR (`Grou"& _ 
-                "p` = ?)) AND ((? = 1 AND `Letters` IS NULL) OR (`Letters` = ?)) AND ((? = 1 AND "& _ 
-                "`CVUserName` IS NULL) OR (`CVUserName` = ?)) AND ((? = 1 AND `CVPassword` IS NUL"& _ 
-                "L) OR (`CVPassword` = ?)) AND ((? = 1 AND `CVCode` IS NULL) OR (`CVCode` = ?)) A"& _ 
-                "ND ((? = 1 AND `LanviriaUserName` IS NULL) OR (`LanviriaUserName` = ?)) AND ((? "& _ 
-                "= 1 AND `LanviriaPassword` IS NULL) OR (`LanviriaPassword` = ?)) AND ((? = 1 AND"& _ 
-                " `URL` IS NULL) OR (`URL` = ?)) AND ((? = 1 AND `Mode` IS NULL) OR (`Mode` = ?))"& _ 
-                " AND ((? = 1 AND `Version` IS NULL) OR (`Version` = ?)) AND ((? = 1 AND `Signing"& _ 
-                "Name2` IS NULL) OR (`SigningName2` = ?)) AND ((? = 1 AND `SigningName3` IS NULL)"& _ 
-                " OR (`SigningName3` = ?)) AND ((? = 1 AND `SigningName4` IS NULL) OR (`SigningNa"& _ 
-                "me4` = ?)) AND ((? = 1 AND `SigningName5` IS NULL) OR (`SigningName5` = ?)) AND "& _ 
-                "((? = 1 AND `SAAgencyRef` IS NULL) OR (`SAAgencyRef` = ?)) AND ((? = 1 AND `CTAg"& _ 
-                "encyRef` IS NULL) OR (`CTAgencyRef` = ?)) AND ((? = 1 AND `PAYEAgencyRef` IS NUL"& _ 
-                "L) OR (`PAYEAgencyRef` = ?)) AND ((? = 1 AND `R64_8UserName` IS NULL) OR (`R64_8"& _ 
-                "UserName` = ?)) AND ((? = 1 AND `R64_8Password` IS NULL) OR (`R64_8Password` = ?"& _ 
-                ")) AND ((? = 1 AND `R64_8CTUserName` IS NULL) OR (`R64_8CTUserName` = ?)) AND (("& _ 
-                "? = 1 AND `R64_8CTPassword` IS NULL) OR (`R64_8CTPassword` = ?)) AND ((? = 1 AND"& _ 
-                " `R64_8PEUserName` IS NULL) OR (`R64_8PEUserName` = ?)) AND ((? = 1 AND `R64_8PE"& _ 
-                "Password` IS NULL) OR (`R64_8PEPassword` = ?)) AND ((? = 1 AND `R64_8Live` IS NU"& _ 
-                "LL) OR (`R64_8Live` = ?)) AND ((? = 1 AND `TimesheetStartEndTimeColumns` IS NULL"& _ 
-                ") OR (`TimesheetStartEndTimeColumns` = ?)) AND ((? = 1 AND `PromptUpdate` IS NUL"& _ 
-                "L) OR (`PromptUpdate` = ?)) AND ((? = 1 AND `MaxMailMergeEmail` IS NULL) OR (`Ma"& _ 
-                "xMailMergeEmail` = ?)) AND ((? = 1 AND `TC` IS NULL) OR (`TC` = ?)) AND ((? = 1 "& _ 
-                "AND `CH_Email` IS NULL) OR (`CH_Email` = ?)) AND ((? = 1 AND `Cosec_AuthCode` IS"& _ 
-                " NULL) OR (`Cosec_AuthCode` = ?)) AND ((? = 1 AND `Cosec_Country` IS NULL) OR (`"& _ 
-                "Cosec_Country` = ?)) AND ((? = 1 AND `Cosec_PresenterID` IS NULL) OR (`Cosec_Pre"& _ 
-                "senterID` = ?)))"
+                "S NULL) OR (`E-mail` = ?)) AND ((? = 1 AND `ForeName` IS NULL) OR (`ForeName` = "& _ 
+                "?)) AND ((? = 1 AND `Surname` IS NULL) OR (`Surname` = ?)) AND ((? = 1 AND `User"& _ 
+                "` IS NULL) OR (`User` = ?)) AND ((? = 1 AND `BuildNumber` IS NULL) OR (`BuildNum"& _ 
+                "ber` = ?)) AND ((? = 1 AND `DownloadingUpdate` IS NULL) OR (`DownloadingUpdate` "& _ 
+                "= ?)) AND ((? = 1 AND `DownloadingMachine` IS NULL) OR (`DownloadingMachine` = ?"& _ 
+                ")) AND ((? = 1 AND `CheckNewCT` IS NULL) OR (`CheckNewCT` = ?)) AND ((? = 1 AND "& _ 
+                "`CheckNewTax` IS NULL) OR (`CheckNewTax` = ?)) AND ((? = 1 AND `CheckNewPayroll`"& _ 
+                " IS NULL) OR (`CheckNewPayroll` = ?)) AND ((? = 1 AND `CheckNewFA` IS NULL) OR ("& _ 
+                "`CheckNewFA` = ?)) AND ((? = 1 AND `CheckNewP11` IS NULL) OR (`CheckNewP11` = ?)"& _ 
+                ") AND ((? = 1 AND `CheckPDFLink` IS NULL) OR (`CheckPDFLink` = ?)) AND ((? = 1 A"& _ 
+                "ND `CheckNewTrusts` IS NULL) OR (`CheckNewTrusts` = ?)) AND ((? = 1 AND `FirstRu"& _ 
+                "n` IS NULL) OR (`FirstRun` = ?)) AND ((? = 1 AND `Registered` IS NULL) OR (`Regi"& _ 
+                "stered` = ?)) AND ((? = 1 AND `Staff` IS NULL) OR (`Staff` = ?)) AND ((? = 1 AND"& _ 
+                " `DefaultLink` IS NULL) OR (`DefaultLink` = ?)) AND ((? = 1 AND `NewJob` IS NULL"& _ 
+                ") OR (`NewJob` = ?)) AND ((? = 1 AND `NewGroup` IS NULL) OR (`NewGroup` = ?)) AN"& _ 
+                "D ((? = 1 AND `Workflow` IS NULL) OR (`Workflow` = ?)) AND ((? = 1 AND `Group` I"& _ 
+                "S NULL) OR (`Group` = ?)) AND ((? = 1 AND `Letters` IS NULL) OR (`Letters` = ?))"& _ 
+                " AND ((? = 1 AND `CVUserName` IS NULL) OR (`CVUserName` = ?)) AND ((? = 1 AND `C"& _ 
+                "VPassword` IS NULL) OR (`CVPassword` = ?)) AND ((? = 1 AND `CVCode` IS NULL) OR "& _ 
+                "(`CVCode` = ?)) AND ((? = 1 AND `LanviriaUserName` IS NULL) OR (`LanviriaUserNam"& _ 
+                "e` = ?)) AND ((? = 1 AND `LanviriaPassword` IS NULL) OR (`LanviriaPassword` = ?)"& _ 
+                ") AND ((? = 1 AND `URL` IS NULL) OR (`URL` = ?)) AND ((? = 1 AND `Mode` IS NULL)"& _ 
+                " OR (`Mode` = ?)) AND ((? = 1 AND `Version` IS NULL) OR (`Version` = ?)) AND ((?"& _ 
+                " = 1 AND `SigningName2` IS NULL) OR (`SigningName2` = ?)) AND ((? = 1 AND `Signi"& _ 
+                "ngName3` IS NULL) OR (`SigningName3` = ?)) AND ((? = 1 AND `SigningName4` IS NUL"& _ 
+                "L) OR (`SigningName4` = ?)) AND ((? = 1 AND `SigningName5` IS NULL) OR (`Signing"& _ 
+                "Name5` = ?)) AND ((? = 1 AND `SAAgencyRef` IS NULL) OR (`SAAgencyRef` = ?)) AND "& _ 
+                "((? = 1 AND `CTAgencyRef` IS NULL) OR (`CTAgencyRef` = ?)) AND ((? = 1 AND `PAYE"& _ 
+                "AgencyRef` IS NULL) OR (`PAYEAgencyRef` = ?)) AND ((? = 1 AND `R64_8UserName` IS"& _ 
+                " NULL) OR (`R64_8UserName` = ?)) AND ((? = 1 AND `R64_8Password` IS NULL) OR (`R"& _ 
+                "64_8Password` = ?)) AND ((? = 1 AND `R64_8CTUserName` IS NULL) OR (`R64_8CTUserN"& _ 
+                "ame` = ?)) AND ((? = 1 AND `R64_8CTPassword` IS NULL) OR (`R64_8CTPassword` = ?)"& _ 
+                ") AND ((? = 1 AND `R64_8PEUserName` IS NULL) OR (`R64_8PEUserName` = ?)) AND ((?"& _ 
+                " = 1 AND `R64_8PEPassword` IS NULL) OR (`R64_8PEPassword` = ?)) AND ((? = 1 AND "& _ 
+                "`R64_8Live` IS NULL) OR (`R64_8Live` = ?)) AND ((? = 1 AND `TimesheetStartEndTim"& _ 
+                "eColumns` IS NULL) OR (`TimesheetStartEndTimeColumns` = ?)) AND ((? = 1 AND `Pro"& _ 
+                "mptUpdate` IS NULL) OR (`PromptUpdate` = ?)) AND ((? = 1 AND `MaxMailMergeEmail`"& _ 
+                " IS NULL) OR (`MaxMailMergeEmail` = ?)) AND ((? = 1 AND `TC` IS NULL) OR (`TC` ="& _ 
+                " ?)) AND ((? = 1 AND `CH_Email` IS NULL) OR (`CH_Email` = ?)) AND ((? = 1 AND `C"& _ 
+                "osec_AuthCode` IS NULL) OR (`Cosec_AuthCode` = ?)) AND ((? = 1 AND `Cosec_Countr"& _ 
+                "y` IS NULL) OR (`Cosec_Country` = ?)) AND ((? = 1 AND `Cosec_PresenterID` IS NUL"& _ 
+                "L) OR (`Cosec_PresenterID` = ?)))"
             Me._adapter.DeleteCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_REFNO", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "REFNO", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_COMPANY_NAME", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "COMPANY_NAME", Global.System.Data.DataRowVersion.Original, true, Nothing))
@@ -292,8 +291,6 @@ Namespace ds_ClientManagerTableAdapters
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_TAXYEAR", Global.System.Data.OleDb.OleDbType.SmallInt, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "TAXYEAR", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_E-mail", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Original, true, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_E-mail", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Original, false, Nothing))
-            Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_Information", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Original, true, Nothing))
-            Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_Information", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_ForeName", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Original, true, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_ForeName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_Surname", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Surname", Global.System.Data.DataRowVersion.Original, true, Nothing))
@@ -433,7 +430,7 @@ Namespace ds_ClientManagerTableAdapters
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("SigningName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "SigningName", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("TAXYEAR", Global.System.Data.OleDb.OleDbType.SmallInt, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "TAXYEAR", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("E-mail", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Current, false, Nothing))
-            Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Information", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Current, false, Nothing))
+            Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Information", Global.System.Data.OleDb.OleDbType.LongVarWChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("ForeName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Surname", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Surname", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("User", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "User", Global.System.Data.DataRowVersion.Current, false, Nothing))
@@ -516,49 +513,48 @@ Namespace ds_ClientManagerTableAdapters
                 "? = 1 AND `TELNO` IS NULL) OR (`TELNO` = ?)) AND ((? = 1 AND `FAXNO` IS NULL) OR"& _ 
                 " (`FAXNO` = ?)) AND ((? = 1 AND `SigningName` IS NULL) OR (`SigningName` = ?)) A"& _ 
                 "ND ((? = 1 AND `TAXYEAR` IS NULL) OR (`TAXYEAR` = ?)) AND ((? = 1 AND `E-mail` I"& _ 
-                "S NULL) OR (`E-mail` = ?)) AND ((? = 1 AND `Information` IS NULL) OR (`Informati"& _ 
-                "on` = ?)) AND ((? = 1 AND `ForeName` IS NULL) OR (`ForeName` = ?)) AND ((? = 1 A"& _ 
-                "ND `Surname` IS NULL) OR (`Surname` = ?)) AND ((? = 1 AND `User` IS NULL) OR (`U"& _ 
-                "ser` = ?)) AND ((? = 1 AND `BuildNumber` IS NULL) OR (`BuildNumber` = ?)) AND (("& _ 
-                "? = 1 AND `DownloadingUpdate` IS NULL) OR (`DownloadingUpdate` = ?)) AND ((? = 1"& _ 
-                " AND `DownloadingMachine` IS NULL) OR (`DownloadingMachine` = ?)) AND ((? = 1 AN"& _ 
-                "D `CheckNewCT` IS NULL) OR (`CheckNewCT` = ?)) AND ((? = 1 AND `CheckNewTax` IS "& _ 
-                "NULL) OR (`CheckNewTax` = ?)) AND ((? = 1 AND `CheckNewPayroll` IS NULL) OR (`Ch"& _ 
-                "eckNewPayroll` = ?)) AND ((? = 1 AND `CheckNewFA` IS NULL) OR (`CheckNewFA` = ?)"& _ 
-                ") AND ((? = 1 AND `CheckNewP11` IS NULL) OR (`CheckNewP11` = ?)) AND ((? = 1 AND"& _ 
-                " `CheckPDFLink` IS NULL) OR (`CheckPDFLink` = ?)) AND ((? = 1 AND `CheckNewTrust"& _ 
-                "s` IS NULL) OR (`CheckNewTrusts` = ?)) AND ((? = 1 AND `FirstRun` IS NULL) OR (`"& _ 
-                "FirstRun` = ?)) AND ((? = 1 AND `Registered` IS NULL) OR (`Registered` = ?)) AND"& _ 
-                " ((? = 1 AND `Staff` IS NULL) OR (`Staff` = ?)) AND ((? = 1 AND `DefaultLink` IS"& _ 
-                " NULL) OR (`DefaultLink` = ?)) AND ((? = 1 AND `NewJob` IS NULL) OR (`NewJob` = "& _ 
-                "?)) AND ((? = 1 AND `NewGroup` IS NULL) OR (`NewGroup` = ?)) AND ((? = 1 AND `Wo"& _ 
-                "rkflow` IS NULL) OR (`Workflow` = ?)) AND ((? = 1 AND `Group` IS NULL) OR (`Grou"& _ 
-                "p` = ?)) AND ((? = 1 AND `Letters` IS NULL) OR (`Letters` = ?)) AND ((? = 1 AND "& _ 
-                "`CVUserName` IS NULL) OR (`CVUserName` = ?)) AND ((? = 1 AND `CVPassword` IS NUL"& _ 
-                "L) OR (`CVPassword` = ?)) AND ((? = 1 AND `CVCode` IS NULL) OR (`CVCode` = ?)) A"& _ 
-                "ND ((? = 1 AND `LanviriaUserName` IS NULL) OR (`LanviriaUserName` = ?)) AND ((? "& _ 
-                "= 1 AND `LanviriaPassword` IS NULL) OR (`LanviriaPassword` = ?)) AND ((? = 1 AND"& _ 
-                " `URL` IS NULL) OR (`URL` = ?)) AND ((? = 1 AND `Mode` IS NULL) OR (`Mode` = ?))"& _ 
-                " AND ((? = 1 AND `Version` IS NULL) OR (`Version` = ?)) AND ((? = 1 AND `Signing"& _ 
-                "Name2` IS NULL) OR (`SigningName2` = ?)) AND ((? = 1 AND `SigningName3` IS NULL)"& _ 
-                " OR (`SigningName3` = ?)) AND ((? = 1 AND `SigningName4` IS NULL) OR (`SigningNa"& _ 
-                "me4` = ?)) AND ((? = 1 AND `SigningName5` IS NULL) OR (`SigningName5` = ?)) AND "& _ 
-                "((? = 1 AND `SAAgencyRef` IS NULL) OR (`SAAgencyRef` = ?)) AND ((? = 1 AND `CTAg"& _ 
-                "encyRef` IS NULL) OR (`CTAgencyRef` = ?)) AND ((? = 1 AND `PAYEAgencyRef` IS NUL"& _ 
-                "L) OR (`PAYEAgencyRef` = ?)) AND ((? = 1 AND `R64_8UserName` IS NULL) OR (`R64_8"& _ 
-                "UserName` = ?)) AND ((? = 1 AND `R64_8Password` IS NULL) OR (`R64_8Password` = ?"& _ 
-                ")) AND ((? = 1 AND `R64_8CTUserName` IS NULL) OR (`R64_8CTUserName` = ?)) AND (("& _ 
-                "? = 1 AND `R64_8CTPassword` IS NULL) OR (`R64_8CTPassword` = ?)) AND ((? = 1 AND"& _ 
-                " `R64_8PEUserName` IS NULL) OR (`R64_8PEUserName` = ?)) AND ((? = 1 AND `R64_8PE"& _ 
-                "Password` IS NULL) OR (`R64_8PEPassword` = ?)) AND ((? = 1 AND `R64_8Live` IS NU"& _ 
-                "LL) OR (`R64_8Live` = ?)) AND ((? = 1 AND `TimesheetStartEndTimeColumns` IS NULL"& _ 
-                ") OR (`TimesheetStartEndTimeColumns` = ?)) AND ((? = 1 AND `PromptUpdate` IS NUL"& _ 
-                "L) OR (`PromptUpdate` = ?)) AND ((? = 1 AND `MaxMailMergeEmail` IS NULL) OR (`Ma"& _ 
-                "xMailMergeEmail` = ?)) AND ((? = 1 AND `TC` IS NULL) OR (`TC` = ?)) AND ((? = 1 "& _ 
-                "AND `CH_Email` IS NULL) OR (`CH_Email` = ?)) AND ((? = 1 AND `Cosec_AuthCode` IS"& _ 
-                " NULL) OR (`Cosec_AuthCode` = ?)) AND ((? = 1 AND `Cosec_Country` IS NULL) OR (`"& _ 
-                "Cosec_Country` = ?)) AND ((? = 1 AND `Cosec_PresenterID` IS NULL) OR (`Cosec_Pre"& _ 
-                "senterID` = ?)))"
+                "S NULL) OR (`E-mail` = ?)) AND ((? = 1 AND `ForeName` IS NULL) OR (`ForeName` = "& _ 
+                "?)) AND ((? = 1 AND `Surname` IS NULL) OR (`Surname` = ?)) AND ((? = 1 AND `User"& _ 
+                "` IS NULL) OR (`User` = ?)) AND ((? = 1 AND `BuildNumber` IS NULL) OR (`BuildNum"& _ 
+                "ber` = ?)) AND ((? = 1 AND `DownloadingUpdate` IS NULL) OR (`DownloadingUpdate` "& _ 
+                "= ?)) AND ((? = 1 AND `DownloadingMachine` IS NULL) OR (`DownloadingMachine` = ?"& _ 
+                ")) AND ((? = 1 AND `CheckNewCT` IS NULL) OR (`CheckNewCT` = ?)) AND ((? = 1 AND "& _ 
+                "`CheckNewTax` IS NULL) OR (`CheckNewTax` = ?)) AND ((? = 1 AND `CheckNewPayroll`"& _ 
+                " IS NULL) OR (`CheckNewPayroll` = ?)) AND ((? = 1 AND `CheckNewFA` IS NULL) OR ("& _ 
+                "`CheckNewFA` = ?)) AND ((? = 1 AND `CheckNewP11` IS NULL) OR (`CheckNewP11` = ?)"& _ 
+                ") AND ((? = 1 AND `CheckPDFLink` IS NULL) OR (`CheckPDFLink` = ?)) AND ((? = 1 A"& _ 
+                "ND `CheckNewTrusts` IS NULL) OR (`CheckNewTrusts` = ?)) AND ((? = 1 AND `FirstRu"& _ 
+                "n` IS NULL) OR (`FirstRun` = ?)) AND ((? = 1 AND `Registered` IS NULL) OR (`Regi"& _ 
+                "stered` = ?)) AND ((? = 1 AND `Staff` IS NULL) OR (`Staff` = ?)) AND ((? = 1 AND"& _ 
+                " `DefaultLink` IS NULL) OR (`DefaultLink` = ?)) AND ((? = 1 AND `NewJob` IS NULL"& _ 
+                ") OR (`NewJob` = ?)) AND ((? = 1 AND `NewGroup` IS NULL) OR (`NewGroup` = ?)) AN"& _ 
+                "D ((? = 1 AND `Workflow` IS NULL) OR (`Workflow` = ?)) AND ((? = 1 AND `Group` I"& _ 
+                "S NULL) OR (`Group` = ?)) AND ((? = 1 AND `Letters` IS NULL) OR (`Letters` = ?))"& _ 
+                " AND ((? = 1 AND `CVUserName` IS NULL) OR (`CVUserName` = ?)) AND ((? = 1 AND `C"& _ 
+                "VPassword` IS NULL) OR (`CVPassword` = ?)) AND ((? = 1 AND `CVCode` IS NULL) OR "& _ 
+                "(`CVCode` = ?)) AND ((? = 1 AND `LanviriaUserName` IS NULL) OR (`LanviriaUserNam"& _ 
+                "e` = ?)) AND ((? = 1 AND `LanviriaPassword` IS NULL) OR (`LanviriaPassword` = ?)"& _ 
+                ") AND ((? = 1 AND `URL` IS NULL) OR (`URL` = ?)) AND ((? = 1 AND `Mode` IS NULL)"& _ 
+                " OR (`Mode` = ?)) AND ((? = 1 AND `Version` IS NULL) OR (`Version` = ?)) AND ((?"& _ 
+                " = 1 AND `SigningName2` IS NULL) OR (`SigningName2` = ?)) AND ((? = 1 AND `Signi"& _ 
+                "ngName3` IS NULL) OR (`SigningName3` = ?)) AND ((? = 1 AND `SigningName4` IS NUL"& _ 
+                "L) OR (`SigningName4` = ?)) AND ((? = 1 AND `SigningName5` IS NULL) OR (`Signing"& _ 
+                "Name5` = ?)) AND ((? = 1 AND `SAAgencyRef` IS NULL) OR (`SAAgencyRef` = ?)) AND "& _ 
+                "((? = 1 AND `CTAgencyRef` IS NULL) OR (`CTAgencyRef` = ?)) AND ((? = 1 AND `PAYE"& _ 
+                "AgencyRef` IS NULL) OR (`PAYEAgencyRef` = ?)) AND ((? = 1 AND `R64_8UserName` IS"& _ 
+                " NULL) OR (`R64_8UserName` = ?)) AND ((? = 1 AND `R64_8Password` IS NULL) OR (`R"& _ 
+                "64_8Password` = ?)) AND ((? = 1 AND `R64_8CTUserName` IS NULL) OR (`R64_8CTUserN"& _ 
+                "ame` = ?)) AND ((? = 1 AND `R64_8CTPassword` IS NULL) OR (`R64_8CTPassword` = ?)"& _ 
+                ") AND ((? = 1 AND `R64_8PEUserName` IS NULL) OR (`R64_8PEUserName` = ?)) AND ((?"& _ 
+                " = 1 AND `R64_8PEPassword` IS NULL) OR (`R64_8PEPassword` = ?)) AND ((? = 1 AND "& _ 
+                "`R64_8Live` IS NULL) OR (`R64_8Live` = ?)) AND ((? = 1 AND `TimesheetStartEndTim"& _ 
+                "eColumns` IS NULL) OR (`TimesheetStartEndTimeColumns` = ?)) AND ((? = 1 AND `Pro"& _ 
+                "mptUpdate` IS NULL) OR (`PromptUpdate` = ?)) AND ((? = 1 AND `MaxMailMergeEmail`"& _ 
+                " IS NULL) OR (`MaxMailMergeEmail` = ?)) AND ((? = 1 AND `TC` IS NULL) OR (`TC` ="& _ 
+                " ?)) AND ((? = 1 AND `CH_Email` IS NULL) OR (`CH_Email` = ?)) AND ((? = 1 AND `C"& _ 
+                "osec_AuthCode` IS NULL) OR (`Cosec_AuthCode` = ?)) AND ((? = 1 AND `Cosec_Countr"& _ 
+                "y` IS NULL) OR (`Cosec_Country` = ?)) AND ((? = 1 AND `Cosec_PresenterID` IS NUL"& _ 
+                "L) OR (`Cosec_PresenterID` = ?)))"
             Me._adapter.UpdateCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("COMPANY_NAME", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "COMPANY_NAME", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("SERIAL_NO", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "SERIAL_NO", Global.System.Data.DataRowVersion.Current, false, Nothing))
@@ -576,7 +572,7 @@ Namespace ds_ClientManagerTableAdapters
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("SigningName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "SigningName", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("TAXYEAR", Global.System.Data.OleDb.OleDbType.SmallInt, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "TAXYEAR", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("E-mail", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Current, false, Nothing))
-            Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Information", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Current, false, Nothing))
+            Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Information", Global.System.Data.OleDb.OleDbType.LongVarWChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("ForeName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Surname", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Surname", Global.System.Data.DataRowVersion.Current, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("User", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "User", Global.System.Data.DataRowVersion.Current, false, Nothing))
@@ -662,8 +658,6 @@ Namespace ds_ClientManagerTableAdapters
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_TAXYEAR", Global.System.Data.OleDb.OleDbType.SmallInt, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "TAXYEAR", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_E-mail", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Original, true, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_E-mail", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "E-mail", Global.System.Data.DataRowVersion.Original, false, Nothing))
-            Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_Information", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Original, true, Nothing))
-            Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_Information", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Information", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_ForeName", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Original, true, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("Original_ForeName", Global.System.Data.OleDb.OleDbType.WChar, 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "ForeName", Global.System.Data.DataRowVersion.Original, false, Nothing))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.OleDb.OleDbParameter("IsNull_Surname", Global.System.Data.OleDb.OleDbType.[Integer], 0, Global.System.Data.ParameterDirection.Input, CType(0,Byte), CType(0,Byte), "Surname", Global.System.Data.DataRowVersion.Original, true, Nothing))
@@ -783,18 +777,18 @@ Namespace ds_ClientManagerTableAdapters
             Me._commandCollection = New Global.System.Data.OleDb.OleDbCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.OleDb.OleDbCommand
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT REFNO, COMPANY_NAME, SERIAL_NO, START_DATE, ACTIVATION_PASSWORD, PASSWORD"& _ 
-                ", DISCLAIMER, ADDRESS1, ADDRESS2, ADDRESS3, ADDRESS4, POSTCODE, TELNO, FAXNO, Si"& _ 
-                "gningName, TAXYEAR, `E-mail`, Information, ForeName, Surname, User, BuildNumber,"& _ 
-                " DownloadingUpdate, DownloadingMachine, CheckNewCT, CheckNewTax, CheckNewPayroll"& _ 
-                ", CheckNewFA, CheckNewP11, CheckPDFLink, CheckNewTrusts, FirstRun, Registered, S"& _ 
-                "taff, DefaultLink, NewJob, NewGroup, Workflow, Group, Letters, CVUserName, CVPas"& _ 
-                "sword, CVCode, LanviriaUserName, LanviriaPassword, URL, Mode, Version, SigningNa"& _ 
-                "me2, SigningName3, SigningName4, SigningName5, SAAgencyRef, CTAgencyRef, PAYEAge"& _ 
-                "ncyRef, R64_8UserName, R64_8Password, R64_8CTUserName, R64_8CTPassword, R64_8PEU"& _ 
-                "serName, R64_8PEPassword, R64_8Live, TimesheetStartEndTimeColumns, PromptUpdate,"& _ 
-                " MaxMailMergeEmail, TC, CH_Email, Cosec_AuthCode, Cosec_Country, Cosec_Presenter"& _ 
-                "ID FROM SYSTEM_INFO"
+            Me._commandCollection(0).CommandText = "SELECT REFNO, COMPANY_NAME, SERIAL_NO, START_DATE, ACTIVATION_PASSWORD, [PASSWOR"& _ 
+                "D], DISCLAIMER, ADDRESS1, ADDRESS2, ADDRESS3, ADDRESS4, POSTCODE, TELNO, FAXNO, "& _ 
+                "SigningName, TAXYEAR, [E-mail], Information, ForeName, Surname, [User], BuildNum"& _ 
+                "ber, DownloadingUpdate, DownloadingMachine, CheckNewCT, CheckNewTax, CheckNewPay"& _ 
+                "roll, CheckNewFA, CheckNewP11, CheckPDFLink, CheckNewTrusts, FirstRun, Registere"& _ 
+                "d, Staff, DefaultLink, NewJob, NewGroup, Workflow, [Group], Letters, CVUserName,"& _ 
+                " CVPassword, CVCode, LanviriaUserName, LanviriaPassword, URL, Mode, Version, Sig"& _ 
+                "ningName2, SigningName3, SigningName4, SigningName5, SAAgencyRef, CTAgencyRef, P"& _ 
+                "AYEAgencyRef, R64_8UserName, R64_8Password, R64_8CTUserName, R64_8CTPassword, R6"& _ 
+                "4_8PEUserName, R64_8PEPassword, R64_8Live, TimesheetStartEndTimeColumns, PromptU"& _ 
+                "pdate, MaxMailMergeEmail, TC, CH_Email, Cosec_AuthCode, Cosec_Country, Cosec_Pre"& _ 
+                "senterID FROM SYSTEM_INFO"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -854,7 +848,7 @@ Namespace ds_ClientManagerTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0"),  _
          Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.TableAdapter"),  _
          Global.System.ComponentModel.DataObjectMethodAttribute(Global.System.ComponentModel.DataObjectMethodType.Delete, true)>  _
-        Public Overloads Overridable Function Delete(ByVal Original_REFNO As Integer, ByVal Original_COMPANY_NAME As String, ByVal Original_SERIAL_NO As String, ByVal Original_START_DATE As Global.System.Nullable(Of Date), ByVal Original_ACTIVATION_PASSWORD As String, ByVal Original_PASSWORD As String, ByVal Original_DISCLAIMER As Boolean, ByVal Original_ADDRESS1 As String, ByVal Original_ADDRESS2 As String, ByVal Original_ADDRESS3 As String, ByVal Original_ADDRESS4 As String, ByVal Original_POSTCODE As String, ByVal Original_TELNO As String, ByVal Original_FAXNO As String, ByVal Original_SigningName As String, ByVal Original_TAXYEAR As Global.System.Nullable(Of Short), ByVal Original__E_mail As String, ByVal Original_Information As String, ByVal Original_ForeName As String, ByVal Original_Surname As String, ByVal Original_User As String, ByVal Original_BuildNumber As String, ByVal Original_DownloadingUpdate As Boolean, ByVal Original_DownloadingMachine As String, ByVal Original_CheckNewCT As Boolean, ByVal Original_CheckNewTax As Boolean, ByVal Original_CheckNewPayroll As Boolean, ByVal Original_CheckNewFA As Boolean, ByVal Original_CheckNewP11 As Boolean, ByVal Original_CheckPDFLink As Boolean, ByVal Original_CheckNewTrusts As Global.System.Nullable(Of Integer), ByVal Original_FirstRun As Boolean, ByVal Original_Registered As Boolean, ByVal Original_Staff As Boolean, ByVal Original_DefaultLink As Boolean, ByVal Original_NewJob As Boolean, ByVal Original_NewGroup As Boolean, ByVal Original_Workflow As Boolean, ByVal Original_Group As Boolean, ByVal Original_Letters As Boolean, ByVal Original_CVUserName As String, ByVal Original_CVPassword As String, ByVal Original_CVCode As String, ByVal Original_LanviriaUserName As String, ByVal Original_LanviriaPassword As String, ByVal Original_URL As String, ByVal Original_Mode As String, ByVal Original_Version As String, ByVal Original_SigningName2 As String, ByVal Original_SigningName3 As String, ByVal Original_SigningName4 As String, ByVal Original_SigningName5 As String, ByVal Original_SAAgencyRef As String, ByVal Original_CTAgencyRef As String, ByVal Original_PAYEAgencyRef As String, ByVal Original_R64_8UserName As String, ByVal Original_R64_8Password As String, ByVal Original_R64_8CTUserName As String, ByVal Original_R64_8CTPassword As String, ByVal Original_R64_8PEUserName As String, ByVal Original_R64_8PEPassword As String, ByVal Original_R64_8Live As Boolean, ByVal Original_TimesheetStartEndTimeColumns As Boolean, ByVal Original_PromptUpdate As Global.System.Nullable(Of Integer), ByVal Original_MaxMailMergeEmail As Global.System.Nullable(Of Integer), ByVal Original_TC As Boolean, ByVal Original_CH_Email As String, ByVal Original_Cosec_AuthCode As String, ByVal Original_Cosec_Country As String, ByVal Original_Cosec_PresenterID As String) As Integer
+        Public Overloads Overridable Function Delete(ByVal Original_REFNO As Integer, ByVal Original_COMPANY_NAME As String, ByVal Original_SERIAL_NO As String, ByVal Original_START_DATE As Global.System.Nullable(Of Date), ByVal Original_ACTIVATION_PASSWORD As String, ByVal Original_PASSWORD As String, ByVal Original_DISCLAIMER As Boolean, ByVal Original_ADDRESS1 As String, ByVal Original_ADDRESS2 As String, ByVal Original_ADDRESS3 As String, ByVal Original_ADDRESS4 As String, ByVal Original_POSTCODE As String, ByVal Original_TELNO As String, ByVal Original_FAXNO As String, ByVal Original_SigningName As String, ByVal Original_TAXYEAR As Global.System.Nullable(Of Short), ByVal Original__E_mail As String, ByVal Original_ForeName As String, ByVal Original_Surname As String, ByVal Original_User As String, ByVal Original_BuildNumber As String, ByVal Original_DownloadingUpdate As Boolean, ByVal Original_DownloadingMachine As String, ByVal Original_CheckNewCT As Boolean, ByVal Original_CheckNewTax As Boolean, ByVal Original_CheckNewPayroll As Boolean, ByVal Original_CheckNewFA As Boolean, ByVal Original_CheckNewP11 As Boolean, ByVal Original_CheckPDFLink As Boolean, ByVal Original_CheckNewTrusts As Global.System.Nullable(Of Integer), ByVal Original_FirstRun As Boolean, ByVal Original_Registered As Boolean, ByVal Original_Staff As Boolean, ByVal Original_DefaultLink As Boolean, ByVal Original_NewJob As Boolean, ByVal Original_NewGroup As Boolean, ByVal Original_Workflow As Boolean, ByVal Original_Group As Boolean, ByVal Original_Letters As Boolean, ByVal Original_CVUserName As String, ByVal Original_CVPassword As String, ByVal Original_CVCode As String, ByVal Original_LanviriaUserName As String, ByVal Original_LanviriaPassword As String, ByVal Original_URL As String, ByVal Original_Mode As String, ByVal Original_Version As String, ByVal Original_SigningName2 As String, ByVal Original_SigningName3 As String, ByVal Original_SigningName4 As String, ByVal Original_SigningName5 As String, ByVal Original_SAAgencyRef As String, ByVal Original_CTAgencyRef As String, ByVal Original_PAYEAgencyRef As String, ByVal Original_R64_8UserName As String, ByVal Original_R64_8Password As String, ByVal Original_R64_8CTUserName As String, ByVal Original_R64_8CTPassword As String, ByVal Original_R64_8PEUserName As String, ByVal Original_R64_8PEPassword As String, ByVal Original_R64_8Live As Boolean, ByVal Original_TimesheetStartEndTimeColumns As Boolean, ByVal Original_PromptUpdate As Global.System.Nullable(Of Integer), ByVal Original_MaxMailMergeEmail As Global.System.Nullable(Of Integer), ByVal Original_TC As Boolean, ByVal Original_CH_Email As String, ByVal Original_Cosec_AuthCode As String, ByVal Original_Cosec_Country As String, ByVal Original_Cosec_PresenterID As String) As Integer
             Me.Adapter.DeleteCommand.Parameters(0).Value = CType(Original_REFNO,Integer)
             If (Original_COMPANY_NAME Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(1).Value = CType(1,Object)
@@ -963,281 +957,274 @@ Namespace ds_ClientManagerTableAdapters
                 Me.Adapter.DeleteCommand.Parameters(31).Value = CType(0,Object)
                 Me.Adapter.DeleteCommand.Parameters(32).Value = CType(Original__E_mail,String)
             End If
-            If (Original_Information Is Nothing) Then
+            If (Original_ForeName Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(33).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(34).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(33).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(34).Value = CType(Original_Information,String)
+                Me.Adapter.DeleteCommand.Parameters(34).Value = CType(Original_ForeName,String)
             End If
-            If (Original_ForeName Is Nothing) Then
+            If (Original_Surname Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(35).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(36).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(35).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(36).Value = CType(Original_ForeName,String)
+                Me.Adapter.DeleteCommand.Parameters(36).Value = CType(Original_Surname,String)
             End If
-            If (Original_Surname Is Nothing) Then
+            If (Original_User Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(37).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(38).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(37).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(38).Value = CType(Original_Surname,String)
+                Me.Adapter.DeleteCommand.Parameters(38).Value = CType(Original_User,String)
             End If
-            If (Original_User Is Nothing) Then
+            If (Original_BuildNumber Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(39).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(40).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(39).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(40).Value = CType(Original_User,String)
+                Me.Adapter.DeleteCommand.Parameters(40).Value = CType(Original_BuildNumber,String)
             End If
-            If (Original_BuildNumber Is Nothing) Then
-                Me.Adapter.DeleteCommand.Parameters(41).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(42).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.DeleteCommand.Parameters(41).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(42).Value = CType(Original_BuildNumber,String)
-            End If
-            Me.Adapter.DeleteCommand.Parameters(43).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(44).Value = CType(Original_DownloadingUpdate,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(41).Value = CType(0,Object)
+            Me.Adapter.DeleteCommand.Parameters(42).Value = CType(Original_DownloadingUpdate,Boolean)
             If (Original_DownloadingMachine Is Nothing) Then
-                Me.Adapter.DeleteCommand.Parameters(45).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(46).Value = Global.System.DBNull.Value
+                Me.Adapter.DeleteCommand.Parameters(43).Value = CType(1,Object)
+                Me.Adapter.DeleteCommand.Parameters(44).Value = Global.System.DBNull.Value
             Else
-                Me.Adapter.DeleteCommand.Parameters(45).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(46).Value = CType(Original_DownloadingMachine,String)
+                Me.Adapter.DeleteCommand.Parameters(43).Value = CType(0,Object)
+                Me.Adapter.DeleteCommand.Parameters(44).Value = CType(Original_DownloadingMachine,String)
             End If
+            Me.Adapter.DeleteCommand.Parameters(45).Value = CType(0,Object)
+            Me.Adapter.DeleteCommand.Parameters(46).Value = CType(Original_CheckNewCT,Boolean)
             Me.Adapter.DeleteCommand.Parameters(47).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(48).Value = CType(Original_CheckNewCT,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(48).Value = CType(Original_CheckNewTax,Boolean)
             Me.Adapter.DeleteCommand.Parameters(49).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(50).Value = CType(Original_CheckNewTax,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(50).Value = CType(Original_CheckNewPayroll,Boolean)
             Me.Adapter.DeleteCommand.Parameters(51).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(52).Value = CType(Original_CheckNewPayroll,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(52).Value = CType(Original_CheckNewFA,Boolean)
             Me.Adapter.DeleteCommand.Parameters(53).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(54).Value = CType(Original_CheckNewFA,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(54).Value = CType(Original_CheckNewP11,Boolean)
             Me.Adapter.DeleteCommand.Parameters(55).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(56).Value = CType(Original_CheckNewP11,Boolean)
-            Me.Adapter.DeleteCommand.Parameters(57).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(58).Value = CType(Original_CheckPDFLink,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(56).Value = CType(Original_CheckPDFLink,Boolean)
             If (Original_CheckNewTrusts.HasValue = true) Then
-                Me.Adapter.DeleteCommand.Parameters(59).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(60).Value = CType(Original_CheckNewTrusts.Value,Integer)
+                Me.Adapter.DeleteCommand.Parameters(57).Value = CType(0,Object)
+                Me.Adapter.DeleteCommand.Parameters(58).Value = CType(Original_CheckNewTrusts.Value,Integer)
             Else
-                Me.Adapter.DeleteCommand.Parameters(59).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(60).Value = Global.System.DBNull.Value
+                Me.Adapter.DeleteCommand.Parameters(57).Value = CType(1,Object)
+                Me.Adapter.DeleteCommand.Parameters(58).Value = Global.System.DBNull.Value
             End If
+            Me.Adapter.DeleteCommand.Parameters(59).Value = CType(0,Object)
+            Me.Adapter.DeleteCommand.Parameters(60).Value = CType(Original_FirstRun,Boolean)
             Me.Adapter.DeleteCommand.Parameters(61).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(62).Value = CType(Original_FirstRun,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(62).Value = CType(Original_Registered,Boolean)
             Me.Adapter.DeleteCommand.Parameters(63).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(64).Value = CType(Original_Registered,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(64).Value = CType(Original_Staff,Boolean)
             Me.Adapter.DeleteCommand.Parameters(65).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(66).Value = CType(Original_Staff,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(66).Value = CType(Original_DefaultLink,Boolean)
             Me.Adapter.DeleteCommand.Parameters(67).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(68).Value = CType(Original_DefaultLink,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(68).Value = CType(Original_NewJob,Boolean)
             Me.Adapter.DeleteCommand.Parameters(69).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(70).Value = CType(Original_NewJob,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(70).Value = CType(Original_NewGroup,Boolean)
             Me.Adapter.DeleteCommand.Parameters(71).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(72).Value = CType(Original_NewGroup,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(72).Value = CType(Original_Workflow,Boolean)
             Me.Adapter.DeleteCommand.Parameters(73).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(74).Value = CType(Original_Workflow,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(74).Value = CType(Original_Group,Boolean)
             Me.Adapter.DeleteCommand.Parameters(75).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(76).Value = CType(Original_Group,Boolean)
-            Me.Adapter.DeleteCommand.Parameters(77).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(78).Value = CType(Original_Letters,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(76).Value = CType(Original_Letters,Boolean)
             If (Original_CVUserName Is Nothing) Then
+                Me.Adapter.DeleteCommand.Parameters(77).Value = CType(1,Object)
+                Me.Adapter.DeleteCommand.Parameters(78).Value = Global.System.DBNull.Value
+            Else
+                Me.Adapter.DeleteCommand.Parameters(77).Value = CType(0,Object)
+                Me.Adapter.DeleteCommand.Parameters(78).Value = CType(Original_CVUserName,String)
+            End If
+            If (Original_CVPassword Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(79).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(80).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(79).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(80).Value = CType(Original_CVUserName,String)
+                Me.Adapter.DeleteCommand.Parameters(80).Value = CType(Original_CVPassword,String)
             End If
-            If (Original_CVPassword Is Nothing) Then
+            If (Original_CVCode Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(81).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(82).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(81).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(82).Value = CType(Original_CVPassword,String)
+                Me.Adapter.DeleteCommand.Parameters(82).Value = CType(Original_CVCode,String)
             End If
-            If (Original_CVCode Is Nothing) Then
+            If (Original_LanviriaUserName Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(83).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(84).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(83).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(84).Value = CType(Original_CVCode,String)
+                Me.Adapter.DeleteCommand.Parameters(84).Value = CType(Original_LanviriaUserName,String)
             End If
-            If (Original_LanviriaUserName Is Nothing) Then
+            If (Original_LanviriaPassword Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(85).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(86).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(85).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(86).Value = CType(Original_LanviriaUserName,String)
+                Me.Adapter.DeleteCommand.Parameters(86).Value = CType(Original_LanviriaPassword,String)
             End If
-            If (Original_LanviriaPassword Is Nothing) Then
+            If (Original_URL Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(87).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(88).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(87).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(88).Value = CType(Original_LanviriaPassword,String)
+                Me.Adapter.DeleteCommand.Parameters(88).Value = CType(Original_URL,String)
             End If
-            If (Original_URL Is Nothing) Then
+            If (Original_Mode Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(89).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(90).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(89).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(90).Value = CType(Original_URL,String)
+                Me.Adapter.DeleteCommand.Parameters(90).Value = CType(Original_Mode,String)
             End If
-            If (Original_Mode Is Nothing) Then
+            If (Original_Version Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(91).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(92).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(91).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(92).Value = CType(Original_Mode,String)
+                Me.Adapter.DeleteCommand.Parameters(92).Value = CType(Original_Version,String)
             End If
-            If (Original_Version Is Nothing) Then
+            If (Original_SigningName2 Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(93).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(94).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(93).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(94).Value = CType(Original_Version,String)
+                Me.Adapter.DeleteCommand.Parameters(94).Value = CType(Original_SigningName2,String)
             End If
-            If (Original_SigningName2 Is Nothing) Then
+            If (Original_SigningName3 Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(95).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(96).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(95).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(96).Value = CType(Original_SigningName2,String)
+                Me.Adapter.DeleteCommand.Parameters(96).Value = CType(Original_SigningName3,String)
             End If
-            If (Original_SigningName3 Is Nothing) Then
+            If (Original_SigningName4 Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(97).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(98).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(97).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(98).Value = CType(Original_SigningName3,String)
+                Me.Adapter.DeleteCommand.Parameters(98).Value = CType(Original_SigningName4,String)
             End If
-            If (Original_SigningName4 Is Nothing) Then
+            If (Original_SigningName5 Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(99).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(100).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(99).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(100).Value = CType(Original_SigningName4,String)
+                Me.Adapter.DeleteCommand.Parameters(100).Value = CType(Original_SigningName5,String)
             End If
-            If (Original_SigningName5 Is Nothing) Then
+            If (Original_SAAgencyRef Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(101).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(102).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(101).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(102).Value = CType(Original_SigningName5,String)
+                Me.Adapter.DeleteCommand.Parameters(102).Value = CType(Original_SAAgencyRef,String)
             End If
-            If (Original_SAAgencyRef Is Nothing) Then
+            If (Original_CTAgencyRef Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(103).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(104).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(103).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(104).Value = CType(Original_SAAgencyRef,String)
+                Me.Adapter.DeleteCommand.Parameters(104).Value = CType(Original_CTAgencyRef,String)
             End If
-            If (Original_CTAgencyRef Is Nothing) Then
+            If (Original_PAYEAgencyRef Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(105).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(106).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(105).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(106).Value = CType(Original_CTAgencyRef,String)
+                Me.Adapter.DeleteCommand.Parameters(106).Value = CType(Original_PAYEAgencyRef,String)
             End If
-            If (Original_PAYEAgencyRef Is Nothing) Then
+            If (Original_R64_8UserName Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(107).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(108).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(107).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(108).Value = CType(Original_PAYEAgencyRef,String)
+                Me.Adapter.DeleteCommand.Parameters(108).Value = CType(Original_R64_8UserName,String)
             End If
-            If (Original_R64_8UserName Is Nothing) Then
+            If (Original_R64_8Password Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(109).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(110).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(109).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(110).Value = CType(Original_R64_8UserName,String)
+                Me.Adapter.DeleteCommand.Parameters(110).Value = CType(Original_R64_8Password,String)
             End If
-            If (Original_R64_8Password Is Nothing) Then
+            If (Original_R64_8CTUserName Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(111).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(112).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(111).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(112).Value = CType(Original_R64_8Password,String)
+                Me.Adapter.DeleteCommand.Parameters(112).Value = CType(Original_R64_8CTUserName,String)
             End If
-            If (Original_R64_8CTUserName Is Nothing) Then
+            If (Original_R64_8CTPassword Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(113).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(114).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(113).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(114).Value = CType(Original_R64_8CTUserName,String)
+                Me.Adapter.DeleteCommand.Parameters(114).Value = CType(Original_R64_8CTPassword,String)
             End If
-            If (Original_R64_8CTPassword Is Nothing) Then
+            If (Original_R64_8PEUserName Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(115).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(116).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(115).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(116).Value = CType(Original_R64_8CTPassword,String)
+                Me.Adapter.DeleteCommand.Parameters(116).Value = CType(Original_R64_8PEUserName,String)
             End If
-            If (Original_R64_8PEUserName Is Nothing) Then
+            If (Original_R64_8PEPassword Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(117).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(118).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(117).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(118).Value = CType(Original_R64_8PEUserName,String)
+                Me.Adapter.DeleteCommand.Parameters(118).Value = CType(Original_R64_8PEPassword,String)
             End If
-            If (Original_R64_8PEPassword Is Nothing) Then
-                Me.Adapter.DeleteCommand.Parameters(119).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(120).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.DeleteCommand.Parameters(119).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(120).Value = CType(Original_R64_8PEPassword,String)
-            End If
+            Me.Adapter.DeleteCommand.Parameters(119).Value = CType(0,Object)
+            Me.Adapter.DeleteCommand.Parameters(120).Value = CType(Original_R64_8Live,Boolean)
             Me.Adapter.DeleteCommand.Parameters(121).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(122).Value = CType(Original_R64_8Live,Boolean)
-            Me.Adapter.DeleteCommand.Parameters(123).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(124).Value = CType(Original_TimesheetStartEndTimeColumns,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(122).Value = CType(Original_TimesheetStartEndTimeColumns,Boolean)
             If (Original_PromptUpdate.HasValue = true) Then
+                Me.Adapter.DeleteCommand.Parameters(123).Value = CType(0,Object)
+                Me.Adapter.DeleteCommand.Parameters(124).Value = CType(Original_PromptUpdate.Value,Integer)
+            Else
+                Me.Adapter.DeleteCommand.Parameters(123).Value = CType(1,Object)
+                Me.Adapter.DeleteCommand.Parameters(124).Value = Global.System.DBNull.Value
+            End If
+            If (Original_MaxMailMergeEmail.HasValue = true) Then
                 Me.Adapter.DeleteCommand.Parameters(125).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(126).Value = CType(Original_PromptUpdate.Value,Integer)
+                Me.Adapter.DeleteCommand.Parameters(126).Value = CType(Original_MaxMailMergeEmail.Value,Integer)
             Else
                 Me.Adapter.DeleteCommand.Parameters(125).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(126).Value = Global.System.DBNull.Value
             End If
-            If (Original_MaxMailMergeEmail.HasValue = true) Then
-                Me.Adapter.DeleteCommand.Parameters(127).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(128).Value = CType(Original_MaxMailMergeEmail.Value,Integer)
-            Else
-                Me.Adapter.DeleteCommand.Parameters(127).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(128).Value = Global.System.DBNull.Value
-            End If
-            Me.Adapter.DeleteCommand.Parameters(129).Value = CType(0,Object)
-            Me.Adapter.DeleteCommand.Parameters(130).Value = CType(Original_TC,Boolean)
+            Me.Adapter.DeleteCommand.Parameters(127).Value = CType(0,Object)
+            Me.Adapter.DeleteCommand.Parameters(128).Value = CType(Original_TC,Boolean)
             If (Original_CH_Email Is Nothing) Then
+                Me.Adapter.DeleteCommand.Parameters(129).Value = CType(1,Object)
+                Me.Adapter.DeleteCommand.Parameters(130).Value = Global.System.DBNull.Value
+            Else
+                Me.Adapter.DeleteCommand.Parameters(129).Value = CType(0,Object)
+                Me.Adapter.DeleteCommand.Parameters(130).Value = CType(Original_CH_Email,String)
+            End If
+            If (Original_Cosec_AuthCode Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(131).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(132).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(131).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(132).Value = CType(Original_CH_Email,String)
+                Me.Adapter.DeleteCommand.Parameters(132).Value = CType(Original_Cosec_AuthCode,String)
             End If
-            If (Original_Cosec_AuthCode Is Nothing) Then
+            If (Original_Cosec_Country Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(133).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(134).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(133).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(134).Value = CType(Original_Cosec_AuthCode,String)
+                Me.Adapter.DeleteCommand.Parameters(134).Value = CType(Original_Cosec_Country,String)
             End If
-            If (Original_Cosec_Country Is Nothing) Then
+            If (Original_Cosec_PresenterID Is Nothing) Then
                 Me.Adapter.DeleteCommand.Parameters(135).Value = CType(1,Object)
                 Me.Adapter.DeleteCommand.Parameters(136).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.DeleteCommand.Parameters(135).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(136).Value = CType(Original_Cosec_Country,String)
-            End If
-            If (Original_Cosec_PresenterID Is Nothing) Then
-                Me.Adapter.DeleteCommand.Parameters(137).Value = CType(1,Object)
-                Me.Adapter.DeleteCommand.Parameters(138).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.DeleteCommand.Parameters(137).Value = CType(0,Object)
-                Me.Adapter.DeleteCommand.Parameters(138).Value = CType(Original_Cosec_PresenterID,String)
+                Me.Adapter.DeleteCommand.Parameters(136).Value = CType(Original_Cosec_PresenterID,String)
             End If
             Dim previousConnectionState As Global.System.Data.ConnectionState = Me.Adapter.DeleteCommand.Connection.State
             If ((Me.Adapter.DeleteCommand.Connection.State And Global.System.Data.ConnectionState.Open)  _
@@ -1345,7 +1332,6 @@ Namespace ds_ClientManagerTableAdapters
                     ByVal Original_SigningName As String,  _
                     ByVal Original_TAXYEAR As Global.System.Nullable(Of Short),  _
                     ByVal Original__E_mail As String,  _
-                    ByVal Original_Information As String,  _
                     ByVal Original_ForeName As String,  _
                     ByVal Original_Surname As String,  _
                     ByVal Original_User As String,  _
@@ -1771,281 +1757,274 @@ Namespace ds_ClientManagerTableAdapters
                 Me.Adapter.UpdateCommand.Parameters(100).Value = CType(0,Object)
                 Me.Adapter.UpdateCommand.Parameters(101).Value = CType(Original__E_mail,String)
             End If
-            If (Original_Information Is Nothing) Then
+            If (Original_ForeName Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(102).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(103).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(102).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(103).Value = CType(Original_Information,String)
+                Me.Adapter.UpdateCommand.Parameters(103).Value = CType(Original_ForeName,String)
             End If
-            If (Original_ForeName Is Nothing) Then
+            If (Original_Surname Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(104).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(105).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(104).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(105).Value = CType(Original_ForeName,String)
+                Me.Adapter.UpdateCommand.Parameters(105).Value = CType(Original_Surname,String)
             End If
-            If (Original_Surname Is Nothing) Then
+            If (Original_User Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(106).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(107).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(106).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(107).Value = CType(Original_Surname,String)
+                Me.Adapter.UpdateCommand.Parameters(107).Value = CType(Original_User,String)
             End If
-            If (Original_User Is Nothing) Then
+            If (Original_BuildNumber Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(108).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(109).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(108).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(109).Value = CType(Original_User,String)
+                Me.Adapter.UpdateCommand.Parameters(109).Value = CType(Original_BuildNumber,String)
             End If
-            If (Original_BuildNumber Is Nothing) Then
-                Me.Adapter.UpdateCommand.Parameters(110).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(111).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.UpdateCommand.Parameters(110).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(111).Value = CType(Original_BuildNumber,String)
-            End If
-            Me.Adapter.UpdateCommand.Parameters(112).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(113).Value = CType(Original_DownloadingUpdate,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(110).Value = CType(0,Object)
+            Me.Adapter.UpdateCommand.Parameters(111).Value = CType(Original_DownloadingUpdate,Boolean)
             If (Original_DownloadingMachine Is Nothing) Then
-                Me.Adapter.UpdateCommand.Parameters(114).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(115).Value = Global.System.DBNull.Value
+                Me.Adapter.UpdateCommand.Parameters(112).Value = CType(1,Object)
+                Me.Adapter.UpdateCommand.Parameters(113).Value = Global.System.DBNull.Value
             Else
-                Me.Adapter.UpdateCommand.Parameters(114).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(115).Value = CType(Original_DownloadingMachine,String)
+                Me.Adapter.UpdateCommand.Parameters(112).Value = CType(0,Object)
+                Me.Adapter.UpdateCommand.Parameters(113).Value = CType(Original_DownloadingMachine,String)
             End If
+            Me.Adapter.UpdateCommand.Parameters(114).Value = CType(0,Object)
+            Me.Adapter.UpdateCommand.Parameters(115).Value = CType(Original_CheckNewCT,Boolean)
             Me.Adapter.UpdateCommand.Parameters(116).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(117).Value = CType(Original_CheckNewCT,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(117).Value = CType(Original_CheckNewTax,Boolean)
             Me.Adapter.UpdateCommand.Parameters(118).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(119).Value = CType(Original_CheckNewTax,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(119).Value = CType(Original_CheckNewPayroll,Boolean)
             Me.Adapter.UpdateCommand.Parameters(120).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(121).Value = CType(Original_CheckNewPayroll,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(121).Value = CType(Original_CheckNewFA,Boolean)
             Me.Adapter.UpdateCommand.Parameters(122).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(123).Value = CType(Original_CheckNewFA,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(123).Value = CType(Original_CheckNewP11,Boolean)
             Me.Adapter.UpdateCommand.Parameters(124).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(125).Value = CType(Original_CheckNewP11,Boolean)
-            Me.Adapter.UpdateCommand.Parameters(126).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(127).Value = CType(Original_CheckPDFLink,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(125).Value = CType(Original_CheckPDFLink,Boolean)
             If (Original_CheckNewTrusts.HasValue = true) Then
-                Me.Adapter.UpdateCommand.Parameters(128).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(129).Value = CType(Original_CheckNewTrusts.Value,Integer)
+                Me.Adapter.UpdateCommand.Parameters(126).Value = CType(0,Object)
+                Me.Adapter.UpdateCommand.Parameters(127).Value = CType(Original_CheckNewTrusts.Value,Integer)
             Else
-                Me.Adapter.UpdateCommand.Parameters(128).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(129).Value = Global.System.DBNull.Value
+                Me.Adapter.UpdateCommand.Parameters(126).Value = CType(1,Object)
+                Me.Adapter.UpdateCommand.Parameters(127).Value = Global.System.DBNull.Value
             End If
+            Me.Adapter.UpdateCommand.Parameters(128).Value = CType(0,Object)
+            Me.Adapter.UpdateCommand.Parameters(129).Value = CType(Original_FirstRun,Boolean)
             Me.Adapter.UpdateCommand.Parameters(130).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(131).Value = CType(Original_FirstRun,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(131).Value = CType(Original_Registered,Boolean)
             Me.Adapter.UpdateCommand.Parameters(132).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(133).Value = CType(Original_Registered,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(133).Value = CType(Original_Staff,Boolean)
             Me.Adapter.UpdateCommand.Parameters(134).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(135).Value = CType(Original_Staff,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(135).Value = CType(Original_DefaultLink,Boolean)
             Me.Adapter.UpdateCommand.Parameters(136).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(137).Value = CType(Original_DefaultLink,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(137).Value = CType(Original_NewJob,Boolean)
             Me.Adapter.UpdateCommand.Parameters(138).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(139).Value = CType(Original_NewJob,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(139).Value = CType(Original_NewGroup,Boolean)
             Me.Adapter.UpdateCommand.Parameters(140).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(141).Value = CType(Original_NewGroup,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(141).Value = CType(Original_Workflow,Boolean)
             Me.Adapter.UpdateCommand.Parameters(142).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(143).Value = CType(Original_Workflow,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(143).Value = CType(Original_Group,Boolean)
             Me.Adapter.UpdateCommand.Parameters(144).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(145).Value = CType(Original_Group,Boolean)
-            Me.Adapter.UpdateCommand.Parameters(146).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(147).Value = CType(Original_Letters,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(145).Value = CType(Original_Letters,Boolean)
             If (Original_CVUserName Is Nothing) Then
+                Me.Adapter.UpdateCommand.Parameters(146).Value = CType(1,Object)
+                Me.Adapter.UpdateCommand.Parameters(147).Value = Global.System.DBNull.Value
+            Else
+                Me.Adapter.UpdateCommand.Parameters(146).Value = CType(0,Object)
+                Me.Adapter.UpdateCommand.Parameters(147).Value = CType(Original_CVUserName,String)
+            End If
+            If (Original_CVPassword Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(148).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(149).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(148).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(149).Value = CType(Original_CVUserName,String)
+                Me.Adapter.UpdateCommand.Parameters(149).Value = CType(Original_CVPassword,String)
             End If
-            If (Original_CVPassword Is Nothing) Then
+            If (Original_CVCode Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(150).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(151).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(150).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(151).Value = CType(Original_CVPassword,String)
+                Me.Adapter.UpdateCommand.Parameters(151).Value = CType(Original_CVCode,String)
             End If
-            If (Original_CVCode Is Nothing) Then
+            If (Original_LanviriaUserName Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(152).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(153).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(152).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(153).Value = CType(Original_CVCode,String)
+                Me.Adapter.UpdateCommand.Parameters(153).Value = CType(Original_LanviriaUserName,String)
             End If
-            If (Original_LanviriaUserName Is Nothing) Then
+            If (Original_LanviriaPassword Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(154).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(155).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(154).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(155).Value = CType(Original_LanviriaUserName,String)
+                Me.Adapter.UpdateCommand.Parameters(155).Value = CType(Original_LanviriaPassword,String)
             End If
-            If (Original_LanviriaPassword Is Nothing) Then
+            If (Original_URL Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(156).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(157).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(156).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(157).Value = CType(Original_LanviriaPassword,String)
+                Me.Adapter.UpdateCommand.Parameters(157).Value = CType(Original_URL,String)
             End If
-            If (Original_URL Is Nothing) Then
+            If (Original_Mode Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(158).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(159).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(158).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(159).Value = CType(Original_URL,String)
+                Me.Adapter.UpdateCommand.Parameters(159).Value = CType(Original_Mode,String)
             End If
-            If (Original_Mode Is Nothing) Then
+            If (Original_Version Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(160).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(161).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(160).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(161).Value = CType(Original_Mode,String)
+                Me.Adapter.UpdateCommand.Parameters(161).Value = CType(Original_Version,String)
             End If
-            If (Original_Version Is Nothing) Then
+            If (Original_SigningName2 Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(162).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(163).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(162).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(163).Value = CType(Original_Version,String)
+                Me.Adapter.UpdateCommand.Parameters(163).Value = CType(Original_SigningName2,String)
             End If
-            If (Original_SigningName2 Is Nothing) Then
+            If (Original_SigningName3 Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(164).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(165).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(164).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(165).Value = CType(Original_SigningName2,String)
+                Me.Adapter.UpdateCommand.Parameters(165).Value = CType(Original_SigningName3,String)
             End If
-            If (Original_SigningName3 Is Nothing) Then
+            If (Original_SigningName4 Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(166).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(167).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(166).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(167).Value = CType(Original_SigningName3,String)
+                Me.Adapter.UpdateCommand.Parameters(167).Value = CType(Original_SigningName4,String)
             End If
-            If (Original_SigningName4 Is Nothing) Then
+            If (Original_SigningName5 Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(168).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(169).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(168).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(169).Value = CType(Original_SigningName4,String)
+                Me.Adapter.UpdateCommand.Parameters(169).Value = CType(Original_SigningName5,String)
             End If
-            If (Original_SigningName5 Is Nothing) Then
+            If (Original_SAAgencyRef Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(170).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(171).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(170).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(171).Value = CType(Original_SigningName5,String)
+                Me.Adapter.UpdateCommand.Parameters(171).Value = CType(Original_SAAgencyRef,String)
             End If
-            If (Original_SAAgencyRef Is Nothing) Then
+            If (Original_CTAgencyRef Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(172).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(173).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(172).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(173).Value = CType(Original_SAAgencyRef,String)
+                Me.Adapter.UpdateCommand.Parameters(173).Value = CType(Original_CTAgencyRef,String)
             End If
-            If (Original_CTAgencyRef Is Nothing) Then
+            If (Original_PAYEAgencyRef Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(174).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(175).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(174).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(175).Value = CType(Original_CTAgencyRef,String)
+                Me.Adapter.UpdateCommand.Parameters(175).Value = CType(Original_PAYEAgencyRef,String)
             End If
-            If (Original_PAYEAgencyRef Is Nothing) Then
+            If (Original_R64_8UserName Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(176).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(177).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(176).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(177).Value = CType(Original_PAYEAgencyRef,String)
+                Me.Adapter.UpdateCommand.Parameters(177).Value = CType(Original_R64_8UserName,String)
             End If
-            If (Original_R64_8UserName Is Nothing) Then
+            If (Original_R64_8Password Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(178).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(179).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(178).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(179).Value = CType(Original_R64_8UserName,String)
+                Me.Adapter.UpdateCommand.Parameters(179).Value = CType(Original_R64_8Password,String)
             End If
-            If (Original_R64_8Password Is Nothing) Then
+            If (Original_R64_8CTUserName Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(180).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(181).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(180).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(181).Value = CType(Original_R64_8Password,String)
+                Me.Adapter.UpdateCommand.Parameters(181).Value = CType(Original_R64_8CTUserName,String)
             End If
-            If (Original_R64_8CTUserName Is Nothing) Then
+            If (Original_R64_8CTPassword Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(182).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(183).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(182).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(183).Value = CType(Original_R64_8CTUserName,String)
+                Me.Adapter.UpdateCommand.Parameters(183).Value = CType(Original_R64_8CTPassword,String)
             End If
-            If (Original_R64_8CTPassword Is Nothing) Then
+            If (Original_R64_8PEUserName Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(184).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(185).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(184).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(185).Value = CType(Original_R64_8CTPassword,String)
+                Me.Adapter.UpdateCommand.Parameters(185).Value = CType(Original_R64_8PEUserName,String)
             End If
-            If (Original_R64_8PEUserName Is Nothing) Then
+            If (Original_R64_8PEPassword Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(186).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(187).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(186).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(187).Value = CType(Original_R64_8PEUserName,String)
+                Me.Adapter.UpdateCommand.Parameters(187).Value = CType(Original_R64_8PEPassword,String)
             End If
-            If (Original_R64_8PEPassword Is Nothing) Then
-                Me.Adapter.UpdateCommand.Parameters(188).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(189).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.UpdateCommand.Parameters(188).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(189).Value = CType(Original_R64_8PEPassword,String)
-            End If
+            Me.Adapter.UpdateCommand.Parameters(188).Value = CType(0,Object)
+            Me.Adapter.UpdateCommand.Parameters(189).Value = CType(Original_R64_8Live,Boolean)
             Me.Adapter.UpdateCommand.Parameters(190).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(191).Value = CType(Original_R64_8Live,Boolean)
-            Me.Adapter.UpdateCommand.Parameters(192).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(193).Value = CType(Original_TimesheetStartEndTimeColumns,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(191).Value = CType(Original_TimesheetStartEndTimeColumns,Boolean)
             If (Original_PromptUpdate.HasValue = true) Then
+                Me.Adapter.UpdateCommand.Parameters(192).Value = CType(0,Object)
+                Me.Adapter.UpdateCommand.Parameters(193).Value = CType(Original_PromptUpdate.Value,Integer)
+            Else
+                Me.Adapter.UpdateCommand.Parameters(192).Value = CType(1,Object)
+                Me.Adapter.UpdateCommand.Parameters(193).Value = Global.System.DBNull.Value
+            End If
+            If (Original_MaxMailMergeEmail.HasValue = true) Then
                 Me.Adapter.UpdateCommand.Parameters(194).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(195).Value = CType(Original_PromptUpdate.Value,Integer)
+                Me.Adapter.UpdateCommand.Parameters(195).Value = CType(Original_MaxMailMergeEmail.Value,Integer)
             Else
                 Me.Adapter.UpdateCommand.Parameters(194).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(195).Value = Global.System.DBNull.Value
             End If
-            If (Original_MaxMailMergeEmail.HasValue = true) Then
-                Me.Adapter.UpdateCommand.Parameters(196).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(197).Value = CType(Original_MaxMailMergeEmail.Value,Integer)
-            Else
-                Me.Adapter.UpdateCommand.Parameters(196).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(197).Value = Global.System.DBNull.Value
-            End If
-            Me.Adapter.UpdateCommand.Parameters(198).Value = CType(0,Object)
-            Me.Adapter.UpdateCommand.Parameters(199).Value = CType(Original_TC,Boolean)
+            Me.Adapter.UpdateCommand.Parameters(196).Value = CType(0,Object)
+            Me.Adapter.UpdateCommand.Parameters(197).Value = CType(Original_TC,Boolean)
             If (Original_CH_Email Is Nothing) Then
+                Me.Adapter.UpdateCommand.Parameters(198).Value = CType(1,Object)
+                Me.Adapter.UpdateCommand.Parameters(199).Value = Global.System.DBNull.Value
+            Else
+                Me.Adapter.UpdateCommand.Parameters(198).Value = CType(0,Object)
+                Me.Adapter.UpdateCommand.Parameters(199).Value = CType(Original_CH_Email,String)
+            End If
+            If (Original_Cosec_AuthCode Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(200).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(201).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(200).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(201).Value = CType(Original_CH_Email,String)
+                Me.Adapter.UpdateCommand.Parameters(201).Value = CType(Original_Cosec_AuthCode,String)
             End If
-            If (Original_Cosec_AuthCode Is Nothing) Then
+            If (Original_Cosec_Country Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(202).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(203).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(202).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(203).Value = CType(Original_Cosec_AuthCode,String)
+                Me.Adapter.UpdateCommand.Parameters(203).Value = CType(Original_Cosec_Country,String)
             End If
-            If (Original_Cosec_Country Is Nothing) Then
+            If (Original_Cosec_PresenterID Is Nothing) Then
                 Me.Adapter.UpdateCommand.Parameters(204).Value = CType(1,Object)
                 Me.Adapter.UpdateCommand.Parameters(205).Value = Global.System.DBNull.Value
             Else
                 Me.Adapter.UpdateCommand.Parameters(204).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(205).Value = CType(Original_Cosec_Country,String)
-            End If
-            If (Original_Cosec_PresenterID Is Nothing) Then
-                Me.Adapter.UpdateCommand.Parameters(206).Value = CType(1,Object)
-                Me.Adapter.UpdateCommand.Parameters(207).Value = Global.System.DBNull.Value
-            Else
-                Me.Adapter.UpdateCommand.Parameters(206).Value = CType(0,Object)
-                Me.Adapter.UpdateCommand.Parameters(207).Value = CType(Original_Cosec_PresenterID,String)
+                Me.Adapter.UpdateCommand.Parameters(205).Value = CType(Original_Cosec_PresenterID,String)
             End If
             Dim previousConnectionState As Global.System.Data.ConnectionState = Me.Adapter.UpdateCommand.Connection.State
             If ((Me.Adapter.UpdateCommand.Connection.State And Global.System.Data.ConnectionState.Open)  _
