@@ -645,6 +645,7 @@ CREATE TABLE Groups (
 );
 
 CREATE TABLE InvoiceHeader (
+  InvoiceHeaderID INTEGER PRIMARY KEY AUTOINCREMENT,
   clientrefno LONG,
   datecreated DATETIME,
   finalbill DOUBLE,
@@ -683,6 +684,7 @@ CREATE TABLE InvoicePreferences (
 );
 
 CREATE TABLE Invoices (
+  InvoiceID INTEGER PRIMARY KEY AUTOINCREMENT,
   ClientRefno LONG,
   DateCreated DATETIME,
   FinalBill DOUBLE,
