@@ -445,11 +445,23 @@ Namespace Janus.Windows.Ribbon
 
         Private Sub AddMerged(child As Ribbon)
             If Not mMerged.Contains(child) Then mMerged.Add(child)
+            If mMerged.Count = 1 Then AddHandler Application.Idle, AddressOf PruneMerged
             RebuildLayout()
+        End Sub
+
+        ''' <summary>
+        ''' Lets go of the ribbons of children that were hidden: Mono raises no VisibleChanged when an MDI child is hidden,
+        ''' so the parent looks at its children when it is idle and before it draws.
+        ''' </summary>
+        Private Sub PruneMerged(sender As Object, e As EventArgs)
+            For Each child As Ribbon In mMerged.ToList()
+                child.UpdateMerge(False)
+            Next
         End Sub
 
         Private Sub RemoveMerged(child As Ribbon)
             mMerged.Remove(child)
+            If mMerged.Count = 0 Then RemoveHandler Application.Idle, AddressOf PruneMerged
             RebuildLayout()
         End Sub
 
@@ -511,6 +523,13 @@ Namespace Janus.Windows.Ribbon
         ''' <summary>Rebuilds the tab strip and the group strip from the tabs, groups and commands.</summary>
         Friend Sub RebuildLayout()
             If mInitialising Then Return
+            For Each child As Ribbon In mMerged.ToList()
+                If child.mForm Is Nothing OrElse child.mForm.IsDisposed OrElse Not child.mForm.Visible Then
+                    ' Leaving rebuilds this ribbon again.
+                    child.UpdateMerge(True)
+                    Return
+                End If
+            Next
             For Each item As ToolStripItem In mBody.Items.Cast(Of ToolStripItem).Concat(mTabStrip.Items.Cast(Of ToolStripItem)).ToList()
                 Dim c As CommandBase = TryCast(item.Tag, CommandBase)
                 If c IsNot Nothing Then c.Items.Remove(item)
