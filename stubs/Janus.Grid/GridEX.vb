@@ -255,14 +255,13 @@ Namespace Janus.Windows.GridEX
         ''' <summary>The list a data source and member stand for (a DataView for a DataTable).</summary>
         Friend Shared Function ResolveList(source As Object, member As String) As IList
             If source Is Nothing Then Return Nothing
-            Dim o As Object
-            Try
-                o = ListBindingHelper.GetList(source, If(member, ""))
-            Catch ex As ArgumentException
-                o = ListBindingHelper.GetList(source)
-            End Try
+            Dim o As Object = ListBindingHelper.GetList(source)
+            If Not String.IsNullOrEmpty(member) AndAlso o IsNot Nothing Then
+                Dim p As PropertyDescriptor = ListBindingHelper.GetListItemProperties(o).Find(member, True)
+                If p IsNot Nothing AndAlso GetType(IList).IsAssignableFrom(p.PropertyType) Then o = ListBindingHelper.GetList(source, member)
+            End If
             If TypeOf o Is IList Then Return DirectCast(o, IList)
-            If TypeOf o Is IEnumerable Then
+            If TypeOf o Is IEnumerable AndAlso Not TypeOf o Is String Then
                 Dim l As New ArrayList
                 For Each x As Object In DirectCast(o, IEnumerable)
                     l.Add(x)
