@@ -34,6 +34,20 @@ Namespace Janus.Windows.UI.Dock
         Office2010 = 4
     End Enum
 
+    ''' <summary>How a panel's inner area is coloured (the filter editor of stubs/Janus.Grid keeps it too).</summary>
+    Public Enum PanelInnerAreaStyle
+        [Default] = 0
+        UseFormatStyle = 1
+        UseTabPageColor = 2
+    End Enum
+
+    ''' <summary>How a panel scrolls (the filter editor of stubs/Janus.Grid keeps it too).</summary>
+    Public Enum ScrollMode
+        None = 0
+        Auto = 1
+        AutoHide = 2
+    End Enum
+
     Public Enum MdiGroupOrientation
         Horizontal = 0
         Vertical = 1

@@ -348,13 +348,19 @@ Namespace Janus.Windows.Ribbon
 
         Protected MustOverride ReadOnly Property HostedControl As Control
 
+        ''' <summary>
+        ''' A new host each time, taking the control from the host before: under Mono a host put on a second strip does
+        ''' not carry its control there. Hosts are kept from finalizing, because Mono's host disposes its control then.
+        ''' </summary>
         Friend Overrides Function CreateItem(images As ImageList, inMenu As Boolean) As ToolStripItem
-            ' One host for the life of the command: a host that is dropped would take the control with it.
-            If mHost Is Nothing OrElse mHost.IsDisposed OrElse mHost.Control IsNot HostedControl Then
-                If HostedControl Is Nothing Then Return MyBase.CreateItem(images, inMenu)
-                mHost = New ToolStripControlHost(HostedControl)
+            If HostedControl Is Nothing Then Return MyBase.CreateItem(images, inMenu)
+            If mHost IsNot Nothing Then
+                If mHost.Owner IsNot Nothing Then mHost.Owner.Items.Remove(mHost)
+                Items.Remove(mHost)
             End If
-            If mHost.Owner IsNot Nothing Then mHost.Owner.Items.Remove(mHost)
+            If HostedControl.Parent IsNot Nothing Then HostedControl.Parent.Controls.Remove(HostedControl)
+            mHost = New ToolStripControlHost(HostedControl)
+            GC.SuppressFinalize(mHost)
             If ControlWidth > 0 Then mHost.Width = ControlWidth
             HostedControl.Visible = True
             Bind(mHost, images)
