@@ -85,7 +85,85 @@ Namespace Janus.Windows.UI.Dock
         Public Event Closing As CancelEventHandler
 
         Public Property Id As Guid = Guid.NewGuid()
+        Private mAutoHide As Boolean
+        Private mExpanded As Boolean
+        Private mFullSize As Size
+        Private mCollapsing As Boolean
+        Friend Const CollapsedSize As Integer = 26
+
+        ''' <summary>An auto-hidden panel shrinks to its caption at the side it docks to; a click on the caption
+        ''' opens it to its full size and closes it again.</summary>
         Public Property AutoHide As Boolean
+            Get
+                Return mAutoHide
+            End Get
+            Set(value As Boolean)
+                mAutoHide = value
+                mExpanded = False
+                ApplyAutoHide()
+            End Set
+        End Property
+
+        ''' <summary>True while an auto-hidden panel is shrunk to its caption.</summary>
+        Public ReadOnly Property IsCollapsed As Boolean
+            Get
+                Return mAutoHide AndAlso Not mExpanded
+            End Get
+        End Property
+
+        Friend Sub ToggleExpanded()
+            If Not mAutoHide Then Return
+            mExpanded = Not mExpanded
+            ApplyAutoHide()
+        End Sub
+
+        ''' <summary>Set once the manager has docked the panel; auto-hide shrinks only a docked panel.</summary>
+        Friend Docked As Boolean
+
+        Friend Sub ApplyAutoHide()
+            If Not Docked Then Return
+            If mFullSize.IsEmpty Then mFullSize = Size
+            mCollapsing = True
+            Try
+                Dim sideways As Boolean = Dock = System.Windows.Forms.DockStyle.Left OrElse Dock = System.Windows.Forms.DockStyle.Right
+                If IsCollapsed Then
+                    If sideways Then Width = CollapsedSize Else Height = CollapsedSize
+                Else
+                    Size = mFullSize
+                End If
+            Finally
+                mCollapsing = False
+            End Try
+            OnCollapsedChanged()
+        End Sub
+
+        Protected Overridable Sub OnCollapsedChanged()
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            If mCollapsing Then Return
+            If Not Docked OrElse Not IsCollapsed Then
+                mFullSize = Size
+                Return
+            End If
+            ' A size set while shrunk is the full size to come back to; the panel stays shrunk.
+            Dim sideways As Boolean = Dock = System.Windows.Forms.DockStyle.Left OrElse Dock = System.Windows.Forms.DockStyle.Right
+            If sideways AndAlso Width <> CollapsedSize Then
+                mFullSize = New Size(Width, mFullSize.Height)
+                ApplyAutoHide()
+            ElseIf Not sideways AndAlso Height <> CollapsedSize Then
+                mFullSize = New Size(mFullSize.Width, Height)
+                ApplyAutoHide()
+            End If
+        End Sub
+
+        ''' <summary>The size the panel has when shown in full.</summary>
+        Public ReadOnly Property FullSize As Size
+            Get
+                Return If(mFullSize.IsEmpty, Size, mFullSize)
+            End Get
+        End Property
         Public Property FloatingSize As Size
         Public Property DockStyle As PanelDockStyle = PanelDockStyle.Left
         Public Property Image As Image
@@ -148,6 +226,7 @@ Namespace Janus.Windows.UI.Dock
             mCloseButton.FlatStyle = FlatStyle.Flat
             mCloseButton.Visible = False
             AddHandler mCloseButton.Click, Sub(s, e) Close()
+            AddHandler mCaptionLabel.Click, Sub(s, e) ToggleExpanded()
             mCaption.Controls.Add(mCaptionLabel)
             mCaption.Controls.Add(mCloseButton)
             Controls.Add(mCaption)
@@ -197,6 +276,10 @@ Namespace Janus.Windows.UI.Dock
                 mCloseButton.Visible = value = InheritableBoolean.True
             End Set
         End Property
+
+        Protected Overrides Sub OnCollapsedChanged()
+            If mInner IsNot Nothing Then mInner.Visible = Not IsCollapsed
+        End Sub
 
         Protected Overrides Sub OnFontChanged(e As EventArgs)
             MyBase.OnFontChanged(e)
@@ -305,6 +388,8 @@ Namespace Janus.Windows.UI.Dock
                     If Not info.Size.IsEmpty Then p.Size = info.Size
                 End If
                 ApplyDock(p)
+                p.Docked = True
+                p.ApplyAutoHide()
                 If ContainerControl IsNot Nothing AndAlso p.Parent Is Nothing Then ContainerControl.Controls.Add(p)
             Next
         End Sub
@@ -338,8 +423,8 @@ Namespace Janus.Windows.UI.Dock
                     New XAttribute("Id", p.Id.ToString()),
                     New XAttribute("Closed", p.Closed),
                     New XAttribute("Dock", p.DockStyle.ToString()),
-                    New XAttribute("Width", p.Width),
-                    New XAttribute("Height", p.Height))))
+                    New XAttribute("Width", p.FullSize.Width),
+                    New XAttribute("Height", p.FullSize.Height))))
             doc.Save(file)
         End Sub
 
@@ -357,6 +442,7 @@ Namespace Janus.Windows.UI.Dock
                 If [Enum].TryParse(CStr(e.Attribute("Dock")), dockStyle) Then p.DockStyle = dockStyle
                 ApplyDock(p)
                 p.Size = New Size(CInt(e.Attribute("Width")), CInt(e.Attribute("Height")))
+                p.ApplyAutoHide()
                 p.Closed = CBool(e.Attribute("Closed"))
             Next
         End Sub

@@ -377,7 +377,6 @@ Namespace Janus.Windows.Ribbon
                 End If
             End If
             RebuildLayout()
-            If mMergedInto IsNot Nothing Then mMergedInto.RebuildLayout()
         End Sub
 
 #End Region
@@ -420,14 +419,18 @@ Namespace Janus.Windows.Ribbon
             If mMergedInto IsNot Nothing Then mMergedInto.RemoveMerged(Me)
             mMergedInto = target
             If target IsNot Nothing Then
+                ClearStrips()
                 target.AddMerged(Me)
                 If Visible Then
                     mHiddenByMerge = True
                     Visible = False
                 End If
-            ElseIf mHiddenByMerge Then
-                mHiddenByMerge = False
-                Visible = True
+            Else
+                If mHiddenByMerge Then
+                    mHiddenByMerge = False
+                    Visible = True
+                End If
+                RebuildLayout()
             End If
         End Sub
 
@@ -530,12 +533,12 @@ Namespace Janus.Windows.Ribbon
                     Return
                 End If
             Next
-            For Each item As ToolStripItem In mBody.Items.Cast(Of ToolStripItem).Concat(mTabStrip.Items.Cast(Of ToolStripItem)).ToList()
-                Dim c As CommandBase = TryCast(item.Tag, CommandBase)
-                If c IsNot Nothing Then c.Items.Remove(item)
-            Next
-            mTabStrip.Items.Clear()
-            mBody.Items.Clear()
+            ClearStrips()
+            ' A merged ribbon's commands show on the parent's ribbon only (a control can be on one strip at a time).
+            If mMergedInto IsNot Nothing Then
+                mMergedInto.RebuildLayout()
+                Return
+            End If
 
             If BackstageCommands.Count > 0 Then
                 Dim file As New ToolStripButton("File") With {.Name = "Backstage"}
@@ -577,6 +580,15 @@ Namespace Janus.Windows.Ribbon
                     AddCommand(c, g.Enabled)
                 Next
             Next
+        End Sub
+
+        Private Sub ClearStrips()
+            For Each item As ToolStripItem In mBody.Items.Cast(Of ToolStripItem).Concat(mTabStrip.Items.Cast(Of ToolStripItem)).ToList()
+                Dim c As CommandBase = TryCast(item.Tag, CommandBase)
+                If c IsNot Nothing Then c.Items.Remove(item)
+            Next
+            mTabStrip.Items.Clear()
+            mBody.Items.Clear()
         End Sub
 
         Private Sub AddCommand(c As CommandBase, enabled As Boolean)
