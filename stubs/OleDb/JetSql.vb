@@ -587,25 +587,27 @@ Namespace Global.System.Data.OleDb
         ''' <summary>SELECT [DISTINCT] TOP n ... becomes SELECT [DISTINCT] ... LIMIT n, at the end of the
         ''' same level.</summary>
         Private Shared Sub Top(ByVal nodes As List(Of JetNode))
-            For i As Integer = 0 To nodes.Count - 1
-                If Not nodes(i).IsWord("SELECT") Then Continue For
+            Dim i As Integer = -1
+            While i + 1 < nodes.Count
+                i += 1
+                If Not nodes(i).IsWord("SELECT") Then Continue While
                 Dim t As Integer = NextIndex(nodes, i)
                 If t < nodes.Count AndAlso nodes(t).IsWord("DISTINCT", "ALL") Then t = NextIndex(nodes, t)
-                If t >= nodes.Count OrElse Not nodes(t).IsWord("TOP") Then Continue For
+                If t >= nodes.Count OrElse Not nodes(t).IsWord("TOP") Then Continue While
                 Dim n As Integer = NextIndex(nodes, t)
-                If n >= nodes.Count OrElse nodes(n).Kind <> JetTok.Number Then Continue For
+                If n >= nodes.Count OrElse nodes(n).Kind <> JetTok.Number Then Continue While
                 Dim sLimit As String = nodes(n).Text
                 Dim e As Integer = n
                 Dim pc As Integer = NextIndex(nodes, n)
                 If pc < nodes.Count AndAlso nodes(pc).IsWord("PERCENT") Then e = pc : sLimit = Nothing
                 nodes.RemoveRange(t, e - t + 1)
-                If sLimit Is Nothing Then Continue For
+                If sLimit Is Nothing Then Continue While
                 Dim k As Integer = nodes.Count
                 While k > 0 AndAlso (nodes(k - 1).Kind = JetTok.Space OrElse nodes(k - 1).IsOp(";"))
                     k -= 1
                 End While
                 nodes.Insert(k, New JetNode(JetTok.Raw, " LIMIT " & sLimit))
-            Next
+            End While
         End Sub
 
         ''' <summary>a &amp; b: text joined with Null taken as "".</summary>

@@ -1,0 +1,85 @@
+Imports System.Data.Common
+Imports System.IO
+Imports DAC_DAL
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' A data folder for the whole run: DataPath in the registry (CM+\Controls, where ConnectionClass
+''' reads it) points at it, and it holds ClientDB09A.mdb and a second file, made as SQLite files
+''' with their passwords, as the program's installer step makes them. As a program does at its
+''' start, the Access stand-in linked into DACDAL becomes the "System.Data.OleDb" provider.
+''' </summary>
+Public Class DataFolder
+    Implements IDisposable
+
+    Public Const Password As String = "DB_PASSWORD_PLACEHOLDER"
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dacdal-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_OldPath As String = GetSetting("CM+", "Controls", "DataPath", Nothing)
+
+    Public Sub New()
+        Type.GetType("System.Data.OleDb.OleDbFactory, DACDAL", True).GetMethod("Install").Invoke(Nothing, {Nothing})
+        Directory.CreateDirectory(Folder)
+        SaveSetting("CM+", "Controls", "DataPath", Folder)
+        MakeFile("ClientDB09A.mdb", Password, "")
+        MakeFile("Other.mdb", "other", "CREATE TABLE Codes (Code TEXT(10) COLLATE NOCASE); INSERT INTO Codes VALUES ('X1');")
+    End Sub
+
+    Public Sub MakeFile(ByVal name As String, ByVal pwd As String, ByVal sql As String)
+        Using c As New SqliteConnection("Data Source=" & Path.Combine(Folder, name))
+            c.Open()
+            Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS MSysDbPassword (Pwd TEXT); DELETE FROM MSysDbPassword; INSERT INTO MSysDbPassword VALUES ('" & pwd & "');" & sql, c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else SaveSetting("CM+", "Controls", "DataPath", m_OldPath)
+        Directory.Delete(Folder, True)
+    End Sub
+End Class
+
+<CollectionDefinition("Data folder")>
+Public Class DataFolderCollection
+    Implements ICollectionFixture(Of DataFolder)
+End Class
+
+<Collection("Data folder")>
+Public Class DacTests
+
+    Private ReadOnly m_Data As DataFolder
+
+    Public Sub New(ByVal data As DataFolder)
+        m_Data = data
+        Dac.SetPasswords(DataFolder.Password, DataFolder.Password)
+    End Sub
+
+    <Fact>
+    Public Sub JetTableRoundTripThroughDac()
+        Dac.ExecNonQuery("CREATE TABLE Clients (Refno COUNTER PRIMARY KEY, Name TEXT(50), Joined DATETIME, Fee CURRENCY, Active YESNO, Notes MEMO)")
+        Dim sInsert As String = "INSERT INTO Clients (Name, Joined, Fee, Active, Notes) VALUES (@Name, @Joined, @Fee, @Active, @Notes)"
+        Assert.Equal(1, Dac.ExecNonQueryParam(sInsert, {Dac.Parameter("@Name", "Smith"), Dac.Parameter("@Joined", #1/10/2024#), Dac.Parameter("@Fee", 12.5D), Dac.Parameter("@Active", True), Dac.Parameter("@Notes", "first")}))
+        Assert.Equal(2, Dac.ExecNonQueryParam(sInsert, {Dac.Parameter("@Name", "Jones"), Dac.Parameter("@Joined", #2/20/2024#), Dac.Parameter("@Fee", 30D), Dac.Parameter("@Active", False), Dac.Parameter("@Notes", Nothing)}))
+
+        Dim dt As DataTable = Dac.ExecDataTable("SELECT TOP 1 Refno, Name & ' (' & Notes & ')' AS Label, IIf(Active, 'yes', 'no') AS State, Nz(Notes, 'none') AS Note, Joined, Fee, Active " &
+                                                "FROM Clients WHERE Joined > #01/15/2024# OR Name = 'smith' ORDER BY Refno DESC")
+        Assert.Equal(1, dt.Rows.Count)
+        Dim r As DataRow = dt.Rows(0)
+        Assert.Equal(2, r("Refno"))
+        Assert.Equal("Jones ()", r("Label"))
+        Assert.Equal("no", r("State"))
+        Assert.Equal("none", r("Note"))
+        Assert.Equal(#2/20/2024#, r("Joined"))
+        Assert.Equal(30D, r("Fee"))
+        Assert.Equal(False, r("Active"))
+
+        Assert.Equal(1, Dac.ExecNonQueryParamnoscalar("UPDATE Clients SET Fee = ?, Active = ? WHERE Refno = ?", {Dac.Parameter("@Fee", 45.25D), Dac.Parameter("@Active", True), Dac.Parameter("@Refno", 2)}))
+        Assert.Equal(2, Dac.ExecScalar("SELECT Count(*) FROM Clients WHERE Active = True"))
+        Assert.Equal(45.25, Dac.ExecScalarvalue("SELECT Fee FROM Clients WHERE Refno = 2"))
+        Assert.Equal(1, Dac.ExecNonQuery("DELETE FROM Clients WHERE Name = 'SMITH'"))
+        Assert.Equal("Jones", Dac.ExecScalarString("SELECT Name FROM Clients"))
+
+        dt = Dac.ExecDataTable("SELECT Code FROM [MS Access;DATABASE=" & m_Data.Folder & "\Other.mdb;PWD=other].[Codes]")
+        Assert.Equal("X1", dt.Rows(0)("Code"))
+    End Sub
+End Class
