@@ -82,8 +82,6 @@ Namespace Janus.Windows.UI.Dock
         Private mClosed As Boolean
         Friend Manager As UIPanelManager
 
-        Public Event Closing As CancelEventHandler
-
         Public Property Id As Guid = Guid.NewGuid()
         Private mAutoHide As Boolean
         Private mExpanded As Boolean
@@ -105,7 +103,7 @@ Namespace Janus.Windows.UI.Dock
         End Property
 
         ''' <summary>True while an auto-hidden panel is shrunk to its caption.</summary>
-        Public ReadOnly Property IsCollapsed As Boolean
+        Friend ReadOnly Property IsCollapsed As Boolean
             Get
                 Return mAutoHide AndAlso Not mExpanded
             End Get
@@ -159,7 +157,7 @@ Namespace Janus.Windows.UI.Dock
         End Sub
 
         ''' <summary>The size the panel has when shown in full.</summary>
-        Public ReadOnly Property FullSize As Size
+        Friend ReadOnly Property FullSize As Size
             Get
                 Return If(mFullSize.IsEmpty, Size, mFullSize)
             End Get
@@ -192,12 +190,6 @@ Namespace Janus.Windows.UI.Dock
             Closed = True
         End Sub
 
-        ''' <summary>Closes the panel as its close button does, unless Closing cancels.</summary>
-        Public Sub Close()
-            Dim e As New CancelEventArgs
-            RaiseEvent Closing(Me, e)
-            If Not e.Cancel Then Closed = True
-        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -225,7 +217,7 @@ Namespace Janus.Windows.UI.Dock
             mCloseButton.Text = "x"
             mCloseButton.FlatStyle = FlatStyle.Flat
             mCloseButton.Visible = False
-            AddHandler mCloseButton.Click, Sub(s, e) Close()
+            AddHandler mCloseButton.Click, Sub(s, e) Closed = True
             AddHandler mCaptionLabel.Click, Sub(s, e) ToggleExpanded()
             mCaption.Controls.Add(mCaptionLabel)
             mCaption.Controls.Add(mCloseButton)

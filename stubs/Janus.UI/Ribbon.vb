@@ -609,7 +609,7 @@ Namespace Janus.Windows.Ribbon
 #Region " Backstage "
 
         ''' <summary>Opens the backstage (File) view over the form, unless BackstageOpening cancels.</summary>
-        Public Sub OpenBackstage()
+        Friend Sub OpenBackstage()
             If mBackstage IsNot Nothing Then Return
             Dim opening As New CancelEventArgs
             RaiseEvent BackstageOpening(Me, opening)
@@ -668,7 +668,7 @@ Namespace Janus.Windows.Ribbon
         End Sub
 
         ''' <summary>Closes the backstage view unless BackstageClosing cancels; True when it closed.</summary>
-        Public Function CloseBackstage() As Boolean
+        Friend Function CloseBackstage() As Boolean
             If mBackstage Is Nothing Then Return True
             Dim closing As New CancelEventArgs
             RaiseEvent BackstageClosing(Me, closing)
@@ -690,7 +690,7 @@ Namespace Janus.Windows.Ribbon
         End Function
 
         ''' <summary>True while the backstage view is open.</summary>
-        Public ReadOnly Property IsBackstageOpen As Boolean
+        Friend ReadOnly Property IsBackstageOpen As Boolean
             Get
                 Return mBackstage IsNot Nothing
             End Get

@@ -679,7 +679,7 @@ Namespace Janus.Windows.Schedule
         End Sub
 
         ''' <summary>Raises Reminder once for each appointment whose enabled reminder time has come.</summary>
-        Public Sub CheckReminders()
+        Friend Sub CheckReminders()
             For Each app As ScheduleAppointment In mAppointments
                 If app.IsLive AndAlso app.Reminder.Enabled AndAlso Not app.Reminder.Fired AndAlso app.Reminder.GetReminderDateTime() <= Now Then
                     app.Reminder.Fired = True
