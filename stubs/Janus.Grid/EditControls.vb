@@ -204,6 +204,14 @@ Namespace Janus.Windows.EditControls
             Return it
         End Function
 
+        ''' <summary>Whether an item has this value or text (or is this item).</summary>
+        Public Overloads Function Contains(value As Object) As Boolean
+            For Each it As UIComboBoxItem In Me
+                If it Is value OrElse Equals(it.Value, value) OrElse (TypeOf value Is String AndAlso it.Text = CStr(value)) Then Return True
+            Next
+            Return False
+        End Function
+
         Public Sub AddRange(items As UIComboBoxItem())
             For Each it As UIComboBoxItem In items
                 MyBase.Add(it)

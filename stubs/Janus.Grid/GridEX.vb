@@ -851,6 +851,10 @@ Namespace Janus.Windows.GridEX
             End If
         End Sub
 
+        Public Sub MoveTo(index As Integer)
+            MoveToIndex(index)
+        End Sub
+
         Public Sub MoveToRowIndex(index As Integer)
             MoveToIndex(index)
         End Sub

@@ -84,13 +84,13 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         ''' <summary>Fills the list from a list of objects, taking the value and text from the named members.</summary>
-        Public Sub PopulateValueList(dataSource As Object, valueMember As String, displayMember As String)
+        Public Sub PopulateValueList(dataSource As Object, Optional valueMember As String = "", Optional displayMember As String = "")
             Clear()
             Dim list As IList = GridEX.ResolveList(dataSource, "")
             If list Is Nothing Then Return
             Dim props As PropertyDescriptorCollection = ListBindingHelper.GetListItemProperties(list)
-            Dim vp As PropertyDescriptor = props.Find(valueMember, True)
-            Dim dp As PropertyDescriptor = props.Find(displayMember, True)
+            Dim vp As PropertyDescriptor = If(String.IsNullOrEmpty(valueMember), Nothing, props.Find(valueMember, True))
+            Dim dp As PropertyDescriptor = If(String.IsNullOrEmpty(displayMember), vp, props.Find(displayMember, True))
             For Each item As Object In list
                 Dim v As Object = If(vp Is Nothing, item, vp.GetValue(item))
                 Dim t As Object = If(dp Is Nothing, v, dp.GetValue(item))
@@ -144,6 +144,9 @@ Namespace Janus.Windows.GridEX
         Public Property UseHeaderSelector As Boolean
         Public Property HasValueList As Boolean
         Public Property CompareTarget As ColumnCompareTarget = ColumnCompareTarget.Value
+        Public Property EditTarget As EditTarget = EditTarget.Value
+        Public Property SelectableCells As SelectableCells = SelectableCells.All
+        Public Property AutoSizeMode As ColumnAutoSizeMode = ColumnAutoSizeMode.None
         Public Property DefaultGroupInterval As GroupInterval = GroupInterval.Default
         Public Property ButtonStyle As ButtonStyle = ButtonStyle.NoButton
         Public Property ButtonText As String = ""
@@ -166,6 +169,20 @@ Namespace Janus.Windows.GridEX
         Public Property Position As Integer = -1
         ''' <summary>The type of the bound field, when known.</summary>
         Public Property DataType As Type
+
+        ''' <summary>The type code of the bound field's values (Object when unbound).</summary>
+        Public ReadOnly Property DataTypeCode As TypeCode
+            Get
+                Dim t As Type = DataType
+                Dim g As GridEX = GridEX
+                If t Is Nothing AndAlso g IsNot Nothing Then
+                    Dim p As PropertyDescriptor = g.PropOf(Me)
+                    If p IsNot Nothing Then t = p.PropertyType
+                End If
+                If t Is Nothing Then Return TypeCode.Object
+                Return Type.GetTypeCode(If(Nullable.GetUnderlyingType(t), t))
+            End Get
+        End Property
 
         ''' <summary>True when the column was made because the code asked for a key the layout did not hold.</summary>
         Friend Property MadeOnRequest As Boolean

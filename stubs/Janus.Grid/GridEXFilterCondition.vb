@@ -113,7 +113,7 @@ Namespace Janus.Windows.GridEX
             Dim v As Object = row.GetValue(col)
             Dim a As Object = If(ValueColumn1 IsNot Nothing, row.GetValue(ValueColumn1), Value1)
             Dim b As Object = If(ValueColumn2 IsNot Nothing, row.GetValue(ValueColumn2), Value2)
-            Return Matches(v, ConditionOperator, a, b, If(col.CompareTarget = ColumnCompareTarget.Text, col, Nothing))
+            Return Matches(v, ConditionOperator, a, b, If(col.CompareTarget <> ColumnCompareTarget.Value, col, Nothing))
         End Function
 
         ''' <summary>Whether a value meets an operator and its operands.</summary>

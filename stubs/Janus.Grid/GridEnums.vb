@@ -176,6 +176,12 @@ Namespace Janus.Windows.GridEX
     Public Enum ColumnCompareTarget
         Value = 0
         Text = 1
+        ValueList = 2
+    End Enum
+
+    Public Enum EditTarget
+        Value = 0
+        Text = 1
     End Enum
 
     Public Enum GroupInterval

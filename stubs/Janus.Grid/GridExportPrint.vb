@@ -23,6 +23,8 @@ Namespace Janus.Windows.GridEX.Export
         Public Property IncludeExcelProcessingInstruction As Boolean = True
         Public Property IncludeHeaders As Boolean = True
         Public Property IncludeFormatStyle As Boolean = True
+        ''' <summary>Whether child rows are written too (the grid shows one level, so there are none).</summary>
+        Public Property IncludeChildTables As Boolean
 
         ''' <summary>Writes the grid's shown columns and rows (or its selected rows) to the stream as an Excel XML workbook.</summary>
         Public Sub Export(stream As IO.Stream)
