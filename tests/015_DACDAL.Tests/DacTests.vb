@@ -20,7 +20,7 @@ Public Class DataFolder
         Type.GetType("System.Data.OleDb.OleDbFactory, DACDAL", True).GetMethod("Install").Invoke(Nothing, {Nothing})
         Directory.CreateDirectory(Folder)
         SaveSetting("CM+", "Controls", "DataPath", Folder)
-        MakeFile("ClientDB09A.mdb", Password, "")
+        MakeFile("ClientDB09A.mdb", Password, "CREATE TABLE Probe (Id LONG);")
         MakeFile("Other.mdb", "other", "CREATE TABLE Codes (Code TEXT(10) COLLATE NOCASE); INSERT INTO Codes VALUES ('X1');")
     End Sub
 
@@ -81,5 +81,48 @@ Public Class DacTests
 
         dt = Dac.ExecDataTable("SELECT Code FROM [MS Access;DATABASE=" & m_Data.Folder & "\Other.mdb;PWD=other].[Codes]")
         Assert.Equal("X1", dt.Rows(0)("Code"))
+    End Sub
+
+    <Fact>
+    Public Sub PasswordIsChangedOnceAndAStaleOneFallsBack()
+        m_Data.MakeFile("ClientDB09A.mdb", "old", "")
+        Dac.SetPasswords("new", "old")
+        Assert.Equal(0, Dac.ExecDataReader("SELECT * FROM Probe", True).Rows.Count)
+        ' The file now has the password of the ALTER DATABASE PASSWORD statement alone.
+        Dim ex As DbException = Assert.ThrowsAny(Of DbException)(Sub() Dac.ExecScalar("SELECT Count(*) FROM Probe"))
+        Assert.Equal("Not a valid password.", ex.Message)
+        Dac.SetPasswords(DataFolder.Password, "old")
+        Assert.Equal(0, Dac.ExecDataReader("SELECT * FROM Probe").Rows.Count)
+        Assert.Equal("True", Dac.ValididatePassword(DataFolder.Password))
+    End Sub
+
+    <Fact>
+    Public Sub TransactionRollsBackItsInserts()
+        Dac.ExecNonQuery("CREATE TABLE Jobs (ID AUTOINCREMENT, Job TEXT(20))")
+        Assert.Equal(1, Dac.ExecNonQueryParamWithTrans("INSERT INTO Jobs (Job) VALUES (?)", {Dac.Parameter("@Job", "a")}))
+        Assert.True(Dac.RollbackTrans())
+        Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM Jobs"))
+    End Sub
+
+    <Fact>
+    Public Sub UpgradeStatementsRunAsJetRunsThem()
+        ' A counter that is not the key still numbers the rows; a Yes/No column added later reads False.
+        Dac.ExecNonQuery("CREATE TABLE Nationality (refno AUTOINCREMENT, Nationality TEXT(100))")
+        Assert.Equal(1, Dac.ExecNonQueryParam("INSERT INTO Nationality (Nationality) VALUES (@N)", {Dac.Parameter("@N", "British")}))
+        Dac.ExecNonQuery("ALTER TABLE Nationality ADD COLUMN Telerik YESNO")
+        Dac.ExecNonQuery("ALTER TABLE Nationality ALTER COLUMN [Nationality] nvarchar(160)")
+        Assert.Equal(False, Dac.ExecDataTable("SELECT Telerik FROM Nationality").Rows(0)(0))
+
+        ' Updates and deletes through joins, and a date from an aggregate.
+        Dac.ExecNonQuery("CREATE TABLE Links (Nat LONG, Seen DATETIME)")
+        Dac.ExecNonQuery("INSERT INTO Links (Nat, Seen) VALUES (1, #3/4/2024#)")
+        Dac.ExecNonQuery("INSERT INTO Links (Nat, Seen) VALUES (7, #3/5/2024#)")
+        Assert.Equal(1, Dac.ExecNonQuery("UPDATE Nationality INNER JOIN Links ON Nationality.refno = Links.Nat SET Nationality.Telerik = True WHERE Links.Seen < #3/5/2024#"))
+        Assert.Equal(True, Dac.ExecDataTable("SELECT Telerik FROM Nationality WHERE Telerik <> 0").Rows(0)(0))
+        Assert.Equal(1, Dac.ExecNonQuery("DELETE DISTINCTROW Links.* FROM Links LEFT JOIN Nationality ON Links.Nat = Nationality.refno WHERE Nationality.refno Is Null"))
+        Assert.Equal(#3/4/2024#, Dac.ExecDataTable("SELECT Max(Seen) AS Latest FROM Links").Rows(0)("Latest"))
+
+        Dim ex As DbException = Assert.ThrowsAny(Of DbException)(Sub() Dac.ExecDataTable("SELECT * FROM [MS Access;DATABASE=" & m_Data.Folder & "\Missing.mdb].[Codes]"))
+        Assert.StartsWith("Could not find file", ex.Message)
     End Sub
 End Class
