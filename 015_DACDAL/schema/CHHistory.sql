@@ -1,4 +1,4 @@
--- CHHistory.mdb (filing history database, CH FILER\Paths\DBPATH) for a new installation; Jet-style column types as in ClientDB09A.sql, YESNO stored as 0/1.
+-- CHHistory.mdb (filing history database, CH FILER\Paths\DBPATH) for a new installation; column types as in ClientDB09A.sql (LONGTEXT for memo), YESNO stored -1 (True) / 0 (False).
 CREATE TABLE History (
   REFNO INTEGER PRIMARY KEY AUTOINCREMENT,
   [Date] DATETIME,
@@ -9,7 +9,7 @@ CREATE TABLE History (
   PASSWORDENC TEXT(255) COLLATE NOCASE,
   USERID TEXT(255) COLLATE NOCASE,
   Authorisation TEXT(255) COLLATE NOCASE,
-  [LOG] MEMO COLLATE NOCASE,
+  [LOG] LONGTEXT COLLATE NOCASE,
   PERSONNO LONG,
   IRMARK TEXT(255) COLLATE NOCASE,
   AMENDED YESNO DEFAULT 0,
@@ -19,7 +19,7 @@ CREATE TABLE History (
   SubmissionNO LONG,
   TransactionID LONG,
   SubType TEXT(50) COLLATE NOCASE,
-  LATESTCOMMENT MEMO COLLATE NOCASE,
+  LATESTCOMMENT LONGTEXT COLLATE NOCASE,
   RegistrationNo TEXT(50) COLLATE NOCASE,
   PeriodEnd DATETIME,
   CoSec YESNO DEFAULT 0,

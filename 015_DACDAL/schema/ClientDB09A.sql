@@ -1,6 +1,4 @@
--- ClientDB09A.mdb (main database) for a new installation: tables, saved queries as views, and the rows a new installation needs.
--- Column types use Jet-style names (LONG, SMALLINT, YESNO, DATETIME, CURRENCY, DOUBLE, TEXT(n), MEMO); autonumber keys are INTEGER PRIMARY KEY AUTOINCREMENT;
--- text compares without case as Jet does (COLLATE NOCASE); YESNO is stored as 0/1.
+-- ClientDB09A.mdb (main database in DataPath) for a new installation: tables, saved queries as views and the rows a new installation needs; Jet-style column types as the OleDb stand-in reads them (LONGTEXT for memo, text COLLATE NOCASE), YESNO stored -1 (True) / 0 (False).
 
 CREATE TABLE AllowedDiary (
   RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -124,7 +122,7 @@ CREATE TABLE CLIENTSTORE (
   DateLastChecked_Company DATETIME,
   DateLastChecked_Detail DATETIME,
   DateofBirth DATETIME,
-  DESCRIPTION MEMO COLLATE NOCASE,
+  DESCRIPTION LONGTEXT COLLATE NOCASE,
   DocPath TEXT(255) COLLATE NOCASE,
   DoormantCompany YESNO DEFAULT 0,
   EEA YESNO DEFAULT 0,
@@ -220,7 +218,7 @@ CREATE TABLE COMMUNICATIONS (
   RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
   Client TEXT(255) COLLATE NOCASE,
   ClientNo LONG,
-  Communication MEMO COLLATE NOCASE,
+  Communication LONGTEXT COLLATE NOCASE,
   DateCreaded DATETIME,
   DateModified DATETIME,
   DATEOFCOMM DATETIME,
@@ -231,7 +229,7 @@ CREATE TABLE COMMUNICATIONS (
   Internal YESNO DEFAULT 0,
   JOB TEXT(255) COLLATE NOCASE,
   MailMerge YESNO DEFAULT 0,
-  [MEMO] MEMO COLLATE NOCASE,
+  [MEMO] LONGTEXT COLLATE NOCASE,
   PRIORITY TEXT(50) COLLATE NOCASE,
   ProcessedDate DATETIME,
   [STAFF] TEXT(255) COLLATE NOCASE,
@@ -245,7 +243,7 @@ CREATE TABLE COMMUNICATIONS (
 CREATE TABLE COMM_ATTACHMENTS (
   RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
   CommRefNo LONG,
-  [Path] MEMO COLLATE NOCASE
+  [Path] LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE CompacLink (
@@ -494,7 +492,7 @@ CREATE TABLE Deadlines (
   GUIDTRUSTS TEXT(255) COLLATE NOCASE,
   ID TEXT(50) COLLATE NOCASE,
   Link YESNO DEFAULT 0,
-  [Note] MEMO COLLATE NOCASE,
+  [Note] LONGTEXT COLLATE NOCASE,
   Priority TEXT(50) COLLATE NOCASE,
   Reminder LONG,
   Service TEXT(255) COLLATE NOCASE,
@@ -539,9 +537,9 @@ CREATE TABLE DefaultPatterns (
 CREATE TABLE Dividends (
   refno INTEGER PRIMARY KEY AUTOINCREMENT,
   client_no LONG,
-  DescriptionofDiv MEMO COLLATE NOCASE,
+  DescriptionofDiv LONGTEXT COLLATE NOCASE,
   dividendtype TEXT(50) COLLATE NOCASE,
-  ExtraText MEMO COLLATE NOCASE,
+  ExtraText LONGTEXT COLLATE NOCASE,
   Holdersat TEXT(255) COLLATE NOCASE,
   paymentdate DATETIME,
   Signedby TEXT(255) COLLATE NOCASE,
@@ -551,12 +549,12 @@ CREATE TABLE Dividends (
 
 CREATE TABLE eLog_Details (
   Id TEXT(50) COLLATE NOCASE PRIMARY KEY,
-  [Details] MEMO COLLATE NOCASE,
+  [Details] LONGTEXT COLLATE NOCASE,
   EntryDate DATETIME,
-  ExaminerComment MEMO COLLATE NOCASE,
+  ExaminerComment LONGTEXT COLLATE NOCASE,
   ExaminerTelephone TEXT(255) COLLATE NOCASE,
   Header_Id TEXT(255) COLLATE NOCASE,
-  OtherDetails MEMO COLLATE NOCASE,
+  OtherDetails LONGTEXT COLLATE NOCASE,
   PollMethod TEXT(255) COLLATE NOCASE,
   RejectReference TEXT(255) COLLATE NOCASE,
   [Status] TEXT(255) COLLATE NOCASE,
@@ -568,10 +566,10 @@ CREATE TABLE eLog_Errors (
   Id TEXT(50) COLLATE NOCASE PRIMARY KEY,
   details_id TEXT(50) COLLATE NOCASE,
   ErrorNumber LONG,
-  ErrorText MEMO COLLATE NOCASE,
+  ErrorText LONGTEXT COLLATE NOCASE,
   ErrorType TEXT(255) COLLATE NOCASE,
   Location TEXT(255) COLLATE NOCASE,
-  OtherDetails MEMO COLLATE NOCASE,
+  OtherDetails LONGTEXT COLLATE NOCASE,
   RaisedBy TEXT(255) COLLATE NOCASE
 );
 
@@ -653,7 +651,7 @@ CREATE TABLE InvoiceHeader (
   finalbill DOUBLE,
   interimtotal DOUBLE,
   invoiceref TEXT(255) COLLATE NOCASE,
-  narrative MEMO COLLATE NOCASE,
+  narrative LONGTEXT COLLATE NOCASE,
   [staff] TEXT(255) COLLATE NOCASE,
   totaltimesheet DOUBLE
 );
@@ -665,7 +663,7 @@ CREATE TABLE invoicelisting (
   finalbill DOUBLE,
   interimbill DOUBLE,
   invoiceref TEXT(255) COLLATE NOCASE,
-  narrative MEMO COLLATE NOCASE,
+  narrative LONGTEXT COLLATE NOCASE,
   [staff] TEXT(255) COLLATE NOCASE,
   timesheettotal DOUBLE,
   usercode TEXT(255) COLLATE NOCASE
@@ -694,7 +692,7 @@ CREATE TABLE Invoices (
   InterimBill DOUBLE,
   InvoiceFinalID TEXT(255) COLLATE NOCASE,
   InvoiceRef TEXT(255) COLLATE NOCASE,
-  Narrative MEMO COLLATE NOCASE,
+  Narrative LONGTEXT COLLATE NOCASE,
   [Staff] TEXT(255) COLLATE NOCASE,
   TimesheetTotal DOUBLE
 );
@@ -734,7 +732,7 @@ CREATE TABLE JobStages (
   ID TEXT(50) COLLATE NOCASE,
   JobStagesHeaderID LONG,
   Link YESNO DEFAULT 0,
-  [notes] MEMO COLLATE NOCASE,
+  [notes] LONGTEXT COLLATE NOCASE,
   PMSet YESNO DEFAULT 0,
   Priority TEXT(50) COLLATE NOCASE,
   Service TEXT(255) COLLATE NOCASE,
@@ -767,17 +765,17 @@ CREATE TABLE LinkManagement (
   ClientNo LONG,
   CVOfficerID LONG,
   DATELINKED DATETIME,
-  DescriptionOfAss MEMO COLLATE NOCASE,
+  DescriptionOfAss LONGTEXT COLLATE NOCASE,
   Link_Ref_ID LONG,
-  [Note] MEMO COLLATE NOCASE
+  [Note] LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE Log_Events (
   Id TEXT(50) COLLATE NOCASE PRIMARY KEY,
   Charges TEXT(255) COLLATE NOCASE,
   Client_Id TEXT(255) COLLATE NOCASE,
-  Comments MEMO COLLATE NOCASE,
-  Description MEMO COLLATE NOCASE,
+  Comments LONGTEXT COLLATE NOCASE,
+  Description LONGTEXT COLLATE NOCASE,
   Event_Name TEXT(255) COLLATE NOCASE,
   Event_Status TEXT(255) COLLATE NOCASE,
   Event_Time DATETIME,
@@ -806,7 +804,7 @@ CREATE TABLE Minutes_log (
   date_of_minutes DATETIME,
   dividend_id LONG,
   docfile_password TEXT(255) COLLATE NOCASE,
-  location_of_document MEMO COLLATE NOCASE,
+  location_of_document LONGTEXT COLLATE NOCASE,
   subject TEXT(255) COLLATE NOCASE
 );
 
@@ -818,7 +816,7 @@ CREATE TABLE Nationality (
 CREATE TABLE NonChargeableJobs (
   NonChargeableJobID INTEGER PRIMARY KEY AUTOINCREMENT,
   [Code] TEXT(255) COLLATE NOCASE,
-  Description MEMO COLLATE NOCASE
+  Description LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE OpenspaceClientDetail (
@@ -849,8 +847,8 @@ CREATE TABLE OpenspaceLog (
   BRAROZOFileGUID TEXT(255) COLLATE NOCASE,
   ClientCompanyGUID TEXT(255) COLLATE NOCASE,
   DateCreated DATETIME,
-  Description MEMO COLLATE NOCASE,
-  FullPath MEMO COLLATE NOCASE,
+  Description LONGTEXT COLLATE NOCASE,
+  FullPath LONGTEXT COLLATE NOCASE,
   LastActivityDate DATETIME,
   LastActivityUser TEXT(255) COLLATE NOCASE,
   LastUpdated DATETIME,
@@ -883,7 +881,7 @@ CREATE TABLE PDFLINK (
   AssignedTo TEXT(255) COLLATE NOCASE,
   ClientNo LONG,
   DateAdded DATETIME,
-  Description MEMO COLLATE NOCASE,
+  Description LONGTEXT COLLATE NOCASE,
   docfile_password TEXT(255) COLLATE NOCASE,
   GUIDAccountsPlus TEXT(255) COLLATE NOCASE,
   GUIDAP TEXT(255) COLLATE NOCASE,
@@ -893,7 +891,7 @@ CREATE TABLE PDFLINK (
   GUIDTAX TEXT(255) COLLATE NOCASE,
   GUIDTRUSTS TEXT(255) COLLATE NOCASE,
   Misc YESNO DEFAULT 0,
-  [path] MEMO COLLATE NOCASE,
+  [path] LONGTEXT COLLATE NOCASE,
   ServiceRefno LONG,
   transaction_id LONG
 );
@@ -944,7 +942,7 @@ CREATE TABLE PSC_ChangeLog (
   SAddress4 TEXT(255) COLLATE NOCASE,
   SCountry TEXT(255) COLLATE NOCASE,
   SPostcode TEXT(255) COLLATE NOCASE,
-  Statement MEMO COLLATE NOCASE,
+  Statement LONGTEXT COLLATE NOCASE,
   StatementType TEXT(255) COLLATE NOCASE,
   [Status] TEXT(255) COLLATE NOCASE,
   SubmissionID TEXT(255) COLLATE NOCASE,
@@ -980,18 +978,18 @@ CREATE TABLE PSC_QuantificationStatements (
   ConditionOrdinal LONG,
   ConditionType LONG,
   DateFrom DATETIME,
-  JSONShortStatement MEMO COLLATE NOCASE,
+  JSONShortStatement LONGTEXT COLLATE NOCASE,
   PSCType LONG,
-  ShortStatement MEMO COLLATE NOCASE,
-  Statement MEMO COLLATE NOCASE,
+  ShortStatement LONGTEXT COLLATE NOCASE,
+  Statement LONGTEXT COLLATE NOCASE,
   StatementOrdinal LONG,
-  XMLShortStatement MEMO COLLATE NOCASE
+  XMLShortStatement LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE R64_8SubmissionLog (
   clientno LONG,
   Submission_Stage TEXT(255) COLLATE NOCASE,
-  XMLFile MEMO COLLATE NOCASE
+  XMLFile LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE RegDetails (
@@ -1126,7 +1124,7 @@ CREATE TABLE Services (
 
 CREATE TABLE SettingsTimesheetUserDescriptions (
   SettingsTimesheetUserDescriptionsID INTEGER PRIMARY KEY AUTOINCREMENT,
-  Description MEMO COLLATE NOCASE,
+  Description LONGTEXT COLLATE NOCASE,
   UserCode TEXT(255) COLLATE NOCASE
 );
 
@@ -1146,9 +1144,9 @@ CREATE TABLE sharecertificate (
   client_no LONG,
   date_generated DATETIME,
   docfile_password TEXT(255) COLLATE NOCASE,
-  filepath MEMO COLLATE NOCASE,
+  filepath LONGTEXT COLLATE NOCASE,
   member_name TEXT(255) COLLATE NOCASE,
-  [notes] MEMO COLLATE NOCASE,
+  [notes] LONGTEXT COLLATE NOCASE,
   share_detail TEXT(255) COLLATE NOCASE,
   signed_by TEXT(255) COLLATE NOCASE,
   total_no_shares DOUBLE
@@ -1209,7 +1207,7 @@ CREATE TABLE SYSTEM_INFO (
   FirstRun YESNO DEFAULT 0,
   ForeName TEXT(255) COLLATE NOCASE,
   [Group] YESNO DEFAULT 0,
-  Information MEMO COLLATE NOCASE,
+  Information LONGTEXT COLLATE NOCASE,
   LanviriaPassword TEXT(255) COLLATE NOCASE,
   LanviriaUserName TEXT(255) COLLATE NOCASE,
   LastCheckedLinkRefNo LONG,
@@ -1367,7 +1365,7 @@ CREATE TABLE SYS_USER (
   [Search] LONG,
   SearchService TEXT(255) COLLATE NOCASE,
   searchstaff YESNO DEFAULT 0,
-  Signature MEMO COLLATE NOCASE,
+  Signature LONGTEXT COLLATE NOCASE,
   SignatureName TEXT(255) COLLATE NOCASE,
   [Staff] TEXT(255) COLLATE NOCASE,
   StaffSetting TEXT(255) COLLATE NOCASE,
@@ -1403,7 +1401,7 @@ CREATE TABLE timesheetbuildup (
   ClientNo LONG,
   confirm YESNO DEFAULT 0,
   datesheet DATETIME,
-  description MEMO COLLATE NOCASE,
+  description LONGTEXT COLLATE NOCASE,
   endtime TEXT(10) COLLATE NOCASE,
   fixed YESNO DEFAULT 0,
   job_rate_grade_id LONG,
@@ -1431,7 +1429,7 @@ CREATE TABLE timesheetbuilduplog (
   confirm YESNO DEFAULT 0,
   date_amended DATETIME,
   datesheet DATETIME,
-  description MEMO COLLATE NOCASE,
+  description LONGTEXT COLLATE NOCASE,
   end_time TEXT(10) COLLATE NOCASE,
   fixed YESNO DEFAULT 0,
   job_code TEXT(255) COLLATE NOCASE,
@@ -1451,7 +1449,7 @@ CREATE TABLE timesheetbuilduplog (
 CREATE TABLE TimesheetDisbursements (
   TimesheetDisbursementsID INTEGER PRIMARY KEY AUTOINCREMENT,
   [Code] TEXT(255) COLLATE NOCASE,
-  Description MEMO COLLATE NOCASE
+  Description LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE UserRates (
@@ -1484,7 +1482,7 @@ CREATE VIEW MAINCSVIEW AS
 SELECT CS.*, CO.[3Address1] AS RegAddress1, CO.[3Address2] AS RegAddress2, CO.[3Address3] AS RegAddress3, CO.[3Address4] AS RegAddress4,
   CO.[3Postcode] AS RegPostcode, CO.[3Country] AS RegCountry,
   CCF.IncorporationDate, CCF.YearEnd, CCF.AuthenticationCode, CCF.RegDateFirstFiled,
-  (CCF.RegDateFirstFiled IS NOT NULL) AS Active,
+  CASE WHEN CCF.RegDateFirstFiled IS NULL THEN 0 ELSE -1 END AS Active,
   SU.[Name] AS StaffName
 FROM ((CLIENTSTORE AS CS LEFT JOIN Contact AS CO ON CS.Refno = CO.Clientno)
   LEFT JOIN ClientCompanyFields AS CCF ON CS.Refno = CCF.ClientRefno)
@@ -1507,13 +1505,13 @@ WHERE JS.[Type] = 'job stage'
 -- The upgrade level the program asks for (36) and tc = 0: the program makes its own trial codes at its first start.
 INSERT INTO SYSTEM_INFO (REFNO, db_upgrade_no, TC, AgreementCS, Telerik) VALUES (1, 36, 0, 0, 0);
 -- The administrator, with no password, in a group that holds every permission.
-INSERT INTO SYS_USER (RefNo, [CODE], [Name], [PASSWORD], password_encrypted, password_notset, SUPERVISOR, PARTNER, TypeOfBar, [Search], [Notes], NoteNumber, [Staff], StaffSetting, TaskList, TaskComplete) VALUES (1, 'ADMINISTRATOR', 'Administrator', NULL, 0, 0, 1, 0, 0, 0, 0, 10, 'All', 'All', 1, 0);
+INSERT INTO SYS_USER (RefNo, [CODE], [Name], [PASSWORD], password_encrypted, password_notset, SUPERVISOR, PARTNER, TypeOfBar, [Search], [Notes], NoteNumber, [Staff], StaffSetting, TaskList, TaskComplete) VALUES (1, 'ADMINISTRATOR', 'Administrator', NULL, 0, 0, -1, 0, 0, 0, 0, 10, 'All', 'All', -1, 0);
 INSERT INTO Sys_Groups (RefNo, [Name], Priority) VALUES (1, 'Administrators', 1);
 INSERT INTO Sys_UserGroups (UserRefNo, GroupRefNo) VALUES (1, 1);
-INSERT INTO Sys_ModulePermissions (Group_Ref_No, opt_submission, cosec_access, TimeManagerAccess, bill_override, HMRCSubmission, UseOpenSpace, UseCredentials, DisableJobDelete, datamining, SaveEmailAttachments) VALUES (1, 1, 1, 1, 1, 1, 0, 0, 0, 1, 1);
-INSERT INTO Sys_MenuPermissions (GroupRefNo, PracticeDetails, [Letters], [Backup], [Repair], [Restore], [Settings], [Options], ClientID, TemplateSetup, [Notes]) VALUES (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1);
-INSERT INTO Sys_TaskPermissions (GroupRefNo, TaskEmail, TaskGroups, TaskTasks, TaskTimesheetBilling, TaskViewFinancialInfo) VALUES (1, 1, 1, 1, 1, 1);
-INSERT INTO Sys_ReportPermissions (GroupRefNo, TimeSheet, WIPOutstanding, WIPBilling, ClientsPerStaff, JobsPerClient, CommsSortedByStaffClient, CommsSortedByStaff, CommsSortedByClient, CommsClientDetailed, InvoiceClients, InvoiceInvNumber, InvoiceBuildup, ClientListingSummary, ClientListingDetailed, PreviousBilling) VALUES (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1);
+INSERT INTO Sys_ModulePermissions (Group_Ref_No, opt_submission, cosec_access, TimeManagerAccess, bill_override, HMRCSubmission, UseOpenSpace, UseCredentials, DisableJobDelete, datamining, SaveEmailAttachments) VALUES (1, -1, -1, -1, -1, -1, 0, 0, 0, -1, -1);
+INSERT INTO Sys_MenuPermissions (GroupRefNo, PracticeDetails, [Letters], [Backup], [Repair], [Restore], [Settings], [Options], ClientID, TemplateSetup, [Notes]) VALUES (1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1);
+INSERT INTO Sys_TaskPermissions (GroupRefNo, TaskEmail, TaskGroups, TaskTasks, TaskTimesheetBilling, TaskViewFinancialInfo) VALUES (1, -1, -1, -1, -1, -1);
+INSERT INTO Sys_ReportPermissions (GroupRefNo, TimeSheet, WIPOutstanding, WIPBilling, ClientsPerStaff, JobsPerClient, CommsSortedByStaffClient, CommsSortedByStaff, CommsSortedByClient, CommsClientDetailed, InvoiceClients, InvoiceInvNumber, InvoiceBuildup, ClientListingSummary, ClientListingDetailed, PreviousBilling) VALUES (1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1);
 -- Look-up lists (sys_Lookup): client status STS, client type TYP, communication status SCS, subject type SJT, subject SBJ.
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('STS', 'STS1', 'Active', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('STS', 'STS2', 'Inactive', NULL);
@@ -1539,7 +1537,7 @@ INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (7, 'LLP Me
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (8, 'Trustee');
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (9, 'PSC');
 -- The company-secretarial job.
-INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES ('Company Secretarial', 1, 2, 'Company Secretarial', '', 0, 0, 0, 14);
+INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES ('Company Secretarial', -1, 2, 'Company Secretarial', '', 0, 0, 0, 14);
 -- Nationalities.
 INSERT INTO Nationality (Nationality) VALUES ('British');
 INSERT INTO Nationality (Nationality) VALUES ('Afghan');
