@@ -471,7 +471,7 @@ Namespace Janus.Windows.GridEX
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
                 View.RowCount = 0
-                View.RowCount = mRows.Count
+                If View.ColumnCount > 0 Then View.RowCount = mRows.Count
                 If current IsNot Nothing AndAlso current.ViewIndex >= 0 AndAlso current.ViewIndex < mRows.Count AndAlso mRows(current.ViewIndex) Is current Then
                     MoveToIndex(current.ViewIndex)
                 End If

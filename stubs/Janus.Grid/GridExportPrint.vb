@@ -122,8 +122,14 @@ Namespace Janus.Windows.GridEX
             Using bmp As New Bitmap(1, 1)
                 Using g As Graphics = Graphics.FromImage(bmp)
                     Start()
-                    Dim bounds As Rectangle = DefaultPageSettings.Bounds
-                    Dim m As Margins = DefaultPageSettings.Margins
+                    Dim bounds As New Rectangle(0, 0, 827, 1169)
+                    Dim m As New Margins(100, 100, 100, 100)
+                    Try
+                        bounds = DefaultPageSettings.Bounds
+                        m = DefaultPageSettings.Margins
+                    Catch ex As InvalidPrinterException
+                        ' No printer on this machine: count the pages of an A4 sheet.
+                    End Try
                     Dim area As New Rectangle(m.Left, m.Top, bounds.Width - m.Left - m.Right, bounds.Height - m.Top - m.Bottom)
                     Dim pages As Integer = 0
                     Do
