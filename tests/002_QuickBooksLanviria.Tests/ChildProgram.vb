@@ -1,8 +1,9 @@
 Imports System.IO
 
 ''' <summary>
-''' Test helper: runs a built program under Mono with a HOME of its own (so a registry of its own,
-''' filled beforehand) and an http_proxy on this machine, which sees the host each HTTPS call asks for.
+''' Test helper: runs a built program under Mono (MONO_IOMAP=all) with a HOME of its own (so a
+''' registry of its own, filled beforehand) and an http_proxy on this machine, which sees the host
+''' each HTTPS call asks for.
 ''' </summary>
 Public Class ChildProgram
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -19,16 +20,19 @@ Public Class ChildProgram
     End Sub
 
     ''' <summary>
-    '''   Runs the program of the assembly to its end (at most 30 s) and returns its exit code. The
-    '''   program starts from the build folder, where its references are, not from xunit's shadow copy.
+    '''   Runs the program of the assembly to its end, or until fDone holds (at most 30 s), and returns
+    '''   its exit code. It starts from the build folder, where its references are, not from xunit's
+    '''   shadow copy.
     ''' </summary>
-    Public Function Run(oProgram As Reflection.Assembly, sArgs As String, oProxy As LocalHttpServer) As Integer
+    Public Function Run(oProgram As Reflection.Assembly, sArgs As String, oProxy As LocalHttpServer, Optional fDone As Func(Of Boolean) = Nothing) As Integer
         Dim psi As New ProcessStartInfo("mono", """" & New Uri(oProgram.CodeBase).LocalPath & """ " & sArgs) With {.UseShellExecute = False, .RedirectStandardError = True}
         psi.EnvironmentVariables("HOME") = Home
         psi.EnvironmentVariables("http_proxy") = oProxy.BaseUrl
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(psi)
             p.StandardError.ReadToEndAsync() ' drained, so a long crash report never blocks the program
-            If Not p.WaitForExit(30000) Then p.Kill()
+            If fDone IsNot Nothing Then LocalHttpServer.WaitFor(Function() fDone() OrElse p.HasExited, 30)
+            If Not p.WaitForExit(If(fDone Is Nothing, 30000, 0)) Then p.Kill()
             p.WaitForExit()
             Return p.ExitCode
         End Using
