@@ -408,8 +408,8 @@ Namespace Global.System.Data.OleDb
                     End While
                     j += 1
                     list.Add(TextNode(sb.ToString()))
-                ElseIf c = "["c Then
-                    j = s.IndexOf("]"c, i)
+                ElseIf c = "["c OrElse c = "`"c Then
+                    j = s.IndexOf(If(c = "["c, "]"c, "`"c), i + 1)
                     If j < 0 Then j = s.Length - 1
                     j += 1
                     list.Add(New JetNode(JetTok.Bracket, s.Substring(i, j - i)))
@@ -654,6 +654,9 @@ Namespace Global.System.Data.OleDb
             Dim rest As List(Of JetNode) = nodes.GetRange(iFrom + 1, nodes.Count - iFrom - 1)
             Dim bJoin As Boolean = rest.Exists(Function(x) x.IsWord("JOIN") OrElse x.Kind = JetTok.Group AndAlso Words(x.Items, 1).Count > 0 AndAlso Words(x.Items, 1)(0).Kind <> JetTok.Word)
             bJoin = bJoin OrElse rest.Exists(Function(x) x.Kind = JetTok.Group AndAlso x.Items.Exists(Function(y) y.IsWord("JOIN")))
+            ' DELETE FROM t x WHERE ...: SQLite wants AS before the alias.
+            Dim w As List(Of JetNode) = Words(rest, 2)
+            If w.Count = 2 AndAlso w(1).Kind = JetTok.Word AndAlso Not w(1).IsWord("WHERE", "AS", "LEFT", "RIGHT", "INNER", "JOIN") Then rest.Insert(rest.IndexOf(w(1)), New JetNode(JetTok.Raw, "AS "))
             Dim sRest As String = Render(rest)
             If Not bJoin Then Return New List(Of JetNode) From {New JetNode(JetTok.Raw, "DELETE FROM" & sRest)}
             If target Is Nothing Then target = Words(rest, 1)(0).ToString()
@@ -661,19 +664,19 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>UPDATE (a INNER JOIN b ON c) ... SET ... WHERE w becomes UPDATE a SET ... FROM b ...
-        ''' WHERE c AND w (inner joins; the columns set are those of the first table).</summary>
+        ''' WHERE c AND w (an outer join updates only the rows that match). SQLite updates one table,
+        ''' named here by the first qualified column set, and names its columns without qualifier.</summary>
         Private Shared Function UpdateJoin(ByVal nodes As List(Of JetNode)) As List(Of JetNode)
             Dim iSet As Integer = nodes.FindIndex(Function(x) x.IsWord("SET"))
             If iSet < 0 Then Return nodes
             Dim spec As New List(Of JetNode)
             Flatten(nodes.GetRange(1, iSet - 1), spec)
-            If Not spec.Exists(Function(x) x.IsWord("JOIN")) Then Return nodes
             ' spec: t1 [AS a1] INNER JOIN t2 [AS a2] ON c2 INNER JOIN t3 ON c3 ...
             Dim tables As New List(Of String), conds As New List(Of String)
             Dim cur As New StringBuilder
             Dim bOn As Boolean
             For Each x As JetNode In spec
-                If x.IsWord("INNER", "JOIN", "ON") Then
+                If x.IsWord("INNER", "LEFT", "RIGHT", "OUTER", "JOIN", "ON") Then
                     If x.IsWord("ON") Then
                         tables.Add(cur.ToString().Trim()) : cur.Clear() : bOn = True
                     ElseIf cur.ToString().Trim() <> "" Then
@@ -684,24 +687,35 @@ Namespace Global.System.Data.OleDb
                     cur.Append(x.ToString())
                 End If
             Next
-            If cur.ToString().Trim() <> "" Then conds.Add("(" & cur.ToString().Trim() & ")")
-            Dim first As String = tables(0)
-            Dim names As New List(Of String) From {first.Split(" "c)(0).Trim("["c, "]"c), first.Split(" "c)(first.Split(" "c).Length - 1).Trim("["c, "]"c)}
-            ' SET list up to WHERE: the qualifier of each assigned column goes.
+            If cur.ToString().Trim() <> "" Then
+                If bOn Then conds.Add("(" & cur.ToString().Trim() & ")") Else tables.Add(cur.ToString().Trim())
+            End If
             Dim iWhere As Integer = nodes.FindIndex(iSet, Function(x) x.IsWord("WHERE"))
             Dim setPart As List(Of JetNode) = nodes.GetRange(iSet + 1, If(iWhere < 0, nodes.Count, iWhere) - iSet - 1)
+            Dim setList As List(Of List(Of JetNode)) = SplitArgs(setPart)
+            ' The table updated: the one the first qualified column set names, else the first.
+            Dim iTarget As Integer = 0
+            Dim q As List(Of JetNode) = setList.Select(Function(a) Words(a, 2)).FirstOrDefault(Function(w) w.Count = 2 AndAlso w(1).IsOp("."))
+            If q IsNot Nothing Then iTarget = Math.Max(0, tables.FindIndex(Function(t) Array.Exists(t.Split(" "c), Function(n) String.Equals(n.Trim("["c, "]"c, "`"c), q(0).Text.Trim("["c, "]"c, "`"c), StringComparison.OrdinalIgnoreCase))))
+            Dim parts As String() = tables(iTarget).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim first As String = If(parts.Length = 2, parts(0) & " AS " & parts(1), tables(iTarget))
+            tables.RemoveAt(iTarget)
+            Dim names As New List(Of String) From {parts(0).Trim("["c, "]"c, "`"c), parts(parts.Length - 1).Trim("["c, "]"c, "`"c)}
             Dim assigns As New List(Of String)
-            For Each a As List(Of JetNode) In SplitArgs(setPart)
+            For Each a As List(Of JetNode) In setList
                 Dim w As List(Of JetNode) = Words(a, 3)
-                If w.Count = 3 AndAlso w(1).IsOp(".") AndAlso names.Exists(Function(nm) String.Equals(nm, w(0).Text.Trim("["c, "]"c), StringComparison.OrdinalIgnoreCase)) Then
+                If w.Count = 3 AndAlso w(1).IsOp(".") AndAlso names.Exists(Function(nm) String.Equals(nm, w(0).Text.Trim("["c, "]"c, "`"c), StringComparison.OrdinalIgnoreCase)) Then
                     a.RemoveRange(a.IndexOf(w(0)), a.IndexOf(w(1)) - a.IndexOf(w(0)) + 1)
                 End If
                 assigns.Add(Render(a).Trim())
             Next
             Dim sWhere As String = String.Join(" AND ", conds)
-            If iWhere >= 0 Then sWhere &= " AND (" & Render(nodes.GetRange(iWhere + 1, nodes.Count - iWhere - 1)).Trim().TrimEnd(";"c) & ")"
-            Dim sFrom As String = If(tables.Count > 1, " FROM " & String.Join(", ", tables.GetRange(1, tables.Count - 1)), "")
-            Return New List(Of JetNode) From {New JetNode(JetTok.Raw, "UPDATE " & first & " SET " & String.Join(", ", assigns) & sFrom & " WHERE " & sWhere)}
+            If iWhere >= 0 Then
+                Dim sCond As String = Render(nodes.GetRange(iWhere + 1, nodes.Count - iWhere - 1)).Trim()
+                sWhere = If(sWhere = "", sCond, sWhere & " AND (" & sCond.TrimEnd(";"c) & ")")
+            End If
+            Dim sFrom As String = If(tables.Count > 0, " FROM " & String.Join(", ", tables), "")
+            Return New List(Of JetNode) From {New JetNode(JetTok.Raw, "UPDATE " & first & " SET " & String.Join(", ", assigns) & sFrom & If(sWhere = "", "", " WHERE " & sWhere))}
         End Function
 
         ''' <summary>The join structure without its grouping parentheses (ON conditions keep theirs).</summary>
