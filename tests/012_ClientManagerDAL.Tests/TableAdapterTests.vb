@@ -76,6 +76,22 @@ Public Class TableAdapterTests
         Assert.Equal("Jones", all.First(Function(r) r.CLIENTID = "CS-B").Surname)
     End Sub
 
+    ''' <summary>An adapter whose columns the DataTable names otherwise ([1Contact] is item1Contact), as ContactBLL uses it.</summary>
+    <Fact>
+    Public Sub ContactAdapter_MapsTheNumberedColumns_BothWays()
+        TestDatabase.Execute("INSERT INTO Contact (Clientno, [1Contact], [1Country]) VALUES (77, 'Ann Lee', 'UK')")
+        Dim adapter As New ContactTableAdapter
+        adapter.SetWhereClause("Clientno = 77")
+        Dim tbl As ds_ClientManager.ContactDataTable = adapter.GetData()
+        Assert.Equal("Ann Lee", tbl(0).Item1Contact)
+        Assert.Equal("UK", tbl(0)._1Country)
+
+        tbl(0).item2Contact = "Bob Lee"
+        Assert.Equal(1, adapter.Update(tbl))
+        adapter.SetWhereClause("[2Contact] = 'Bob Lee'")
+        Assert.Equal(77, adapter.GetData()(0).Clientno)
+    End Sub
+
     ''' <summary>An adapter over a table keyed by a text Id, filled through Insert and Fill as Log_EventsBLL does.</summary>
     <Fact>
     Public Sub LogEventsAdapter_InsertFillNarrowUpdate()
