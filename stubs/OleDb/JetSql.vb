@@ -26,7 +26,8 @@
 ' numbered by position, & joins text (Null as ""), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
 ' Mod is %, @@IDENTITY is last_insert_rowid(), [MS Access;DATABASE=...].[t] reads an attached file,
-' DELETE and UPDATE through joins are rewritten, and the DDL types take the forms above.
+' DELETE and UPDATE through joins are rewritten, TRANSFORM ... PIVOT (crosstab) gets a column per
+' value, and the DDL types take the forms above.
 ' LIKE keeps % and _ (the ANSI-92 wildcards Jet takes through OLE DB).
 Imports System.Globalization
 Imports System.IO
@@ -361,7 +362,7 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>Jet SQL as SQLite runs it; placeholders comes back as the number of parameters
         ''' (@p1, @p2 ... in the order Jet binds them). Nothing: a statement with nothing to do here.</summary>
-        Public Shared Function Translate(ByVal sql As String, ByVal attach As Func(Of String, String, String), ByRef placeholders As Integer) As String
+        Public Shared Function Translate(ByVal sql As String, ByVal attach As Func(Of String, String, String), ByVal query As Func(Of String, List(Of Object)), ByRef placeholders As Integer) As String
             placeholders = 0
             Dim nodes As List(Of JetNode) = Parse(Tokenize(sql, placeholders))
             Dim first As List(Of JetNode) = Words(nodes, 3)
@@ -371,6 +372,7 @@ Namespace Global.System.Data.OleDb
                 CreateTable(nodes)
             End If
             Xlate(nodes, attach)
+            If first.Count > 0 AndAlso first(0).IsWord("TRANSFORM") Then nodes = Crosstab(nodes, query)
             If first.Count > 0 AndAlso first(0).IsWord("DELETE") Then nodes = DeleteJoin(nodes)
             If first.Count > 0 AndAlso first(0).IsWord("UPDATE") Then nodes = UpdateJoin(nodes)
             Return Render(nodes)
@@ -641,6 +643,28 @@ Namespace Global.System.Data.OleDb
                 i = a + 1
             End While
         End Sub
+
+        ''' <summary>TRANSFORM agg(x) SELECT ... GROUP BY ... PIVOT p, Jet's crosstab: after the columns
+        ''' selected, one column per value of p in order (named by it), each agg(x) over its rows.</summary>
+        Private Shared Function Crosstab(ByVal nodes As List(Of JetNode), ByVal query As Func(Of String, List(Of Object))) As List(Of JetNode)
+            Dim iSelect As Integer = nodes.FindIndex(Function(x) x.IsWord("SELECT"))
+            Dim iFrom As Integer = nodes.FindIndex(Math.Max(iSelect, 0), Function(x) x.IsWord("FROM"))
+            Dim iGroup As Integer = nodes.FindIndex(Math.Max(iSelect, 0), Function(x) x.IsWord("GROUP"))
+            Dim iPivot As Integer = nodes.FindIndex(Math.Max(iSelect, 0), Function(x) x.IsWord("PIVOT"))
+            If iSelect < 0 OrElse iFrom < 0 OrElse iGroup < iFrom OrElse iPivot < iGroup Then Return nodes
+            Dim agg As List(Of JetNode) = Words(nodes.GetRange(1, iSelect - 1), 2)
+            If agg.Count < 2 OrElse agg(1).Kind <> JetTok.Group Then Return nodes
+            Dim sPivot As String = Render(nodes.GetRange(iPivot + 1, nodes.Count - iPivot - 1)).Trim().TrimEnd(";"c)
+            Dim sb As New StringBuilder(Render(nodes.GetRange(iSelect, iFrom - iSelect)).TrimEnd())
+            For Each v As Object In query("SELECT DISTINCT " & sPivot & " " & Render(nodes.GetRange(iFrom, iGroup - iFrom)) & " ORDER BY 1")
+                Dim bNull As Boolean = TypeOf v Is DBNull
+                Dim sValue As String = If(bNull, "<>", Convert.ToString(v, CultureInfo.InvariantCulture))
+                Dim sTest As String = If(bNull, "IS NULL", "= " & If(TypeOf v Is String, "'" & sValue.Replace("'", "''") & "'", sValue))
+                sb.Append(", " & agg(0).Text & "(CASE WHEN (" & sPivot & ") " & sTest & " THEN (" & Render(agg(1).Items) & ") END) AS [" & sValue.Replace("]", ")") & "]")
+            Next
+            sb.Append(" " & Render(nodes.GetRange(iFrom, iPivot - iFrom)))
+            Return New List(Of JetNode) From {New JetNode(JetTok.Raw, sb.ToString())}
+        End Function
 
         ''' <summary>DELETE [DISTINCTROW] [t.*|*] FROM ...: SQLite deletes from one table, so a join
         ''' picks the rows by rowid.</summary>

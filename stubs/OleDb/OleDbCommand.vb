@@ -1,6 +1,7 @@
 ' Stand-in for the Access (Jet 4.0) database engine: System.Data.OleDb.OleDbCommand. It translates
 ' the Jet SQL (JetSql) and runs it on the SQLite connection, binding the parameters by position.
 Imports System.Data.Common
+Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -145,29 +146,48 @@ Namespace Global.System.Data.OleDb
                 Return New OleDbDataReader(0, closer)
             End If
 
-            Dim iPlaceholders As Integer
-            Dim sSql As String = JetSql.Translate(If(CommandType = CommandType.TableDirect, "SELECT * FROM [" & m_CommandText & "]", m_CommandText), AddressOf conn.Attach, iPlaceholders)
-            If sSql Is Nothing Then Return New OleDbDataReader(0, closer)
-
             Dim values As New List(Of DbParameter)
             For Each p As DbParameter In m_Parameters.Items
                 If p.Direction = ParameterDirection.Input OrElse p.Direction = ParameterDirection.InputOutput Then values.Add(p)
             Next
-            If values.Count < iPlaceholders Then Throw New OleDbException("No value given for one or more required parameters.")
-
-            Using cmd As New SqliteCommand(sSql, conn.Inner)
-                If m_Transaction IsNot Nothing Then cmd.Transaction = m_Transaction.Inner
-                For i As Integer = 0 To iPlaceholders - 1
-                    cmd.Parameters.Add(New SqliteParameter("@p" & (i + 1).ToString(), JetSql.ToSqlite(values(i))))
-                Next
-                Try
+            Dim iPlaceholders As Integer
+            Try
+                Dim sSql As String = JetSql.Translate(If(CommandType = CommandType.TableDirect, "SELECT * FROM [" & m_CommandText & "]", m_CommandText),
+                                                      AddressOf conn.Attach, Function(q) Column(Statement(q, conn, values, values.Count)), iPlaceholders)
+                If sSql Is Nothing Then Return New OleDbDataReader(0, closer)
+                If values.Count < iPlaceholders Then Throw New OleDbException("No value given for one or more required parameters.")
+                Using cmd As SqliteCommand = Statement(sSql, conn, values, iPlaceholders)
                     Using r As SqliteDataReader = cmd.ExecuteReader()
                         Return OleDbDataReader.Buffer(r, closer)
                     End Using
-                Catch ex As SqliteException
-                    Throw New OleDbException(JetSql.JetMessage(ex.Message, m_CommandText), ex)
-                End Try
+                End Using
+            Catch ex As SqliteException
+                Throw New OleDbException(JetSql.JetMessage(ex.Message, m_CommandText), ex)
+            End Try
+        End Function
+
+        ''' <summary>The translated statement with the first n parameter values as @p1 ... @pn.</summary>
+        Private Function Statement(ByVal sql As String, ByVal conn As OleDbConnection, ByVal values As List(Of DbParameter), ByVal n As Integer) As SqliteCommand
+            Dim cmd As New SqliteCommand(sql, conn.Inner)
+            If m_Transaction IsNot Nothing Then cmd.Transaction = m_Transaction.Inner
+            For i As Integer = 0 To n - 1
+                Dim sName As String = "@p" & (i + 1).ToString()
+                If Regex.IsMatch(sql, sName & "\b") Then cmd.Parameters.Add(New SqliteParameter(sName, JetSql.ToSqlite(values(i))))
+            Next
+            Return cmd
+        End Function
+
+        ''' <summary>The first column of a statement's rows.</summary>
+        Private Shared Function Column(ByVal cmd As SqliteCommand) As List(Of Object)
+            Dim list As New List(Of Object)
+            Using cmd
+                Using r As SqliteDataReader = cmd.ExecuteReader()
+                    While r.Read()
+                        list.Add(r.GetValue(0))
+                    End While
+                End Using
             End Using
+            Return list
         End Function
     End Class
 
