@@ -35,6 +35,9 @@ Namespace Janus.Windows.GridEX
         Public Sub New()
             View = New GridView(Me)
             Controls.Add(View)
+            mFilterBar = New Panel With {.Dock = DockStyle.Top, .Height = 22, .Visible = False}
+            Controls.Add(mFilterBar)
+            AddHandler View.Scroll, Sub(s, e) LayoutFilterBar()
             mRoot = New GridEXTable With {.Owner = Me}
             Layouts = New GridEXLayoutCollection(Me)
             mFilterRow = New GridEXRow(Me, New UnboundItem, RowType.FilterRow)
@@ -57,7 +60,18 @@ Namespace Janus.Windows.GridEX
         Public Property EditMode As Integer
         Public Property EnterKeyBehavior As EnterKeyBehavior = EnterKeyBehavior.None
         Public Property ExpandableGroups As InheritableBoolean = InheritableBoolean.Default
-        Public Property FilterMode As FilterMode = FilterMode.None
+        ''' <summary>Automatic shows a filter row (a text box over each column) above the rows.</summary>
+        Public Property FilterMode As FilterMode
+            Get
+                Return mFilterMode
+            End Get
+            Set(value As FilterMode)
+                mFilterMode = value
+                mFilterBar.Visible = (value = FilterMode.Automatic)
+                LayoutFilterBar()
+            End Set
+        End Property
+        Private mFilterMode As FilterMode = FilterMode.None
         Public Property FilterRowButtonStyle As FilterRowButtonStyle = FilterRowButtonStyle.None
         Public Property FilterRowUpdateMode As FilterRowUpdateMode = FilterRowUpdateMode.WhenValueChanges
         Public ReadOnly Property FocusCellFormatStyle As New GridEXFormatStyle
@@ -335,6 +349,9 @@ Namespace Janus.Windows.GridEX
             Try
                 Dim cols As New List(Of GridEXColumn)
                 Dim keep As New List(Of GridEXColumn)
+                For Each t As GridEXTable In mRoot.ChildTables.Where(Function(x) x.MadeFromData).ToList()
+                    mRoot.ChildTables.Remove(t)
+                Next
                 For Each c As GridEXColumn In mRoot.Columns
                     If Not c.Bound AndAlso FindProp(c) Is Nothing AndAlso Not c.MadeOnRequest Then keep.Add(c)
                 Next
@@ -343,7 +360,7 @@ Namespace Janus.Windows.GridEX
                     For Each p As PropertyDescriptor In mProps
                         If GetType(IList).IsAssignableFrom(p.PropertyType) AndAlso Not GetType(Array).IsAssignableFrom(p.PropertyType) Then
                             If mRoot.ChildTables.All(Function(ct) Not String.Equals(ct.Key, p.Name, StringComparison.OrdinalIgnoreCase)) Then
-                                mRoot.ChildTables.Add(New GridEXTable With {.Key = p.Name, .DataMember = p.Name})
+                                mRoot.ChildTables.Add(New GridEXTable With {.Key = p.Name, .DataMember = p.Name, .MadeFromData = True})
                             End If
                             Continue For
                         End If
@@ -441,9 +458,6 @@ Namespace Janus.Windows.GridEX
                 If Not PassesFilters(r) Then Continue For
                 rows.Add(r)
             Next
-            For Each k As Object In mRowOf.Keys.ToList()
-                If Not live.Contains(k) Then mRowOf.Remove(k)
-            Next
             Dim keys As New List(Of GridEXSortKey)
             For Each g As GridEXGroup In mRoot.Groups
                 If g.Column IsNot Nothing Then keys.Add(New GridEXSortKey(g.Column, g.SortOrder))
@@ -463,7 +477,19 @@ Namespace Janus.Windows.GridEX
                           End Function)
             End If
             mRows.Clear()
-            mRows.AddRange(rows)
+            For Each r As GridEXRow In rows
+                mRows.Add(r)
+                If Hierarchical AndAlso r.Expanded Then
+                    For Each o As Object In ChildItems(r)
+                        Dim c As GridEXRow = ChildRowFor(r, o)
+                        live.Add(KeyOf(o))
+                        mRows.Add(c)
+                    Next
+                End If
+            Next
+            For Each k As Object In mRowOf.Keys.ToList()
+                If Not live.Contains(k) Then mRowOf.Remove(k)
+            Next
             For i As Integer = 0 To mRows.Count - 1
                 mRows(i).ViewIndex = i
             Next
@@ -518,19 +544,53 @@ Namespace Janus.Windows.GridEX
 
         Public Sub RemoveFilters()
             mFilterRow.OwnValues.Clear()
+            For Each c As GridEXColumn In mFilterBoxes.Keys
+                ShowFilterValue(c)
+            Next
             mRoot.FilterCondition = Nothing
             ApplyView()
             RaiseEvent FilterApplied(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>The child items of a row: the rows of the first child table's relation (a DataRelation of a
+        ''' DataRowView, or a list property of a bound object).</summary>
         Friend Function ChildItems(row As GridEXRow) As IList
-            Dim drv As DataRowView = TryCast(row.DataRow, DataRowView)
-            If drv Is Nothing OrElse mRoot.ChildTables.Count = 0 Then Return New ArrayList
+            If row Is Nothing OrElse row.ParentRow IsNot Nothing OrElse mRoot.ChildTables.Count = 0 OrElse row.DataRow Is Nothing Then Return New ArrayList
             Dim t As GridEXTable = mRoot.ChildTables(0)
-            Dim rel As DataRelation = Nothing
-            If drv.Row.Table.ChildRelations.Contains(t.DataMember) Then rel = drv.Row.Table.ChildRelations(t.DataMember)
-            If rel Is Nothing Then Return New ArrayList
-            Return drv.CreateChildView(rel)
+            Dim member As String = If(String.IsNullOrEmpty(t.DataMember), t.Key, t.DataMember)
+            Dim drv As DataRowView = TryCast(row.DataRow, DataRowView)
+            If drv IsNot Nothing Then
+                If Not drv.Row.Table.ChildRelations.Contains(member) Then Return New ArrayList
+                Return drv.CreateChildView(drv.Row.Table.ChildRelations(member))
+            End If
+            Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row.DataRow).Find(member, True)
+            If p Is Nothing Then Return New ArrayList
+            Dim l As IList = TryCast(p.GetValue(row.DataRow), IList)
+            Return If(l, New ArrayList)
+        End Function
+
+        Friend Function ChildRowFor(parent As GridEXRow, item As Object) As GridEXRow
+            Dim key As Object = KeyOf(item)
+            Dim r As GridEXRow = Nothing
+            If Not mRowOf.TryGetValue(key, r) OrElse r.ParentRow IsNot parent Then
+                r = New GridEXRow(Me, item, RowType.Record) With {.ParentRow = parent}
+                mRowOf(key) = r
+                RaiseEvent LoadingRow(Me, New RowLoadEventArgs(r))
+            End If
+            Return r
+        End Function
+
+        ''' <summary>A value of a child row: the field of the child item named by the column's key.</summary>
+        Private Shared Function ChildValue(row As GridEXRow, column As GridEXColumn) As Object
+            Dim name As String = If(String.IsNullOrEmpty(column.DataMember), column.Key, column.DataMember)
+            Dim drv As DataRowView = TryCast(row.Item, DataRowView)
+            If drv IsNot Nothing Then
+                If drv.Row.Table.Columns.Contains(name) Then Return drv(name)
+                Return Nothing
+            End If
+            Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row.Item).Find(name, True)
+            If p IsNot Nothing Then Return p.GetValue(row.Item)
+            Return Nothing
         End Function
 
         Friend Function GetItemValue(row As GridEXRow, column As GridEXColumn) As Object
@@ -541,6 +601,7 @@ Namespace Janus.Windows.GridEX
                 If row.OwnValues.TryGetValue(column, v) Then Return v
                 Return column.DefaultValue
             End If
+            If row.ParentRow IsNot Nothing AndAlso Not row.OwnValues.ContainsKey(column) Then Return ChildValue(row, column)
             Dim p As PropertyDescriptor = PropOf(column)
             If p IsNot Nothing Then
                 Try
@@ -559,6 +620,7 @@ Namespace Janus.Windows.GridEX
             If column Is Nothing OrElse row Is Nothing Then Return
             If row.RowType = RowType.FilterRow Then
                 row.OwnValues(column) = value
+                ShowFilterValue(column)
                 Return
             End If
             If byUser Then
@@ -571,6 +633,12 @@ Namespace Janus.Windows.GridEX
                 row.IsChecked = ToBoolean(value)
             Else
                 Dim p As PropertyDescriptor = If(TypeOf row.Item Is UnboundItem, Nothing, PropOf(column))
+                If row.ParentRow IsNot Nothing Then
+                    Dim name As String = If(String.IsNullOrEmpty(column.DataMember), column.Key, column.DataMember)
+                    p = If(TypeOf row.Item Is DataRowView, Nothing, TypeDescriptor.GetProperties(row.Item).Find(name, True))
+                    Dim cdrv As DataRowView = TryCast(row.Item, DataRowView)
+                    If cdrv IsNot Nothing AndAlso cdrv.Row.Table.Columns.Contains(name) Then p = TypeDescriptor.GetProperties(cdrv).Find(name, True)
+                End If
                 If p Is Nothing Then
                     row.OwnValues(column) = value
                     If column.MadeOnRequest AndAlso TypeOf value Is Boolean AndAlso column.ColumnType <> ColumnType.CheckBox Then
@@ -963,9 +1031,38 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         Public Sub ExpandRecords()
+            SetExpanded(True)
         End Sub
 
         Public Sub CollapseRecords()
+            SetExpanded(False)
+        End Sub
+
+        Private Sub SetExpanded(value As Boolean)
+            For Each r As GridEXRow In mRowOf.Values
+                If r.ParentRow Is Nothing Then r.SetExpandedSilently(value)
+            Next
+            ApplyView()
+        End Sub
+
+        ''' <summary>A click on a row's header opens or closes its child rows.</summary>
+        Friend Sub ViewRowHeaderClick(rowIndex As Integer)
+            Dim r As GridEXRow = ShownRow(rowIndex)
+            If r Is Nothing OrElse Not Hierarchical OrElse r.ParentRow IsNot Nothing OrElse ChildItems(r).Count = 0 Then Return
+            r.Expanded = Not r.Expanded
+        End Sub
+
+        Friend Sub ViewRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            If r Is Nothing OrElse Not Hierarchical OrElse Not View.RowHeadersVisible Then Return
+            Dim mark As String = Nothing
+            If r.ParentRow IsNot Nothing Then
+                mark = "·"
+            ElseIf ChildItems(r).Count > 0 Then
+                mark = If(r.Expanded, "−", "+")
+            End If
+            If mark Is Nothing Then Return
+            TextRenderer.DrawText(e.Graphics, mark, View.Font, New Rectangle(e.RowBounds.Left, e.RowBounds.Top, View.RowHeadersWidth, e.RowBounds.Height), SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
         End Sub
 
         Public Sub ExpandGroups()
@@ -1109,6 +1206,7 @@ Namespace Janus.Windows.GridEX
                     View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 End If
                 ShowSortGlyphs()
+                BuildFilterBar()
             Finally
                 mSuspendView -= 1
             End Try
@@ -1241,6 +1339,7 @@ Namespace Janus.Windows.GridEX
             For Each fc As GridEXFormatCondition In mRoot.FormatConditions
                 If fc.Column IsNot Nothing AndAlso GridEXFilterCondition.Matches(GetItemValue(r, fc.Column), fc.ConditionOperator, fc.Value1, fc.Value2) Then styles.Add(fc.FormatStyle)
             Next
+            If r.ParentRow IsNot Nothing AndAlso e.ColumnIndex = 0 Then e.CellStyle.Padding = New Padding(14, 0, 0, 0)
             If r.RowStyle IsNot Nothing Then styles.Add(r.RowStyle)
             Dim cell As GridEXCell = r.FindCell(c)
             If cell IsNot Nothing AndAlso cell.FormatStyle IsNot Nothing Then styles.Add(cell.FormatStyle)
@@ -1271,7 +1370,67 @@ Namespace Janus.Windows.GridEX
             RaiseEvent SelectionChanged(Me, EventArgs.Empty)
         End Sub
 
+#Region "Filter row"
+        Private ReadOnly mFilterBar As Panel
+        Private ReadOnly mFilterBoxes As New Dictionary(Of GridEXColumn, TextBox)
+        Private mShowingFilter As Boolean
+
+        ''' <summary>Makes a text box over each shown column for the filter row.</summary>
+        Private Sub BuildFilterBar()
+            mFilterBar.Controls.Clear()
+            mFilterBoxes.Clear()
+            For Each c As GridEXColumn In mShown
+                Dim col As GridEXColumn = c
+                Dim tb As New TextBox With {.BorderStyle = Global.System.Windows.Forms.BorderStyle.FixedSingle}
+                AddHandler tb.TextChanged, Sub(s, e) FilterBoxChanged(col, tb, False)
+                AddHandler tb.Leave, Sub(s, e) FilterBoxChanged(col, tb, True)
+                mFilterBar.Controls.Add(tb)
+                mFilterBoxes(c) = tb
+                ShowFilterValue(c)
+            Next
+            LayoutFilterBar()
+        End Sub
+
+        Private Sub LayoutFilterBar()
+            If Not mFilterBar.Visible Then Return
+            For i As Integer = 0 To mShown.Count - 1
+                Dim tb As TextBox = Nothing
+                If Not mFilterBoxes.TryGetValue(mShown(i), tb) OrElse i >= View.ColumnCount Then Continue For
+                Dim r As Rectangle = View.GetColumnDisplayRectangle(i, False)
+                tb.Visible = r.Width > 0
+                If r.Width > 0 Then tb.SetBounds(r.X, 0, r.Width, mFilterBar.Height)
+            Next
+        End Sub
+
+        Private Sub ShowFilterValue(c As GridEXColumn)
+            Dim tb As TextBox = Nothing
+            If Not mFilterBoxes.TryGetValue(c, tb) Then Return
+            Dim v As Object = Nothing
+            mFilterRow.OwnValues.TryGetValue(c, v)
+            mShowingFilter = True
+            tb.Text = If(v Is Nothing OrElse v Is DBNull.Value, "", v.ToString())
+            mShowingFilter = False
+        End Sub
+
+        Private Sub FilterBoxChanged(c As GridEXColumn, tb As TextBox, leaving As Boolean)
+            If mShowingFilter Then Return
+            If leaving <> (FilterRowUpdateMode = FilterRowUpdateMode.WhenCellLeaves) Then
+                If Not leaving Then mFilterRow.OwnValues(c) = tb.Text
+                Return
+            End If
+            mFilterRow.OwnValues(c) = tb.Text
+            ApplyView()
+            RaiseEvent FilterApplied(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            LayoutFilterBar()
+        End Sub
+#End Region
+
         Friend Sub ViewColumnWidthChanged(e As DataGridViewColumnEventArgs)
+            LayoutFilterBar()
             If mSuspendView > 0 Then Return
             Dim c As GridEXColumn = ShownColumn(e.Column.Index)
             If c Is Nothing Then Return
@@ -1432,6 +1591,16 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnColumnHeaderMouseClick(e)
             mGrid.ViewHeaderClick(e)
+        End Sub
+
+        Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnRowHeaderMouseClick(e)
+            mGrid.ViewRowHeaderClick(e.RowIndex)
+        End Sub
+
+        Protected Overrides Sub OnRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
+            MyBase.OnRowPostPaint(e)
+            mGrid.ViewRowPostPaint(e)
         End Sub
 
         Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)

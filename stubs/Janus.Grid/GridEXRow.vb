@@ -29,17 +29,36 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
+        ''' <summary>The table of the row: the root table, or the first child table for a child row.</summary>
         Public ReadOnly Property Table As GridEXTable
             Get
+                If ParentRow IsNot Nothing AndAlso mGrid.RootTable.ChildTables.Count > 0 Then Return mGrid.RootTable.ChildTables(0)
                 Return mGrid.RootTable
             End Get
         End Property
+
+        Friend Property ParentRow As GridEXRow
 
         Public ReadOnly Property RowType As RowType
         Public ReadOnly Property Cells As GridEXCellCollection
         Public Property RowStyle As GridEXFormatStyle
         Public Property Selected As Boolean
+        ''' <summary>Whether the row's child rows are shown.</summary>
         Public Property Expanded As Boolean
+            Get
+                Return mExpanded
+            End Get
+            Set(value As Boolean)
+                If mExpanded = value Then Return
+                mExpanded = value
+                mGrid.ApplyView()
+            End Set
+        End Property
+        Private mExpanded As Boolean
+
+        Friend Sub SetExpandedSilently(value As Boolean)
+            mExpanded = value
+        End Sub
         Public Property Tag As Object
 
         ''' <summary>The bound item: a DataRowView for a DataTable or DataView, the object itself for a list.</summary>
@@ -63,10 +82,10 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
-        ''' <summary>The row above this one in a hierarchy; the grid shows one level, so this is Nothing.</summary>
+        ''' <summary>The row above this one in a hierarchy (Nothing for a root row).</summary>
         Public ReadOnly Property Parent As GridEXRow
             Get
-                Return Nothing
+                Return ParentRow
             End Get
         End Property
 
@@ -78,7 +97,7 @@ Namespace Janus.Windows.GridEX
         End Property
 
         Public Function GetChildRows() As GridEXRow()
-            Return mGrid.ChildItems(Me).Cast(Of Object).Select(Function(o) New GridEXRow(mGrid, o, RowType.Record)).ToArray()
+            Return mGrid.ChildItems(Me).Cast(Of Object).Select(Function(o) mGrid.ChildRowFor(Me, o)).ToArray()
         End Function
 
         Public Property CheckState As RowCheckState

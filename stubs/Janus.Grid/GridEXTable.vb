@@ -29,6 +29,8 @@ Namespace Janus.Windows.GridEX
         Public Property Tag As Object
 
         Friend Property ParentTable As GridEXTable
+        ''' <summary>True for a child table made from the bound data's relations.</summary>
+        Friend Property MadeFromData As Boolean
         Friend Property Owner As GridEX
 
         Public ReadOnly Property GridEX As GridEX
