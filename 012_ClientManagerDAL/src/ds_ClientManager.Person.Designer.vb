@@ -12,6 +12,8 @@ Partial Public Class ds_ClientManager
     Partial Public Class PersonDataTable
         Inherits Global.System.Data.TypedTableBase(Of PersonRow)
         
+        Private columnId As Global.System.Data.DataColumn
+        
         Private columnNationality As Global.System.Data.DataColumn
         
         Private columnDOB As Global.System.Data.DataColumn
@@ -274,6 +276,14 @@ Partial Public Class ds_ClientManager
             MyBase.New(info, context)
             Me.InitVars
         End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public ReadOnly Property IdColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnId
+            End Get
+        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
@@ -1165,6 +1175,7 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Overloads Function AddPersonRow( _
+                    ByVal Id As String,  _
                     ByVal Nationality As String,  _
                     ByVal DOB As String,  _
                     ByVal NINO As String,  _
@@ -1274,10 +1285,16 @@ Partial Public Class ds_ClientManager
                     ByVal PrevName_Forenames As String,  _
                     ByVal DefaultOccupation As String) As PersonRow
             Dim rowPersonRow As PersonRow = CType(Me.NewRow,PersonRow)
-            Dim columnValuesArray() As Object = New Object() {Nationality, DOB, NINO, Add1, Add2, Town, County, Postcode, CountryOfResidence, EmailAddress, Notes, VisibleToClientManager, PlaceOfRegistration, CompanyType, RegistrationNo, GoverningLaw, LegalForm, ToBeFiledAs, EEA, OfficerSurname, OfficerForename, Auth1_Text, Auth1_Value, Auth2_Text, Auth2_Value, Auth3_Text, Auth3_Value, OfficerAddressType, OfficerOccupation, OfficerTypeID, LLP_CH_Member_Refno, LLP_DesignatedMember, DateAppointed, DateLeft, OfficerAuth1_Text, OfficerAuth2_Text, OfficerAuth3_Text, OfficerAuth1_Value, OfficerAuth2_Value, OfficerAuth3_Value, ServiceAdd1, ServiceAdd2, ServiceTown, ServiceCounty, ServicePostcode, ServiceCountry, UseDefaultAuth, Name_DataChanged, Name_Filed, Name_DateFiled, RegOffice_DataChanged, RegOffice_Filed, RegOffice_DateFiled, ServiceAddress_DataChanged, ServiceAddress_Filed, ServiceAddress_DateFiled, CountryOfRes_DataChanged, CountryOfRes_Filed, CountryOfRes_DateFiled, PlaceOfReg_DataChanged, PlaceOfReg_Filed, PlaceOfReg_DateFiled, Occupation_DataChanged, Occupation_Filed, Occupation_DateFiled, Nationality_DataChanged, Nationality_Filed, Nationality_DateFiled, RegNo_DataChanged, RegNo_Filed, RegNo_DateFiled, LegalForm_DataChanged, LegalForm_Filed, LegalForm_DateFiled, GovLaw_DataChanged, GovLaw_Filed, GovLaw_DateFiled, LLPMemberStat_DataChanged, LLPMemberStat_Filed, LLPMemberStat_DateFiled, ResAddress_DataChanged, ResAddress_Filed, ResAddress_DateFiled, Appointed_DataChanged, Appointed_Filed, Appointed_DateFiled, Resigned_DateFiled, Resigned_Filed, Resigned_DataChanged, JointShareHolding, ConsentToAct, PSCCondition1, PSCCondition2, PSCCondition3, PSCCondition4, PSCCondition5, PSCDateChanged, PSCStatus, Gender, PersonType, Surname, Forenames, Title, Reference, PrevName_Title, PrevName_Surname, PrevName_Forenames, DefaultOccupation}
+            Dim columnValuesArray() As Object = New Object() {Id, Nationality, DOB, NINO, Add1, Add2, Town, County, Postcode, CountryOfResidence, EmailAddress, Notes, VisibleToClientManager, PlaceOfRegistration, CompanyType, RegistrationNo, GoverningLaw, LegalForm, ToBeFiledAs, EEA, OfficerSurname, OfficerForename, Auth1_Text, Auth1_Value, Auth2_Text, Auth2_Value, Auth3_Text, Auth3_Value, OfficerAddressType, OfficerOccupation, OfficerTypeID, LLP_CH_Member_Refno, LLP_DesignatedMember, DateAppointed, DateLeft, OfficerAuth1_Text, OfficerAuth2_Text, OfficerAuth3_Text, OfficerAuth1_Value, OfficerAuth2_Value, OfficerAuth3_Value, ServiceAdd1, ServiceAdd2, ServiceTown, ServiceCounty, ServicePostcode, ServiceCountry, UseDefaultAuth, Name_DataChanged, Name_Filed, Name_DateFiled, RegOffice_DataChanged, RegOffice_Filed, RegOffice_DateFiled, ServiceAddress_DataChanged, ServiceAddress_Filed, ServiceAddress_DateFiled, CountryOfRes_DataChanged, CountryOfRes_Filed, CountryOfRes_DateFiled, PlaceOfReg_DataChanged, PlaceOfReg_Filed, PlaceOfReg_DateFiled, Occupation_DataChanged, Occupation_Filed, Occupation_DateFiled, Nationality_DataChanged, Nationality_Filed, Nationality_DateFiled, RegNo_DataChanged, RegNo_Filed, RegNo_DateFiled, LegalForm_DataChanged, LegalForm_Filed, LegalForm_DateFiled, GovLaw_DataChanged, GovLaw_Filed, GovLaw_DateFiled, LLPMemberStat_DataChanged, LLPMemberStat_Filed, LLPMemberStat_DateFiled, ResAddress_DataChanged, ResAddress_Filed, ResAddress_DateFiled, Appointed_DataChanged, Appointed_Filed, Appointed_DateFiled, Resigned_DateFiled, Resigned_Filed, Resigned_DataChanged, JointShareHolding, ConsentToAct, PSCCondition1, PSCCondition2, PSCCondition3, PSCCondition4, PSCCondition5, PSCDateChanged, PSCStatus, Gender, PersonType, Surname, Forenames, Title, Reference, PrevName_Title, PrevName_Surname, PrevName_Forenames, DefaultOccupation}
             rowPersonRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowPersonRow)
             Return rowPersonRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Function FindById(ByVal Id As String) As PersonRow
+            Return CType(Me.Rows.Find(New Object() {Id}),PersonRow)
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -1297,6 +1314,7 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Friend Sub InitVars()
+            Me.columnId = MyBase.Columns("Id")
             Me.columnNationality = MyBase.Columns("Nationality")
             Me.columnDOB = MyBase.Columns("DOB")
             Me.columnNINO = MyBase.Columns("NINO")
@@ -1410,6 +1428,8 @@ Partial Public Class ds_ClientManager
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitClass()
+            Me.columnId = New Global.System.Data.DataColumn("Id", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnId)
             Me.columnNationality = New Global.System.Data.DataColumn("Nationality", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNationality)
             Me.columnDOB = New Global.System.Data.DataColumn("DOB", GetType(String), Nothing, Global.System.Data.MappingType.Element)
@@ -1626,6 +1646,9 @@ Partial Public Class ds_ClientManager
             MyBase.Columns.Add(Me.columnPrevName_Forenames)
             Me.columnDefaultOccupation = New Global.System.Data.DataColumn("DefaultOccupation", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnDefaultOccupation)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnId}, true))
+            Me.columnId.AllowDBNull = false
+            Me.columnId.Unique = true
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -1764,6 +1787,17 @@ Partial Public Class ds_ClientManager
             MyBase.New(rb)
             Me.tablePerson = CType(Me.Table,PersonDataTable)
         End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Property Id() As String
+            Get
+                Return CType(Me(Me.tablePerson.IdColumn),String)
+            End Get
+            Set
+                Me(Me.tablePerson.IdColumn) = value
+            End Set
+        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
