@@ -153,11 +153,6 @@ Namespace Global.System.Data.OleDb
             End Select
         End Function
 
-        Public Shared Function IsCounter(ByVal declared As String) As Boolean
-            Dim b As String = BaseType(declared)
-            Return b = "COUNTER" OrElse b = "AUTOINCREMENT"
-        End Function
-
         Private Shared Function BaseType(ByVal declared As String) As String
             If String.IsNullOrEmpty(declared) Then Return ""
             Dim m As Match = Regex.Match(declared, "^\s*([A-Za-z_0-9]+)")
@@ -207,8 +202,8 @@ Namespace Global.System.Data.OleDb
                     Return Convert.ToDouble(v, CultureInfo.InvariantCulture) <> 0
                 End If
                 If t Is GetType(Date) Then
-                    If TypeOf v Is String Then Return ParseDate(CStr(v))
-                    Return Convert.ToDateTime(v, CultureInfo.InvariantCulture)
+                    If TypeOf v Is String Then Return If(CStr(v).Trim() = "", DBNull.Value, CObj(ParseDate(CStr(v))))
+                    Return Date.FromOADate(Convert.ToDouble(v, CultureInfo.InvariantCulture))
                 End If
                 If t Is GetType(String) Then
                     If TypeOf v Is Date Then Return CDate(v).ToString(IsoDate, CultureInfo.InvariantCulture)
@@ -221,7 +216,7 @@ Namespace Global.System.Data.OleDb
                     Return DBNull.Value
                 End If
                 Return Convert.ChangeType(v, t, CultureInfo.InvariantCulture)
-            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is ArgumentException
                 Return DBNull.Value
             End Try
         End Function

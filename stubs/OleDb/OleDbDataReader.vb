@@ -10,7 +10,6 @@ Namespace Global.System.Data.OleDb
 
         Private m_Names As String() = {}
         Private m_Types As Type() = {}
-        Private m_Auto As Boolean() = {}
         Private ReadOnly m_Rows As New List(Of Object())
         Private ReadOnly m_RecordsAffected As Integer
         Private m_Index As Integer = -1
@@ -40,10 +39,8 @@ Namespace Global.System.Data.OleDb
                 For i As Integer = 0 To n - 1
                     Try
                         row(i) = r.GetValue(i)
-                    Catch ex As FormatException
-                        row(i) = DBNull.Value
-                    Catch ex As InvalidCastException
-                        row(i) = DBNull.Value
+                    Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException
+                        row(i) = RawValue(r, i)
                     End Try
                 Next
                 raw.Add(row)
@@ -51,18 +48,30 @@ Namespace Global.System.Data.OleDb
             reader = New OleDbDataReader(r.RecordsAffected, closer)
             reader.m_Names = names
             ReDim reader.m_Types(n - 1)
-            ReDim reader.m_Auto(n - 1)
             For i As Integer = 0 To n - 1
                 Dim t As Type = JetSql.ClrType(decl(i))
                 If t Is Nothing Then t = JetSql.InferType(raw, i)
                 reader.m_Types(i) = t
-                reader.m_Auto(i) = JetSql.IsCounter(decl(i))
                 For Each row As Object() In raw
                     row(i) = JetSql.ToJet(row(i), t)
                 Next
             Next
             reader.m_Rows.AddRange(raw)
             Return reader
+        End Function
+
+        ''' <summary>A value SQLite could not read as its declared type (a date kept as other text or
+        ''' as a number): as it is stored, for JetSql.ToJet to read.</summary>
+        Private Shared Function RawValue(ByVal r As SqliteDataReader, ByVal i As Integer) As Object
+            Try
+                Return r.GetString(i)
+            Catch ex As InvalidCastException
+            End Try
+            Try
+                Return r.GetDouble(i)
+            Catch ex As InvalidCastException
+                Return DBNull.Value
+            End Try
         End Function
 
         Public Overrides ReadOnly Property Depth As Integer
@@ -253,7 +262,7 @@ Namespace Global.System.Data.OleDb
             dt.Columns.Add("BaseColumnName", GetType(String))
             For i As Integer = 0 To FieldCount - 1
                 dt.Rows.Add(m_Names(i), i, If(m_Types(i) Is GetType(String), 536870910, -1), DBNull.Value, DBNull.Value, m_Types(i),
-                            CInt(JetSql.OleDbTypeOf(m_Types(i))), False, True, False, False, False, False, m_Auto(i),
+                            CInt(JetSql.OleDbTypeOf(m_Types(i))), False, True, False, False, False, False, False,
                             DBNull.Value, DBNull.Value, DBNull.Value, m_Names(i))
             Next
             Return dt
