@@ -105,7 +105,7 @@ Public Class DacTests
     End Sub
 
     <Fact>
-    Public Sub UpgradeStatementsRunAsJetRunsThem()
+    Public Sub JetStatementsSQLiteLacksRunAsJetRunsThem()
         ' A counter that is not the key still numbers the rows; a Yes/No column added later reads False.
         Dac.ExecNonQuery("CREATE TABLE Nationality (refno AUTOINCREMENT, Nationality TEXT(100))")
         Assert.Equal(1, Dac.ExecNonQueryParam("INSERT INTO Nationality (Nationality) VALUES (@N)", {Dac.Parameter("@N", "British")}))
@@ -121,6 +121,12 @@ Public Class DacTests
         Assert.Equal(True, Dac.ExecDataTable("SELECT Telerik FROM Nationality WHERE Telerik <> 0").Rows(0)(0))
         Assert.Equal(1, Dac.ExecNonQuery("DELETE DISTINCTROW Links.* FROM Links LEFT JOIN Nationality ON Links.Nat = Nationality.refno WHERE Nationality.refno Is Null"))
         Assert.Equal(#3/4/2024#, Dac.ExecDataTable("SELECT Max(Seen) AS Latest FROM Links").Rows(0)("Latest"))
+
+        ' A crosstab: a column per value of the PIVOT expression.
+        Dac.ExecNonQuery("INSERT INTO Links (Nat, Seen) VALUES (1, #3/9/2025#)")
+        Dim dt As DataTable = Dac.ExecDataTable("TRANSFORM Max(Seen) AS LastSeen SELECT Nat FROM Links GROUP BY Nat PIVOT 'Y' & Year(Seen)")
+        Assert.Equal({"Nat", "Y2024", "Y2025"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal(#3/9/2025#, dt.Rows(0)("Y2025"))
 
         Dim ex As DbException = Assert.ThrowsAny(Of DbException)(Sub() Dac.ExecDataTable("SELECT * FROM [MS Access;DATABASE=" & m_Data.Folder & "\Missing.mdb].[Codes]"))
         Assert.StartsWith("Could not find file", ex.Message)
