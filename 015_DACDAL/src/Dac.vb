@@ -743,7 +743,7 @@ Public Class Dac
     ''' with CommitTrans or RollbackTrans.
     ''' </summary>
     Public Shared Function ExecNonQueryParamWithTrans(ByVal CommandTextIn As String _
-                                     , ByVal arrparam() As DbParameter) As Integer
+                                     , Optional ByVal arrparam() As DbParameter = Nothing) As Integer
         Dim iResult As Long = 0
         Dim bReturn As Boolean = True
         Try

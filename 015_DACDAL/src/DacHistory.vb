@@ -2,6 +2,10 @@ Imports System.Data
 Imports System.Data.Common
 Imports System.Data.OleDb
 
+''' <summary>
+''' The history database (CHHistory.mdb, DBPath under CH FILER\Paths): every call goes through
+''' ConnectionClass with bHistory, over the OleDb provider.
+''' </summary>
 Public Class DacHistory
     Public Shared Property iDB As Short
     Public Shared sProviderName As String = "System.Data.OleDb"
@@ -33,7 +37,7 @@ Public Class DacHistory
         Dim cn As DbConnection = Nothing
 
         Try
-            cn = ConnectionClass.GetConnection(sProviderName, -1)
+            cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
             Using cn
                 cn.Open()
                 Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -53,7 +57,7 @@ Public Class DacHistory
     Public Shared Function ExecReader(ByVal txt As String) As OleDbDataReader
 
         Try
-            Dim cn As OleDbConnection = CType(ConnectionClass.GetConnection(sProviderName, -1), OleDbConnection)
+            Dim cn As OleDbConnection = CType(ConnectionClass.GetConnection(sProviderName, bHistory:=True), OleDbConnection)
             cn.Open()
             Dim com As New OleDbCommand(txt, cn)
             Dim r As OleDbDataReader = com.ExecuteReader
@@ -69,7 +73,7 @@ Public Class DacHistory
         Dim cn As DbConnection = Nothing
 
         Try
-            cn = ConnectionClass.GetConnection(sProviderName, -1)
+            cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
             Using cn
                 cn.Open()
                 Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -92,7 +96,7 @@ Public Class DacHistory
         Dim parameters As DbParameter() = Nothing
         Dim cn As DbConnection = Nothing
 
-        cn = ConnectionClass.GetConnection(sProviderName, -1)
+        cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
         Using cn
             cn.Open()
             Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -117,7 +121,7 @@ Public Class DacHistory
         Dim ivax As Double
         Try
             Dim rResult As Object
-            Using cn As DbConnection = ConnectionClass.GetConnection(sProviderName, -1)
+            Using cn As DbConnection = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
                 cn.Open()
                 Using cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
                     cmd.Connection = cn
@@ -140,7 +144,7 @@ Public Class DacHistory
         Dim sOut As String
         Try
             Dim rResult As Object
-            Using cn As DbConnection = ConnectionClass.GetConnection(sProviderName, -1)
+            Using cn As DbConnection = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
                 cn.Open()
                 Using cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
                     cmd.Connection = cn
@@ -166,7 +170,7 @@ Public Class DacHistory
         Dim cn As DbConnection = Nothing
 
         Try
-            cn = ConnectionClass.GetConnection(sProviderName, iDB)
+            cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
             Using cn
                 cn.Open()
                 Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -195,7 +199,7 @@ Public Class DacHistory
         Dim cn As DbConnection = Nothing
 
         Try
-            cn = ConnectionClass.GetConnection(sProviderName, -1)
+            cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
             Using cn
                 cn.Open()
                 Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -228,7 +232,7 @@ Public Class DacHistory
         Dim docsTable As DataTable = New DataTable()
         Dim cn As DbConnection = Nothing
 
-        cn = ConnectionClass.GetConnection(sProviderName, iDB)
+        cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
         Using cn
             cn.Open()
             Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -254,7 +258,7 @@ Public Class DacHistory
         Dim docsTable As DataTable = New DataTable()
         Dim cn As DbConnection = Nothing
 
-        cn = ConnectionClass.GetConnection(sProviderName, -1)
+        cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
         Using cn
             cn.Open()
             Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
@@ -282,7 +286,7 @@ Public Class DacHistory
         Dim cn As DbConnection = Nothing
 
 
-        cn = ConnectionClass.GetConnection(sProviderName, -1)
+        cn = ConnectionClass.GetConnection(sProviderName, bHistory:=True)
         Using cn
             cn.Open()
             Dim cmd As DbCommand = CType(GetCommand(sProviderName), DbCommand)
