@@ -1156,6 +1156,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>Makes the DataGridView's columns from the root table's visible columns.</summary>
         Friend Sub RebuildColumns()
             If mInit OrElse mSuspendView > 0 Then Return
+            Dim cur As GridEXRow = CurrentRecord()
             mSuspendView += 1
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
@@ -1164,7 +1165,6 @@ Namespace Janus.Windows.GridEX
                 View.Columns.Clear()
                 mShown.Clear()
                 Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Visible).ToList()
-                Dim selector As GridEXColumn = ordered.FirstOrDefault(Function(c) c.ActAsSelector)
                 For Each c As GridEXColumn In ordered
                     Dim dc As DataGridViewColumn
                     Select Case c.ColumnType
@@ -1180,6 +1180,8 @@ Namespace Janus.Windows.GridEX
                                 dc = New DataGridViewButtonColumn() With {.UseColumnTextForButtonValue = False}
                             ElseIf c.ActAsSelector Then
                                 dc = New DataGridViewCheckBoxColumn()
+                            ElseIf (c.EditType = EditType.Combo OrElse c.EditType = EditType.DropDownList) AndAlso Editable(c) Then
+                                dc = New DataGridViewComboBoxColumn() With {.DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, .FlatStyle = FlatStyle.Flat}
                             Else
                                 dc = New DataGridViewTextBoxColumn()
                             End If
@@ -1188,7 +1190,8 @@ Namespace Janus.Windows.GridEX
                     dc.HeaderText = c.Caption
                     dc.Width = Math.Max(c.Width, 5)
                     dc.SortMode = DataGridViewColumnSortMode.Programmatic
-                    dc.ReadOnly = Not Editable(c)
+                    ' Check boxes are toggled by the grid itself (ViewCellMouseClick), not by the DataGridView.
+                    dc.ReadOnly = TypeOf dc Is DataGridViewCheckBoxColumn OrElse Not Editable(c)
                     Select Case c.TextAlignment
                         Case TextAlignment.Center : dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                         Case TextAlignment.Far : dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -1211,6 +1214,33 @@ Namespace Janus.Windows.GridEX
                 mSuspendView -= 1
             End Try
             ApplyView()
+            If cur IsNot Nothing AndAlso cur.ViewIndex >= 0 AndAlso cur.ViewIndex < mRows.Count AndAlso mRows(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
+        End Sub
+
+        ''' <summary>Gives a combo column the texts of its value list (and the text shown, so that it is valid).</summary>
+        Private Sub SyncComboItems(index As Integer, Optional text As String = Nothing)
+            Dim cc As DataGridViewComboBoxColumn = TryCast(View.Columns(index), DataGridViewComboBoxColumn)
+            If cc Is Nothing Then Return
+            For Each it As GridEXValueListItem In mShown(index).ValueList
+                If Not cc.Items.Contains(it.Text) Then cc.Items.Add(it.Text)
+            Next
+            If text IsNot Nothing AndAlso Not cc.Items.Contains(text) Then cc.Items.Add(text)
+        End Sub
+
+        Friend Sub ViewCellPainting(e As DataGridViewCellPaintingEventArgs)
+            Dim r As GridEXRow = ShownRow(e.RowIndex)
+            Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            If r Is Nothing OrElse c Is Nothing OrElse c.ColumnType = ColumnType.Image OrElse ImageList Is Nothing Then Return
+            Dim cell As GridEXCell = r.FindCell(c)
+            If cell Is Nothing OrElse cell.ImageIndex < 0 OrElse cell.ImageIndex >= ImageList.Images.Count Then Return
+            e.PaintBackground(e.ClipBounds, (e.State And DataGridViewElementStates.Selected) <> 0)
+            Dim img As Image = ImageList.Images(cell.ImageIndex)
+            Dim y As Integer = e.CellBounds.Top + Math.Max(0, (e.CellBounds.Height - img.Height) \ 2)
+            e.Graphics.DrawImage(img, e.CellBounds.Left + 2, y, Math.Min(img.Width, e.CellBounds.Width - 2), Math.Min(img.Height, e.CellBounds.Height))
+            Dim textRect As New Rectangle(e.CellBounds.Left + img.Width + 4, e.CellBounds.Top, Math.Max(0, e.CellBounds.Width - img.Width - 6), e.CellBounds.Height)
+            Dim fore As Color = If((e.State And DataGridViewElementStates.Selected) <> 0, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor)
+            TextRenderer.DrawText(e.Graphics, If(e.FormattedValue, "").ToString(), e.CellStyle.Font, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+            e.Handled = True
         End Sub
 
         Private Sub ShowSortGlyphs()
@@ -1260,6 +1290,7 @@ Namespace Janus.Windows.GridEX
                     End If
                 Case Else
                     e.Value = c.FormatValue(v)
+                    If TypeOf View.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then SyncComboItems(e.ColumnIndex, CStr(e.Value))
             End Select
         End Sub
 
@@ -1287,6 +1318,7 @@ Namespace Janus.Windows.GridEX
             Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
             RaiseEvent EditingCell(Me, a)
             e.Cancel = a.Cancel
+            If Not e.Cancel Then SyncComboItems(e.ColumnIndex)
         End Sub
 
         Friend Sub ViewCellContentClick(e As DataGridViewCellEventArgs)
@@ -1294,8 +1326,6 @@ Namespace Janus.Windows.GridEX
             Dim r As GridEXRow = ShownRow(e.RowIndex)
             If c Is Nothing OrElse r Is Nothing Then Return
             Select Case True
-                Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn
-                    If Not View.Columns(e.ColumnIndex).ReadOnly Then View.CommitEdit(DataGridViewDataErrorContexts.Commit)
                 Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewLinkColumn
                     RaiseEvent LinkClicked(Me, New ColumnActionEventArgs(c))
                 Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewButtonColumn
@@ -1303,6 +1333,24 @@ Namespace Janus.Windows.GridEX
                     If cell Is Nothing OrElse cell.ButtonEnabled Then RaiseEvent ColumnButtonClick(Me, New ColumnActionEventArgs(c))
             End Select
         End Sub
+
+        ''' <summary>A click on an editable check box cell turns its value over.</summary>
+        Friend Sub ViewCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            If e.Button <> MouseButtons.Left Then Return
+            ToggleCheckBox(e.RowIndex, e.ColumnIndex)
+        End Sub
+
+        Friend Function ToggleCheckBox(rowIndex As Integer, columnIndex As Integer) As Boolean
+            Dim c As GridEXColumn = ShownColumn(columnIndex)
+            Dim r As GridEXRow = ShownRow(rowIndex)
+            If c Is Nothing OrElse r Is Nothing OrElse Not TypeOf View.Columns(columnIndex) Is DataGridViewCheckBoxColumn Then Return False
+            If Not Editable(c) OrElse Not Enabled Then Return False
+            Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
+            RaiseEvent EditingCell(Me, a)
+            If a.Cancel Then Return False
+            SetItemValue(r, c, Not ToBoolean(GetItemValue(r, c)), True)
+            Return True
+        End Function
 
         Friend Sub ViewHeaderClick(e As DataGridViewCellMouseEventArgs)
             Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
@@ -1588,6 +1636,11 @@ Namespace Janus.Windows.GridEX
             mGrid.ViewCellContentClick(e)
         End Sub
 
+        Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseClick(e)
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then mGrid.ViewCellMouseClick(e)
+        End Sub
+
         Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnColumnHeaderMouseClick(e)
             mGrid.ViewHeaderClick(e)
@@ -1606,6 +1659,11 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
             mGrid.ViewRowPrePaint(e)
             MyBase.OnRowPrePaint(e)
+        End Sub
+
+        Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            If Not e.Handled Then mGrid.ViewCellPainting(e)
         End Sub
 
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
@@ -1663,6 +1721,7 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Space AndAlso CurrentCell IsNot Nothing AndAlso mGrid.ToggleCheckBox(CurrentCell.RowIndex, CurrentCell.ColumnIndex) Then e.Handled = True
             MyBase.OnKeyDown(e)
             mGrid.RaiseKey(0, e)
         End Sub

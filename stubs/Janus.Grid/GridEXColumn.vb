@@ -133,8 +133,29 @@ Namespace Janus.Windows.GridEX
         Public Property Key As String = ""
         ''' <summary>The bound field this column shows; empty for an unbound column.</summary>
         Public Property DataMember As String = ""
-        Public Property ColumnType As ColumnType = ColumnType.Text
-        Public Property EditType As EditType = EditType.Default
+        Public Property ColumnType As ColumnType
+            Get
+                Return mColumnType
+            End Get
+            Set(value As ColumnType)
+                If mColumnType = value Then Return
+                mColumnType = value
+                Changed(True)
+            End Set
+        End Property
+        Private mColumnType As ColumnType = ColumnType.Text
+
+        Public Property EditType As EditType
+            Get
+                Return mEditType
+            End Get
+            Set(value As EditType)
+                If mEditType = value Then Return
+                mEditType = value
+                Changed(True)
+            End Set
+        End Property
+        Private mEditType As EditType = EditType.Default
         Public Property FormatString As String = ""
         Public Property TextAlignment As TextAlignment = TextAlignment.Empty
         Public Property HeaderAlignment As TextAlignment = TextAlignment.Empty
@@ -148,7 +169,17 @@ Namespace Janus.Windows.GridEX
         Public Property SelectableCells As SelectableCells = SelectableCells.All
         Public Property AutoSizeMode As ColumnAutoSizeMode = ColumnAutoSizeMode.None
         Public Property DefaultGroupInterval As GroupInterval = GroupInterval.Default
-        Public Property ButtonStyle As ButtonStyle = ButtonStyle.NoButton
+        Public Property ButtonStyle As ButtonStyle
+            Get
+                Return mButtonStyle
+            End Get
+            Set(value As ButtonStyle)
+                If mButtonStyle = value Then Return
+                mButtonStyle = value
+                Changed(True)
+            End Set
+        End Property
+        Private mButtonStyle As ButtonStyle = ButtonStyle.NoButton
         Public Property ButtonText As String = ""
         Public Property Selectable As Boolean = True
         Public Property AllowSort As Boolean = True
