@@ -115,6 +115,14 @@ Public Interface IClient
 
 End Interface
 
+''' <summary>
+''' A product whose use is licensed: CheckLicense tells whether another record may be created
+''' (pRemaining left, pRegistered whether the product is registered at all).
+''' </summary>
+Public Interface iLicensible
+    Function CheckLicense(ByRef pRemaining As Long, ByRef pRegistered As Boolean, Optional ByRef pGUID As String = "", Optional pIsCharity As Boolean = False) As Boolean
+End Interface
+
 Public Interface iImportable
     ''' <summary>
     ''' iCompletePercent is a Long percentage; listeners get the message and progress together in

@@ -11,6 +11,9 @@ Public Enum PSCChangeRowType
     CompanyStatementRow = 5
     CompanyWithdrawalRow = 6
     CompaniesHouseRow = 7
+    Initial = 8
+    NoPSC = 9
+    Unidentified = 10
 End Enum
 
 Public Enum PSCType

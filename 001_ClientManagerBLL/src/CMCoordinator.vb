@@ -702,7 +702,7 @@ Public Class CMCoordinator
 
 		' This only previews the next number and does not advance it. Format pads to six digits,
 		' e.g. 42 gives "000042", and a number over 999999 prints in full.
-		Dim oInvPrefs As InvoicePreferences = clsOptionsManager.GetInvoicePreferences
+		Dim oInvPrefs As clsInvoicePreference = clsOptionsManager.GetInvoicePreferences
 
 		Return Format(oInvPrefs.StartNumber, "000000")
 

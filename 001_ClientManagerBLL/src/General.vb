@@ -330,6 +330,14 @@ Public Class clsEncryptor
             Throw Exc
         End Try
     End Function
+
+    ''' <summary>
+    ''' Decryption through the given encryptor (the test one when debugging). Every encryptor uses
+    ''' the same key, so this is the decryption above.
+    ''' </summary>
+    Public Shared Function DecryptRijndael(ByVal sPwd As String, ByVal oEncryptor As clsEncryptor) As String
+        Return DecryptRijndael(sPwd)
+    End Function
 #End Region
 End Class
 'end encryptor

@@ -1,9 +1,5 @@
 Partial Public Class MinuteDetails
 
-    Public Property Refno() As Long
-
-    Public Property MeetingDetails() As Meeting
-
     ''' <summary>
     ''' Fills the four class-level addresses from the first contact row of the meeting's client.
     ''' Which contact slot feeds which address depends on the client type. For the four

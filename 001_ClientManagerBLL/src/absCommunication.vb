@@ -74,6 +74,17 @@ Public MustInherit Class absCommunication
     Public MustOverride Function Process() As Boolean
     Public MustOverride Function ProcessCommunication() As Boolean
 
+    ''' <summary>
+    ''' For a communication with nothing to produce or send: the first run sets the processed date.
+    ''' </summary>
+    Protected Function RecordProcessed() As Boolean
+        If m_ProcessedDate.Equals(Date.MinValue) Then
+            m_ProcessedDate = Now
+            m_Dirty = True
+        End If
+        Return True
+    End Function
+
 #End Region
 
 #Region "Public Property"

@@ -2,6 +2,7 @@
 ''' Used to store information such as Service Status or Administration Information for the WinForm products (Payroll, PAYE, VAT etc)
 ''' </summary>
 Public MustInherit Class absProgram
+    Implements iLicensible
 
 #Region "Members"
 
@@ -652,7 +653,7 @@ Public MustInherit Class absProgram
     Public MustOverride Function Load(ByVal pRefNo As Long) As Boolean
     Public MustOverride Function Load(ByVal pREPID As String) As Boolean
     Protected MustOverride Function GetCMData(ByVal pRefNo As Long) As Boolean
-    Public MustOverride Function CheckLicense(ByRef pRemaining As Long, ByRef pRegistered As Boolean, Optional ByRef pGUID As String = "", Optional pIsCharity As Boolean = False) As Boolean
+    Public MustOverride Function CheckLicense(ByRef pRemaining As Long, ByRef pRegistered As Boolean, Optional ByRef pGUID As String = "", Optional pIsCharity As Boolean = False) As Boolean Implements iLicensible.CheckLicense
     Public MustOverride Function GetServiceStatus(ByVal pRepID As String) As DataTable
     Public MustOverride Function Launch(ByVal RepID As String) As Boolean
 #End Region

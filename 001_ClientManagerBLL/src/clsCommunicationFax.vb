@@ -1,5 +1,5 @@
 Public Class clsCommunicationFax
-    Inherits absCommunication
+    Inherits clsCommunicationLetter
 
     Public Sub New()
         MyBase.new()

@@ -11,4 +11,15 @@ Public Class clsCommunicationPhone
         m_CommunicationType = "Phone"
         m_Debug = bDebug
     End Sub
+
+    ''' <summary>
+    ''' A phone call is logged, not sent: processing records it as processed.
+    ''' </summary>
+    Public Overrides Function Process() As Boolean
+        Return RecordProcessed()
+    End Function
+
+    Public Overrides Function ProcessCommunication() As Boolean
+        Return RecordProcessed()
+    End Function
 End Class

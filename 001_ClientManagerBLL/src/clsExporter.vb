@@ -62,7 +62,7 @@ Public Class clsExporter
         Dim alUsers As List(Of clsUserItem)
         alUsers = oUsers.PopulatedList
 
-        Dim alActiveGroups As List(Of String)
+        Dim alActiveGroups As List(Of clsGroupItem)
         alActiveGroups = clsOptionsManager.GetSimpleGroupsList
 
         ' The StreamWriter constructor replaces any existing file at this path.

@@ -250,7 +250,7 @@ Partial Public Class clsMailMerge
         ' The signature line is a run of dots. Its length comes from the "SigningDots" value in
         ' the "Controls" section of the "CM+" settings, and is 50 when that value is unset. The
         ' stored text is converted to a count for StrDup, so it must be a whole number.
-        sSigning = StrDup(GetSetting(appName:="CM+", Section:="Controls", Key:="SigningDots", Default:="50"), CChar("."))
+        sSigning = StrDup(CInt(GetSetting(appName:="CM+", Section:="Controls", Key:="SigningDots", Default:="50")), CChar("."))
 
         oDoc.ShareCertificate = True
 

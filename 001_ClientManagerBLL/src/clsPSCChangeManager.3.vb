@@ -551,7 +551,7 @@ Partial Public Class clsPSCChangeManager
                     ' Only the 29th can exceed 28 in February. That happens in a leap year when
                     ' the made-up-to date is the 15th, and the due date is then pulled back to the
                     ' 28th.
-                    If Day(dNextDue) > 28 AndAlso Month(dNextDue) = 2 Then
+                    If DateAndTime.Day(dNextDue) > 28 AndAlso Month(dNextDue) = 2 Then
                         dNextDue = New DateTime(Year(dNextDue), Month(dNextDue), 28)
                     End If
 

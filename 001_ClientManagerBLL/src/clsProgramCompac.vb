@@ -599,8 +599,8 @@ Public Class clsProgramCompac
 
             ' Links the GUID written to the .OSGUID file with the client folder name.
             sqlCmd = "INSERT INTO [CompacLink] ([AccountsPlusGUID], [CompacFolder]) VALUES(@APG, @CF)"
-            prms(0) = Dac.Parameter("@APG", m_REPID)
-            prms(1) = Dac.Parameter("@CF", m_ValidClientID)
+            prms(0) = CType(Dac.Parameter("@APG", m_REPID), DbParameter)
+            prms(1) = CType(Dac.Parameter("@CF", m_ValidClientID), DbParameter)
             Dac.ExecNonQueryParam(sqlCmd, prms)
             success = True
         Catch ex As Exception

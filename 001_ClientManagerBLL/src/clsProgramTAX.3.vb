@@ -12,7 +12,7 @@ Partial Public Class clsProgramTAX
     ''' rows linked by GUID. A non-numeric sYear makes Convert.ToInt32 throw, and the exception is
     ''' rethrown.
     ''' </summary>
-    Private Sub DeleteTaxRecords(ByVal stTaxRec As stTaxRecord, dtFrom As Date, bDelClient As Boolean)
+    Friend Sub DeleteTaxRecords(ByVal stTaxRec As stTaxRecord, dtFrom As Date, bDelClient As Boolean)
         Dim iReturn As Integer
         Dim iloop As Integer
         Dim aTables(36) As String
@@ -361,7 +361,7 @@ Partial Public Class clsProgramTAX
     ''' remove the folder. An empty or Nothing result does nothing, and folders that no longer exist
     ''' are skipped.
     ''' </summary>
-    Private Sub DeleteIFAttachments(ByVal iref As Integer, ByVal sConn As String)
+    Friend Shared Sub DeleteIFAttachments(ByVal iref As Integer, ByVal sConn As String)
         Dim sSQL As String = "SELECT attachfolder, attachfilename FROM IF_ATTACHMENTS WHERE personno = " & iref.ToString
         Dim ControlDataTable As DataTable = clsClientM.ExecuteTable(sConn, sSQL, {})
         If ControlDataTable IsNot Nothing AndAlso ControlDataTable.Rows.Count > 0 Then

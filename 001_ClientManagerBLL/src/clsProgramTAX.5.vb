@@ -53,42 +53,42 @@ Partial Public Class clsProgramTAX
 
             '''addresses
             strSQL.Append("[ISS_AD1] = @AD1, ")
-            If String.IsNullOrEmpty(m_Address.Item(0).Address1) Then
+            If String.IsNullOrEmpty(m_Address(0).Address1) Then
                 prmSql(2) = Parameter("@AD1", String.Empty)
             Else
-                prmSql(2) = Parameter("@AD1", m_Address.Item(0).Address1)
+                prmSql(2) = Parameter("@AD1", m_Address(0).Address1)
             End If
 
             'address 2
             strSQL.Append("[ISS_AD2] = @AD2, ")
-            If String.IsNullOrEmpty(m_Address.Item(0).Address2) Then
+            If String.IsNullOrEmpty(m_Address(0).Address2) Then
                 prmSql(3) = Parameter("@AD2", String.Empty)
             Else
-                prmSql(3) = Parameter("@AD2", m_Address.Item(0).Address2)
+                prmSql(3) = Parameter("@AD2", m_Address(0).Address2)
             End If
 
             'address 3
             strSQL.Append("[ISS_AD3] = @AD3, ")
-            If String.IsNullOrEmpty(m_Address.Item(0).Address3) Then
+            If String.IsNullOrEmpty(m_Address(0).Address3) Then
                 prmSql(4) = Parameter("@AD3", String.Empty)
             Else
-                prmSql(4) = Parameter("@AD3", m_Address.Item(0).Address3)
+                prmSql(4) = Parameter("@AD3", m_Address(0).Address3)
             End If
 
             'address 4
             strSQL.Append("[ISS_AD4] = @AD4, ")
-            If String.IsNullOrEmpty(m_Address.Item(0).Address4) Then
+            If String.IsNullOrEmpty(m_Address(0).Address4) Then
                 prmSql(5) = Parameter("@AD4", String.Empty)
             Else
-                prmSql(5) = Parameter("@AD4", m_Address.Item(0).Address4)
+                prmSql(5) = Parameter("@AD4", m_Address(0).Address4)
             End If
 
             'postcode
             strSQL.Append("[ISS_PCODE] = @AD5 ")
-            If String.IsNullOrEmpty(m_Address.Item(0).Postcode) Then
+            If String.IsNullOrEmpty(m_Address(0).Postcode) Then
                 prmSql(6) = Parameter("@AD5", String.Empty)
             Else
-                prmSql(6) = Parameter("@AD5", m_Address.Item(0).Postcode)
+                prmSql(6) = Parameter("@AD5", m_Address(0).Postcode)
             End If
 
             ' The SET list already ends at ISS_PCODE with no trailing comma, so the REF assignment
@@ -486,9 +486,9 @@ Partial Public Class clsProgramTAX
                 ' A RepID of "N/A" or an empty RepID launches the program with the user code only.
                 ' Otherwise the argument is " -user!RepID".
                 If RepID <> "N/A" And RepID <> "" Then
-                    System.Diagnostics.Process.Start(AppLaunch, " -" & sUserCode & "!" & RepID)
+                    System.Diagnostics.Process.Start(AppLaunch, " -" & ClsUser.sUserCode & "!" & RepID)
                 Else
-                    System.Diagnostics.Process.Start(AppLaunch, " -" & sUserCode)
+                    System.Diagnostics.Process.Start(AppLaunch, " -" & ClsUser.sUserCode)
                 End If
             End If
 

@@ -439,7 +439,7 @@ Partial Public Class clsProgramVAT
                 If dbtable.Rows.Count > 0 Then
                     strSQL = "delete from [partners] where [part_repid] = @PARAM1"
                     params2(0) = Parameter("@PARAM1", sGUID)
-                    Dim iCount As Integer = ClientManager_DAL.clsClientM.ExecuteNonQuery(TAXConnectionString, strSQL, params2)
+                    Dim iCount As Integer = clsClientM.ExecuteNonQuery(TAXConnectionString, strSQL, params2)
                     If iCount > 0 Then
                         m_sInfo += iCount.ToString & " records deleted from [Partners]" & vbNewLine
                     End If
@@ -470,7 +470,7 @@ Partial Public Class clsProgramVAT
         End If
 
         strSQL = "Select top 1 " & sField & " from " & sTable
-        ExecuteTable2(ClientManager_DAL.clsClientM.TAXConnectionString, strSQL, LanviriaDatabase.TAX)
+        ExecuteTable2(clsClientM.TAXConnectionString, strSQL, LanviriaDatabase.TAX)
 
         Return True
 L0:
@@ -507,7 +507,10 @@ L0:
                                         info.sYear = dbtable.Rows(i)("taxyear").ToString
                                         infoList.Add(info)
 
-                                        DeleteTaxRecords(info, dtFrom, bDelClient)
+                                        ' The tax program deletes the records and reports what it did.
+                                        Dim oTax As New clsProgramTAX
+                                        oTax.DeleteTaxRecords(info, dtFrom, bDelClient)
+                                        m_sInfo &= oTax.InformationMessage
                                         allGUIDs.Add(.TAX)
                                     Catch ex As Exception
                                         Throw ex

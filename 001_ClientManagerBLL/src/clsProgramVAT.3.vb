@@ -178,7 +178,7 @@ Partial Public Class clsProgramVAT
 
             ' This runs before the loop below deletes this person's IF_Attachments rows.
             If bDelClient = True Then
-                Me.DeleteIFAttachments(stTaxRec.irefno, clsClientM.TRUSTSConnectionString)
+                clsProgramTAX.DeleteIFAttachments(stTaxRec.irefno, clsClientM.TRUSTSConnectionString)
             End If
 
             For iTableInd = 0 To 15

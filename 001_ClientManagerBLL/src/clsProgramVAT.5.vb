@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports ClientManager_BLL.iImportable
 Imports ClientManager_DAL.clsClientDatasets
 Imports CMDBClientLinks
 Imports CMDBOfficer

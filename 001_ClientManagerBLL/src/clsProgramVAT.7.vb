@@ -388,8 +388,11 @@ Public Class clsDebugInspector
                                        Optional ByVal WhereICameFrom As String = "")
 
     If Obj IsNot Nothing Then
-      Dim frmTester As New frmObjectViewer
-      frmTester.Obj = Obj
+      ' The object is shown as the one record of a list of its own type.
+      Dim frmTester As New frmDataViewer
+      Dim arrObj As Array = Array.CreateInstance(Obj.GetType, 1)
+      arrObj.SetValue(Obj, 0)
+      frmTester.Data = arrObj
 
       If Not String.IsNullOrEmpty(WhereICameFrom) Then
         frmTester.Text &= " - " & WhereICameFrom

@@ -2321,7 +2321,7 @@ Public Class clsServiceManager
             prdD = Split(Period, "-")
             If UBound(prdD) = 1 Then
                 If IsDate(prdD(0)) And IsDate(prdD(1)) Then
-                    xReturnDate = Format(Day(InitialDate), "00") & "/" & Format(Month(InitialDate), "00") & "/" & Format(Year(CDate(prdD(1))), "0000")
+                    xReturnDate = Format(DateAndTime.Day(InitialDate), "00") & "/" & Format(Month(InitialDate), "00") & "/" & Format(Year(CDate(prdD(1))), "0000")
                     'There should be a delta of one year between the return date and the initial date passed.
                     If xReturnDate < CDate(prdD(1)) Then
                         mReturn = DateAdd("yyyy", 1, xReturnDate)
@@ -2333,7 +2333,7 @@ Public Class clsServiceManager
         Else
             'The year passed is the end of the period.  Hence the deadlines for a service will be for that
             'respective year
-            xReturnDate = Format(Day(InitialDate), "00") & "/" & Format(Month(InitialDate), "00") & "/" & CLng(Period)
+            xReturnDate = Format(DateAndTime.Day(InitialDate), "00") & "/" & Format(Month(InitialDate), "00") & "/" & CLng(Period)
             Dim xFinishDate As Date = "05/04/" & Format(CLng(Period), "0000")
 
             If xReturnDate < xFinishDate Then
