@@ -12,11 +12,6 @@ Partial Public Class FrmPersonMaintain
 
 #Region "Declarations"
     ' Usage - to be used together with mode value so that full key availaible if required
-    Public Property Is_Download As Boolean
-
-    Public Property OfficerKey As Integer
-
-    Public Property PSCDownload As DataRow
 #End Region
 
     ''' <summary>

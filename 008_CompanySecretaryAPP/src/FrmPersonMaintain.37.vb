@@ -41,15 +41,6 @@ Partial Public Class FrmPersonMaintain
         PSC=11
     End Enum
 
-    Public Enum CloseType
-        QUIT = 0
-        QUITWithReflect = 1
-        SAVE = 2
-        CANCEL = 3
-        FATAL = 4
-        UNKNOWN = 5
-    End Enum
-
     ''' <summary>
     ''' DONOTUSE holds 0, the value any unassigned OfficerType has.
     ''' </summary>

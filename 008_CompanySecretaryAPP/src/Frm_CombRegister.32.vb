@@ -13,7 +13,6 @@ Partial Public Class frm_CombRegister
     ''' </summary>
     ''' <remarks></remarks>
 
-    Private WithEvents tbl_CombinedRegister As ds_ClientManager.CombinedRegisterDataTable
 
 #End Region
 

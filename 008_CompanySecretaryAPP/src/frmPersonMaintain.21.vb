@@ -593,7 +593,6 @@ Partial Public Class FrmPersonMaintain
 
     Dim SharesKey As Long = 0
     Dim fAccOfficeRef As String = String.Empty
-    Public Property pOfficer As ClientManager_BLL.CVOfficers = Nothing
 
     Dim _Is_Download As Boolean = False
     Dim m_Previous As Boolean = False

@@ -17,7 +17,6 @@ Partial Public Class frm_CombRegister
     'EXTERNAL FORM CONTROLS
 
     'LOCAL ELEMENTS 
-    Private WithEvents tbl_CombinedRegister_Orig As ClientManager_DAL.ds_ClientManager.CombinedRegisterDataTable
 #Region "SAVE DATA"
     ''' <summary>
     ''' ColumnChanges is ByRef. When it is Nothing, it is computed from the form input and handed

@@ -4,6 +4,7 @@ Imports System.IO
 Imports System.Data.OleDb
 Imports Microsoft.VisualBasic.FileIO
 Imports ClientManager_BLL
+Imports ClientManager_DAL
 Imports ClientManager_BLL.ClientStoreBLL
 Imports ClientManager_BLL.clsLanviRiaADBChanges
 Imports CompanySecretary_APP.File_Update_DAL

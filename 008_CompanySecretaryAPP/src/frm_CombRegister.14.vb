@@ -589,23 +589,6 @@ Partial Public Class frm_CombRegister
             End If
         End If
     End Sub
-    Private Sub bt_Sail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bt_Sail.Click
-
-        ' SAIL opens only when the save check passes and no date re-edit or fatal error is
-        ' pending. Is_LLP is passed so the dialog matches the current type.
-        If Me.CheckSave(1) Then
-            If ReEditDateValues = False And Not FATAL_ERROR Then
-                With frmSAIL
-                    .Is_LLP = Is_LLP
-
-                    .ShowDialog()
-                    .Dispose()
-                End With
-
-
-            End If
-        End If
-    End Sub
     Private Sub setShareButtonsDisable(ByVal Benable As Boolean)
 
 

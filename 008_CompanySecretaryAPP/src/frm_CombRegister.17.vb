@@ -10,7 +10,6 @@ Partial Public Class frm_CombRegister
     Inherits System.Windows.Forms.Form
 
 #Region "Class Variables"
-    Private _Is_Download As Boolean = False
     Dim clsReg As ClientManager_BLL.ClsRegistration = New ClientManager_BLL.ClsRegistration
     Dim bEdit As Boolean = False
     Private Session_Changes As New List(Of String)
@@ -77,7 +76,6 @@ Partial Public Class frm_CombRegister
     Private bHiding As Boolean = False
     Private oPBO As New ClientManager_BLL.Presenter_BO
     Private oPBLL As New ClientManager_BLL.Presenter_BLL
-    Private isCoSecAdded As Boolean = False
 
     ''' <summary>
     ''' Shows the confirm and filed flags for company name, registered office, accounts reference
@@ -528,14 +526,6 @@ Partial Public Class frm_CombRegister
 
 #End Region
 
-    Dim _Is_New As Boolean = False
-
-    Dim _DownloadCancelled As Boolean = False
-
-    Private _MyMode As Modes = Modes.EXISTING_CLIENT
-
-    Private _Is_LLP As Boolean = False
-
 #Region "Class Property Declarations"
 
     ''' <summary>
@@ -545,8 +535,6 @@ Partial Public Class frm_CombRegister
     Property tbl_CombinedRegister_Orig() As New ClientManager_DAL.ds_ClientManager.CombinedRegisterDataTable
 
     Public tbl_CombinedRegister_OrgCopy As New ClientManager_DAL.ds_ClientManager.CombinedRegisterDataTable
-    Private _MyPreviousName As String = ""
-    Private _NoCurrent_RegAddress As Boolean = True
     Dim tb_CareOf As New TextBox
     ''' <summary>
     ''' Starts True, so change events raised while the designer code runs are ignored until the

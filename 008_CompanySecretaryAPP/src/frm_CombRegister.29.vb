@@ -15,11 +15,9 @@ Partial Public Class frm_CombRegister
 #End Region
 #Region "Private tables"
 
-    Private Property tbl_CombinedRegister As ClientManager_DAL.ds_ClientManager.CombinedRegisterDataTable
 
 #End Region
 #Region "Variables"
-    Public Property Is_Download As Boolean
 #End Region
 
 

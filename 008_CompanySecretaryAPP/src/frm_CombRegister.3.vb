@@ -30,9 +30,8 @@ Partial Public Class frm_CombRegister
     End Property
     Public Property DownloadCancelled As Boolean
 
-    Public Property MyMode As Modes
+    Public Property MyMode As Modes = Modes.EXISTING_CLIENT
     Public Property MyCompanyDetails As CompanyDetails
-    Public Property Is_LLP As Boolean
     Public Property Is_Guarantee As Boolean
 
 
@@ -96,9 +95,6 @@ Partial Public Class frm_CombRegister
 
 #Region "dt"
 
-    Private Property tbl_CombinedRegister As ds_ClientManager.CombinedRegisterDataTable
-
-    Private Property tbl_CombinedRegister_Orig As ds_ClientManager.CombinedRegisterDataTable
 
 #End Region
 
@@ -106,7 +102,7 @@ Partial Public Class frm_CombRegister
 
 #Region "All other variables"
 
-    Private Property MyPreviousName As String
+    Private Property MyPreviousName As String = ""
 
     Public Property EntityType As String
         Get
@@ -120,8 +116,6 @@ Partial Public Class frm_CombRegister
 #Region "Countries List"
 
 #End Region
-
-    Protected Property NoCurrent_RegAddress As Boolean
 
     Public Property CosecView As Boolean
 

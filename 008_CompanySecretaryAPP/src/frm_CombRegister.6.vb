@@ -6,12 +6,11 @@ Imports CompanySecretary_APP.General
 Partial Public Class frm_CombRegister
     Inherits System.Windows.Forms.Form
 
-    Private Property tbl_CombinedRegister As ds_ClientManager.CombinedRegisterDataTable
     ''' <summary>
     ''' True when the client has no contact row, so the register row carries a blank registered
     ''' address.
     ''' </summary>
-    Protected Property NoCurrent_RegAddress As Boolean
+    Protected Property NoCurrent_RegAddress As Boolean = True
 
     ''' <summary>
     ''' Loads the selected client into a single new row of tbl_CombinedRegister. Returns False once
