@@ -1,0 +1,16 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+
+' General information about the program (My.Application.Info: the Software Information page, the R64_8 output).
+
+<Assembly: AssemblyTitle("Lanviria Practice Manager")>
+<Assembly: AssemblyDescription("Lanviria Practice Manager")>
+<Assembly: AssemblyCompany("Lanviria")>
+<Assembly: AssemblyProduct("Lanviria Practice Manager")>
+<Assembly: AssemblyCopyright("Copyright © Lanviria")>
+<Assembly: AssemblyTrademark("")>
+
+<Assembly: ComVisible(False)>
+
+<Assembly: AssemblyVersion("1.0.0.0")>
+<Assembly: AssemblyFileVersion("1.0.0.0")>
