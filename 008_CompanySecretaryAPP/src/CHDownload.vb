@@ -7,6 +7,7 @@ Imports CompanySecretary_APP.General
 Imports CompanySecretary_APP.General.Helpers
 Imports CompanySecretary_APP.General.CustomerGlobal
 Imports CompanySecretary_APP.CHOutputClasses
+Imports CompanyData = CompanySecretary_APP.CHFilerClasses.CompanyData
 
 ''' <summary>
 ''' Constructing with a CAC and registration number performs the whole download. Results are read

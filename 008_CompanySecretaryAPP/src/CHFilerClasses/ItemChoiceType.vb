@@ -1,0 +1,13 @@
+Namespace CHFilerClasses
+    ''' <summary>
+    ''' Names the element GetSubmissionStatus.Item is written as.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://xmlgw.companieshouse.gov.uk", IncludeInSchema:=False)> _
+    Public Enum ItemChoiceType
+        CompanyNumber
+
+        SubmissionNumber
+    End Enum
+End Namespace

@@ -1,0 +1,15 @@
+Namespace CHFilerClasses
+    ''' <summary>
+    ''' Names the element each CompanyDataShareholdingsShareholdersName.Items entry was read from.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://xmlgw.companieshouse.gov.uk", IncludeInSchema:=False)> _
+    Public Enum ItemsChoiceType2
+        CorporateName
+
+        Forename
+
+        Surname
+    End Enum
+End Namespace

@@ -1,0 +1,10 @@
+Namespace CHFilerClasses
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://xmlgw.companieshouse.gov.uk")> _
+    Public Enum MemberReturnTypeDesignatedInd
+        [true]
+
+        [false]
+    End Enum
+End Namespace

@@ -1,0 +1,14 @@
+Namespace CHFilerClasses
+
+    ''' <summary>
+    ''' Details of a charge in a status reply; the program reads none of them.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Diagnostics.DebuggerStepThroughAttribute(), _
+     System.ComponentModel.DesignerCategoryAttribute("code"), _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://xmlgw.companieshouse.gov.uk")> _
+    Public Class SubmissionStatusStatusChargeDetails
+    End Class
+
+End Namespace

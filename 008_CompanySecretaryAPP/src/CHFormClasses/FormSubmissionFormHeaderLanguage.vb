@@ -1,0 +1,8 @@
+Namespace CHFormClasses
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://xmlgw.companieshouse.gov.uk/Header")> _
+    Public Enum FormSubmissionFormHeaderLanguage
+        EN
+    End Enum
+End Namespace

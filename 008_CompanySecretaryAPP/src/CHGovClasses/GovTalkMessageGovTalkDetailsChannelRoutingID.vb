@@ -1,0 +1,14 @@
+Namespace CHGovClasses
+
+    ''' <summary>
+    ''' An ID of a channel routing entry; the program sends none and reads none.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "2.0.50727.3038"), _
+     System.SerializableAttribute(), _
+     System.Diagnostics.DebuggerStepThroughAttribute(), _
+     System.ComponentModel.DesignerCategoryAttribute("code"), _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.govtalk.gov.uk/CM/envelope")> _
+    Public Class GovTalkMessageGovTalkDetailsChannelRoutingID
+    End Class
+
+End Namespace
