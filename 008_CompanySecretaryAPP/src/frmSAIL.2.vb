@@ -12,13 +12,13 @@ Partial Public Class frmSAIL
     ''' Set by the caller before showing the form; it switches layout, form names and report files
     ''' to the LLP variants.
     ''' </summary>
-    Property Is_LLP As Boolean
+    Property Is_LLP As Boolean = False
 
 
-    Private Property tbl_SAIL As ds_ClientManager.SAILDataTable
-    Private Property tbl_SAIL_Orig As ds_ClientManager.SAILDataTable
-    Protected Property NoCurrent_SAIL As Boolean
-    Protected Property IsPROOF As Boolean 'NOTE: WHEN PROOF - CAPACITATION PROTECTED.
+    Private Property tbl_SAIL As New ds_ClientManager.SAILDataTable
+    Private Property tbl_SAIL_Orig As New ds_ClientManager.SAILDataTable
+    Protected Property NoCurrent_SAIL As Boolean = True
+    Protected Property IsPROOF As Boolean = False 'NOTE: WHEN PROOF - CAPACITATION PROTECTED.
 
     Private Sub frm_SAIL_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 

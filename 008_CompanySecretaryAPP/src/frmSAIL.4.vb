@@ -1,4 +1,5 @@
-Imports ClientManager_BLL.ClientManagerDALTableAdapters
+Imports ClientManager_DAL.ds_ClientManagerTableAdapters
+Imports CompanySecretary_APP.General
 Imports ClientManager_BLL
 Imports ClientManager_DAL
 

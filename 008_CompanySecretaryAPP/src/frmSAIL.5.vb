@@ -5,17 +5,12 @@ Imports CompanySecretary_APP.CHFilerClasses
 Partial Public Class frmSAIL
     Inherits frm_Master_Basic
 
-    Dim _Is_LLP As Boolean = False
 
     Dim oSAILBLL As New ClientManager_BLL.SAILBLL
 
-    Dim _tbl_SAIL As New ClientManager_DAL.ds_ClientManager.SAILDataTable
-    Dim _tbl_SAIL_Orig As New ClientManager_DAL.ds_ClientManager.SAILDataTable
-
-    Dim _NoCurrent_SAIL As Boolean = True
 
 
-    Private _IsPROOF As Boolean = False
+
 
     ''' <summary>
     ''' Each register has a main box plus an _AD03 and an _AD04 box. Checking the main box clears

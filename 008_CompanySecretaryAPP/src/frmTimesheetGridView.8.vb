@@ -195,19 +195,6 @@ Partial Public Class frmTimesheetGridView
     End Sub
 
 
-    Enum ValidationMessage
-        NoError
-        MissingClientDetails
-        MissingDisbursement
-        MissingNonChargeable
-        MissingJobCode
-        MissingType
-        DateRange
-        MissingUnits
-        MissingAmount
-        InvalidTotalTime
-    End Enum
-
     ''' <summary>
     ''' Values start at 1, so an unset (zero) ViewType matches no member.
     ''' </summary>
