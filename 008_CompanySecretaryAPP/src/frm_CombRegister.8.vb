@@ -1,5 +1,4 @@
-Imports ClientManager_DAL.ClientManagerDALTableAdapters
-Imports ClientManager_DAL.CompanySecretaryDALTableAdapters
+Imports ClientManager_DAL.ds_ClientManagerTableAdapters
 Imports ClientManager_BLL
 Imports ClientManager_DAL
 Imports System.ServiceModel
