@@ -14,6 +14,27 @@ Public Enum PSCChangeRowType
     Initial = 8
     NoPSC = 9
     Unidentified = 10
+    ' The names 008 gives the same rows: all rows, PSC rows, and statement notifications and
+    ' withdrawals (company-level rows of type 2 file a PSC08, of type 3 a PSC09).
+    AllTypes = None
+    Change = PSCRow
+    PSCEntity = PSCRow
+    Statement = StatementRow
+    StatementNotification = StatementRow
+    Notification = StatementRow
+    EntityAdded = StatementRow
+    ManualStatement = StatementRow
+    Withdrawal = WithdrawalRow
+    StatementWithdrawal = WithdrawalRow
+    CHSaveSuccess = WithdrawalRow
+    CompanyStatement = CompanyStatementRow
+    CompanyStatementNotification = CompanyStatementRow
+    CompanyStatementWithdrawal = CompanyWithdrawalRow
+    ' Row kinds 008 tests for that no row of the log is written as.
+    PSCCeased = 11
+    Intervening_Officer = 12
+    Undertied = 13
+    PSCAdded = 14
 End Enum
 
 Public Enum PSCType

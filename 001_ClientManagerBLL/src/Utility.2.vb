@@ -484,6 +484,18 @@ Public Class Utility
         Activate
         DeAuthorise
         Status
+        ' The names the 64-8 screens and CHOutput_64_8Details use for the same submissions.
+        Activation = Activate
+        ActivationRequest = Activate
+        Authorisation = Authorise
+        AuthorisationRequest = Authorise
+        SubmitAuthorise = Authorise
+        DeActivate = DeAuthorise
+        DeActivation = DeAuthorise
+        DeActivationRequest = DeAuthorise
+        ReAuthorisationRequest = ReAuthorise
+        Submit = ReAuthorise
+        StatusRequest = Status
     End Enum
 
     Public Enum MessageType
@@ -496,6 +508,12 @@ Public Class Utility
         PAYE
         CIS
         SA
+        ' The names CHOutput_64_8Details and the 64-8 screens use; IT goes with PAYE, as CIS does.
+        R64_8_IT = CIS
+        CorporationTax = CT
+        R64_8_CT = CT
+        R64_8_PAYE = PAYE
+        R64_8_SA = SA
     End Enum
 
     Public Enum CompanyFields
@@ -526,6 +544,55 @@ Public Class Utility
         YearEnd
         CompanyStatement
         CompanyStatementAppliesFrom
+        ' Further fields the download comparisons of 008 name.
+        CoRegNum
+        AccountsNextDue
+        AccountsNextMadeUpTo
+        YearEndDate
+        DissolvedDate
+        RO
+        AccountingRef
+        LastAnnualReturnDate
+        AccountsLastMadeUpTo
+        NextAnnualReturnDue
+        NextAnnualReturnMadeUpTo
+        Incorporation
+        Statement
+        Place_Of_Reg
+        Company_Type
+        EntityType
+        SICCode1
+        SICCode2
+        SICCode3
+        SICCode4
+        AccountsStatus
+        AccountsStatusDateFrom
+        RegisteredNo
+        PostTown
+        AddressBlock
+        DateOfIncorporation
+        LastAccountsMadeUpTo
+        NextAccountsMadeUpTo
+        NextAccountsDue
+        RegOfficeAddr
+        PREG
+        LAST_ACCS_MADE_UP_TO
+        NEXT_ACCS_MADE_UP_TO
+        NEXT_ACCS_DUE
+        LAST_AR_MADE_UP_TO
+        NEXT_AR_DUE
+        NEXT_AR_MADE_UP_TO
+        MEM_LIST_DATE
+        INC_DATE
+        DIS_DATE
+        SIC_CODE_1
+        SIC_CODE_2
+        SIC_CODE_3
+        SIC_CODE_4
+        YE
+        REG_NO
+        PSCREGISTERSTATEMENT
+        PSCREGISTERLASTCHANGED
     End Enum
 
     Public Enum ShareFields
@@ -535,6 +602,10 @@ Public Class Utility
         Description
         Currency
         Type
+        ' Further fields the download comparisons of 008 name.
+        ShareClass
+        CHCurrency
+        PrescribedParticularsOfVotingRights
     End Enum
 
     Public Enum OfficerFields
@@ -577,6 +648,57 @@ Public Class Utility
         RegNo
         isEEA
         DesignatedInd
+        ' Further fields the download comparisons of 008 name.
+        Name
+        RegisteredNo
+        Forenames
+        OfficerAddressType
+        Notified
+        Ceased
+        RegOffice
+        OfficerAddress
+        Appointment
+        ServiceAddress
+        Officer_DOB
+        OfficerLegalForm
+        OfficerGovLaw
+        OfficerOccupation
+        OfficerIsCorporate
+        OfficerTitle
+        OfficerRegNo
+        OfficerPlaceOfReg
+        OfficerAppointed
+        OfficerResigned
+        OfficerDOB
+        OfficerDesignatedInd
+        OfficerNationality
+        OfficerForename
+        OfficerIsHuman
+        AppointedOn
+        OfficeLine1
+        ORLine1
+        OfficerServiceAddressType
+        ServiceAddressType
+        ResignedOn
+        IsDesignatedMember
+        eea
+        ResidentialAddress
+        RegisteredAddress
+        OfficerResidentialAddress
+        OfficerRegisteredAddress
+        Date_Left
+        Appointed_Date
+        CorporateName
+        Designated_Member
+        Within_EEA
+        Goverining_Law
+        Legal_Form
+        Place_of_Registration
+        CompanyRegNo
+        PSCFrom
+        PSCTo
+        GoverningLaw
+        RegOfficeAddress
     End Enum
 
 
@@ -609,6 +731,26 @@ Public Class Utility
         isEEA
         ResidentialAddress
         BusinessAddress
+        ' Further fields the download comparisons of 008 name.
+        Name
+        Forenames
+        Countryofres
+        Residential_Address
+        Company
+        CompanyPlaceRegistered
+        CompanyLegalForm
+        CompanyLawGoverned
+        OfficerTitle
+        ServiceAddressPostcode
+        OfficerNationality
+        CorporateName
+        GoverningLaw
+        PlaceOfRegistration
+        ResLine1
+        SecLine1
+        Nationality2
+        PersosnOrganisationAddress
+        Default_Occupation
     End Enum
 
 
@@ -640,6 +782,47 @@ Public Class Utility
         ServiceAddressPSC
         ResiAddressType
         ResidentialAddressPSC
+        ' Further fields the download comparisons of 008 name.
+        ConditionF1
+        ConditionO1
+        ConditionF2
+        ConditionO2
+        ConditionF3
+        ConditionO3
+        ConditionF4
+        ConditionO4
+        ConditionF5
+        SignificantInfluenceTrustFirm
+        NatureOfControl
+        VotingRights
+        RightToAppoint
+        SignificantInfluence
+        Service_Address
+        Same_As_ServiceAddress
+        Same_As_Registered_Office_Address
+        None
+        CessationDate
+        PSC_DateCeased
+        PSCRepresentees
+        DateCame
+        DateCeased
+        LinkedToEntity
+        LinkedTo
+        PSCAddressType
+        FilingStatus
+        TrusteeOrFirm
+        FirmCondition1
+        TrustCondition1
+        PSCCondition1
+        FirmCondition2
+        TrustCondition2
+        PSCCondition2
+        FirmCondition3
+        TrustCondition3
+        PSCCondition3
+        FirmCondition4
+        TrustCondition4
+        PSCCondition4
     End Enum
 
 
