@@ -84,8 +84,8 @@ Partial Public Class General_ChangesFactory
         ' row keep whatever they already held.
         Crystal_WorkRow_InOut.SA_Add1 = CustomerGlobal.RegOfficeText
 
-        oServiceAddress.Item = CHFilerClasses.ServiceAddressTypeSameAsRegisteredOffice.@true
-        oServiceAddressType.Item = CHFilerClasses.ServiceAddressTypeSameAsRegisteredOffice.@true
+        oServiceAddress.Item = CHFilerClasses.ServiceAddressTypeSameAsRegisteredOffice.[true]
+        oServiceAddressType.Item = CHFilerClasses.ServiceAddressTypeSameAsRegisteredOffice.[true]
 
 
         Try
@@ -319,7 +319,7 @@ Partial Public Class General_ChangesFactory
     ' When the residential address did change, the flag stays False and the element is left out of
     ' the filing.
     If Not ResidentialAddressChanged_In Then
-      oServiceAddress.ResidentialAddressUnchangedInd = CHFilerClasses.PersonChangeDetailsServiceAddressResidentialAddressUnchangedInd.@true
+      oServiceAddress.ResidentialAddressUnchangedInd = CHFilerClasses.PersonChangeDetailsServiceAddressResidentialAddressUnchangedInd.[true]
       oServiceAddress.ResidentialAddressUnchangedIndSpecified = True
       Crystal_WorkRow_InOut.ConfirmNoResAddressChange = True
     Else

@@ -2046,28 +2046,31 @@ Public Class General_AnnualReturn
     ''' grows with the square of the count. Empty input returns Nothing.
     ''' </summary>
     Private Function CollapseShareHoldingsForXML(ByVal pShareholdings() As CompanySecretary_APP.CHFilerClasses.AnnualReturnShareholdings) As CompanySecretary_APP.CHFilerClasses.AnnualReturnShareholdings()
+        ' A local array: inside the function its own name with an index is a call, not an element.
+        Dim Collapsed() As CompanySecretary_APP.CHFilerClasses.AnnualReturnShareholdings
         Dim i, a, c As Long
         Dim x As Boolean = False
         For i = 0 To pShareholdings.Length - 1
             x = False
 
             If i = 0 Then
-                ReDim CollapseShareHoldingsForXML(0)
-                CopyHolding(pShareholdings(0), CollapseShareHoldingsForXML(0))
+                ReDim Collapsed(0)
+                CopyHolding(pShareholdings(0), Collapsed(0))
             Else
-                For a = 0 To CollapseShareHoldingsForXML.Length - 1
-                    If HoldingsMatch(pShareholdings(i), CollapseShareHoldingsForXML(a)) = True Then
+                For a = 0 To Collapsed.Length - 1
+                    If HoldingsMatch(pShareholdings(i), Collapsed(a)) = True Then
                         x = True
                         Exit For
                     End If
                 Next
                 If x = False Then
-                    Dim y As Long = CollapseShareHoldingsForXML.Length
-                    ReDim Preserve CollapseShareHoldingsForXML(y)
-                    CopyHolding(pShareholdings(i), CollapseShareHoldingsForXML(y))
+                    Dim y As Long = Collapsed.Length
+                    ReDim Preserve Collapsed(y)
+                    CopyHolding(pShareholdings(i), Collapsed(y))
                 End If
             End If
         Next
+        Return Collapsed
     End Function
 
     ''' <summary>

@@ -380,7 +380,7 @@ Partial Public Class General_ChangesFactory
         If CompanyRefno = Nothing Then
             mResult = False
         Else
-            If CompanyRefno = Nothing Then CompanyRefno = General.General_SelectedClient.RefNo
+            If CompanyRefno = Nothing Then CompanyRefno = General_SelectedClient.RefNo
             Dim PSCHeader As New clsPSCCompanyHeader(CompanyRefno)
             ' LLPCS01 is chosen only when PMDebugVersion is set. Otherwise an LLP also gets
             ' CS01.
@@ -399,7 +399,7 @@ Partial Public Class General_ChangesFactory
             AddCompanyFields(PSCHeader, FormsLevelDictionary)
             ' Client name and RefNo come from the selected client, while the company fields
             ' come from the header built on CompanyRefno.
-            FormActions_O.Add(New General.FormAction With {.FormClient = General_SelectedClient.ClientName, .FormKey = "0", .UseThis_RefNo = CInt(General.General_SelectedClient.RefNo), .FormName = FormName, .FormDescription = FormDescription, .Form_PDF_Printed = False, .FormCrystalReportName = "PSC", .FormCrystalTable = Nothing, .Form_CH_FilerTransport = Nothing, .Form_CH_Sent = False, .Form_CH_FilerFields = FormsLevelDictionary, .CommitToRegisterOnly = False})
+            FormActions_O.Add(New General.FormAction With {.FormClient = General_SelectedClient.ClientName, .FormKey = "0", .UseThis_RefNo = CInt(General_SelectedClient.RefNo), .FormName = FormName, .FormDescription = FormDescription, .Form_PDF_Printed = False, .FormCrystalReportName = "PSC", .FormCrystalTable = Nothing, .Form_CH_FilerTransport = Nothing, .Form_CH_Sent = False, .Form_CH_FilerFields = FormsLevelDictionary, .CommitToRegisterOnly = False})
         End If
         Return mResult
     End Function

@@ -242,11 +242,11 @@ Partial Public Class General_ChangesFactory
             ' The change must name this column and its isChanged value must equal StateIn. Both
             ' modes use the same test, and any other mode leaves obj Nothing, so the result is
             ' False.
-            obj = ColumnChangesIn.Find(Function(p) p.ColumnName = ColumNameIn AndAlso p.isChanged = StateIn)
+            obj = ColumnChangesIn.Find(Function(p) p.ColumName = ColumNameIn AndAlso p.NewValue = StateIn)
         End If
 
         If ModeIn = "EDIT-MODE" Then
-            obj = ColumnChangesIn.Find(Function(p) p.ColumnName = ColumNameIn AndAlso p.isChanged = StateIn)
+            obj = ColumnChangesIn.Find(Function(p) p.ColumName = ColumNameIn AndAlso p.NewValue = StateIn)
         End If
 
         If obj IsNot Nothing Then

@@ -118,7 +118,7 @@ Partial Public Class frmCommunicationsCommunicator
     Private Sub btn_Underline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Underline.Click
         SetStyleImage(btn_Underline, 2)
     End Sub
-    Private Function SetFontStyle() As Integer
+    Private Function SetFontStyle() As FontStyle
         Dim FontStyle As Integer = 0
         ' The flags add up like the FontStyle values: Bold 1, Italic 2, Underline 4. For example,
         ' bold and underline on gives 5.

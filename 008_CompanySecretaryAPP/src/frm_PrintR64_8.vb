@@ -84,7 +84,7 @@ Public Class frm_PrintR64_8
       Dim sUTR As String
       ' A UTR whose first three characters are underscores is shown as blank. A ticked
       ' self-assessment panel will then report it as missing unless "not issued" is ticked.
-      If Left(ClientDetail.UTR, 3) = "___" Then
+      If Microsoft.VisualBasic.Left(ClientDetail.UTR, 3) = "___" Then
         sUTR = ""
       Else
         sUTR = ClientDetail.UTR

@@ -856,7 +856,7 @@ ProcEnd:
                     If Not String.IsNullOrEmpty(NzString(m_Changes("RCountry"), "").Trim) Then
                         ' The country-of-residence text is kept so it can stand in for the
                         ' residential country name when that code is not a schema country.
-                        m_Country = CountryText(m_Changes("RCountry").ToString.Trim)
+                        m_Country = get_CountryText(m_Changes("RCountry").ToString.Trim)
                         .WriteElementString("CountryOfResidence", m_Country)
                     End If
                     .WriteStartElement("ResidentialAddress")

@@ -1704,7 +1704,7 @@ Namespace CHFiler
             Dim pRegFlags As CHFlags
 
             ' Same CV check query as CurrentPSCs, keyed on CompanyRefNo.
-            CHPSCs = CLBLL.bo_Get_PSCsCheckData(0, 0, CompanyRefNo)
+            CHPSCs = CLBLL.bo_Get_PSCsCheckData(0, 0, CompanyRefNo, False)
 
             CVLog = clsPSCChangeManager.CompanyLevelChangeHistory(CompanyRefNo)
             Dim Corporate As Boolean

@@ -529,19 +529,19 @@ Namespace CHFilerClasses
                             If TypeOf Me.Officer(iRec).Item Is DirectorReturnType Then
                                 Dim TempType As New CompanySecretary_APP.CHFilerClasses.DirectorReturnType
                                 TempType = (CType(Me.Officer(iRec).Item, DirectorReturnType))
-                                Dim DirectorValidation As New CompanySecretary_APP.CH_Validations.DirectorReturnValidation(TempType)
+                                Dim DirectorValidation As New CompanySecretary_APP.CHFilerClasses.DirectorReturnValidation(TempType)
                                 RecSaved = DirectorValidation.Validate(ErrListInOut)
                                 If RecSaved = True Then
                                     PartlyFiled = True
                                 End If
                             ElseIf TypeOf Me.Officer(iRec).Item Is SecretaryReturnType Then 'Person
-                                Dim SecretaryValidation As New CompanySecretary_APP.CH_Validations.SecretaryReturnValidation(CType(Me.Officer(iRec).Item, SecretaryReturnType))
+                                Dim SecretaryValidation As New CompanySecretary_APP.CHFilerClasses.SecretaryReturnValidation(CType(Me.Officer(iRec).Item, SecretaryReturnType))
                                 RecSaved = SecretaryValidation.Validate(ErrListInOut)
                                 If RecSaved = True Then
                                     PartlyFiled = True
                                 End If
                             ElseIf TypeOf Me.Officer(iRec).Item Is MemberReturnType Then
-                                Dim MemberValidation As New CompanySecretary_APP.CH_Validations.MemberReturnValidation(CType(Me.Officer(iRec).Item, MemberReturnType))
+                                Dim MemberValidation As New CompanySecretary_APP.CHFilerClasses.MemberReturnValidation(CType(Me.Officer(iRec).Item, MemberReturnType))
                                 RecSaved = MemberValidation.Validate(ErrListInOut)
                                 If RecSaved = True Then
                                     PartlyFiled = True
@@ -590,7 +590,7 @@ Namespace CHFilerClasses
                 '1
                 If Not IsNothing(Me.Shareholdings) Then
                     ' Shareholdings are optional and are checked only when present.
-                    Dim tempValidateObj As New CompanySecretary_APP.CH_Validations.ShareholdingsValidation(Shareholdings)
+                    Dim tempValidateObj As New CompanySecretary_APP.CHFilerClasses.ShareholdingsValidation(Shareholdings)
                     RecSaved = tempValidateObj.Validate(ErrListInOut)
                     If RecSaved = True Then
                         PartlyFiled = True
@@ -604,7 +604,7 @@ Namespace CHFilerClasses
                 If Not IsNothing(Me.StatementOfCapital) Then
                     ' Capital errors are not followed by an END_OF_BLOCK heading, unlike the other
                     ' sections.
-                    Dim tempValidateObj As New CompanySecretary_APP.CH_Validations.StatementOfCapitalValidation(StatementOfCapital)
+                    Dim tempValidateObj As New CompanySecretary_APP.CHFilerClasses.StatementOfCapitalValidation(StatementOfCapital)
                     RecSaved = tempValidateObj.Validate(ErrListInOut)
                     If RecSaved = True Then
                         PartlyFiled = True
@@ -666,20 +666,20 @@ Namespace CHFilerClasses
             For Each _Item As Object In Officers_In
                 If _Item IsNot Nothing AndAlso TypeOf _Item Is AnnualReturnOfficer Then
                     If TypeOf Officer(iRec).Item Is DirectorReturnType Then
-                        Dim DirectorValidation As New CompanySecretary_APP.CH_Validations.DirectorReturnValidation(CType(Officer(iRec).Item, DirectorReturnType))
+                        Dim DirectorValidation As New CompanySecretary_APP.CHFilerClasses.DirectorReturnValidation(CType(Officer(iRec).Item, DirectorReturnType))
                         Dim TempRes As Boolean = DirectorValidation.Validate(ErrListInOut)
                         If TempRes = True Then
                             Result = True
                         End If
 
                     ElseIf TypeOf _Item Is SecretaryReturnType Then 'Person
-                        Dim SecretaryValidation As New CompanySecretary_APP.CH_Validations.SecretaryAppointmentValidation(CType(Officer(iRec).Item, SecretaryAppointmentType))
+                        Dim SecretaryValidation As New CompanySecretary_APP.CHFilerClasses.SecretaryAppointmentValidation(CType(Officer(iRec).Item, SecretaryAppointmentType))
                         Dim TempRes As Boolean = SecretaryValidation.Validate(ErrListInOut)
                         If TempRes = True Then
                             Result = True
                         End If
                     ElseIf TypeOf _Item Is MemberReturnType Then
-                        Dim MemberValidation As New CompanySecretary_APP.CH_Validations.MemberAppointmentValidation(CType(Officer(iRec).Item, MemberAppointmentType))
+                        Dim MemberValidation As New CompanySecretary_APP.CHFilerClasses.MemberAppointmentValidation(CType(Officer(iRec).Item, MemberAppointmentType))
                         Dim TempRes As Boolean = MemberValidation.Validate(ErrListInOut)
                         If TempRes = True Then
                             Result = True

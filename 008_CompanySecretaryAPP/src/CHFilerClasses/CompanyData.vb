@@ -382,7 +382,7 @@ Public Class CompanyData
             oRegisteredOfficeAddress = Me.RegisteredOfficeAddress
             If Not oRegisteredOfficeAddress Is Nothing Then
                 .RO_CareOfName = oRegisteredOfficeAddress.CareofName
-                .RO_Country = General.Helpers.CountryText(oRegisteredOfficeAddress.Country)
+                .RO_Country = General.Helpers.get_CountryText(oRegisteredOfficeAddress.Country)
                 .RO_County = oRegisteredOfficeAddress.County
                 .RO_Postcode = oRegisteredOfficeAddress.Postcode
                 .RO_PostTown = oRegisteredOfficeAddress.PostTown
@@ -397,7 +397,7 @@ Public Class CompanyData
             SailAddress = Me.SailAddress
             If Not SailAddress Is Nothing Then
                 .SAIL_CareOfName = SailAddress.CareofName
-                .SAIL_Country = General.Helpers.CountryText(SailAddress.Country)
+                .SAIL_Country = General.Helpers.get_CountryText(SailAddress.Country)
                 .SAIL_County = SailAddress.County
                 .SAIL_Postcode = SailAddress.Postcode
                 .SAIL_PostTown = SailAddress.PostTown
@@ -477,7 +477,7 @@ Public Class CompanyData
                 .RO_CareOfName = oRegisteredOfficeAddress.CareofName
                 ' This overload stores the registered office country through CountryCode. The
                 ' parameterless overload stores it through CountryText.
-                .RO_Country = General.Helpers.CountryCode(oRegisteredOfficeAddress.Country.ToString)
+                .RO_Country = General.Helpers.get_CountryCode(oRegisteredOfficeAddress.Country.ToString)
                 .RO_County = oRegisteredOfficeAddress.County
                 .RO_Postcode = oRegisteredOfficeAddress.Postcode
                 .RO_PostTown = oRegisteredOfficeAddress.PostTown
@@ -521,7 +521,7 @@ Public Class CompanyData
                 .SAIL_CareOfName = oSailAddress.CareofName
                 ' SAIL_Country still uses CountryText here, so it is a text value while RO_Country
                 ' is a code.
-                .SAIL_Country = General.Helpers.CountryText(oSailAddress.Country)
+                .SAIL_Country = General.Helpers.get_CountryText(oSailAddress.Country)
                 .SAIL_County = oSailAddress.County
                 .SAIL_Postcode = oSailAddress.Postcode
                 .SAIL_PostTown = oSailAddress.PostTown
@@ -718,14 +718,14 @@ Public Class CompanyData
                 ' above. The comparison is made after the folding, against a registered office
                 ' freshly reformatted by FormatRegisteredOffice.
                 If oOriginalServiceAddress.Equals(Me.FormatRegisteredOffice(Me.RegisteredOfficeAddress)) Then
-                    Dim c As String = If(Not oOriginalServiceAddress.Item Is Nothing, General.Helpers.CountryCode(oOriginalServiceAddress.Item.ToString), "UNDEF")
+                    Dim c As String = If(Not oOriginalServiceAddress.Item Is Nothing, General.Helpers.get_CountryCode(oOriginalServiceAddress.Item.ToString), "UNDEF")
 
                     If Not c Is Nothing Then
                         ' Select Case Not Nothing behaves as Select Case True. Not Nothing
                         ' evaluates to -1, which compares equal to True, so the first Case whose
                         ' condition is true decides REG or OTH and the later Cases are not tested.
                         Select Case Not Nothing
-                            Case c = General.Helpers.CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
+                            Case c = General.Helpers.get_CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
                             ' And, unlike AndAlso, evaluates both sides, so
                             ' RegisteredOfficeAddress must not be Nothing even when c is not a
                             ' home nation. This Case makes an address REG when both the service
@@ -751,7 +751,7 @@ Public Class CompanyData
                 If Not oResidentAddress.PostTown Is Nothing Then .ResidentialPostTown = oResidentAddress.PostTown Else .ResidentialPostTown = ""
                 If Not oResidentAddress.Postcode Is Nothing Then .ResidentialPostcode = oResidentAddress.Postcode Else .ResidentialPostcode = ""
                 If Not oResidentAddress.County Is Nothing Then .ResidentialCounty = oResidentAddress.County Else .ResidentialCounty = ""
-                If Not oResidentAddress.Item Is Nothing Then .ResidentialCountry = General.Helpers.CountryCode(oResidentAddress.Item.ToString) Else .ResidentialCountry = "UNDEF"
+                If Not oResidentAddress.Item Is Nothing Then .ResidentialCountry = General.Helpers.get_CountryCode(oResidentAddress.Item.ToString) Else .ResidentialCountry = "UNDEF"
 
                 'If the first object in the ResidentialAddress is numeric (And not nothing) then the premise is actually just a number
                 'And we should append the street to the premise as this will be the street number
@@ -968,11 +968,11 @@ Public Class CompanyData
                 Dim CountryCode As String = GetCountryDetails(OriginalOfficerAddress.Item)
                 If Not CountryCode Is Nothing Then .OfficerCountry = CountryCode Else .OfficerCountry = ""
                 If OriginalOfficerAddress.Equals(Me.FormatRegisteredOffice(Me.RegisteredOfficeAddress)) Then
-                    Dim c As String = If(Not OriginalOfficerAddress.Item Is Nothing, General.Helpers.CountryCode(OriginalOfficerAddress.Item.ToString), "UNDEF")
+                    Dim c As String = If(Not OriginalOfficerAddress.Item Is Nothing, General.Helpers.get_CountryCode(OriginalOfficerAddress.Item.ToString), "UNDEF")
 
                     If Not c Is Nothing Then
                         Select Case Not Nothing
-                            Case c = General.Helpers.CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
+                            Case c = General.Helpers.get_CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
                             Case m_lstHomeNations.Contains(c) And m_lstHomeNations.Contains(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
                             Case Else : .OfficerAddressType = "OTH"
                         End Select
@@ -1001,10 +1001,10 @@ Public Class CompanyData
                 'Note that in this version we store the OBFUSCATED secretary address, so if it matches a CompanyAddresType, all we
                 'Can say is that if it matches the Registered Office then it is of type REG - otherwise it is OTH
                 If oAddress.Equals(Me.RegisteredOfficeAddress) Then
-                    Dim c As String = If(Not oAddress.Item Is Nothing, General.Helpers.CountryCode(oAddress.Item.ToString), "UNDEF")
+                    Dim c As String = If(Not oAddress.Item Is Nothing, General.Helpers.get_CountryCode(oAddress.Item.ToString), "UNDEF")
                     If Not c Is Nothing Then
                         Select Case Not Nothing
-                            Case c = General.Helpers.CountryCode(RegisteredOfficeAddress.Country.ToString) : oAR_Officer.OfficerAddressType = "REG"
+                            Case c = General.Helpers.get_CountryCode(RegisteredOfficeAddress.Country.ToString) : oAR_Officer.OfficerAddressType = "REG"
                             Case m_lstHomeNations.Contains(c) And m_lstHomeNations.Contains(RegisteredOfficeAddress.Country.ToString) : oAR_Officer.OfficerAddressType = "REG"
                             Case Else : oAR_Officer.OfficerAddressType = "OTH"
                         End Select
@@ -1207,11 +1207,11 @@ Public Class CompanyData
                 If Not CountryCode Is Nothing Then .OfficerCountry = CountryCode Else .OfficerCountry = "UNDEF"
 
                 If OriginalOfficerAddress.Equals(Me.FormatRegisteredOffice(Me.RegisteredOfficeAddress)) Then
-                    Dim c As String = If(Not OriginalOfficerAddress.Item Is Nothing, General.Helpers.CountryCode(OriginalOfficerAddress.Item.ToString), "UNDEF")
+                    Dim c As String = If(Not OriginalOfficerAddress.Item Is Nothing, General.Helpers.get_CountryCode(OriginalOfficerAddress.Item.ToString), "UNDEF")
 
                     If Not c Is Nothing Then
                         Select Case Not Nothing
-                            Case c = General.Helpers.CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
+                            Case c = General.Helpers.get_CountryCode(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
                             Case m_lstHomeNations.Contains(c) And m_lstHomeNations.Contains(RegisteredOfficeAddress.Country.ToString) : .OfficerAddressType = "REG"
                             Case Else : .OfficerAddressType = "OTH"
                         End Select
@@ -1229,7 +1229,7 @@ Public Class CompanyData
                 If Not oAbstractAddress.PostTown Is Nothing Then .ResidentialPostTown = oAbstractAddress.PostTown Else .ResidentialPostTown = ""
                 If Not oAbstractAddress.Postcode Is Nothing Then .ResidentialPostcode = oAbstractAddress.Postcode Else .ResidentialPostcode = ""
                 If Not oAbstractAddress.County Is Nothing Then .ResidentialCounty = oAbstractAddress.County Else .ResidentialCounty = ""
-                If Not oAbstractAddress.Item Is Nothing Then .ResidentialCountry = General.Helpers.CountryCode(oAbstractAddress.Item.ToString) Else .ResidentialCountry = "UNDEF"
+                If Not oAbstractAddress.Item Is Nothing Then .ResidentialCountry = General.Helpers.get_CountryCode(oAbstractAddress.Item.ToString) Else .ResidentialCountry = "UNDEF"
                 'If the first object in the ServiceAddress is numeric (And not nothing) then the premise is actually just a number
                 'And we should append the street to the premise as this will be the street number
                 If IsNumeric(.ResidentialPremise) Then
@@ -1630,7 +1630,7 @@ ByRef ls_AR_Shareholder As List(Of ClientManager_BLL.AR_Shareholder))
         If o_in Is Nothing Then Return "UNDEF"
         Dim itemtype As Type = o_in.GetType()
         If itemtype Is GetType(AddressBaseTypeCountry) Then
-            strOut = General.Helpers.CountryCode(o_in.ToString)
+            strOut = General.Helpers.get_CountryCode(o_in.ToString)
         ElseIf itemtype Is GetType(String) Then
             strOut = CType(o_in, String)
         Else

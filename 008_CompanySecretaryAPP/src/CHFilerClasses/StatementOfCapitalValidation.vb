@@ -62,7 +62,7 @@ Namespace CHFilerClasses
 
             ' The block footer uses the name of the currently selected client.
             If error_found = True Then
-                err_string = CompanySecretary_APP.General.ErrorMessage.Get_ErrorBlock("Statement Of Capital", CHFilerClasses.General_SelectedClient.ClientName)
+                err_string = CompanySecretary_APP.General.ErrorMessage.Get_ErrorBlock("Statement Of Capital", General_SelectedClient.ClientName)
                 ErrListInOut.Add(New General.CompSec_Errors() With {.ErrNo = "END_OF_BLOCK", .ErrMessage = err_string})
             End If
 
