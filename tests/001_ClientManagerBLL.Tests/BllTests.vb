@@ -6,7 +6,8 @@ Imports DAC_DAL
 
 ''' <summary>
 ''' One data folder for the run, as the program's start finds it: DataPath (CM+\Controls) points at
-''' it and it holds ClientDB09A.mdb made from 015's schema; the Access stand-in linked into DACDAL
+''' it and it holds ClientDB09A.mdb made from 015's schema (and CHFiler\CHHistory.mdb, where CH FILER
+''' DBPath points); the Access stand-in linked into DACDAL
 ''' is the "System.Data.OleDb" provider, and the passwords are set, as at the program's start.
 ''' </summary>
 Public Class DataFolder
@@ -14,6 +15,7 @@ Public Class DataFolder
 
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "cmbll-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_OldPath As String = GetSetting("CM+", "Controls", "DataPath", Nothing)
+    Private ReadOnly m_OldHistoryPath As String = GetSetting("CH FILER", "Paths", "DBPath", Nothing)
 
     Public Sub New()
         Type.GetType("System.Data.OleDb.OleDbFactory, DACDAL", True).GetMethod("Install").Invoke(Nothing, {Nothing})
@@ -21,21 +23,28 @@ Public Class DataFolder
         Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
             root = root.Parent
         Loop
-        Directory.CreateDirectory(Folder)
-        Using conn As New SqliteConnection("Data Source=" & Path.Combine(Folder, "ClientDB09A.mdb"))
-            conn.Open()
-            Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Directory.CreateDirectory(Path.Combine(Folder, "CHFiler"))
+        MakeDatabase(Path.Combine(Folder, "ClientDB09A.mdb"), Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
+        MakeDatabase(Path.Combine(Folder, "CHFiler", "CHHistory.mdb"), Path.Combine(root.FullName, "015_DACDAL", "schema", "CHHistory.sql"))
         SaveSetting("CM+", "Controls", "DataPath", Folder)
+        SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(Folder, "CHFiler"))
         ' The start's password step, which reads Clientstore first.
         Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
     End Sub
 
+    Private Shared Sub MakeDatabase(ByVal sFile As String, ByVal sSchema As String)
+        Using conn As New SqliteConnection("Data Source=" & sFile)
+            conn.Open()
+            Using cmd As SqliteCommand = conn.CreateCommand()
+                cmd.CommandText = File.ReadAllText(sSchema)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else SaveSetting("CM+", "Controls", "DataPath", m_OldPath)
+        If m_OldHistoryPath Is Nothing Then DeleteSetting("CH FILER", "Paths", "DBPath") Else SaveSetting("CH FILER", "Paths", "DBPath", m_OldHistoryPath)
         Directory.Delete(Folder, True)
     End Sub
 End Class
@@ -82,6 +91,18 @@ Public Class BllTests
         Assert.True(reg.bTrial)
         Assert.Equal(5L, reg.MaxNumber)
         Assert.Equal(Now.Date, CDate(reg.EndDate).Date)
+    End Sub
+
+    ''' <summary>A filing logged in the history database is found there, between reads of the main one.</summary>
+    <Fact>
+    Public Sub History_LoggedFilingIsReadBackFromTheHistoryDatabase()
+        Dim oLog As New elog_HeaderBLL
+        Assert.Equal(1, oLog.bo_InstertLogHistory(New LogHistory_BO With {.LogDate = Now, .FORM_NAME = "CS01 ConfirmationStatement for 01234567", .SubType = "accept", .RegistrationNo = "01234567"}))
+        Assert.False(New ClientStoreBLL().IsUpgradeRequired())
+
+        Assert.Equal(1, oLog.bo_GetNoOf_HistoryLogsBy_CompanyNo("01234567"))
+        Assert.False(GlobalFunctions.CompanyHasAnAcceptedCS01("01234567"))
+        Assert.True(GlobalFunctions.CompanyHasAnAcceptedCS01("07654321"))
     End Sub
 
     ''' <summary>DBNull and Nothing give the default; a value that converts is kept.</summary>
