@@ -138,7 +138,7 @@ Partial Public Class frmCommunicationsCommunicator
     ''' Only an existing communication with unsaved changes asks to save; choosing Cancel there
     ''' keeps the window open.
     ''' </summary>
-    Private Sub frmCommunicationsCommunicator_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmCommunicationsCommunicator_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Cursor = Cursors.Default
         If m_Communication IsNot Nothing Then
             If m_Saved = False Then
@@ -148,7 +148,7 @@ Partial Public Class frmCommunicationsCommunicator
         End If
     End Sub
 
-    Private Sub frmCommunicationsCommunicator_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCommunicationsCommunicator_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Init()
     End Sub
 

@@ -242,7 +242,7 @@ Partial Public Class frmCommunicationsCommunicator
         ToolTip1.SetToolTip(btn_Right, "Set the alignment of currently selected text to the Right")
     End Sub
 
-    Private Sub tb_RefNo_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tb_RefNo_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_ClientNo.MouseHover
         ToolTip1.SetToolTip(tb_ClientNo, "The Company Secretary system reference for the current client")
     End Sub
     Private Sub tb_CommunicationType_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_CommunicationType.MouseHover
@@ -251,35 +251,35 @@ Partial Public Class frmCommunicationsCommunicator
     Private Sub cbo_DateOf_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_DateOf.MouseHover
         ToolTip1.SetToolTip(cbo_DateOf, "The date this communication was made")
     End Sub
-    Private Sub cbo_Direction_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Direction_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_Direction.MouseHover
         ToolTip1.SetToolTip(cbo_Direction, "Whether this communication was in-bound or out-bound")
     End Sub
-    Private Sub cbo_Priority_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Priority_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_Priority.MouseHover
         ToolTip1.SetToolTip(cbo_Priority, "How important this communication is e.g. High")
     End Sub
-    Private Sub cbo_Status_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Status_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_Status.MouseHover
         ToolTip1.SetToolTip(cbo_Status, "The current state of this communication e.g. Open or Closed")
     End Sub
-    Private Sub cbo_EmailAddress_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbo_EmailAddress_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_EmailAddress.MouseHover
         ToolTip1.SetToolTip(cbo_EmailAddress, "The destination for this communication")
     End Sub
-    Private Sub cbo_Staff_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Staff_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_Staff.MouseHover
         ToolTip1.SetToolTip(cbo_Staff, "The staff member that created this communication")
     End Sub
 
 
-    Private Sub tb_TemplatePath_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tb_TemplatePath_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_TemplatePath.MouseHover
         ToolTip1.SetToolTip(tb_TemplatePath, "The filename and path for the selected merge template")
     End Sub
 
 
-    Private Sub cbo_Subject_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Subject_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_Subject.MouseHover
         ToolTip1.SetToolTip(cbo_Subject, "The subject line for this communication")
     End Sub
-    Private Sub cbo_SubjectType_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbo_SubjectType_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_SubjectType.MouseHover
         ToolTip1.SetToolTip(cbo_SubjectType, "The general content/subject type for this communication")
     End Sub
-    Private Sub cbo_Signature_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbo_Signature_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_Signature.MouseHover
         ToolTip1.SetToolTip(cbo_Signature, "Signature profiles from the currently logged in Outlook user")
     End Sub
 #End Region
