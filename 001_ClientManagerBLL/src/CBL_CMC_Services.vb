@@ -13,6 +13,9 @@ Public Enum ServiceItemFor As Long
     Individuals = 0
     Companies = 1
     Both = 2
+    ''' <summary>The jobs a client's reports and timesheets choose from: every job, as Both.</summary>
+    Client = Both
+    Timesheet = Both
 End Enum
 
 Public Enum Intervals
