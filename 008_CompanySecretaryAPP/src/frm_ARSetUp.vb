@@ -292,10 +292,10 @@ Public Class frm_ARSetUp
         If Not TestMode_In Then
             If ReturnVal = -1 Then
                 MsgBox("There are no outstanding Officer Changes for this Client.")
-                StatusUpdate("No outstanding Changes - No Action Taken")
+                UpdateStatus("No outstanding Changes - No Action Taken")
                 Exit Function
             ElseIf ReturnVal = 0 Then
-                StatusUpdate("Nothing filed.")
+                UpdateStatus("Nothing filed.")
                 Exit Function
             End If
         End If

@@ -60,7 +60,7 @@ Public Class frm_ResetSubmissionNo
 
         oSubmissionNo_BLL.bo_ResetSubmissionNumber(oSubmissionNo_BO)
 
-        StatusUpdate("Submission number saved")
+        UpdateStatus("Submission number saved")
 
     End Sub
 
