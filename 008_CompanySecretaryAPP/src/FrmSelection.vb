@@ -474,7 +474,7 @@ Public Class FrmSelection
                                     LPSC.PSCRowType = PSCChangeRowType.ManualStatement
                                     LPSC.NotificationRow = False
                                     LPSC.StatementType = "Statement"
-                                    LPSC.Status = clsConditionManager.TranslateStatement_OrdinalToRefNo(PSCType.Majority, ConditionType.PSC, 6, 1)
+                                    LPSC.Status = clsConditionManager.TranslateStatement_OrdinalToRefNo(PSCType.REGISTER, ConditionType.PSCStatement, 6, 1)
                                     ' The statement text is derived from Status, so Status must be
                                     ' set first.
                                     LPSC.Statement = clsConditionManager.GetCHShortStatement(LPSC.Status, True)

@@ -646,7 +646,7 @@ Continue_Loop:
         Next
 
         'Close the Locking File 
-        ClientManager_BLL.clsSystemManager.CloseLock(m_Stream, eLockType.eSystemLock)
+        ClientManager_BLL.clsSystemManager.CloseLock(m_Stream, eLockType.loc)
 
         m_Stream = Nothing
 
@@ -654,7 +654,7 @@ Continue_Loop:
             ' The user lock is closed only while one is still recorded for this user.
             If clsSystemManager.LockExistsForUser(ClientManager_BLL.ClsUser.sUserName) Then
                 'Close connect rec
-                clsSystemManager.CloseLock(m_UserStream, eLockType.eUserLock)
+                clsSystemManager.CloseLock(m_UserStream, eLockType.usr)
 
                 m_UserStream = Nothing
 

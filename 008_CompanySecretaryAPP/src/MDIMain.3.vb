@@ -102,7 +102,7 @@ Partial Public Class MDIMain
         'get the location of the program files.
         cmdbPath = ModGlobal.GetRegStringExePath()
         'always remove the upgrade locks.
-        ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.Upgrade)
+        ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.upg)
         ' The upgrade runs only when the store needs one and cmdbupgrade.exe is in the program
         ' folder. cmdbPath is joined to the file name with no separator, so it must already end in
         ' one. m_Quit then skips the whole rest of the load.
@@ -166,11 +166,11 @@ Partial Public Class MDIMain
             fixPaths()
 
             'now remove the existing locks
-            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.Config)
-            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.User)
-            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.Upgrade)
+            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.loc)
+            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.usr)
+            ClientManager_BLL.clsSystemManager.RemoveAllLocks(ClientManager_BLL.eLockType.upg)
             'now open a general config lock and never close it again until closing.
-            ClientManager_BLL.clsSystemManager.OpenLock(m_Stream, ClientManager_BLL.eLockType.Config)
+            ClientManager_BLL.clsSystemManager.OpenLock(m_Stream, ClientManager_BLL.eLockType.loc)
 
 
             m_CurrentForm = CurrentView.Clients
@@ -208,7 +208,7 @@ Partial Public Class MDIMain
                         Else
                             ' The lock is checked again right before it is opened.
                             If (ClientManager_BLL.clsSystemManager.LockExistsForUser("ADMINISTRATOR") = False) Then
-                                ClientManager_BLL.clsSystemManager.OpenLock(m_UserStream, ClientManager_BLL.eLockType.User)
+                                ClientManager_BLL.clsSystemManager.OpenLock(m_UserStream, ClientManager_BLL.eLockType.usr)
                                 fClientManager = New ClientManager_BLL.CMCoordinator(PMDebugVersion, PMDebugNationality)
                                 SetFormForLoggedInUser()
                             End If
@@ -361,7 +361,7 @@ Partial Public Class MDIMain
             If ClientManager_BLL.ClsUser.SystemUser.Group.ModulePermissions.UseOpenSpace Then
                 Select Case ClientManager_BLL.ClsUser.SystemUser.Group.ModulePermissions.UseCredentials
 
-                    Case ClientManager_BLL.eOpenSpaceCredentials.Users
+                    Case ClientManager_BLL.eOpenSpaceCredentials.Own
 
                         ClientManager_BLL.ClsUser.SystemUser.OpenspaceCredentialsValid = ClientManager_BLL.clsSystemManager.TestOpenspaceCredentials(Application.ExecutablePath, ClientManager_BLL.ClsUser.SystemUser.OpenspaceUsername, ClientManager_BLL.ClsUser.SystemUser.OpenspacePassword, True)
 

@@ -185,7 +185,7 @@ Partial Public Class MDIMain
         Application.DoEvents()
         If Not (pFrmLogin.DialogResult = DialogResult.Cancel) Then
             ' The user lock is opened before the coordinator is built.
-            clsSystemManager.OpenLock(m_UserStream, eLockType.Reader)
+            clsSystemManager.OpenLock(m_UserStream, eLockType.usr)
 
             Try
                 fClientManager = New CMCoordinator(ModGlobal.PMDebugVersion, ModGlobal.PMDebugNationality)

@@ -503,11 +503,11 @@ Partial Public Class MDIMain
     Private Sub bt_FullRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_FullRestore.Click
 
         'do not need the lock file as it was set up with the original database
-        clsSystemManager.CloseLock(m_Stream, eLockType.FileLock)
+        clsSystemManager.CloseLock(m_Stream, eLockType.loc)
 
         Launchbackup(1)
         If oClientStoreBLL.IsUpgradeRequired Then
-            clsSystemManager.RemoveAllLocks(eLockType.Upgrade)
+            clsSystemManager.RemoveAllLocks(eLockType.upg)
 
             If IO.File.Exists(sCatPath(cmdbPath, "cmdbupgrade.exe")) Then
 

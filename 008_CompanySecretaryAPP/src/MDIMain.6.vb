@@ -350,7 +350,7 @@ Partial Public Class MDIMain
         m_UpdateSignal = True
         If clsSystemManager.LockExistsForUpgrade = True Then
             m_ISetTheUpdateSignal = True
-            clsSystemManager.OpenLock(m_UpgradeStream, eLockType.Upgrade)
+            clsSystemManager.OpenLock(m_UpgradeStream, eLockType.upg)
             ' The stored value is today's date as text, so CheckforFix runs at most once per
             ' calendar day for this user.
             If GetSetting("CM+", "Controls", "UpgradeFix") <> Date.Today.ToString Then
@@ -358,8 +358,8 @@ Partial Public Class MDIMain
                 SaveSetting("CM+", "Controls", "UpgradeFix", Date.Today.ToString)
             End If
 
-            clsSystemManager.CloseLock(m_UpgradeStream, eLockType.Upgrade)
-            clsSystemManager.RemoveAllLocks(eLockType.Upgrade)
+            clsSystemManager.CloseLock(m_UpgradeStream, eLockType.upg)
+            clsSystemManager.RemoveAllLocks(eLockType.upg)
             m_UpgradeStream = Nothing
         Else
             'Skip the update
@@ -410,7 +410,7 @@ Partial Public Class MDIMain
         ClearDownToday()
         If Not m_UserStream Is Nothing Then
             ' The user lock is released before Showlogin so the next login can take it.
-            clsSystemManager.CloseLock(m_UserStream, eLockType.User)
+            clsSystemManager.CloseLock(m_UserStream, eLockType.usr)
             m_UserStream = Nothing
         End If
         Showlogin()
@@ -581,6 +581,8 @@ Partial Public Class MDIMain
         Showterms(False, True)
     End Sub
 
+    Private bu As Boolean
+
     Private Sub btn_TestBRAROZOCredentials_Click(sender As Object, e As System.EventArgs) Handles btn_TestBRAROZOCredentials.Click
         Dim bEnableButton As Boolean = False
         ' bu stops a second click from re-entering while the message box or DoEvents pumps
@@ -653,7 +655,7 @@ Partial Public Class MDIMain
 
         ' The portal credential fields show only with the licence active, portal use allowed for
         ' the group, and per-user credentials chosen.
-        bTestOSCredentials = KIOSpace_License.Active AndAlso ClsUser.SystemUser.Group.ModulePermissions.UseOpenSpace AndAlso ClsUser.SystemUser.Group.ModulePermissions.UseCredentials = eOpenSpaceCredentials.UserCredentials
+        bTestOSCredentials = KIOSpace_License.Active AndAlso ClsUser.SystemUser.Group.ModulePermissions.UseOpenSpace AndAlso ClsUser.SystemUser.Group.ModulePermissions.UseCredentials = eOpenSpaceCredentials.Own
 
         tb_OSUsername.Visible = bTestOSCredentials
         tb_OSPassword.Visible = bTestOSCredentials

@@ -385,7 +385,7 @@ Module ModGlobal
         If What <> eCheckFor.Undertermined Then
             sMsg = clsArch.CheckClientStateFor(What, bForced)
             Select Case What
-                Case eCheckFor.eArchive
+                Case eCheckFor.Archive
                     ' Without bForced the archive is refused and only the reason is shown.
                     If Not bForced Then
                         MsgBox("Unable to archive " & General_SelectedClient.ClientName & sMsg, MsgBoxStyle.Information, "Archive")
@@ -400,7 +400,7 @@ Module ModGlobal
                             clsArch.ArchiveProducts(bForced, ClientID)
                         End If
                     End If
-                Case eCheckFor.eDelete
+                Case eCheckFor.Delete
                     ' Delete goes ahead only when the check returned no message, and the prompt
                     ' defaults to No.
                     If String.IsNullOrEmpty(sMsg.Trim) Then

@@ -839,9 +839,9 @@ Partial Public Class frm_CombRegister
 
         ' The caption decides whether this archives or unarchives.
         If BtArchive.Text.ToLower() = "archive" Then
-            m_bArchived = ArchiveOrDeleteClient(eCheckFor.cfArchive, tb_ClientRef.Text)
+            m_bArchived = ArchiveOrDeleteClient(eCheckFor.Archive, tb_ClientRef.Text)
         Else
-            m_bArchived = ArchiveOrDeleteClient(eCheckFor.cfUnArchive, tb_ClientRef.Text)
+            m_bArchived = ArchiveOrDeleteClient(eCheckFor.UnArchive, tb_ClientRef.Text)
         End If
 
 

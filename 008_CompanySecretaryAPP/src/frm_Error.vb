@@ -22,7 +22,7 @@ Public Class frm_Error
 
         ' pMessage must be set before the form is shown; an empty list leaves the message box
         ' blank.
-        For Each err In pMessage
+        For Each err As CompSec_Errors In pMessage
 
             errType = err.ErrType
 

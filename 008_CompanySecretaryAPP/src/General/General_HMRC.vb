@@ -322,7 +322,7 @@ Public Class CompaniesHouse
                 sXml.LoadXml(responseReader.ReadToEnd)
 
                 ' response Filename
-                Dim sResponseFilename As String = BuildResponseFile(xmlFilePathIn, CH_Postfix)
+                Dim sResponseFilename As String = BuildResponseFile(xmlFilePathIn, CustomerGlobal.CH_Postfix)
 
 
                 ' Save the file
