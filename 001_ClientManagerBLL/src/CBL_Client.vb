@@ -24,6 +24,7 @@ Public Enum ClientCodeType
 End Enum
 
 Public Enum eCheckFor
+    Undertermined = 0
     Archive = 1
     Delete = 2
     UnArchive = 3

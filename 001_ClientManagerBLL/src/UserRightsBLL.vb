@@ -122,6 +122,12 @@ Public Class UserWhoCanSeeMyDiary
         End Set
     End Property
     Private _NChecked As Boolean
+    ''' <summary>
+    ''' Predicate for List(Of clsAllowedDiaryUser).Find: the allowed-diary link for this user.
+    ''' </summary>
+    Public Function Match(ByVal pAllowed As clsAllowedDiaryUser) As Boolean
+        Return pAllowed.AllowedCode = Code
+    End Function
 End Class
 
 ''' <summary>

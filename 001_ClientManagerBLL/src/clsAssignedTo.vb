@@ -210,6 +210,12 @@ Public Class AssignedToItem
     End Function
 
 
+    ''' <summary>
+    ''' Predicate for List(Of clsAllowedDiaryUser).Find: True when the link allows this user.
+    ''' </summary>
+    Public Function Contains(ByVal pAllowed As clsAllowedDiaryUser) As Boolean
+        Return pAllowed.AllowedCode = Code
+    End Function
 End Class
 
 Public Class AssignedToItems
