@@ -22,6 +22,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property Database As New Database
         Public ReadOnly Property Subreports As New Subreports
         Public ReadOnly Property ExportOptions As New ExportOptions
+        Public ReadOnly Property ParameterFields As New ParameterFields
 
         ''' <summary>Opens a report file; a missing file fails as the engine does.</summary>
         Public Sub Load(ByVal filename As String)

@@ -32,6 +32,31 @@ Namespace CrystalDecisions.Shared
         Inherits List(Of ParameterDiscreteValue)
     End Class
 
+    ''' <summary>A report's parameter as ReportDocument.ParameterFields gives it.</summary>
+    Public Class ParameterField
+        Public Sub New(ByVal name As String)
+            Me.Name = name
+        End Sub
+
+        Public ReadOnly Property Name As String
+    End Class
+
+    ''' <summary>
+    ''' A report file here is a blank placeholder, so it has the parameters the program names: Find gives each one.
+    ''' </summary>
+    Public Class ParameterFields
+        Inherits List(Of ParameterField)
+
+        Public Function Find(ByVal name As String, ByVal reportName As String) As ParameterField
+            Dim field = FirstOrDefault(Function(f) String.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase))
+            If field Is Nothing Then
+                field = New ParameterField(name)
+                Add(field)
+            End If
+            Return field
+        End Function
+    End Class
+
     Public Class DiskFileDestinationOptions
         Public Property DiskFileName As String = ""
     End Class
