@@ -4,27 +4,53 @@ Imports ClientManager_BLL
 ''' The logged-in user's own timesheet descriptions.
 ''' </summary>
 Public Class frmDescriptionsWithUserCode
-    Inherits frmListMaintenance
 
-    Protected Overrides Function GetItems() As IList
-        Return clsOptionsManager.GetTimesheetUserDescriptionList(ClsUser.SystemUser)
-    End Function
+    Public Property LabelCaption As String = String.Empty
+    Public Property ValueCaption As String = String.Empty
 
-    Protected Overrides ReadOnly Property DisplayMember() As String
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        Me.Icon = My.Resources.PracticeManager
+    End Sub
+
+    Private Sub frmDescriptionsWithUserCode_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        UpdateDisplay()
+    End Sub
+
+    Private Sub UpdateDisplay()
+        lv_Descriptions.Items.Clear()
+        For Each oDescription As clsTimesheetUserDescription In clsOptionsManager.GetTimesheetUserDescriptionList(ClsUser.SystemUser)
+            lv_Descriptions.Items.Add(oDescription.Description).Tag = oDescription
+        Next
+        btn_Edit.Enabled = False
+        btn_Delete.Enabled = False
+    End Sub
+
+    Private ReadOnly Property SelectedDescription() As clsTimesheetUserDescription
         Get
-            Return "Description"
+            If lv_Descriptions.SelectedItems.Count = 0 Then Return Nothing
+            Return CType(lv_Descriptions.SelectedItems(0).Tag, clsTimesheetUserDescription)
         End Get
     End Property
 
-    Protected Overrides Function AddItem() As Boolean
+    Private Sub lv_Descriptions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Descriptions.SelectedIndexChanged
+        btn_Edit.Enabled = SelectedDescription IsNot Nothing
+        btn_Delete.Enabled = SelectedDescription IsNot Nothing
+    End Sub
+
+    Private Sub btn_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Add.Click
         Dim oDescription As New clsTimesheetUserDescription
         oDescription.UserCode = ClsUser.SystemUser.Code
-        Return EditDescription(oDescription)
-    End Function
+        If EditDescription(oDescription) Then UpdateDisplay()
+    End Sub
 
-    Protected Overrides Function EditItem(ByVal pItem As Object) As Boolean
-        Return EditDescription(CType(pItem, clsTimesheetUserDescription))
-    End Function
+    Private Sub btn_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Edit.Click, lv_Descriptions.DoubleClick
+        If SelectedDescription IsNot Nothing AndAlso EditDescription(SelectedDescription) Then UpdateDisplay()
+    End Sub
 
     Private Function EditDescription(ByVal oDescription As clsTimesheetUserDescription) As Boolean
         Using frmEdit As New frmValueDialog
@@ -40,9 +66,17 @@ Public Class frmDescriptionsWithUserCode
         End Using
     End Function
 
-    Protected Overrides Function DeleteItem(ByVal pItem As Object) As Boolean
-        If MsgBox("Delete " & ItemText(pItem) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Return False
-        Return clsOptionsManager.DeleteTimesheetUserDescriptionFromDatabase(CType(pItem, clsTimesheetUserDescription))
-    End Function
+    Private Sub btn_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Delete.Click
+        Dim oDescription As clsTimesheetUserDescription = SelectedDescription
+        If oDescription Is Nothing Then Return
+        If MsgBox("Delete " & oDescription.Description & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
+            clsOptionsManager.DeleteTimesheetUserDescriptionFromDatabase(oDescription)
+            UpdateDisplay()
+        End If
+    End Sub
+
+    Private Sub btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Close.Click
+        Me.Close()
+    End Sub
 
 End Class
