@@ -316,8 +316,22 @@ Namespace Janus.Windows.GridEX
                 Case ListChangedType.PropertyDescriptorAdded, ListChangedType.PropertyDescriptorDeleted, ListChangedType.PropertyDescriptorChanged
                     Rebind()
                 Case Else
-                    If mSuspendView = 0 Then ApplyView()
+                    ' Rows added or removed one by one: the view is built once, when next needed.
+                    mViewDirty = True
+                    If IsHandleCreated AndAlso Not mViewPosted Then
+                        mViewPosted = True
+                        BeginInvoke(New MethodInvoker(AddressOf EnsureView))
+                    End If
             End Select
+        End Sub
+
+        Private mViewDirty As Boolean
+        Private mViewPosted As Boolean
+
+        ''' <summary>Builds the view when the bound list changed since it was last built.</summary>
+        Private Sub EnsureView()
+            mViewPosted = False
+            If mViewDirty AndAlso mSuspendView = 0 Then ApplyView()
         End Sub
 
         Private Function FindProp(c As GridEXColumn) As PropertyDescriptor
@@ -442,6 +456,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>Builds the list of shown rows: the bound items (or unbound rows) that meet the filter, in sort order.</summary>
         Friend Sub ApplyView()
             If mSuspendView > 0 Then Return
+            mViewDirty = False
             Dim current As GridEXRow = CurrentRecord()
             Dim items As New List(Of Object)
             If mList IsNot Nothing Then
@@ -721,6 +736,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>The number of rows shown.</summary>
         Public ReadOnly Property RowCount As Integer
             Get
+                EnsureView()
                 Return mRows.Count
             End Get
         End Property
@@ -728,6 +744,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>The number of records shown (after the filter).</summary>
         Public ReadOnly Property RecordCount As Integer
             Get
+                EnsureView()
                 Return mRows.Count
             End Get
         End Property
@@ -741,6 +758,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>The current row (the filter row after Row = -2), or Nothing.</summary>
         Public ReadOnly Property CurrentRow As GridEXRow
             Get
+                EnsureView()
                 If mOnFilterRow Then Return mFilterRow
                 Return CurrentRecord()
             End Get
@@ -749,6 +767,7 @@ Namespace Janus.Windows.GridEX
         ''' <summary>The position of the current row; setting it moves to that row (-2: the filter row).</summary>
         Public Property Row As Integer
             Get
+                EnsureView()
                 If mOnFilterRow Then Return -2
                 Dim r As GridEXRow = CurrentRecord()
                 Return If(r Is Nothing, -1, r.ViewIndex)
@@ -787,6 +806,7 @@ Namespace Janus.Windows.GridEX
         End Property
 
         Private Sub MoveToIndex(index As Integer)
+            EnsureView()
             mOnFilterRow = False
             If index < 0 OrElse index >= mRows.Count Then
                 If index < 0 Then View.CurrentCell = Nothing
@@ -812,6 +832,7 @@ Namespace Janus.Windows.GridEX
         End Function
 
         Public Function GetRow(index As Integer) As GridEXRow
+            EnsureView()
             If index = -2 Then Return mFilterRow
             If index < 0 OrElse index >= mRows.Count Then Return Nothing
             Return mRows(index)
@@ -819,19 +840,23 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>The rows shown, in order.</summary>
         Public Function GetRows() As GridEXRow()
+            EnsureView()
             Return mRows.ToArray()
         End Function
 
         ''' <summary>The record rows shown, in order.</summary>
         Public Function GetDataRows() As GridEXRow()
+            EnsureView()
             Return mRows.Where(Function(r) r.RowType = RowType.Record).ToArray()
         End Function
 
         Public Function GetCheckedRows() As GridEXRow()
+            EnsureView()
             Return mRows.Where(Function(r) r.IsChecked).ToArray()
         End Function
 
         Public Function GetUncheckedRows() As GridEXRow()
+            EnsureView()
             Return mRows.Where(Function(r) Not r.IsChecked).ToArray()
         End Function
 
@@ -844,6 +869,7 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         Private Sub SetAllChecks(value As Boolean)
+            EnsureView()
             For Each r As GridEXRow In mRows
                 If r.IsChecked <> value Then r.IsChecked = value
             Next
@@ -945,6 +971,7 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>Moves to the next row meeting the condition, from startRow in the direction (1 down, -1 up).</summary>
         Public Function Find(condition As GridEXFilterCondition, startRow As Integer, direction As Integer) As Boolean
+            EnsureView()
             If condition Is Nothing OrElse mRows.Count = 0 Then Return False
             Dim stp As Integer = If(direction < 0, -1, 1)
             Dim i As Integer = If(startRow < 0, If(stp > 0, 0, mRows.Count - 1), startRow)
@@ -966,6 +993,7 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>The number of rows meeting the condition.</summary>
         Public Function FindAll(condition As GridEXFilterCondition) As Integer
+            EnsureView()
             If condition Is Nothing Then Return 0
             Return mRows.Where(Function(r) condition.Evaluate(r)).Count()
         End Function
@@ -976,6 +1004,7 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>The sum, count, average, minimum or maximum of a column over the rows shown that meet the condition.</summary>
         Public Function GetTotal(column As GridEXColumn, aggregateFunction As AggregateFunction, condition As GridEXFilterCondition) As Object
+            EnsureView()
             Dim vals As New List(Of Decimal)
             Dim n As Integer = 0
             For Each r As GridEXRow In mRows
