@@ -3981,6 +3981,8 @@ Partial Public Class ds_Crystal
         
         Private columnNONEEA_Regno As Global.System.Data.DataColumn
         
+        Private columnDesigMember As Global.System.Data.DataColumn
+        
         <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Event AR_CorporateSecretarysRowChanging As AR_CorporateSecretarysRowChangeEventHandler
         
@@ -4180,6 +4182,15 @@ Partial Public Class ds_Crystal
             End Get
         End Property
         
+        'An LLP's corporate members go in this table too (General_AnnualReturn); they are designated or not.
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+                 Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public ReadOnly Property DesigMemberColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDesigMember
+            End Get
+        End Property
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0"),  _
          Global.System.ComponentModel.Browsable(false)>  _
@@ -4274,6 +4285,7 @@ Partial Public Class ds_Crystal
             Me.columnNONEEA_GovLaw = MyBase.Columns("NONEEA_GovLaw")
             Me.columnNONEEA_WhereReg = MyBase.Columns("NONEEA_WhereReg")
             Me.columnNONEEA_Regno = MyBase.Columns("NONEEA_Regno")
+            Me.columnDesigMember = MyBase.Columns("DesigMember")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -4317,6 +4329,8 @@ Partial Public Class ds_Crystal
             MyBase.Columns.Add(Me.columnNONEEA_WhereReg)
             Me.columnNONEEA_Regno = New Global.System.Data.DataColumn("NONEEA_Regno", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnNONEEA_Regno)
+            Me.columnDesigMember = New Global.System.Data.DataColumn("DesigMember", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDesigMember)
             Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnId}, true))
             Me.columnId.AllowDBNull = false
             Me.columnId.Unique = true
@@ -4677,6 +4691,21 @@ Partial Public Class ds_Crystal
             Me(Me.tableAR_CorporateSecretarys.NONEEA_RegnoColumn) = Global.System.Convert.DBNull
         End Sub
         
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Property DesigMember() As Boolean
+            Get
+                Try 
+                    Return CType(Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn),Boolean)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'DesigMember' in table 'AR_CorporateSecretarys' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn) = value
+            End Set
+        End Property
     End Class
     
     '''<summary>
