@@ -169,7 +169,7 @@ Partial Public Class FrmPersonMaintain
         rbtn_JointShares.Visible = (_OfficerKey <> 0)
 
         UiTabPerson.Text = "Person"
-        If (MyMode = Modes.CREATE) OrElse (MyMode = Modes.CHARITYOFFICER) OrElse (MyMode = Modes.PSC) Then
+        If (MyMode = Modes.OFFICER) OrElse (MyMode = Modes.CHARITYOFFICER) OrElse (MyMode = Modes.PSC) Then
           If Not cb_VisibleToClientManager.Checked Then
             tb_Reference.Visible = False
             lb_Reference.Visible = False

@@ -55,7 +55,7 @@ Partial Public Class FrmPersonMaintain
 
             If .IsUTRNull Then
                 tb_UTR.Text = String.Empty
-            ElseIf Left(.UTR, 10) = "__________" Then
+            ElseIf Strings.Left(.UTR, 10) = "__________" Then
                 tb_UTR.Text = String.Empty
             Else
                 tb_UTR.Text = .UTR
@@ -63,7 +63,7 @@ Partial Public Class FrmPersonMaintain
 
             If .IsTaxDistrictNull Then
                 tb_TaxDistrict.Text = String.Empty
-            ElseIf Left(.TaxDistrict, 3) = "___" Then
+            ElseIf Strings.Left(.TaxDistrict, 3) = "___" Then
                 tb_TaxDistrict.Text = String.Empty
             Else
                 tb_TaxDistrict.Text = .TaxDistrict
@@ -80,7 +80,7 @@ Partial Public Class FrmPersonMaintain
 
             If .IsPAYEDistrictNull Then
                 tb_PAYEDistrict.Text = String.Empty
-            ElseIf Left(.PAYEDistrict, 3) = "___" Then
+            ElseIf Strings.Left(.PAYEDistrict, 3) = "___" Then
                 tb_PAYEDistrict.Text = String.Empty
             Else
                 tb_PAYEDistrict.Text = .PAYEDistrict
@@ -122,10 +122,10 @@ Partial Public Class FrmPersonMaintain
 
         With tbl_Contact(0)
             'ADDRESS 1
-            If .Isitem1Address1Null Then tb_Premise.Text = String.Empty Else tb_Premise.Text = Left(.item1Address1(), 50)
-            If .Isitem1Address2Null Then tb_Street.Text = String.Empty Else tb_Street.Text = Left(.item1Address2, 50)
-            If .Isitem1Address3Null Then tb_Town.Text = String.Empty Else tb_Town.Text = Left(.item1Address3, 50)
-            If .Isitem1Address4Null Then tb_County.Text = String.Empty Else tb_County.Text = Left(.item1Address4, 50)
+            If .Isitem1Address1Null Then tb_Premise.Text = String.Empty Else tb_Premise.Text = Strings.Left(.item1Address1(), 50)
+            If .Isitem1Address2Null Then tb_Street.Text = String.Empty Else tb_Street.Text = Strings.Left(.item1Address2, 50)
+            If .Isitem1Address3Null Then tb_Town.Text = String.Empty Else tb_Town.Text = Strings.Left(.item1Address3, 50)
+            If .Isitem1Address4Null Then tb_County.Text = String.Empty Else tb_County.Text = Strings.Left(.item1Address4, 50)
             If .Isitem1PostcodeNull Then tb_Postcode.Text = String.Empty Else tb_Postcode.Text = .item1Postcode
             ' Null and empty countries differ: null selects the first list entry, an empty string
             ' selects "UNDEF".
@@ -134,7 +134,7 @@ Partial Public Class FrmPersonMaintain
             ElseIf ._1Country = "" Then
                 MCountryCombo.Value = "UNDEF"
             Else
-                MCountryCombo.Value = Left(._1Country, 50)
+                MCountryCombo.Value = Strings.Left(._1Country, 50)
             End If
 
             'CONTACT 1
@@ -146,17 +146,17 @@ Partial Public Class FrmPersonMaintain
             If .Isitem1MobileNull Then tb_Mobile.Text = String.Empty Else tb_Mobile.Text = .item1Mobile
 
             ' ADDRESS 2
-            If .Isitem2Address1Null Then tb_Premise2.Text = String.Empty Else tb_Premise2.Text = Left(.item2Address1(), 50)
-            If .Isitem2Address2Null Then tb_Street2.Text = String.Empty Else tb_Street2.Text = Left(.item2Address2, 50)
-            If .Isitem2Address3Null Then tb_Town2.Text = String.Empty Else tb_Town2.Text = Left(.item2Address3, 50)
-            If .Isitem2Address4Null Then tb_County2.Text = String.Empty Else tb_County2.Text = Left(.item2Address4, 50)
+            If .Isitem2Address1Null Then tb_Premise2.Text = String.Empty Else tb_Premise2.Text = Strings.Left(.item2Address1(), 50)
+            If .Isitem2Address2Null Then tb_Street2.Text = String.Empty Else tb_Street2.Text = Strings.Left(.item2Address2, 50)
+            If .Isitem2Address3Null Then tb_Town2.Text = String.Empty Else tb_Town2.Text = Strings.Left(.item2Address3, 50)
+            If .Isitem2Address4Null Then tb_County2.Text = String.Empty Else tb_County2.Text = Strings.Left(.item2Address4, 50)
             If .Isitem2PostcodeNull Then tb_Postcode2.Text = String.Empty Else tb_Postcode2.Text = .item2Postcode
             If .Is_2CountryNull Then
                 MCountryCombo2.SelectedIndex = 0
             ElseIf ._2Country = "" Then
                 MCountryCombo2.Value = "UNDEF"
             Else
-                MCountryCombo2.Value = Left(._2Country, 50)
+                MCountryCombo2.Value = Strings.Left(._2Country, 50)
             End If
 
             '  CONTACT 2
@@ -168,17 +168,17 @@ Partial Public Class FrmPersonMaintain
             If .Isitem2MobileNull Then tb_Mobile2.Text = String.Empty Else tb_Mobile2.Text = .item2Mobile
 
             ' ADDRESS 3
-            If .Isitem3Address1Null Then tb_Premise3.Text = String.Empty Else tb_Premise3.Text = Left(.item3Address1(), 50)
-            If .Isitem3Address2Null Then tb_Street3.Text = String.Empty Else tb_Street3.Text = Left(.item3Address2, 50)
-            If .Isitem3Address3Null Then tb_Town3.Text = String.Empty Else tb_Town3.Text = Left(.item3Address3, 50)
-            If .Isitem3Address4Null Then tb_County3.Text = String.Empty Else tb_County3.Text = Left(.item3Address4, 50)
+            If .Isitem3Address1Null Then tb_Premise3.Text = String.Empty Else tb_Premise3.Text = Strings.Left(.item3Address1(), 50)
+            If .Isitem3Address2Null Then tb_Street3.Text = String.Empty Else tb_Street3.Text = Strings.Left(.item3Address2, 50)
+            If .Isitem3Address3Null Then tb_Town3.Text = String.Empty Else tb_Town3.Text = Strings.Left(.item3Address3, 50)
+            If .Isitem3Address4Null Then tb_County3.Text = String.Empty Else tb_County3.Text = Strings.Left(.item3Address4, 50)
             If .Isitem3PostcodeNull Then tb_Postcode3.Text = String.Empty Else tb_Postcode3.Text = .item3Postcode
             If .Is_3CountryNull Then
                 MCountryCombo3.SelectedIndex = 0
             ElseIf ._3Country = "" Then
                 MCountryCombo3.Value = "UNDEF"
             Else
-                MCountryCombo3.Value = Left(._3Country, 50)
+                MCountryCombo3.Value = Strings.Left(._3Country, 50)
             End If
 
             ' CONTACT 3

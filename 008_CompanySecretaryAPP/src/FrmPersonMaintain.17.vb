@@ -366,11 +366,11 @@ Partial Public Class FrmPersonMaintain
                 .AddressTypeID = 2
                 ' Values are trimmed, then cut to the stored widths: 50, 50, 50, 30 and 10
                 ' characters. A 12-character postcode keeps only its first 10 characters.
-                .Address1 = Left(tb_ServiceAdd1.Text.Trim, 50)
-                .Address2 = Left(tb_ServiceAdd2.Text.Trim, 50)
-                .PostTown = Left(tb_ServiceTown.Text.Trim, 50)
-                .County = Left(tb_ServiceCounty.Text.Trim, 30)
-                .Postcode = Left(tb_ServicePostcode.Text.Trim, 10)
+                .Address1 = Strings.Left(tb_ServiceAdd1.Text.Trim, 50)
+                .Address2 = Strings.Left(tb_ServiceAdd2.Text.Trim, 50)
+                .PostTown = Strings.Left(tb_ServiceTown.Text.Trim, 50)
+                .County = Strings.Left(tb_ServiceCounty.Text.Trim, 30)
+                .Postcode = Strings.Left(tb_ServicePostcode.Text.Trim, 10)
                 .Country = MServiceCountry.Value
             End With
 

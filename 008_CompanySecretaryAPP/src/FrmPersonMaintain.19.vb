@@ -281,7 +281,7 @@ Partial Public Class FrmPersonMaintain
             Exit Sub
         End If
         Dim dr As DataRow = Load_Person_table()
-        Dim lst As List(Of String) = General.Helpers.Detect_ColumnChanges(dr, ccheckrow)
+        Dim lst As List(Of General.ColumnChanges) = General.Helpers.Detect_ColumnChanges(dr, ccheckrow)
         Dim ichanges As Integer = lst.Count
 
 

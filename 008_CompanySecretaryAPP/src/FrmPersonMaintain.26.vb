@@ -139,7 +139,7 @@ Partial Public Class FrmPersonMaintain
         If Not bLoading Then
             ' In create mode the reference box and its label are shown only while the client is
             ' visible. In every other mode they stay visible.
-            If MyMode = AppModes.Create AndAlso Not cb_VisibleToClientManager.Checked Then
+            If MyMode = Modes.OFFICER AndAlso Not cb_VisibleToClientManager.Checked Then
                 tb_Reference.Visible = False
                 lb_Reference.Visible = False
             Else

@@ -472,7 +472,7 @@ Partial Public Class FrmPersonMaintain
                 DownloadView.Set_CHView(Me.cbo_TrustOrFirm, Me.ToolTip1, bIsNonCHVerifiableEntry)
 
                 odd = bindLstOfficer.Find(Function(dd) _
-                                                dd.FieldName = ProdPSCFields.PSCRepresentees.ToString)
+                                                dd.FieldName = Utility.PSCFields.PSCRepresentees.ToString)
 
                 If odd Is Nothing Then
                     odd = New DownloadDifference("PSC", _

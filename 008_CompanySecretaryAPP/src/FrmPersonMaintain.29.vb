@@ -4,6 +4,7 @@ Imports ClientManager_BLL
 Imports Janus.Windows.GridEX
 Imports Janus.Windows.GridEX.EditControls
 Imports CompanySecretary_APP.General
+Imports CompanySecretary_APP.General.DownloadView
 
 Partial Public Class FrmPersonMaintain
     Inherits System.Windows.Forms.Form

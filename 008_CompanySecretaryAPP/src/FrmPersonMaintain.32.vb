@@ -69,7 +69,7 @@ Partial Public Class FrmPersonMaintain
     ''' </summary>
     Private Function GetSignificantNatureOfControlStatus(lst As List(Of String)) As Boolean
         Dim bResult As Boolean = True
-        For Each str In lst
+        For Each str As String In lst
             If str <> "SIGINFLUENCECONTROL" Then
                 bResult = False
                 Exit For

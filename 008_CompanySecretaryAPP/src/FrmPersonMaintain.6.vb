@@ -259,7 +259,7 @@ Partial Public Class FrmPersonMaintain
             ' The default occupation is only filled when adding a director with the default option
             ' ticked. A difference is only recorded when the officer is new. Otherwise the value
             ' is shown but not listed.
-            If Me.MyMode = Modes.mAdd Then
+            If Me.MyMode = Modes.OFFICER Then
                 If This_CH_Officer.OfficerType.ToLower = "director" Then
                     If cb_UseDefaultAuth.Checked Then
 

@@ -1,5 +1,6 @@
 Imports ClientManager_BLL
 Imports CompanySecretary_APP.General
+Imports CompanySecretary_APP.General.DownloadView
 Imports System.Collections.Generic
 
 Partial Public Class FrmPersonMaintain
@@ -154,7 +155,7 @@ Partial Public Class FrmPersonMaintain
 
             ' Occupation is compared only in Appointment mode with the default authorisation box
             ' ticked.
-            If MyMode = ClientManager_BLL.clsAppointmentBLL.CHMode.Appointment AndAlso cb_UseDefaultAuth.Checked Then
+            If MyMode = Modes.OFFICER AndAlso cb_UseDefaultAuth.Checked Then
                 If Set_CHView(tb_DefaultOccupation, ToolTip1, StrConv(This_CH_Officer.OfficerOccupation, VbStrConv.ProperCase), False, isNew, 0, Nothing) Then
                     m_lstOfficerDDiffs.Add(New DownloadDifference("PSC", Utility.OfficerFields.Occupation, tb_DefaultOccupation.Text, _pOfficer.OfficerOccupation, 0))
                 End If

@@ -13,6 +13,24 @@ Public Class frmAllAddresses
     ''' </summary>
     Public Property RegAddress As Address
 
+    ''' <summary>
+    ''' True when the third address (the registered office) no longer matches RegAddress; False
+    ''' when no registered office was passed in.
+    ''' </summary>
+    Public ReadOnly Property RegOfficeAddressChange() As Boolean
+        Get
+            If RegAddress Is Nothing Then Return False
+            With RegAddress
+                Return tb_Premise3.Text <> NzString(.Premise, "") OrElse tb_Street3.Text <> NzString(.Street, "") OrElse
+                    tb_PostTown3.Text <> NzString(.Town, "") OrElse tb_County3.Text <> NzString(.County, "") OrElse
+                    tb_PostCode3.Text <> NzString(.Postcode, "") OrElse NzString(MCountryCombo3.Value, "") <> NzString(.Country, "") OrElse
+                    tb_ContactName3.Text <> NzString(.Contact, "") OrElse tb_Salutation3.Text <> NzString(.Salutation, "") OrElse
+                    tb_Telephone3.Text <> NzString(.Telephone, "") OrElse tb_Fax3.Text <> NzString(.Fax, "") OrElse
+                    tb_Email3.Text <> NzString(.Email, "") OrElse tb_Mobile3.Text <> NzString(.Mobile, "")
+            End With
+        End Get
+    End Property
+
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.

@@ -189,7 +189,7 @@ Partial Public Class FrmPersonMaintain
     End Sub
 
     Private Sub lnk_Dod_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnk_Dod.LinkClicked
-        tb_DeceasedDate.Text = General.Invoke_DatePicker(String.Empty, Now.ToString)
+        tb_DeceasedDate.Text = General.Helpers.Invoke_DatePicker(String.Empty, Now.ToString)
     End Sub
 
     Private Sub cmdLocked_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLocked.Click

@@ -298,10 +298,10 @@ Partial Public Class frm_CombRegister
             ' types CosecType keeps the raw combo value and TYPE is mapped from it.
             If MCompanyType.Value.ToString.ToLower = "charity incorporated" Then
                 .CosecType = ModGlobal.MapCompanyTypeToClientManager(MCompanyType.Value, True)
-                .TYPE = ModGlobal.MapCompanyTypeToClientManager(MCompanyType.Value)
+                .TYPE = ModGlobal.MapCompanyTypeToClientManager(MCompanyType.Value, False)
             Else
                 .CosecType = MCompanyType.Value
-                .TYPE = ModGlobal.MapCompanyTypeToClientManager(.CosecType)
+                .TYPE = ModGlobal.MapCompanyTypeToClientManager(.CosecType, False)
             End If
 
             .CONTACT = tb_ContactName3.Text.Trim

@@ -6,6 +6,7 @@ Imports ClientManager_DAL
 Imports CompanySecretary_APP.General
 Imports Janus.Windows.GridEX
 Imports Microsoft
+Imports VB = Microsoft.VisualBasic
 
 Partial Public Class frm_CombRegister
     Inherits System.Windows.Forms.Form

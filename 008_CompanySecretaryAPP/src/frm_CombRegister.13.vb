@@ -556,7 +556,7 @@ Partial Public Class frm_CombRegister
         ' skipped while loading or when nothing was edited, and bEdit is reset in every mode
         ' except Company while loading.
         Select Case Me.MyMode
-            Case Modes.Company
+            Case Modes.EXISTING_CLIENT
                 If Not bLoading Then
                     If bEdit Then
                         Me.checkUIAddressChanges()

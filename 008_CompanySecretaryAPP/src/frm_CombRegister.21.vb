@@ -281,7 +281,7 @@ Partial Public Class frm_CombRegister
         m_lstMatchedPSCDownloads.Clear()
 
         ' Download the data
-        If Me.MyMode = Modes.Standard OrElse Me.Is_Download Then
+        If Me.MyMode = Modes.EXISTING_CLIENT OrElse Me.Is_Download Then
 
             ' test if valid registration number is entered.
             Dim strRegNO As String

@@ -256,8 +256,8 @@ Partial Public Class frm_CombRegister
                         frmSel.Dispose() : frmSel = Nothing
                         refresh = True
                     Catch ex As Exception
-                        General.LoadSysErrors(errs, ex)
-                        MsgBox("SYSTEM ERROR:  Add Officer: " & vbCrLf & vbCrLf & General.DisplayErrors(errs, vbCrLf))
+                        General.Helpers.LoadSysErrors(errs, ex)
+                        MsgBox("SYSTEM ERROR:  Add Officer: " & vbCrLf & vbCrLf & General.Helpers.DisplayErrors(errs, vbCrLf))
                     End Try
 
 
@@ -286,8 +286,8 @@ Partial Public Class frm_CombRegister
                         End If
 
                     Catch ex As Exception
-                        General.LoadSysErrors(errs, ex)
-                        MsgBox("SYSTEM ERROR:  Add Officer: " & vbCrLf & vbCrLf & General.DisplayErrors(errs, vbCrLf))
+                        General.Helpers.LoadSysErrors(errs, ex)
+                        MsgBox("SYSTEM ERROR:  Add Officer: " & vbCrLf & vbCrLf & General.Helpers.DisplayErrors(errs, vbCrLf))
                     End Try
 
 
@@ -316,8 +316,8 @@ Partial Public Class frm_CombRegister
                         frmSel.Dispose()
                         refresh = True
                     Catch ex As Exception
-                        General.LoadSysErrors(errs, ex)
-                        MsgBox("SYSTEM ERROR:  Add Shareholder: " & vbCrLf & vbCrLf & General.DisplayErrors(errs, vbCrLf))
+                        General.Helpers.LoadSysErrors(errs, ex)
+                        MsgBox("SYSTEM ERROR:  Add Shareholder: " & vbCrLf & vbCrLf & General.Helpers.DisplayErrors(errs, vbCrLf))
                     End Try
 
 

@@ -239,7 +239,7 @@ Partial Public Class frm_CombRegister
         ' The result is True only for a new company with company secretarial view and job both on,
         ' where no download has been done today. On any other path, including an exception, it
         ' stays False.
-        If CosecView = True AndAlso isCoSecAdded = True AndAlso MyMode = Modes.NEW_COMP Then
+        If CosecView = True AndAlso isCoSecAdded = True AndAlso MyMode = Modes.NEW_MANUAL_CLIENT Then
             If oClientCompanyFieldsBLL Is Nothing Then oClientCompanyFieldsBLL = New ClientManager_BLL.ClientCompanyFieldsBLL
             Try
                 Dim bl As Boolean = oClientCompanyFieldsBLL.HasDownloadBeenDoneToday(General_SelectedClient.RefNo)

@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports ClientManager_BLL
 Imports ClientManager_BLL.Utility
 Imports CompanySecretary_APP.General
+Imports CompanySecretary_APP.General.DownloadView
 
 Partial Public Class frm_CombRegister
     Inherits System.Windows.Forms.Form
@@ -295,7 +296,7 @@ Error_Handler:
         ffrm.Is_Guarantee = Is_Guarantee
         ffrm.EntityType = sEntityType
 
-        If PersonTypeIn = PersonType.Humanbeing Then
+        If PersonTypeIn = PersonType.HUMAN Then
             ffrm.IsHuman = True
         End If
         ' Mode set - if Officer we shld bring the newly created officer straight'
@@ -339,7 +340,7 @@ Error_Handler:
         ffrm.EntityType = sEntityType
         ffrm.PSCDownload = PSCDnld
 
-        If PersonTypeIn = PersonType.Humanbeing Then
+        If PersonTypeIn = PersonType.HUMAN Then
             ffrm.IsHuman = True
         End If
         ' Mode set - if Officer we shld bring the newly created officer straight'

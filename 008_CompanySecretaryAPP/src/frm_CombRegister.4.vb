@@ -324,7 +324,7 @@ Partial Public Class frm_CombRegister
         Dim iNewRecords As Integer = 0
         'Need to load from shareholdings 
 
-        lsCosecShareHolders = oARLD.Load_ShareholdersFromCosec(m_CompID, Date.Today, Nothing)
+        lsCosecShareHolders = oARLD.Load_ShareholdersFromCosec(General_SelectedClient.RefNo, Date.Today, Nothing)
 
         'retrieve the list of downloaded shareholders from the document downloaded not database
 
@@ -415,7 +415,7 @@ Partial Public Class frm_CombRegister
 
         oARLD.PMDebug = PMDebugVersion
 
-        ls_Cosec_Officers = oARLD.Load_OfficersFromCosec(m_CompID)
+        ls_Cosec_Officers = oARLD.Load_OfficersFromCosec(General_SelectedClient.RefNo)
         ' The main window is given the Cosec officers before the Nothing check, so it also
         ' receives Nothing when there are none.
         ModGlobal.fCompanySecretary.SetExistingCosecOfficers(ls_Cosec_Officers)
@@ -469,7 +469,7 @@ Partial Public Class frm_CombRegister
 
         bOfficechange = False
 
-        GrdOfficers.DataSource = oCVOfficersBLL.GetBy_CompanyIDNoShares(m_CompID, bQueryError)
+        GrdOfficers.DataSource = oCVOfficersBLL.GetBy_CompanyIDNoShares(General_SelectedClient.RefNo, bQueryError)
 
 
         Try

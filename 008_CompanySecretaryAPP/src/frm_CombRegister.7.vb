@@ -821,7 +821,7 @@ Partial Public Class frm_CombRegister
                 PopulateDDiffBindList(lDDiffList)
                 bChangesExistInDownload = True
             Else
-                m_blstCompanyDownloadDiffs = New BindingList(Of DownloadDifference)
+                m_blstCompanyDownloadDiffs = New System.ComponentModel.BindingList(Of DownloadDifference)
                 m_lstCHDownloadDiffs = New List(Of DownloadDifference)
             End If
         Else

@@ -184,7 +184,7 @@ Partial Public Class frm_CombRegister
             bCompanyNameChanged = False
         End If
 
-        If MyMode = Modes.NewClient Then
+        If MyMode = Modes.NEW_MANUAL_CLIENT Then
 
             If bCompanyNameChanged AndAlso cb_CompanyNameChange.Checked Then
                 ' We open the options form
