@@ -8,7 +8,7 @@ Imports System.Linq
 
 Imports CompanySecretary_APP.General
 Imports ClientManager_DAL.ds_ClientManager
-Imports ClientManager_DAL.ds_ClientManager.OfficerDataTable
+Imports ClientManager_DAL.ds_ClientManager.CVOfficersDataTable
 Imports CHFiler_DAL
 Imports CompanySecretary_APP.CHFilerClasses.OfficerPersonChangeType
 Imports CompanySecretary_APP.CHFilerClasses.OfficerPersonChangeTypeOfficerIsCorporate
