@@ -374,7 +374,7 @@ Public Class frm_PrintR64_8
 
   End Sub
 
-  Private Sub chk_TaxCredits_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub chk_TaxCredits_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk_TaxCredits.CheckedChanged
     If chk_TaxCredits.Checked Then
       tb_JointName.Enabled = True
       tb_JointNINo.Enabled = True
