@@ -33,7 +33,7 @@ Partial Public Class frmCommunicationsCommunicator
         If m_Communication Is Nothing Then Return DialogResult.OK
 
         FormControlsToClass()
-        If Not m_Communication.Dirty AndAlso m_Communication.RefNo <> 0 Then Return DialogResult.OK
+        If Not m_Communication.Dirty Then Return DialogResult.OK
 
         If pAsk Then
             Dim answer = MessageBox.Show("Do you want to save the changes to this " & m_Communication.Type.ToLower & "?", "Communications", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
