@@ -57,7 +57,7 @@ Namespace Janus.Windows.GridEX
         Public Property ColumnAutoResize As Boolean
         Public Property ColumnAutoSizeMode As ColumnAutoSizeMode = ColumnAutoSizeMode.None
         Public Property DynamicFiltering As Boolean
-        Public Property EditMode As Integer
+        Public Property EditMode As EditMode = EditMode.EditOn
         Public Property EnterKeyBehavior As EnterKeyBehavior = EnterKeyBehavior.None
         Public Property ExpandableGroups As InheritableBoolean = InheritableBoolean.Default
         ''' <summary>Automatic shows a filter row (a text box over each column) above the rows.</summary>
@@ -1024,12 +1024,14 @@ Namespace Janus.Windows.GridEX
             Return Nothing
         End Function
 
-        ''' <summary>Ends the edit in progress and applies the filter row.</summary>
-        Public Sub UpdateData()
-            If View.IsCurrentCellInEditMode Then View.EndEdit()
+        ''' <summary>Ends the edit in progress and applies the filter row; False when the edit
+        ''' could not be committed.</summary>
+        Public Function UpdateData() As Boolean
+            If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
             ApplyView()
             RaiseEvent FilterApplied(Me, EventArgs.Empty)
-        End Sub
+            Return True
+        End Function
 
         Public Function Update() As Boolean
             UpdateData()

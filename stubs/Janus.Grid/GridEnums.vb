@@ -220,6 +220,12 @@ Namespace Janus.Windows.GridEX
         None = 0
         AllCells = 1
         DisplayedCells = 2
+        DataCellsAndColumnHeaders = 3
+    End Enum
+
+    Public Enum EditMode
+        EditOff = 0
+        EditOn = 1
     End Enum
 
     Public Enum ComboStyle
