@@ -6,6 +6,21 @@ Public Enum ConditionType
     PSCLinkedStatement = 4
     CompanyStatement = 5
     PSCConfirmation = 6
+    ' The names 008's register forms use for the same kinds: a company's PSC conditions, an LLP's,
+    ' the company statements (with their withdrawal) and the PSC statuses.
+    PSC = Company
+    CompanyPSC = Company
+    Secretary = Company
+    LLPPSC = LLP
+    RelevantLegalEntity = LLP
+    A = LLP
+    Company_Statement = PSCStatement
+    withdrawal = PSCStatement
+    WITHDRAW = PSCStatement
+    Status = PSCConfirmation
+    PSCStatus = PSCConfirmation
+    PSCStatuses = PSCConfirmation
+    PSC_Status = PSCConfirmation
 End Enum
 
 ''' <summary>

@@ -43,5 +43,15 @@ Public Enum PSCType
     TRUST = 3
     REGISTER = 4
     STATUS = 5
+    ' The names 008's register forms use: a person, a legal entity, and the company's own
+    ' statements (with their withdrawal).
+    INDIVIDUAL = PSC
+    Human = PSC
+    Company = FIRM
+    ListedLegalEntity = FIRM
+    RegisterableInAnotherEEAState = FIRM
+    CompanyStatement = REGISTER
+    Company_Statement = REGISTER
+    outsiders = REGISTER
 End Enum
 #End Region

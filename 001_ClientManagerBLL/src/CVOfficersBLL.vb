@@ -8,6 +8,17 @@ Imports System.Data.SqlTypes
 
 Partial Public Class CVOfficersBLL
 
+    ''' <summary>
+    ''' The CVOfficers.OfficerTypeID values (CVOfficerTypes) the company type checks look at;
+    ''' Other_Officer stands for a row with no type.
+    ''' </summary>
+    Public Enum OfficerType
+        Other_Officer = 0
+        Secretary = 1
+        Director = 2
+        Designated_Member = 7
+    End Enum
+
 
     ''' <summary>
     ''' This counts every row in CVOfficers with no company filter, so one officer of any company

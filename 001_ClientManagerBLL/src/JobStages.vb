@@ -23,6 +23,13 @@ Namespace JobStages
             Return clsServiceManager.AddLanviriaService(JobName, RepID, Period, Frequency, bByPassDeadlines)
         End Function
 
+        ''' <summary>
+        ''' AddServiceNEW with no frequency and the deadlines worked out.
+        ''' </summary>
+        Public Function AddService(ByVal JobName As String, ByVal RepID As String, ByVal Period As String) As Long
+            Return AddServiceNEW(JobName, RepID, Period, Nothing, False)
+        End Function
+
         Public Sub CloseDBs()
             Dac.ClosePermconnection()
         End Sub

@@ -56,6 +56,7 @@ End Class
 Public Class DownloadDifference
     Inherits Object
     Friend m_Field As String = String.Empty
+    Private m_FieldID As Integer = -1
     Private m_RowPos As Integer = 0
     Private _Section As String
     Public Property Section() As String
@@ -134,6 +135,47 @@ Public Class DownloadDifference
     End Property
 
     ''' <summary>
+    ''' The number of the field in its enum (CompanyFields, OfficerFields, PersonFields, PSCFields,
+    ''' ShareFields); -1 for rows built from a free text description.
+    ''' </summary>
+    Public ReadOnly Property FieldEnumID() As Integer
+        Get
+            Return m_FieldID
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Identifies the field: the same field always gives the same (interned) name instance, so
+    ''' callers can compare it with Is.
+    ''' </summary>
+    Public ReadOnly Property PropertyInfo() As String
+        Get
+            Return String.Intern(m_Field)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Keeps the value now on the form as the current value of this difference.
+    ''' </summary>
+    Public Sub SetCurrentValueToPersist(ByVal sValue As String)
+        _CurrentValue = sValue
+    End Sub
+
+    ''' <summary>
+    ''' Find predicate: the company's place of registration.
+    ''' </summary>
+    Public Shared Function IsPlaceOfRegistration(ByVal oDiff As DownloadDifference) As Boolean
+        Return oDiff.FieldName = Utility.CompanyFields.Place_Of_Reg.ToString
+    End Function
+
+    ''' <summary>
+    ''' Find predicate: the company's type.
+    ''' </summary>
+    Public Shared Function IsCompanyType(ByVal oDiff As DownloadDifference) As Boolean
+        Return oDiff.FieldName = Utility.CompanyFields.Company_Type.ToString
+    End Function
+
+    ''' <summary>
     ''' A blank row starts unselected; every other constructor marks its row selected, so a new
     ''' difference is picked by default.
     ''' </summary>
@@ -155,6 +197,7 @@ Public Class DownloadDifference
     ''' </summary>
     Public Overridable Sub Clone(ByRef oDiff As DownloadDifference)
         m_Field = oDiff.m_Field
+        m_FieldID = oDiff.m_FieldID
         m_RowPos = oDiff.m_RowPos
         _Section = oDiff.Section
         _Description = oDiff.Description
@@ -197,6 +240,7 @@ Public Class DownloadDifference
     ''' </summary>
     Public Sub New(ByVal sSection As String, ByVal sField As Utility.CompanyFields, ByVal sValue1 As String, ByVal sValue2 As String)
         m_Field = sField.ToString
+        m_FieldID = sField
         m_RowPos = 0
         _Section = sSection
         SetCompanyFieldName(sField)
@@ -206,8 +250,9 @@ Public Class DownloadDifference
         _Selected = True
     End Sub
 
-    Public Sub New(ByVal sSection As String, ByVal sField As Utility.OfficerFields, ByVal sCurrentValue As String, ByVal sDownloadValue As String, ByVal iRowPosition As Integer)
+    Public Sub New(ByVal sSection As String, ByVal sField As Utility.OfficerFields, ByVal sCurrentValue As String, ByVal sDownloadValue As String, Optional ByVal iRowPosition As Integer = 0)
         m_Field = sField.ToString
+        m_FieldID = sField
         m_RowPos = iRowPosition
         _Section = sSection
         SetOfficerFieldName(sField)
@@ -225,8 +270,9 @@ Public Class DownloadDifference
     End Sub
 
     Public Sub New(ByVal sSection As String, ByVal sField As Utility.PersonFields, ByVal sCurrentValue As String, _
-                    ByVal sDownloadValue As String, ByVal iRowPosition As Integer)
+                    ByVal sDownloadValue As String, Optional ByVal iRowPosition As Integer = 0)
         m_Field = sField.ToString
+        m_FieldID = sField
         m_RowPos = iRowPosition
         _Section = sSection
         SetPersonFieldName(sField)
@@ -239,6 +285,7 @@ Public Class DownloadDifference
     Public Sub New(ByVal sSection As String, ByVal sField As Utility.PSCFields, ByVal sCurrentValue As String, _
                     ByVal sDownloadValue As String)
         m_Field = sField.ToString
+        m_FieldID = sField
         m_RowPos = 0
         _Section = sSection
         SetPSCFieldName(sField)
@@ -256,6 +303,7 @@ Public Class DownloadDifference
         m_RowPos = 0
 
         m_Field = sField1.ToString
+        m_FieldID = sField1
         _Section = sSection
 
         SetAddressFieldName(sField1.ToString, sField2)
@@ -267,6 +315,7 @@ Public Class DownloadDifference
 
     Public Sub New(ByVal sSection As String, ByVal sField As Utility.ShareFields, ByVal sValue1 As String, ByVal sValue2 As String)
         m_Field = sField.ToString
+        m_FieldID = sField
         m_RowPos = 0
         _Section = sSection
         SetShareFieldName(sField)
