@@ -138,7 +138,7 @@ Partial Class FrmPersonMaintain
                 Case "uilink"
                     If grd_Links.Row < 0 Then Exit Select
                     If grd_Links.CurrentRow.RowType <> RowType.Record Then Exit Select
-                    Dim oLink As New clsLink(grd_Links.CurrentRow.Cells("RefNo").Value)
+                    Dim oLink As New clsLink(CLng(grd_Links.CurrentRow.Cells("RefNo").Value))
                     If ClientManager_BLL.clsSystemManager.DeleteLink(oLink) Then
                         Call ShowLinks()
                     Else

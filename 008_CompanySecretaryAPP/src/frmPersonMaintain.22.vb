@@ -250,12 +250,12 @@ Partial Public Class FrmPersonMaintain
         ' compares against the empty text, so SA100, SA800 and SA900 are dropped.
         If Not String.IsNullOrEmpty(sEntityType) Then
             If sEntityType = "individual" OrElse sEntityType = "sole trader" Then
-                lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.INDIVIDUAL)
+                lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.Individuals)
             Else
-                lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.ENTITY)
+                lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.Companies)
             End If
         Else
-            lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.INDIVIDUAL)
+            lstAllServices = clsServiceManager.GetServiceItemListNotUsedByClient(PersonKey, ServiceItemFor.Individuals)
         End If
         ' Cleared before rebuilding so a second call, e.g. after adding a new service, does not
         ' duplicate ribbon items.

@@ -188,7 +188,7 @@ Partial Public Class frm_CombRegister
 
 
             ' This needs a current row in grd_Links.
-            Dim poL = New clsLink(grd_Links.CurrentRow.Cells("RefNo").Value)
+            Dim poL = New clsLink(CLng(grd_Links.CurrentRow.Cells("RefNo").Value))
 
             Dim thefrmLink As New frmLink
 

@@ -432,7 +432,7 @@ Partial Public Class frm_CombRegister
 
                     If grd_Links.Row < 0 OrElse grd_Links.CurrentRow.RowType <> RowType.Record Then Exit Sub
 
-                    Dim LinkToDelete As New clsLink(grd_Links.CurrentRow.Cells("RefNo").Value)
+                    Dim LinkToDelete As New clsLink(CLng(grd_Links.CurrentRow.Cells("RefNo").Value))
 
                     ' A failed link delete leaves the grid as it is and shows both client names.
                     If clsSystemManager.DeleteLink(LinkToDelete) Then ShowLinks() Else MsgBox("Unable to delete the relationship link between " & LinkToDelete.ClientName & " and " & LinkToDelete.AssociateClientName & "." & vbNewLine & vbNewLine & "Please contact support.", MsgBoxStyle.Critical, "Delete Relationship Link") : Application.DoEvents()
