@@ -19,7 +19,7 @@ Namespace JobStages
         ''' RefNo, 0 when it exists, -1 on failure).
         ''' </summary>
         Public Function AddServiceNEW(ByVal JobName As String, ByVal RepID As String, ByVal Period As String,
-                                      ByVal Frequency As String, ByVal bByPassDeadlines As Boolean) As Long
+                                      Optional ByVal Frequency As String = Nothing, Optional ByVal bByPassDeadlines As Boolean = False) As Long
             Return clsServiceManager.AddLanviriaService(JobName, RepID, Period, Frequency, bByPassDeadlines)
         End Function
 
