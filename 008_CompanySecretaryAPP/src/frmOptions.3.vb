@@ -147,7 +147,7 @@ Partial Public Class frmOptions
                         grp_GRP_Credentials.Enabled = True
 
                         Select Case .UseCredentials
-                            Case eOpenSpaceCredentials.UseGroupCredentials
+                            Case eOpenSpaceCredentials.Group
                                 cb_GRP_UseGroup.Checked = True
                                 btn_TestBRAROZOOpenspace.Enabled = True
                                 lbl_TestWarning.Visible = False
@@ -158,7 +158,7 @@ Partial Public Class frmOptions
                                 lbl_GRP_OSUsername.Enabled = True
                                 lbl_GRP_OSPassword.Enabled = True
 
-                            Case eOpenSpaceCredentials.UseUserCredentials
+                            Case eOpenSpaceCredentials.Own
                                 cb_GRP_UseUser.Checked = True
                                 btn_TestBRAROZOOpenspace.Enabled = False
                                 lbl_TestWarning.Visible = False
@@ -411,15 +411,15 @@ Partial Public Class frmOptions
                 If ModGlobal.KIOSpace_License.Active Then
                     .UseOpenSpace = cb_GRP_CanUseBrarozoOpenspace.Checked
                     If cb_GRP_UseGroup.Checked Then
-                        .UseCredentials = eOpenSpaceCredentials.UseGroupCredentials
+                        .UseCredentials = eOpenSpaceCredentials.Group
                         .OpenSpaceUsername = tb_GRP_OSUsername.Text
                         .OpenSpacePassword = tb_GRP_OSPassword.Text
                     ElseIf cb_GRP_UseUser.Checked Then
-                        .UseCredentials = eOpenSpaceCredentials.UseUserCredentials
+                        .UseCredentials = eOpenSpaceCredentials.Own
                         .OpenSpaceUsername = String.Empty
                         .OpenSpacePassword = String.Empty
                     Else
-                        .UseCredentials = eOpenSpaceCredentials.UseNoCredentials
+                        .UseCredentials = eOpenSpaceCredentials.None
                         .OpenSpaceUsername = String.Empty
                         .OpenSpacePassword = String.Empty
                     End If

@@ -1,4 +1,5 @@
 Option Explicit On
+Imports ClientManager_BLL
 
 Public Class frmP11D
 
@@ -93,9 +94,9 @@ Public Class frmP11D
             With P11D
                 If .Save(m_RefNo, "") Then
                     Dim sERT As String = ""
-                    ' An unset P11D version (DateTime.MinValue) leaves the version text empty for
+                    ' An unset P11D version (0) leaves the version text empty for
                     ' the job.
-                    If ClientManager_BLL.clsClientM.P11DVersion <> System.DateTime.MinValue Then sERT = ClientManager_BLL.clsClientM.P11DVersion.ToString
+                    If ClientManager_BLL.clsClientM.P11DVersion <> 0 Then sERT = ClientManager_BLL.clsClientM.P11DVersion.ToString
                     m_NewGUID = .REPID
                     ' The new P11D identifier is stored on the client before the client's other
                     ' identifiers are read back and updated.

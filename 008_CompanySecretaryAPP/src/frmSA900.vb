@@ -161,7 +161,7 @@ Public Class frmSA900
 
                         ' Now update all the tables containing this GUID
                         Dim dr As New clsOTHERGUIDs
-                        dr = cBLL.getClientGUIDValues(m_Refno)
+                        dr = cBLL.getClientGUIDValues(m_Refno, False)
                         ClientManager_BLL.clsReflection.UpdateTablesContainingGUIDs(m_NewGUID, _
                                                                   "GUIDASSTRUSTS", "GUIDTRUSTS", _
                                                                   dr.TAX, dr.AP, dr.CT, dr.Pay, _

@@ -7,13 +7,13 @@ Partial Public Class frmSAIL
     Inherits frm_Master_Basic
 
     ''' <summary>
-    ''' True only on the EH tab when central holding is unticked, EH is ticked and EW is not. That
-    ''' is the case in which GetDictionaryOfChanges adds the EW04 withdrawal. Any other tab gives
-    ''' False.
+    ''' True only on the Companies House tab (the EH and EW boxes) when central holding is
+    ''' unticked, EH is ticked and EW is not. That is the case in which GetDictionaryOfChanges adds
+    ''' the EW04 withdrawal. Any other tab gives False.
     ''' </summary>
     Private Function GetFiledChangeEW() As Boolean
         Dim FiledChangeEW As Boolean
-        If enTabView = TabView.EH Then
+        If enTabView = TabView.CH Then
             If cb_RegOfPSCs_CH_Ind.Checked = False Then
                 If cb_RegOfPSCs_CH_EH.Checked = True And cb_RegOfPSCs_CH_EW.Checked = False Then
                     FiledChangeEW = True
@@ -81,7 +81,7 @@ Partial Public Class frmSAIL
 
         ' Matched by exact column name. True when any entry names the column, however many entries
         ' do.
-        Dim Columchanges = ColumnChangesIn.Find(Function(e) e.ColumnName = ColumNameIn)
+        Dim Columchanges = ColumnChangesIn.Find(Function(e) e.ColumName = ColumNameIn)
 
         If Columchanges IsNot Nothing Then
             Return True

@@ -432,6 +432,7 @@ Partial Public Class frmSAIL
         CH
         AD0
         ADD
+        VIEW
     End Enum
 
     ''' <summary>

@@ -1,4 +1,5 @@
 Imports ClientManager_BLL
+Imports ClientManager_BLL.Utility
 Imports Janus.Windows.GridEX.EditControls
 Imports Janus.Windows.GridEX
 Imports System.ComponentModel

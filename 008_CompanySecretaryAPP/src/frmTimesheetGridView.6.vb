@@ -95,8 +95,8 @@ Partial Public Class frmTimesheetGridView
                     If aNewTimesheet.Type = "C" AndAlso Not String.IsNullOrEmpty(aNewTimesheet.JobCode) Then
                         ' List.Find returns Nothing when no code matches. The HasJob and HasStaff
                         ' check below guards the rate lookups against that.
-                        aNewTimesheet.Job = lstServiceItems.Find(Function(x) x.JobCode = aNewTimesheet.JobCode)
-                        aNewTimesheet.User = fLstUsers.Find(Function(x) x.sCode = aNewTimesheet.Staff)
+                        aNewTimesheet.Job = lstServiceItems.Find(Function(x) x.ServiceName = aNewTimesheet.JobCode)
+                        aNewTimesheet.User = fLstUsers.Find(Function(x) x.Code = aNewTimesheet.StaffCode)
                         If aNewTimesheet.HasJob AndAlso aNewTimesheet.HasStaff Then
                             aNewTimesheet.JobRateGradeID = aNewTimesheet.User.getGradeRateID(aNewTimesheet.Job)
                             aNewTimesheet.RateID = aNewTimesheet.User.getRateID(aNewTimesheet.Job, aNewTimesheet.DateSheet)
@@ -225,7 +225,7 @@ Partial Public Class frmTimesheetGridView
                             ' Resets the date to the first day of the selected week. Each
                             ' dictionary value is a date pair with the start at index 0 and the
                             ' end at index 1.
-                            Dim sWeekNo() As Date = Me.fDicWeeksAndDates.Item(Me.cboWeekNos.ComboBox.SelectedItem.Text)
+                            Dim sWeekNo As List(Of Date) = Me.fDicWeeksAndDates.Item(Me.cboWeekNos.ComboBox.SelectedItem.Text)
                             Dim dateSheet As Date = sWeekNo(0)
 
                             Me.grdTimesheets.SetValue(sdatesheet, dateSheet)

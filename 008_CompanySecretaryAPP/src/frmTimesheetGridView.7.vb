@@ -5,6 +5,8 @@ Imports Janus.Windows.UI.Dock
 Imports Janus.Windows.UI.CommandBars
 Imports Janus.Windows.UI.Tab
 Imports Janus.Windows.EditControls
+' The grid's column button style, not the edit controls' one of the same name.
+Imports ButtonStyle = Janus.Windows.GridEX.ButtonStyle
 
 Partial Public Class frmTimesheetGridView
     Inherits System.Windows.Forms.Form
