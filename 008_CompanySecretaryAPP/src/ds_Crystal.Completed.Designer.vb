@@ -4182,7 +4182,6 @@ Partial Public Class ds_Crystal
             End Get
         End Property
         
-        'An LLP's corporate members go in this table too (General_AnnualReturn); they are designated or not.
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
                  Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public ReadOnly Property DesigMemberColumn() As Global.System.Data.DataColumn
@@ -4235,9 +4234,10 @@ Partial Public Class ds_Crystal
                     ByVal NONEEA_LegalForm As String,  _
                     ByVal NONEEA_GovLaw As String,  _
                     ByVal NONEEA_WhereReg As String,  _
-                    ByVal NONEEA_Regno As String) As AR_CorporateSecretarysRow
+                    ByVal NONEEA_Regno As String,  _
+                    ByVal DesigMember As Boolean) As AR_CorporateSecretarysRow
             Dim rowAR_CorporateSecretarysRow As AR_CorporateSecretarysRow = CType(Me.NewRow,AR_CorporateSecretarysRow)
-            Dim columnValuesArray() As Object = New Object() {Id, Refno, Premise, Street, ThFare, PostTown, County, PostCode, CareOf, PoBox, IsEEA, CompanyName, Country, EEA_WhereReg, EEA_RegNo, NONEEA_LegalForm, NONEEA_GovLaw, NONEEA_WhereReg, NONEEA_Regno}
+            Dim columnValuesArray() As Object = New Object() {Id, Refno, Premise, Street, ThFare, PostTown, County, PostCode, CareOf, PoBox, IsEEA, CompanyName, Country, EEA_WhereReg, EEA_RegNo, NONEEA_LegalForm, NONEEA_GovLaw, NONEEA_WhereReg, NONEEA_Regno, DesigMember}
             rowAR_CorporateSecretarysRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowAR_CorporateSecretarysRow)
             Return rowAR_CorporateSecretarysRow
@@ -4477,6 +4477,21 @@ Partial Public Class ds_Crystal
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
                  Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Property DesigMember() As Boolean
+            Get
+                Try 
+                    Return CType(Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn),Boolean)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'DesigMember' in table 'AR_CorporateSecretarys' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+                 Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Function IsRefnoNull() As Boolean
             Return Me.IsNull(Me.tableAR_CorporateSecretarys.RefnoColumn)
         End Function
@@ -4691,21 +4706,18 @@ Partial Public Class ds_Crystal
             Me(Me.tableAR_CorporateSecretarys.NONEEA_RegnoColumn) = Global.System.Convert.DBNull
         End Sub
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+                 Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Function IsDesigMemberNull() As Boolean
+            Return Me.IsNull(Me.tableAR_CorporateSecretarys.DesigMemberColumn)
+        End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
-        Public Property DesigMember() As Boolean
-            Get
-                Try 
-                    Return CType(Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn),Boolean)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("The value for column 'DesigMember' in table 'AR_CorporateSecretarys' is DBNull.", e)
-                End Try
-            End Get
-            Set
-                Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn) = value
-            End Set
-        End Property
+                 Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
+        Public Sub SetDesigMemberNull()
+            Me(Me.tableAR_CorporateSecretarys.DesigMemberColumn) = Global.System.Convert.DBNull
+        End Sub
+        
     End Class
     
     '''<summary>
