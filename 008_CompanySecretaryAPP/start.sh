@@ -26,6 +26,13 @@ for d in LOCKS XML PDF XSL CHFiler ORGFILES DataMineOutputLayouts \
     mkdir -p "$DATA/$d"
 done
 
+# Blank placeholders of the report files the program loads (the reports can't be had), where it looks for
+# them: the report path and the "Reports 2015" folder beside the program. Files already there are kept.
+for d in "$EXEDIR/Reports" "$EXEDIR/Reports 2015"; do
+    mkdir -p "$d"
+    cp -n "$HERE"/Reports/*.rpt "$d/"
+done
+
 # A database file is made from its schema only where it is missing.
 make_db() {  # schema file, database file
     if [ ! -f "$2" ]; then
