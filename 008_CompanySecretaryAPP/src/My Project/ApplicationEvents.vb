@@ -6,7 +6,7 @@ Namespace My
 
         Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             ' The Access engine (OleDb over SQLite) serves every query from here on; BLL casts Dac's readers to its own OleDb types.
-            System.Data.OleDb.OleDbFactory.Install("ClientManager_BLL")
+            System.Data.OleDb.OleDbFactory.Install("ClientManagerBLL")
         End Sub
 
     End Class
