@@ -1,0 +1,70 @@
+Imports System.IO
+Imports System.Text
+Imports CompanySecretary_APP
+Imports CompanySecretary_APP.General
+
+''' <summary>
+''' A Companies House form through the program's own report path (General_ReportFactory.ProduceReport,
+''' as frm_CH_FormGenerator prints it): the form's ds_Crystal table and the client's details from the
+''' database go into the PDF, which an unregistered copy marks "Demo Version".
+''' </summary>
+Public Class ReportTests
+
+    <Fact>
+    Public Sub ProduceReportWritesTheClientsFormAsAPdfMarkedDemo()
+        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
+            root = root.Parent
+        Loop
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "cm008rpt-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(folder, "Reports 2015"))
+        ' The blank placeholder the start script puts beside the program.
+        File.Copy(Path.Combine(root.FullName, "008_CompanySecretaryAPP", "Reports", "LLAD02.rpt"), Path.Combine(folder, "Reports 2015", "LLAD02.rpt"))
+        Using sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & Path.Combine(folder, "ClientDB09A.mdb") & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
+            sqlite.StandardInput.Write(File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql")))
+            sqlite.StandardInput.Write(vbLf & "INSERT INTO CLIENTSTORE (Refno, NAME, RegisteredNo) VALUES (7, 'Acme Trading LLP', 'OC123456');" & vbLf)
+            sqlite.StandardInput.Close()
+            sqlite.WaitForExit()
+        End Using
+
+        Dim oldSettings As New Dictionary(Of String(), String)
+        For Each setting As String() In {New String() {"CM+", "Controls", "DataPath", folder}, New String() {"COSEC", "Controls", "exepath", folder & "/"}, New String() {"COSEC", "Controls", "PDF", folder & "/"}}
+            oldSettings(setting) = GetSetting(setting(0), setting(1), setting(2), Nothing)
+            SaveSetting(setting(0), setting(1), setting(2), setting(3))
+        Next
+        Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
+        ' The database passwords, as the program's start sets them (MDIMain).
+        ClientManager_BLL.Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
+        Try
+            ' LLAD02 is fed the UKAddressLLP table of a ds_Crystal set (frmSAIL).
+            Dim ds As New ds_Crystal
+            Dim row As DataRow = ds.Tables("UKAddressLLP").NewRow
+            row("Id") = "1"
+            row("Premise") = "12"
+            row("Street") = "High Street"
+            row("PostTown") = "Leeds"
+            row("Postcode") = "LS1 1AA"
+            ds.Tables("UKAddressLLP").Rows.Add(row)
+
+            Dim factory As New General_ReportFactory With {.RefNoIn = 7}
+            Dim errors As New List(Of CompSec_Errors)
+            Dim pdf As String = String.Empty
+            Assert.False(factory.ProduceReport(errors, ds, "LLAD02", "LLAD02.rpt", pdf, True, New ClientManager_BLL.ClsRegistration), String.Join("; ", errors.Select(Function(e) e.ErrMessage)))
+
+            Dim text As String = Encoding.ASCII.GetString(File.ReadAllBytes(pdf))
+            Assert.StartsWith("%PDF", text)
+            Assert.Contains("Parameter pCompanyDetails_CompanyName: Acme Trading LLP", text)
+            Assert.Contains("Parameter pCompanyDetails_CompanyNumber: OC123456", text)
+            Assert.Contains("Parameter Demo: Demo Version", text)
+            Assert.Contains("Table UKAddressLLP \(1 rows\)", text)
+            Assert.Contains("1 |  |  | 12 | High Street |  | Leeds |  |  | LS1 1AA", text)
+            File.Delete(pdf)
+        Finally
+            For Each setting In oldSettings
+                If setting.Value Is Nothing Then DeleteSetting(setting.Key(0), setting.Key(1), setting.Key(2)) Else SaveSetting(setting.Key(0), setting.Key(1), setting.Key(2), setting.Value)
+            Next
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+End Class
