@@ -546,9 +546,10 @@ Partial Public Class frm_Client
         Dim btnNextPage As New ToolStripButton
         Dim btnLastPage As New ToolStripButton
         Dim iList As ImageList
-        ' Relies on the PrintPreviewDialog's own toolbar being named "toolstrip1". If no control
-        ' has that name, the DirectCast gives Nothing and the next line fails.
-        Dim oToolStrip As ToolStrip = DirectCast(ppd_Clients.Controls("toolstrip1"), ToolStrip)
+        ' The buttons go on the PrintPreviewDialog's own toolbar, a ToolStrip named "toolstrip1".
+        ' A preview dialog without one (Mono's has a ToolBar) keeps its own page buttons.
+        Dim oToolStrip As ToolStrip = TryCast(ppd_Clients.Controls("toolstrip1"), ToolStrip)
+        If oToolStrip Is Nothing Then Exit Sub
 
 
         iList = oToolStrip.ImageList
