@@ -60,6 +60,13 @@ Namespace Janus.Windows.UI.CommandBars
     ''' <summary>A context menu of UICommands, shown as a Windows Forms context menu strip.</summary>
     Public Class UIContextMenu
         Inherits ContextMenuStrip
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Event CommandClick As CommandEventHandler
 
@@ -105,6 +112,13 @@ Namespace Janus.Windows.UI.CommandBars
     ''' <summary>A docked bar that holds command bars; empty in this stand-in.</summary>
     Public Class UIRebar
         Inherits Panel
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Property CommandManager As UICommandManager
     End Class
