@@ -1537,7 +1537,7 @@ INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (7, 'LLP Me
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (8, 'Trustee');
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (9, 'PSC');
 -- The company-secretarial job.
-INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES ('Company Secretarial', -1, 2, 'Company Secretarial', '', 0, 0, 0, 14);
+INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES ('Company Secretarial', -1, 2, 0, NULL, 0, 0, 0, 14);
 -- Nationalities.
 INSERT INTO Nationality (Nationality) VALUES ('British');
 INSERT INTO Nationality (Nationality) VALUES ('Afghan');
