@@ -74,4 +74,5 @@ VB='Software\VB and VBA Program Settings'
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 
-MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"
+# The program reads and writes dates as UK text (dd/MM/yyyy, e.g. Convert.ToDateTime("31/12/" & year)).
+LANG=en_GB.UTF-8 MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"
