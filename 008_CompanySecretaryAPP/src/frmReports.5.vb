@@ -864,9 +864,11 @@ Partial Public Class frmReports
     End Sub
     ''' <summary>
     ''' The layout panel has three columns. The viewer spans whatever columns the view list and
-    ''' criteria panel leave free.
+    ''' criteria panel leave free. The layout waits until every cell is set, as a cell on its way
+    ''' (the viewer moved before its span shrinks) can lie past the last column.
     ''' </summary>
     Private Sub ShowCriteria(ByVal bShow As Boolean)
+        reportsLayoutPanel.SuspendLayout()
         If bShow = False Then
             bCriteriaShowing = False
             criteriaLayoutPanel.Hide()
@@ -897,6 +899,7 @@ Partial Public Class frmReports
             End If
             btn_Criteria.Text = "Hide Criteria"
         End If
+        reportsLayoutPanel.ResumeLayout()
     End Sub
     ''' <summary>
     ''' Refills the current user's print table with the selected clients, and their associated

@@ -15,6 +15,8 @@ Partial Public Class frmReports
 
 #Region "Report View Panel - Custom Classes"
     Private Sub btn_Reports_Click(sender As Object, e As Janus.Windows.Ribbon.CommandEventArgs) Handles btn_Reports.Click
+        ' As in ShowCriteria, the layout waits until every cell is set.
+        reportsLayoutPanel.SuspendLayout()
         'show the report view
         If btn_Reports.Text = "Show Categories" Then
             bReportViewShowing = True
@@ -47,6 +49,7 @@ Partial Public Class frmReports
             End If
             btn_Reports.Text = "Show Categories"
         End If
+        reportsLayoutPanel.ResumeLayout()
     End Sub
     Private Sub chk_AllClients_CheckedChanged(sender As Object, e As EventArgs) Handles chk_AllClients.CheckedChanged
         ' bLoading stops the view being rebuilt while the form is still setting control values.
