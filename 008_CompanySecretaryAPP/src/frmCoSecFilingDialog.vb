@@ -20,18 +20,7 @@ Public Class frmCoSecFilingDialog
         End Get
         Set(ByVal value As System.Windows.Forms.MessageBoxIcon)
             _ICON = value
-            Select Case _ICON
-                Case MessageBoxIcon.Exclamation
-                    PictureBox1.Image = System.Drawing.SystemIcons.Exclamation.ToBitmap()
-                Case MessageBoxIcon.Information
-                    PictureBox1.Image = System.Drawing.SystemIcons.Asterisk.ToBitmap()
-                Case MessageBoxIcon.Error
-                    PictureBox1.Image = System.Drawing.SystemIcons.Error.ToBitmap()
-                Case MessageBoxIcon.Question
-                    PictureBox1.Image = System.Drawing.SystemIcons.Question.ToBitmap()
-                Case Else
-                    PictureBox1.Image = System.Drawing.SystemIcons.Warning.ToBitmap()
-            End Select
+            PictureBox1.Image = frmDialogWithDate.IconImage(_ICON)
         End Set
     End Property
 

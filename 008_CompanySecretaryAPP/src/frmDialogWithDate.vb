@@ -47,19 +47,26 @@ Public Class frmDialogWithDate
         btnNo.Visible = pShowNo
         btnRemind.Visible = pShowRemind
         If Not pShowNo Then btnOK.Text = "&OK"
+        PictureBox1.Image = IconImage(pIcon)
+    End Sub
+
+    ''' <summary>
+    ''' The picture a message box shows for the icon; None and unknown values show the warning.
+    ''' </summary>
+    Friend Shared Function IconImage(ByVal pIcon As MessageBoxIcon) As System.Drawing.Image
         Select Case pIcon
             Case MessageBoxIcon.Exclamation
-                PictureBox1.Image = System.Drawing.SystemIcons.Exclamation.ToBitmap()
+                Return System.Drawing.SystemIcons.Exclamation.ToBitmap()
             Case MessageBoxIcon.Information
-                PictureBox1.Image = System.Drawing.SystemIcons.Asterisk.ToBitmap()
+                Return System.Drawing.SystemIcons.Asterisk.ToBitmap()
             Case MessageBoxIcon.Error
-                PictureBox1.Image = System.Drawing.SystemIcons.Error.ToBitmap()
+                Return System.Drawing.SystemIcons.Error.ToBitmap()
             Case MessageBoxIcon.Question
-                PictureBox1.Image = System.Drawing.SystemIcons.Question.ToBitmap()
+                Return System.Drawing.SystemIcons.Question.ToBitmap()
             Case Else
-                PictureBox1.Image = System.Drawing.SystemIcons.Warning.ToBitmap()
+                Return System.Drawing.SystemIcons.Warning.ToBitmap()
         End Select
-    End Sub
+    End Function
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If _MinDate <> Nothing AndAlso TheDate < _MinDate Then

@@ -33,27 +33,34 @@ Public Class frmFilingHistory
         If grd_FilingHistory.CurrentRow Is Nothing Then Exit Sub
         Dim oItem As ClsPDFItems = TryCast(grd_FilingHistory.CurrentRow.DataRow, ClsPDFItems)
         If oItem Is Nothing Then Exit Sub
-        Dim sFile As String = NzString(oItem.Path, "")
-        If Not IO.File.Exists(sFile) Then
-            MessageBox.Show("The document can't be found.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        OpenDocument(Me, NzString(oItem.Path, ""), oItem.DocFilePassword, FileTypes.PDF)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a stored document. A protected one (zip) is unpacked first with its kept password
+    ''' (encrypted), or with the password the user gives.
+    ''' </summary>
+    Friend Shared Sub OpenDocument(ByVal pOwner As Form, ByVal sFile As String, ByVal sEncryptedPassword As String, ByVal eType As FileTypes)
+        If sFile = "" OrElse Not IO.File.Exists(sFile) Then
+            MessageBox.Show("The document can't be found.", pOwner.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
         Try
             If Strings.Right(sFile.Trim, 3).ToLower = "zip" Then
                 Dim sPass As String = ""
-                If NzString(oItem.DocFilePassword, "") <> "" Then
-                    sPass = clsEncryptor.DecryptRijndael(oItem.DocFilePassword)
+                If NzString(sEncryptedPassword, "") <> "" Then
+                    sPass = clsEncryptor.DecryptRijndael(sEncryptedPassword)
                 Else
                     Using dlg As New frmFilePassword
-                        If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                        If dlg.ShowDialog(pOwner) <> DialogResult.OK Then Exit Sub
                         sPass = dlg.tb_Password.Text
                     End Using
                 End If
-                sFile = General.Helpers.ExtractZipFile(sPass, sFile, FileTypes.PDF)
+                sFile = General.Helpers.ExtractZipFile(sPass, sFile, eType)
             End If
             Process.Start(sFile)
         Catch ex As Exception
-            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, pOwner.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -25,28 +25,7 @@ Public Class frmShareCertificateAmend
     End Sub
 
     Private Sub btn_ViewDoc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ViewDoc.Click
-        Dim sFile As String = NzString(FilePath, "")
-        If sFile = "" OrElse Not IO.File.Exists(sFile) Then
-            MessageBox.Show("The share certificate document can't be found.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
-        Try
-            If Strings.Right(sFile.Trim, 3).ToLower = "zip" Then
-                Dim sPass As String = ""
-                If NzString(FilePassword, "") <> "" Then
-                    sPass = clsEncryptor.DecryptRijndael(FilePassword)
-                Else
-                    Using dlg As New frmFilePassword
-                        If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-                        sPass = dlg.tb_Password.Text
-                    End Using
-                End If
-                sFile = General.Helpers.ExtractZipFile(sPass, sFile, FileTypes.DOCX)
-            End If
-            Process.Start(sFile)
-        Catch ex As Exception
-            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
+        frmFilingHistory.OpenDocument(Me, NzString(FilePath, ""), FilePassword, FileTypes.DOCX)
     End Sub
 
 End Class
