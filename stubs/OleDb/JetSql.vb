@@ -366,6 +366,7 @@ Namespace Global.System.Data.OleDb
             ElseIf first.Count >= 2 AndAlso first(0).IsWord("CREATE") AndAlso first(1).IsWord("TABLE") Then
                 CreateTable(nodes)
             End If
+            SavedQueryQualifiers(nodes)
             Xlate(nodes, attach)
             If first.Count > 0 AndAlso first(0).IsWord("TRANSFORM") Then nodes = Crosstab(nodes, query)
             If first.Count > 0 AndAlso first(0).IsWord("DELETE") Then nodes = DeleteJoin(nodes)
@@ -517,6 +518,45 @@ Namespace Global.System.Data.OleDb
                 End If
             Next
             Return r
+        End Function
+
+        ''' <summary>
+        ''' Jet merges a saved query into the statement that reads it, so a column can be named through a table alias
+        ''' of the saved query (SELECT * FROM MAINCLIENT WHERE CS.[Status] ...). A qualifier that the statement itself
+        ''' never names as a table or alias is such an alias: it goes, and the view's column answers.
+        ''' </summary>
+        Private Shared Sub SavedQueryQualifiers(ByVal nodes As List(Of JetNode))
+            Dim named As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Dim qualifiers As New List(Of KeyValuePair(Of List(Of JetNode), JetNode))
+            CollectNames(nodes, named, qualifiers)
+            For Each q In qualifiers
+                If Not named.Contains(QueryName(q.Value)) Then
+                    Dim i As Integer = q.Key.IndexOf(q.Value)
+                    q.Key.RemoveRange(i, NextIndex(q.Key, i) - i + 1)
+                End If
+            Next
+        End Sub
+
+        Private Shared Sub CollectNames(ByVal nodes As List(Of JetNode), ByVal named As HashSet(Of String), ByVal qualifiers As List(Of KeyValuePair(Of List(Of JetNode), JetNode)))
+            For i As Integer = 0 To nodes.Count - 1
+                Dim n As JetNode = nodes(i)
+                If n.Kind = JetTok.Group Then
+                    CollectNames(n.Items, named, qualifiers)
+                ElseIf n.Kind = JetTok.Word OrElse (n.Kind = JetTok.Bracket AndAlso Not n.Text.Contains(";")) Then
+                    Dim nx As Integer = NextIndex(nodes, i)
+                    Dim p As Integer = PrevIndex(nodes, i)
+                    If nx < nodes.Count AndAlso nodes(nx).IsOp(".") AndAlso Not (p >= 0 AndAlso nodes(p).IsOp(".")) Then
+                        qualifiers.Add(New KeyValuePair(Of List(Of JetNode), JetNode)(nodes, n))
+                    Else
+                        named.Add(QueryName(n))
+                    End If
+                End If
+            Next
+        End Sub
+
+        Private Shared Function QueryName(ByVal n As JetNode) As String
+            If n.Kind = JetTok.Bracket Then Return n.Text.Substring(1, n.Text.Length - 2)
+            Return n.Text
         End Function
 
         ''' <summary>Translates one level of the statement, groups first.</summary>
