@@ -1406,7 +1406,6 @@ CREATE TABLE timesheetbuildup (
   fixed YESNO DEFAULT 0,
   job_rate_grade_id LONG,
   jobcode TEXT(255) COLLATE NOCASE,
-  [name] TEXT(255) COLLATE NOCASE,
   new_datesheet DATETIME,
   rate_id LONG,
   [staff] TEXT(255) COLLATE NOCASE,
