@@ -348,7 +348,7 @@ Partial Public Class MDIMain
         ' The signal is raised before the lock check, so WaitForUpdateWorker and Delay see it even
         ' when the upgrade is skipped. RunWorkerCompleted lowers it again.
         m_UpdateSignal = True
-        If clsSystemManager.LockExistsForUpgrade = True Then
+        If clsSystemManager.LockExistsForUpgrade = False Then
             m_ISetTheUpdateSignal = True
             clsSystemManager.OpenLock(m_UpgradeStream, eLockType.upg)
             ' The stored value is today's date as text, so CheckforFix runs at most once per
