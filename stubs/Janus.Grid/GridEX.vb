@@ -299,7 +299,7 @@ Namespace Janus.Windows.GridEX
                     AddHandler b.ListChanged, AddressOf SourceListChanged
                     mBindingList.Add(b)
                 End If
-                Dim anyBound As Boolean = mRoot.Columns.Any(Function(c) FindProp(c) IsNot Nothing)
+                Dim anyBound As Boolean = mRoot.Columns.Any(Function(c) Not c.MadeOnRequest AndAlso FindProp(c) IsNot Nothing)
                 If mAutoColumns OrElse Not anyBound Then
                     RetrieveStructureCore()
                     mAutoColumns = True
@@ -1113,16 +1113,47 @@ Namespace Janus.Windows.GridEX
 #End Region
 
 #Region "Layout files and settings"
+        ''' <summary>Writes the grid's columns and, where it has any, its named layouts (key, layout string,
+        ''' which is current) as &lt;GridEXLayoutFile&gt;&lt;Layout Key="" Current=""&gt;...&lt;/Layout&gt;&lt;GridEXLayout&gt;...&lt;/GridEXLayoutFile&gt;.</summary>
         Public Sub SaveLayoutFile(stream As IO.Stream)
-            Dim bytes As Byte() = System.Text.Encoding.UTF8.GetBytes(GridEXLayout.Write(mRoot))
+            Dim text As String = GridEXLayout.Write(mRoot)
+            If Layouts.Count > 0 Then
+                Dim file As New System.Xml.Linq.XElement("GridEXLayoutFile")
+                For Each l As GridEXLayout In Layouts
+                    file.Add(New System.Xml.Linq.XElement("Layout", New System.Xml.Linq.XAttribute("Key", l.Key), New System.Xml.Linq.XAttribute("Current", l Is mCurrentLayout), If(l.LayoutString, "")))
+                Next
+                file.Add(System.Xml.Linq.XElement.Parse(text))
+                text = file.ToString()
+            End If
+            Dim bytes As Byte() = System.Text.Encoding.UTF8.GetBytes(text)
             stream.Write(bytes, 0, bytes.Length)
         End Sub
 
+        ''' <summary>Reads a file SaveLayoutFile wrote: the columns (a file with none keeps the columns the data
+        ''' gives), then the named layouts in place of the grid's, the current one applied.</summary>
         Public Sub LoadLayoutFile(stream As IO.Stream)
             Dim text As String
             Using r As New IO.StreamReader(stream, System.Text.Encoding.UTF8, True, 4096, True)
                 text = r.ReadToEnd()
             End Using
+            Dim file As System.Xml.Linq.XElement = Nothing
+            Try
+                file = System.Xml.Linq.XElement.Parse(text)
+            Catch ex As System.Xml.XmlException
+            End Try
+            If file IsNot Nothing AndAlso file.Name.LocalName = "GridEXLayoutFile" Then
+                Dim columns As System.Xml.Linq.XElement = file.Element("GridEXLayout")
+                If columns IsNot Nothing AndAlso columns.Descendants("Column").Any() Then ReadColumns(columns.ToString())
+                Layouts.Clear()
+                For Each x As System.Xml.Linq.XElement In file.Elements("Layout")
+                    Layouts.Add(New GridEXLayout With {.Key = CStr(x.Attribute("Key")), .LayoutString = x.Value, .IsCurrentLayout = CBool(x.Attribute("Current"))})
+                Next
+            Else
+                ReadColumns(text)
+            End If
+        End Sub
+
+        Private Sub ReadColumns(text As String)
             If GridEXLayout.Read(text, mRoot) Then
                 mAutoColumns = False
                 mPropOf.Clear()
