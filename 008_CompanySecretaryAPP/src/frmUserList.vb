@@ -1,7 +1,9 @@
 Imports ClientManager_BLL
 
 ''' <summary>
-''' The staff (system users). A user with open timesheets cannot be deleted.
+''' The staff (system users). A new user gets a code and a name that no other user has, and the
+''' "default" security group; the password is set at the user's first log-in. A user with open
+''' timesheets cannot be deleted.
 ''' </summary>
 Public Class frmUserList
     Inherits frmListMaintenance
@@ -10,8 +12,7 @@ Public Class frmUserList
         MyBase.New()
         Me.Text = "Staff"
         Me.LabelCaption = "Staff"
-        Me.btn_Add.Visible = False
-        Me.btn_Edit.Visible = False
+        Me.ValueCaption = "Staff Member"
     End Sub
 
     Protected Overrides Function GetItems() As IList
@@ -23,6 +24,49 @@ Public Class frmUserList
             Return "Name"
         End Get
     End Property
+
+    Protected Overrides Function AddItem() As Boolean
+        Dim sCode As String = AskValue("Please enter the staff member's code", String.Empty)
+        If sCode.Length = 0 Then Return False
+        If Not clsOptionsManager.UserCodeIsUnique(sCode) Then
+            MsgBox("The code " & sCode & " is in use.", MsgBoxStyle.Information, Me.Text)
+            Return False
+        End If
+        Dim sName As String = AskValue("Please enter the staff member's name", String.Empty)
+        If sName.Length = 0 OrElse Not NameIsFree(sName) Then Return False
+
+        Dim oUser As New clsSystemUser
+        oUser.Code = sCode
+        oUser.Name = sName
+        Dim oDefault As clsGroupItem = clsOptionsManager.GetSimpleGroupsList.Find(Function(x) x.Name.ToLower = "default")
+        If oDefault IsNot Nothing Then oUser.GroupRefNo = oDefault.RefNo
+        Return oUser.Save()
+    End Function
+
+    Protected Overrides Function EditItem(ByVal pItem As Object) As Boolean
+        Dim oUser As New clsSystemUser
+        oUser.Load(CType(pItem, AssignedToItem).Refno)
+        Dim sName As String = AskValue("Please enter the staff member's name", oUser.Name)
+        If sName.Length = 0 OrElse sName = oUser.Name OrElse Not NameIsFree(sName) Then Return False
+        oUser.Name = sName
+        Return oUser.Save()
+    End Function
+
+    Private Function AskValue(ByVal pLabel As String, ByVal pValue As String) As String
+        Using frmEdit As New frmValueDialog
+            frmEdit.Text = ValueCaption
+            frmEdit.LabelDisplay = pLabel
+            frmEdit.ReturnValue = pValue
+            frmEdit.ShowDialog()
+            Return frmEdit.ReturnValue
+        End Using
+    End Function
+
+    Private Function NameIsFree(ByVal pName As String) As Boolean
+        If clsOptionsManager.UserNameIsUnique(pName) Then Return True
+        MsgBox("The name " & pName & " is in use.", MsgBoxStyle.Information, Me.Text)
+        Return False
+    End Function
 
     Protected Overrides Function DeleteItem(ByVal pItem As Object) As Boolean
         Dim oUser As New clsSystemUser
