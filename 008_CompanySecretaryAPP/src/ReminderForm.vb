@@ -33,12 +33,14 @@ Public Class ReminderForm
     End Sub
 
     ''' <summary>
-    ''' Lists every appointment of the schedule whose reminder is on and due.
+    ''' Lists every appointment of the schedule that is neither dismissed nor complete and starts before now
+    ''' plus its reminder time (so also those already started), as the Today panel counts them.
     ''' </summary>
     Public Sub ManualReminder(ByVal pSchedule As Janus.Windows.Schedule.Schedule)
         _TheSchedule = pSchedule
         For Each pAppointment As Janus.Windows.Schedule.ScheduleAppointment In pSchedule.Appointments
-            If pAppointment.Reminder.Enabled AndAlso pAppointment.Reminder.GetReminderDateTime <= Date.Now Then AddItem(pAppointment)
+            If Not NzBoolean(pAppointment.GetValue("Dismissed")) AndAlso Not NzBoolean(pAppointment.GetValue("Complete")) AndAlso
+                pAppointment.StartTime <= Date.Now.Add(clsTaskManager.GetAppointmentReminderTimespan(NzLong(pAppointment.GetValue("Reminder"), 0))) Then AddItem(pAppointment)
         Next
     End Sub
 

@@ -108,12 +108,13 @@ Public Class frmTask
             _Task.DeadlineDate = _Start
             _Task.EndTime = _Start.Add(_Duration)
             _Task.Staff = ClsUser.sUserName
+            _Task.Type = "Task"
             _Task.ClientNo = _ClientRefNo
             _Task.ID = _ClientID
         End If
         If _Defer Then _Task.DeadlineDate = Date.Today.AddDays(1).Add(_Task.DeadlineDate.TimeOfDay)
         lbl_ClientValue.Text = _ClientID
-        tb_Subject.Text = _Task.Description
+        tb_Subject.Text = _Task.Deadline
         dtp_Start.Value = If(_Task.DeadlineDate = Nothing, _Start, _Task.DeadlineDate)
         dtp_End.Value = If(_Task.EndTime = Nothing OrElse _Task.EndTime < dtp_Start.Value, dtp_Start.Value.Add(_Duration), _Task.EndTime)
         tb_Note.Text = _Task.Note
@@ -125,7 +126,7 @@ Public Class frmTask
             MessageBox.Show("The end can't be before the start.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        _Task.Description = tb_Subject.Text
+        _Task.Deadline = tb_Subject.Text
         _Task.DeadlineDate = dtp_Start.Value
         _Task.EndTime = dtp_End.Value
         _Task.Note = tb_Note.Text

@@ -1488,9 +1488,11 @@ FROM ((CLIENTSTORE AS CS LEFT JOIN Contact AS CO ON CS.Refno = CO.Clientno)
   LEFT JOIN SYS_USER AS SU ON CS.ASSIGNEDTO = SU.[CODE]
 WHERE CS.[TYPE] IN ('Company Limited by Shares', 'Company limited by Guarantee', 'LLP', 'Charity Unincorporated', 'Charity Incorporated', 'Charitable Trust', 'Trust');
 
--- MainTasks: the diary (Deadlines) with the client's code, name and lock.
+-- MainTasks: the diary (Deadlines) with the client's code, name and lock, the task's text as its Subject (the diary
+-- schedules show it), and Approaching (-1) for a deadline within the 28 days the Approaching Deadlines panel colours.
 CREATE VIEW MainTasks AS
-SELECT D.*, CS.CLIENTID AS ClientID, CS.[Name] AS ClientName, CS.LockedTo
+SELECT D.*, CS.CLIENTID AS ClientID, CS.[Name] AS ClientName, CS.LockedTo, D.Deadline AS Subject,
+  CASE WHEN julianday(D.DeadlineDate) <= julianday('now', '+28 days') THEN -1 ELSE 0 END AS Approaching
 FROM Deadlines AS D LEFT JOIN CLIENTSTORE AS CS ON D.ClientNo = CS.Refno;
 
 -- TestCheck: the jobs (Services) whose job-stage rows are all complete.
