@@ -195,7 +195,7 @@ Namespace Janus.Windows.Ribbon
         End Function
 
         ''' <summary>The tab with this key (without case), or else with this name.</summary>
-        Default Public Shadows ReadOnly Property Item(key As String) As RibbonTab
+        Default Public Overloads ReadOnly Property Item(key As String) As RibbonTab
             Get
                 Return If(MyBase.Item(key), Me.FirstOrDefault(Function(t) String.Equals(t.Name, key, StringComparison.OrdinalIgnoreCase)))
             End Get

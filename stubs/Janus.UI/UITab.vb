@@ -101,7 +101,7 @@ Namespace Janus.Windows.UI.Tab
         End Function
 
         ''' <summary>The page with this key, or else this name (without case).</summary>
-        Default Public Shadows ReadOnly Property Item(key As String) As UITabPage
+        Default Public Overloads ReadOnly Property Item(key As String) As UITabPage
             Get
                 Return If(MyBase.Item(key), Me.FirstOrDefault(Function(p) String.Equals(p.Name, key, StringComparison.OrdinalIgnoreCase)))
             End Get
