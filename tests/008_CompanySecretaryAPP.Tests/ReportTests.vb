@@ -32,6 +32,7 @@ Public Class ReportTests
             oldSettings(setting) = GetSetting(setting(0), setting(1), setting(2), Nothing)
             SaveSetting(setting(0), setting(1), setting(2), setting(3))
         Next
+        StartAndDiaryTests.UseDataFolder(folder)
         Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         ' The database passwords, as the program's start sets them (MDIMain).
         ClientManager_BLL.Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")

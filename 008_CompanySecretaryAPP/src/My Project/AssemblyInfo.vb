@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Runtime.InteropServices
+Imports System.Runtime.CompilerServices
 
 ' General information about the program (My.Application.Info: the Software Information page, the R64_8 output).
 
@@ -11,6 +12,9 @@ Imports System.Runtime.InteropServices
 <Assembly: AssemblyTrademark("")>
 
 <Assembly: ComVisible(False)>
+
+' The tests drive the forms through their controls (Friend, as the designer declares them).
+<Assembly: InternalsVisibleTo("008_CompanySecretaryAPP.Tests")>
 
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>

@@ -1,0 +1,86 @@
+Imports System.IO
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+Imports Mono.Data.Sqlite
+
+' The tests of this project point the registry's DataPath at their own data folders: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The start's data steps as the program runs them once ADMINISTRATOR has logged in, on a database made
+''' from the shipped schema in a data folder the registry points at (run with MONO_IOMAP=all).
+''' </summary>
+Public Class StartAndDiaryTests
+    Implements IDisposable
+
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "cmshell-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_OldPath As String = GetSetting("CM+", "Controls", "DataPath", Nothing)
+
+    Public Sub New()
+        ' As the program's Startup event: the Access engine whose readers BLL casts to its own types.
+        Type.GetType("System.Data.OleDb.OleDbFactory, ClientManagerBLL", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
+        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
+            root = root.Parent
+        Loop
+        Directory.CreateDirectory(m_Folder)
+        Using conn As New SqliteConnection("Data Source=" & Path.Combine(m_Folder, "ClientDB09A.mdb"))
+            conn.Open()
+            Using cmd As SqliteCommand = conn.CreateCommand()
+                cmd.CommandText = File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        UseDataFolder(m_Folder)
+        Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
+        ClsUser.SetDetails("ADMINISTRATOR")
+    End Sub
+
+    ''' <summary>
+    ''' Points the program's DataPath at a data folder, also for Dac, which reads the key under another spelling of
+    ''' its path (Mono caches each spelling apart) and keeps the connection string it built first.
+    ''' </summary>
+    Public Shared Sub UseDataFolder(ByVal folder As String)
+        SaveSetting("CM+", "Controls", "DataPath", folder)
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True).SetValue("DataPath", folder)
+        Dim dataPathReadAgain As New ConnectionClass
+        Dac.RefereshConnection()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else UseDataFolder(m_OldPath)
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    ' J18: after log-in the client list reads MAINCLIENT as frm_Client.SetDataSource does.
+    <Fact>
+    Public Sub ClientListLoadsAfterLogIn()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('C001', 'Example Ltd', 'Company Limited by Shares', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dim list As DataTable = New ClientStoreBLL().bo_GetAllClientStoreDataDisplay2(" AssignedTo " & ClsUser.AllowedUsersInClauseCode, False, True)
+        Assert.Equal("C001", list.Rows(0)("CLIENTID"))
+    End Sub
+
+    ' Side panels at log-in: a deadline three days away is an approaching deadline.
+    <Fact>
+    Public Sub ApproachingDeadlinesPanelTakesANearDeadline()
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, DeadlineDate, [Type], [Staff], Complete) VALUES ('VAT return', '" & Date.Today.AddDays(3).ToString("yyyy-MM-dd") & " 00:00:00', 'deadline', 'Administrator', 0)")
+        Dim deadlines As DataTable = clsTaskManager.GetFixedDateTasks(clsTaskManager.GetTasksForUser())
+        Assert.Equal("VAT return", deadlines.Rows(0)("Subject"))
+    End Sub
+
+    ' Diary: a new task saved from frmTask keeps its text and shows in the user's tasks.
+    <Fact>
+    Public Sub NewDiaryTaskIsSavedWithItsText()
+        Using f As New frmTask
+            f.CreateAppointmentForm(Nothing, Date.Today.AddHours(9), New TimeSpan(0, 15, 0), Nothing)
+            f.Show()
+            f.tb_Subject.Text = "Call the bank"
+            f.btn_Save.PerformClick()
+        End Using
+        Dim tasks As DataTable = clsTaskManager.GetTasksForUser()
+        Assert.Equal("Call the bank", tasks.Rows(0)("Subject"))
+        Assert.Equal(Date.Today.AddHours(9), CDate(tasks.Rows(0)("DeadlineDate")))
+    End Sub
+
+End Class
