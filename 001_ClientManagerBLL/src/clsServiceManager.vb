@@ -2034,8 +2034,9 @@ Public Class clsServiceManager
                         Case "COSEC"
                             lServiceRefNo = CInt(GetServiceItemRefNoFromName("Company Secretarial"))
                             If lServiceRefNo <> 0 Then
-                                sGUIDField = "RepID"
-                                oParam(0) = Dac.Parameter("@GUID", RepID)
+                                ' Services has no RepID column: the client's own jobs are matched.
+                                sGUIDField = "ClientNo"
+                                oParam(0) = Dac.Parameter("@GUID", lClientRefNo)
                             Else
                                 mJobRefno = -1
                             End If
