@@ -137,11 +137,13 @@ Public Class frmAP
                                        ByVal dtpStart As Janus.Windows.CalendarCombo.CalendarCombo, ByVal dtpEnd As Janus.Windows.CalendarCombo.CalendarCombo)
         Dim periodEnd As Date = Nothing
 
-        ' The period ends at the next accounts made-up-to date; without one, at the next year end
-        ' from today; without that, today. It starts the day after the last made-up-to date, or a
-        ' year before its end.
+        ' The period ends at the next accounts made-up-to date; without one, a year after the last;
+        ' without that, at the next year end from today, or today. It starts the day after the
+        ' last made-up-to date, or a year before its end.
         If IsDate(pNextMadeUpTo) Then
             periodEnd = CDate(pNextMadeUpTo)
+        ElseIf IsDate(pLastMadeUpTo) Then
+            periodEnd = CDate(pLastMadeUpTo).AddYears(1)
         ElseIf IsDate(pYearEnd & "/" & Date.Today.Year) Then
             periodEnd = CDate(pYearEnd & "/" & Date.Today.Year)
             If periodEnd < Date.Today Then periodEnd = periodEnd.AddYears(1)

@@ -61,16 +61,22 @@ Public Class frmVAT
         dcYEAR.DataType = GetType(System.Int32)
         dtYEar.Columns.Add(dcYEAR)
 
-        ' VAT periods are tax years, as the VAT filer reports them: 2008 through TAXVersion + 1.
-        For intYEar As Long = 2008 To clsClientM.TAXVersion + 1
+        For intYEar As Integer = 2008 To Date.Today.Year + 1
             dtYEar.Rows.Add(intYEar)
         Next
-        Dim rowAdjustment As Integer = GetDefaultYearRowAdjustment()
+        Dim top As Integer
+        If Now.Year = ClientManager_BLL.clsClientM.TAXVersion + 1 Then
+            top = 1
+        Else
+            top = 2
+        End If
         With cbo_Year
             .DataSource = dtYEar
             .ValueMember = "Year"
             .DisplayMember = "Year"
-            .SelectedIndex = dtYEar.Rows.Count - rowAdjustment
+            ' The current year, or next year once the tax program is on this year's version (as
+            ' the non-Lanviria jobs pick it).
+            .SelectedIndex = dtYEar.Rows.Count - top
         End With
 
     End Sub
