@@ -168,7 +168,26 @@ Namespace Janus.Windows.EditControls
 
         Friend Property Owner As UIComboBox
 
+        ''' <summary>True for an object added as it is (Items.Add(object)): the box's DisplayMember and ValueMember
+        ''' name its properties that are shown and stand for it.</summary>
+        Friend Property IsObject As Boolean
+
+        ''' <summary>The value the item stands for: Value, or its ValueMember property for an object.</summary>
+        Friend ReadOnly Property BoxValue As Object
+            Get
+                If Not IsObject OrElse Owner Is Nothing Then Return Value
+                Return MemberOf(Value, Owner.ValueMember)
+            End Get
+        End Property
+
+        Private Shared Function MemberOf(o As Object, member As String) As Object
+            If o Is Nothing OrElse String.IsNullOrEmpty(member) Then Return o
+            Dim p As System.Reflection.PropertyInfo = o.GetType().GetProperty(member, System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+            Return If(p Is Nothing, o, p.GetValue(o, Nothing))
+        End Function
+
         Public Overrides Function ToString() As String
+            If IsObject AndAlso Owner IsNot Nothing Then Return CStr(If(MemberOf(Value, Owner.DisplayMember), ""))
             Return Text
         End Function
     End Class
@@ -199,7 +218,7 @@ Namespace Janus.Windows.EditControls
         ''' <summary>Adds an item; a value that is not a UIComboBoxItem shows as its text.</summary>
         Public Overloads Function Add(value As Object) As UIComboBoxItem
             Dim it As UIComboBoxItem = TryCast(value, UIComboBoxItem)
-            If it Is Nothing Then it = New UIComboBoxItem(If(value Is Nothing, "", value.ToString()), value)
+            If it Is Nothing Then it = New UIComboBoxItem(If(value Is Nothing, "", value.ToString()), value) With {.IsObject = value IsNot Nothing AndAlso Not TypeOf value Is String AndAlso Not value.GetType().IsPrimitive}
             MyBase.Add(it)
             Return it
         End Function
@@ -290,7 +309,7 @@ Namespace Janus.Windows.EditControls
             Get
                 If DataSource IsNot Nothing Then Return MyBase.SelectedValue
                 Dim it As UIComboBoxItem = TryCast(MyBase.SelectedItem, UIComboBoxItem)
-                Return If(it Is Nothing, Nothing, it.Value)
+                Return If(it Is Nothing, Nothing, it.BoxValue)
             End Get
             Set(value As Object)
                 If DataSource IsNot Nothing Then
@@ -298,7 +317,8 @@ Namespace Janus.Windows.EditControls
                     Return
                 End If
                 For i As Integer = 0 To Items.Count - 1
-                    If Equals(Items(i).Value, value) OrElse (value IsNot Nothing AndAlso Items(i).Value IsNot Nothing AndAlso Items(i).Value.ToString() = value.ToString()) Then
+                    Dim v As Object = Items(i).BoxValue
+                    If Equals(v, value) OrElse (value IsNot Nothing AndAlso v IsNot Nothing AndAlso v.ToString() = value.ToString()) Then
                         SelectedIndex = i
                         Return
                     End If
