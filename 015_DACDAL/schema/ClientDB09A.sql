@@ -1519,6 +1519,8 @@ INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('STS', 'STS2
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('STS', 'STS3', 'Archived', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP1', 'Client', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP2', 'Prospect', NULL);
+INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP3', 'Current', NULL);
+INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP4', 'Contact', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS1', 'Open', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS2', 'Complete', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SJT', 'SJT1', 'General', NULL);
