@@ -1,0 +1,114 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ClientManager_DAL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' The Janus controls as the program's forms drive them, on the database of StartAndDiaryTests (ADMINISTRATOR
+''' logged in): the client list's grid, and the ribbon of a child form shown in MDIMain.
+''' </summary>
+Public Class JanusFormTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Data.Dispose()
+    End Sub
+
+    ''' <summary>Runs the work while a timer closes each dialog of the given type that opens, and tells how many did.</summary>
+    Private Shared Function CloseDialogs(Of T As Form)(work As Action) As Integer
+        Dim closed As Integer
+        Using closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As T In Application.OpenForms.OfType(Of T).ToList()
+                                            closed += 1
+                                            open.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            work()
+        End Using
+        Return closed
+    End Function
+
+    ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
+    Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
+        Dim cell As Drawing.Rectangle = view.GetCellDisplayRectangle(0, row, False)
+        Dim at As New IntPtr((cell.Y + cell.Height \ 2) << 16 Or (cell.X + cell.Width \ 2))
+        Cursor.Position = view.PointToScreen(New Drawing.Point(cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2))
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each msg As Integer In {&H201, &H202, &H203, &H202}
+            wndProc.Invoke(view, {Message.Create(view.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), at)})
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ' Issue 6: the client list shows the clients it reads, and a double-click on a row opens that row's client
+    ' (a client with no type first asks for one).
+    <Fact>
+    Public Sub ClientListShowsItsClientsAndADoubleClickOpensTheRowsClient()
+        Dim history As String = GetSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", Nothing)
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('C001', 'Alpha Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('C002', 'Beta Ltd', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Try
+            Using f As New frm_Client
+                f.Show()
+                f.SetFormForLoggedInUser()
+                Dim names = f.dg_Clients.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                Assert.Equal({"Alpha Ltd", "Beta Ltd"}, names.OrderBy(Function(n) n))
+
+                Dim beta As Integer = names.IndexOf("Beta Ltd")
+                Assert.Equal(1, CloseDialogs(Of frmClientTypeDialog)(Sub() DoubleClickCell(f.dg_Clients, beta)))
+                Assert.Equal(CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'C002'")), General_SelectedClient.RefNo)
+                Assert.Equal("Beta Ltd", General_SelectedClient.ClientName)
+            End Using
+        Finally
+            If history Is Nothing Then DeleteSetting("Cosec", "History") Else SaveSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", history)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' MDIMain as the application framework makes it (the My.Forms default instance, which the program's
+    ''' files call), shown without its start steps (splash, licence, log-in): the test has logged in.
+    ''' </summary>
+    Private Shared Function ShowMain() As MDIMain
+        Dim main As MDIMain = CompanySecretary_APP.My.MyProject.Forms.MDIMain
+        Dim start As MethodInfo = GetType(MDIMain).GetMethod("Form2_Load", BindingFlags.NonPublic Or BindingFlags.Instance)
+        RemoveHandler main.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), main, start), EventHandler)
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    Private Shared Function RibbonItems(main As MDIMain, strip As String) As List(Of ToolStripItem)
+        Application.DoEvents()
+        Return main.Ribbon1.Controls.OfType(Of ToolStrip).Single(Function(s) s.Name = strip).Items.Cast(Of ToolStripItem).ToList()
+    End Function
+
+    ' Issue 7: the Reports tab of MDIMain shows frmReports as its MDI child; the child's ribbon commands join the tab,
+    ' a click on one runs the child's handler, and they leave when another tab hides the child.
+    <Fact>
+    Public Sub ReportsRibbonMergesIntoMDIMainWhileTheChildIsOpen()
+        Dim main As MDIMain = ShowMain()
+        Try
+            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
+            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
+            Dim showCategories As ToolStripItem = RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_Reports)
+            Assert.True(reports.reportsViewLayoutPanel.Visible)
+            showCategories.PerformClick()
+            Assert.False(reports.reportsViewLayoutPanel.Visible)
+            Assert.Equal("Show Categories", showCategories.Text)
+
+            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "rbtClients").PerformClick()
+            Assert.False(reports.Visible)
+            Assert.DoesNotContain(RibbonItems(main, "RibbonGroupStrip"), Function(i) i.Tag Is reports.btn_Reports)
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        End Try
+    End Sub
+
+End Class
