@@ -28,7 +28,8 @@ Partial Class frmImportMapping
         Me.btn_Clear = New System.Windows.Forms.Button()
         Me.grdMapping = New System.Windows.Forms.DataGridView()
         Me.colHeading = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.colField = New System.Windows.Forms.DataGridViewComboBoxColumn()
+        Me.colField = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.cbo_Field = New System.Windows.Forms.ComboBox()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
         CType(Me.grdMapping, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -74,6 +75,9 @@ Partial Class frmImportMapping
         '
         Me.grdMapping.AllowUserToAddRows = False
         Me.grdMapping.AllowUserToDeleteRows = False
+        Me.grdMapping.MultiSelect = False
+        Me.grdMapping.ReadOnly = True
+        Me.grdMapping.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdMapping.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -82,7 +86,7 @@ Partial Class frmImportMapping
         Me.grdMapping.Location = New System.Drawing.Point(12, 56)
         Me.grdMapping.Name = "grdMapping"
         Me.grdMapping.RowHeadersVisible = False
-        Me.grdMapping.Size = New System.Drawing.Size(452, 330)
+        Me.grdMapping.Size = New System.Drawing.Size(452, 296)
         Me.grdMapping.TabIndex = 4
         '
         'colHeading
@@ -96,7 +100,18 @@ Partial Class frmImportMapping
         '
         Me.colField.HeaderText = "Client field"
         Me.colField.Name = "colField"
+        Me.colField.ReadOnly = True
         Me.colField.Width = 230
+        '
+        'cbo_Field
+        '
+        Me.cbo_Field.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.cbo_Field.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbo_Field.Location = New System.Drawing.Point(12, 362)
+        Me.cbo_Field.MaxDropDownItems = 20
+        Me.cbo_Field.Name = "cbo_Field"
+        Me.cbo_Field.Size = New System.Drawing.Size(260, 21)
+        Me.cbo_Field.TabIndex = 5
         '
         'OK_Button
         '
@@ -104,7 +119,7 @@ Partial Class frmImportMapping
         Me.OK_Button.Location = New System.Drawing.Point(286, 398)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(86, 25)
-        Me.OK_Button.TabIndex = 5
+        Me.OK_Button.TabIndex = 6
         Me.OK_Button.Text = "Import"
         Me.OK_Button.UseVisualStyleBackColor = True
         '
@@ -115,7 +130,7 @@ Partial Class frmImportMapping
         Me.Cancel_Button.Location = New System.Drawing.Point(378, 398)
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(86, 25)
-        Me.Cancel_Button.TabIndex = 6
+        Me.Cancel_Button.TabIndex = 7
         Me.Cancel_Button.Text = "Close"
         Me.Cancel_Button.UseVisualStyleBackColor = True
         '
@@ -127,6 +142,7 @@ Partial Class frmImportMapping
         Me.ClientSize = New System.Drawing.Size(476, 435)
         Me.Controls.Add(Me.Cancel_Button)
         Me.Controls.Add(Me.OK_Button)
+        Me.Controls.Add(Me.cbo_Field)
         Me.Controls.Add(Me.grdMapping)
         Me.Controls.Add(Me.btn_Clear)
         Me.Controls.Add(Me.btn_SaveMap)
@@ -148,7 +164,8 @@ Partial Class frmImportMapping
     Friend WithEvents btn_Clear As System.Windows.Forms.Button
     Friend WithEvents grdMapping As System.Windows.Forms.DataGridView
     Friend WithEvents colHeading As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents colField As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents colField As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cbo_Field As System.Windows.Forms.ComboBox
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
 End Class

@@ -21,6 +21,10 @@ Public Class frmImportMapping
     Private m_ImportEnumType As Integer = clsImporter.ImportFileType.Custom
     Private m_Headings As String() = Nothing
     Private m_Lines As List(Of String) = Nothing
+    ''' <summary>
+    ''' The grid's field names and the numbers they stand for.
+    ''' </summary>
+    Private ReadOnly m_Fields As New Dictionary(Of String, Integer)
 
     ''' <summary>
     ''' 1 Lanviria, 2 Cloud Tax (BRAROZO), 3 Custom (clsImporter.ImportFileType).
@@ -40,19 +44,15 @@ Public Class frmImportMapping
         InitializeComponent()
         Me.Icon = My.Resources.PracticeManager
 
-        Dim fields As New DataTable
-        fields.Columns.Add("Value", GetType(Integer))
-        fields.Columns.Add("Field", GetType(String))
-        fields.Rows.Add(cNotMapped, "(not mapped)")
+        m_Fields.Add("(not mapped)", cNotMapped)
         For Each value As ClientEnum In [Enum].GetValues(GetType(ClientEnum))
-            fields.Rows.Add(CInt(value), value.ToString.Trim("_"c))
+            m_Fields.Add(value.ToString.Trim("_"c), CInt(value))
         Next
-        fields.Rows.Add(cJobFlag, "Create tax job (Y/N)")
-        fields.Rows.Add(cPeriodStart, "Job period start")
-        fields.Rows.Add(cPeriodEnd, "Job period end")
-        colField.DataSource = fields
-        colField.ValueMember = "Value"
-        colField.DisplayMember = "Field"
+        m_Fields.Add("Create tax job (Y/N)", cJobFlag)
+        m_Fields.Add("Job period start", cPeriodStart)
+        m_Fields.Add("Job period end", cPeriodEnd)
+        ' The grid shows each heading's field; the list below it sets the field of the selected row.
+        cbo_Field.Items.AddRange(m_Fields.Keys.ToArray)
     End Sub
 
 #Region " File and mapping "
@@ -90,16 +90,18 @@ Public Class frmImportMapping
         For Each heading As String In m_Headings
             Dim value As Integer = cNotMapped
             If pMapping IsNot Nothing AndAlso pMapping.ContainsKey(heading) Then value = pMapping(heading)
-            If value < cPeriodEnd OrElse value > [Enum].GetValues(GetType(ClientEnum)).Length - 1 Then value = cNotMapped
-            grdMapping.Rows.Add(heading, value)
+            If Not m_Fields.ContainsValue(value) Then value = cNotMapped
+            grdMapping.Rows.Add(heading, m_Fields.First(Function(f) f.Value = value).Key)
         Next
+        grdMapping_SelectionChanged(grdMapping, EventArgs.Empty)
     End Sub
 
     Private Function GridMapping() As Dictionary(Of String, Integer)
         Dim mapping As New Dictionary(Of String, Integer)
         For Each row As DataGridViewRow In grdMapping.Rows
             If Not mapping.ContainsKey(CStr(row.Cells(colHeading.Index).Value)) Then
-                mapping.Add(CStr(row.Cells(colHeading.Index).Value), NzLong(row.Cells(colField.Index).Value, cNotMapped))
+                Dim field As String = NzString(row.Cells(colField.Index).Value, "")
+                mapping.Add(CStr(row.Cells(colHeading.Index).Value), If(m_Fields.ContainsKey(field), m_Fields(field), cNotMapped))
             End If
         Next
         Return mapping
@@ -213,8 +215,15 @@ Public Class frmImportMapping
             MessageBox.Show("Please choose the file to import first.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        grdMapping.EndEdit()
         RunImport(New clsImporter(clsImporter.ImportFileType.Custom), GridMapping())
+    End Sub
+
+    Private Sub grdMapping_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMapping.SelectionChanged
+        If grdMapping.CurrentRow IsNot Nothing Then cbo_Field.SelectedItem = grdMapping.CurrentRow.Cells(colField.Index).Value
+    End Sub
+
+    Private Sub cbo_Field_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_Field.SelectedIndexChanged
+        If grdMapping.CurrentRow IsNot Nothing AndAlso cbo_Field.SelectedItem IsNot Nothing Then grdMapping.CurrentRow.Cells(colField.Index).Value = cbo_Field.SelectedItem
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
