@@ -355,11 +355,21 @@ Namespace Janus.Windows.GridEX
             Return c
         End Function
 
+        ''' <summary>The grid takes the new columns once, when all are in (a layout of a hundred columns is read at
+        ''' once, not rebuilt column by column).</summary>
         Public Sub AddRange(columns As GridEXColumn())
-            For Each c As GridEXColumn In columns
-                Add(c)
-            Next
+            mAdding = True
+            Try
+                For Each c As GridEXColumn In columns
+                    Add(c)
+                Next
+            Finally
+                mAdding = False
+            End Try
+            If columns.Length > 0 Then mTable.OnColumnsChanged()
         End Sub
+
+        Private mAdding As Boolean
 
         Public Overloads Sub Remove(key As String)
             Dim c As GridEXColumn = Find(key)
@@ -369,7 +379,7 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub InsertItem(index As Integer, item As GridEXColumn)
             item.Table = mTable
             MyBase.InsertItem(index, item)
-            mTable.OnColumnsChanged()
+            If Not mAdding Then mTable.OnColumnsChanged()
         End Sub
 
         Protected Overrides Sub RemoveItem(index As Integer)
