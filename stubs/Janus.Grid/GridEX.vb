@@ -1225,6 +1225,8 @@ Namespace Janus.Windows.GridEX
                 View.CurrentCell = Nothing
                 View.RowCount = 0
                 View.Columns.Clear()
+                ' Columns are added unfilled and filled once, when all are in.
+                View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 mShown.Clear()
                 Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Visible).ToList()
                 For Each c As GridEXColumn In ordered

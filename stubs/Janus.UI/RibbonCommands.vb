@@ -185,8 +185,13 @@ Namespace Janus.Windows.Ribbon
         End Sub
 
         Private Sub mCommands_Changed(sender As Object, e As EventArgs) Handles mCommands.Changed
+            ' A drop-down builds its menu as it opens: its item changes only with its first or last sub-command.
+            If TypeOf Me Is DropDownCommand AndAlso (mCommands.Count > 0) = mHadCommands Then Return
+            mHadCommands = mCommands.Count > 0
             RaiseEvent LayoutChanged(Me, EventArgs.Empty)
         End Sub
+
+        Private mHadCommands As Boolean
 
 #Region " Tool strip items "
 
