@@ -218,6 +218,7 @@ Namespace Janus.Windows.GridEX.EditControls
         Private mValueMember As String = ""
         Private mFilling As Boolean
         Private mLastValue As Object
+        Private mKeptValue As Object
 
         Public Sub New()
             mBox.Dock = DockStyle.Fill
@@ -362,6 +363,7 @@ Namespace Janus.Windows.GridEX.EditControls
             Set(value As Integer)
                 Fill()
                 If value >= mBox.Items.Count Then value = -1
+                mKeptValue = Nothing
                 mBox.SelectedIndex = value
             End Set
         End Property
@@ -400,11 +402,12 @@ Namespace Janus.Windows.GridEX.EditControls
             Return mList.RootTable.Columns(member)
         End Function
 
-        ''' <summary>The ValueMember value of the selected row; setting it selects the row with that value.</summary>
+        ''' <summary>The ValueMember value of the selected row; setting it selects the row with that value, or keeps a
+        ''' value that no row has.</summary>
         Public Property Value As Object
             Get
                 Dim r As GridEXRow = SelectedRow()
-                If r Is Nothing Then Return Nothing
+                If r Is Nothing Then Return mKeptValue
                 Return r.GetValue(ColumnOf(mValueMember))
             End Get
             Set(value As Object)
@@ -417,6 +420,7 @@ Namespace Janus.Windows.GridEX.EditControls
                         If GridEX.ValuesEqual(rows(i).GetValue(col), value) Then found = i : Exit For
                     Next
                 End If
+                mKeptValue = If(found < 0, value, Nothing)
                 mBox.SelectedIndex = found
                 If found < 0 AndAlso mBox.DropDownStyle <> ComboBoxStyle.DropDownList Then mBox.Text = ""
                 RaiseValueChangedIfChanged()
@@ -425,6 +429,7 @@ Namespace Janus.Windows.GridEX.EditControls
 
         ''' <summary>Selects no row.</summary>
         Public Sub Clear()
+            mKeptValue = Nothing
             mBox.SelectedIndex = -1
             If mBox.DropDownStyle <> ComboBoxStyle.DropDownList Then mBox.Text = ""
             RaiseValueChangedIfChanged()
