@@ -223,6 +223,13 @@ Namespace Janus.Windows.EditControls
             Return it
         End Function
 
+        ''' <summary>The item with this value or text (Nothing if none has it).</summary>
+        Default Public Overloads ReadOnly Property Item(key As String) As UIComboBoxItem
+            Get
+                Return Me.FirstOrDefault(Function(it) Equals(it.Value, key) OrElse it.Text = key)
+            End Get
+        End Property
+
         ''' <summary>Whether an item has this value or text (or is this item).</summary>
         Public Overloads Function Contains(value As Object) As Boolean
             For Each it As UIComboBoxItem In Me
