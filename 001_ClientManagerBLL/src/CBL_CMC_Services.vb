@@ -13,8 +13,10 @@ Public Enum ServiceItemFor As Long
     Individuals = 0
     Companies = 1
     Both = 2
-    ''' <summary>The jobs a client's reports and timesheets choose from: every job, as Both.</summary>
-    Client = Both
+    ''' <summary>The jobs of a company client (the combined register's jobs, the client-job reports): company jobs and
+    ''' jobs for both, as Companies; GetServiceItemListNotUsedByClient filters by a type.</summary>
+    Client = Companies
+    ''' <summary>The jobs timesheets choose from: every job, as Both.</summary>
     Timesheet = Both
 End Enum
 
