@@ -459,7 +459,7 @@ Partial Class FrmPersonMaintain
         ' The entry is day/month only, so it is tested with the current year appended. "31/12" is
         ' checked as "31/12/" plus this year, and "29/02" passes only in a leap year.
         If IsDate(tb_YearEnd.Text & "/" & Now.Year) Then
-        ElseIf tb_YearEnd.Text = " /" Then
+        ElseIf tb_YearEnd.Text = "  /" Then
         Else
             UiLinks.SelectedTab = UiTabPerson
             e.Cancel = True
