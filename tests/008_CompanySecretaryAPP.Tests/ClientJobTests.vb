@@ -25,9 +25,6 @@ Public Class ClientJobTests
                 cmd.ExecuteNonQuery()
             End Using
         End Using
-        ' The TableAdapters' connection string is made once a process: point it at this test's data folder too.
-        Dim settings As PropertyInfo = Type.GetType("ClientManager_DAL.My.MySettings, ClientManagerDAL", True).GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-        DirectCast(settings.GetValue(Nothing), Configuration.ApplicationSettingsBase)("ClientDB09AConnectionString1") = ConnectionClass.GetconnectionOLEString()
         m_List.Show()
         m_List.SetFormForLoggedInUser()
     End Sub

@@ -39,13 +39,16 @@ Public Class StartAndDiaryTests
 
     ''' <summary>
     ''' Points the program's DataPath at a data folder, also for Dac, which reads the key under another spelling of
-    ''' its path (Mono caches each spelling apart) and keeps the connection string it built first.
+    ''' its path (Mono caches each spelling apart) and keeps the connection string it built first, and for the
+    ''' TableAdapters, whose connection string is made once a process.
     ''' </summary>
     Public Shared Sub UseDataFolder(ByVal folder As String)
         SaveSetting("CM+", "Controls", "DataPath", folder)
         Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True).SetValue("DataPath", folder)
         Dim dataPathReadAgain As New ConnectionClass
         Dac.RefereshConnection()
+        Dim settings As Reflection.PropertyInfo = Type.GetType("ClientManager_DAL.My.MySettings, ClientManagerDAL", True).GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+        DirectCast(settings.GetValue(Nothing), Configuration.ApplicationSettingsBase)("ClientDB09AConnectionString1") = ConnectionClass.GetconnectionOLEString()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
