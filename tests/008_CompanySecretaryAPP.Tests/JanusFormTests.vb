@@ -74,7 +74,7 @@ Public Class JanusFormTests
     ''' MDIMain as the application framework makes it (the My.Forms default instance, which the program's
     ''' files call), shown without its start steps (splash, licence, log-in): the test has logged in.
     ''' </summary>
-    Private Shared Function ShowMain() As MDIMain
+    Friend Shared Function ShowMain() As MDIMain
         Dim main As MDIMain = CompanySecretary_APP.My.MyProject.Forms.MDIMain
         Dim start As MethodInfo = GetType(MDIMain).GetMethod("Form2_Load", BindingFlags.NonPublic Or BindingFlags.Instance)
         RemoveHandler main.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), main, start), EventHandler)

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports CompanySecretary_APP
@@ -15,6 +16,8 @@ Public Class LoginJobTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Answer.Dispose()
+        ' The log-in waits on the main form's update signal: the My.Forms instance it made goes with the test.
+        CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
         m_Data.Dispose()
     End Sub
 
@@ -48,18 +51,69 @@ Public Class LoginJobTests
         Assert.Equal(0, New ClsUser(False).CheckPassword("ADMINISTRATOR", "wrong"))
     End Sub
 
-    ' J1: FrmUserLogin refuses a wrong password and keeps the dialog open for another try.
+    ' J1: FrmUserLogin refuses a wrong password and keeps the dialog open; the fourth wrong one ends the log-in.
     <Fact>
-    Public Sub LogInRefusesAWrongPassword()
+    Public Sub LogInRefusesAWrongPasswordAndTheFourthEndsIt()
         ClsUser.SystemUser.ResetPassword("Secret1", True)
         m_Answer.Start()
         Using f As New FrmUserLogin
             f.Show()
             f.txtPassword.Text = "wrong"
-            f.bt_Save.PerformClick()
+            For i As Integer = 1 To 3
+                f.bt_Save.PerformClick()
+            Next
             Assert.Equal(DialogResult.None, f.DialogResult)
-            Assert.True(f.Visible)
+            f.bt_Save.PerformClick()
+            Assert.Equal(DialogResult.Cancel, f.DialogResult)
         End Using
+    End Sub
+
+    ' J2: a second user, added as the staff list adds one, logs in with the right password in the administrator's place.
+    <Fact>
+    Public Sub SecondUserLogsInInPlaceOfTheAdministrator()
+        Dim oUser As New clsSystemUser
+        oUser.Code = "JSMITH"
+        oUser.Name = "Jane Smith"
+        Assert.True(oUser.Save())
+        ClsUser.SetDetails("JSMITH")
+        ClsUser.SystemUser.ResetPassword("Secret2", False)
+        ClsUser.SetDetails("ADMINISTRATOR")
+        Using f As New FrmUserLogin
+            f.Show()
+            f.MUser.Value = "JSMITH"
+            f.txtPassword.Text = "Secret2"
+            f.bt_Save.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.Equal("JSMITH", ClsUser.sUserCode)
+    End Sub
+
+    ' J4: a start view chosen in My Settings is saved with the user.
+    <Fact>
+    Public Sub MySettingsAreSavedWithTheUser()
+        Dim main As MDIMain = JanusFormTests.ShowMain()
+        GetType(MDIMain).GetMethod("SetupMySettingsBackstage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)
+        main.rb_User_Reports.Checked = True
+        Click(main, "btn_UserOptionsSave_Click")
+        Dim saved As New clsSystemUser
+        saved.Load(ClsUser.SystemUser.RefNo)
+        Assert.Equal(4, CInt(saved.TypeOfBar))
+    End Sub
+
+    ''' <summary>Runs a button's handler on the backstage page (the stand-in's backstage page is not shown, so the button can't take a click).</summary>
+    Private Shared Sub Click(main As MDIMain, handler As String)
+        GetType(MDIMain).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})
+    End Sub
+
+    ' J6: practice details edited on the backstage and saved are the presenter's details.
+    <Fact>
+    Public Sub PracticeDetailsSavedFromTheBackstageAreKept()
+        Dim main As MDIMain = JanusFormTests.ShowMain()
+        main.Ribbon1.Controls.OfType(Of ToolStrip).Single(Function(s) s.Name = "RibbonTabStrip").Items("Backstage").PerformClick()
+        main.tb_PresenterName.Text = "Example Accountants"
+        m_Answer.Start()
+        Click(main, "bt_PresenterSave_Click")
+        Assert.Equal("Example Accountants", New Presenter_BLL().bo_GetTop().PresenterName)
     End Sub
 
 End Class
