@@ -32,6 +32,11 @@ Public Class ReportTests
             oldSettings(setting) = GetSetting(setting(0), setting(1), setting(2), Nothing)
             SaveSetting(setting(0), setting(1), setting(2), setting(3))
         Next
+        ' ModGlobal.GetRegString reads the folders under another spelling of the key's path, which Mono caches apart.
+        Using controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
+            controls.SetValue("exepath", folder & "/")
+            controls.SetValue("PDF", folder & "/")
+        End Using
         StartAndDiaryTests.UseDataFolder(folder)
         Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         ' The database passwords, as the program's start sets them (MDIMain).
