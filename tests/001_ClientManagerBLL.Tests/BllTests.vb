@@ -19,27 +19,13 @@ Public Class DataFolder
 
     Public Sub New()
         Type.GetType("System.Data.OleDb.OleDbFactory, DACDAL", True).GetMethod("Install").Invoke(Nothing, {Nothing})
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
-            root = root.Parent
-        Loop
         Directory.CreateDirectory(Path.Combine(Folder, "CHFiler"))
-        MakeDatabase(Path.Combine(Folder, "ClientDB09A.mdb"), Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
-        MakeDatabase(Path.Combine(Folder, "CHFiler", "CHHistory.mdb"), Path.Combine(root.FullName, "015_DACDAL", "schema", "CHHistory.sql"))
+        SchemaDatabase.Make(Path.Combine(Folder, "ClientDB09A.mdb"), "ClientDB09A")
+        SchemaDatabase.Make(Path.Combine(Folder, "CHFiler", "CHHistory.mdb"), "CHHistory")
         SaveSetting("CM+", "Controls", "DataPath", Folder)
         SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(Folder, "CHFiler"))
         ' The start's password step, which reads Clientstore first.
         Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
-    End Sub
-
-    Private Shared Sub MakeDatabase(ByVal sFile As String, ByVal sSchema As String)
-        Using conn As New SqliteConnection("Data Source=" & sFile)
-            conn.Open()
-            Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = File.ReadAllText(sSchema)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

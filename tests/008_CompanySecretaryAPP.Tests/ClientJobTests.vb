@@ -17,14 +17,7 @@ Public Class ClientJobTests
 
     Public Sub New()
         ' The event log a new company writes to, as the start script makes it beside the client database.
-        Dim schema As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "015_DACDAL", "schema", "LOGS.sql")
-        Using conn As New SqliteConnection("Data Source=" & Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"))
-            conn.Open()
-            Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = File.ReadAllText(schema)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
         m_List.Show()
         m_List.SetFormForLoggedInUser()
     End Sub

@@ -12,19 +12,17 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ProduceReportWritesTheClientsFormAsAPdfMarkedDemo()
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
-            root = root.Parent
-        Loop
         Dim folder As String = Path.Combine(Path.GetTempPath(), "cm008rpt-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(folder, "Reports 2015"))
         ' The blank placeholder the start script puts beside the program.
-        File.Copy(Path.Combine(root.FullName, "008_CompanySecretaryAPP", "Reports", "LLAD02.rpt"), Path.Combine(folder, "Reports 2015", "LLAD02.rpt"))
-        Using sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & Path.Combine(folder, "ClientDB09A.mdb") & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
-            sqlite.StandardInput.Write(File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql")))
-            sqlite.StandardInput.Write(vbLf & "INSERT INTO CLIENTSTORE (Refno, NAME, RegisteredNo) VALUES (7, 'Acme Trading LLP', 'OC123456');" & vbLf)
-            sqlite.StandardInput.Close()
-            sqlite.WaitForExit()
+        File.Copy(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports", "LLAD02.rpt"), Path.Combine(folder, "Reports 2015", "LLAD02.rpt"))
+        SchemaDatabase.Make(Path.Combine(folder, "ClientDB09A.mdb"), "ClientDB09A")
+        Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(folder, "ClientDB09A.mdb"))
+            conn.Open()
+            Using cmd As Mono.Data.Sqlite.SqliteCommand = conn.CreateCommand()
+                cmd.CommandText = "INSERT INTO CLIENTSTORE (Refno, NAME, RegisteredNo) VALUES (7, 'Acme Trading LLP', 'OC123456')"
+                cmd.ExecuteNonQuery()
+            End Using
         End Using
 
         Dim oldSettings As New Dictionary(Of String(), String)

@@ -20,18 +20,8 @@ Public Class StartAndDiaryTests
     Public Sub New()
         ' As the program's Startup event: the Access engine whose readers BLL casts to its own types.
         Type.GetType("System.Data.OleDb.OleDbFactory, ClientManagerBLL", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
-            root = root.Parent
-        Loop
         Directory.CreateDirectory(m_Folder)
-        Using conn As New SqliteConnection("Data Source=" & Path.Combine(m_Folder, "ClientDB09A.mdb"))
-            conn.Open()
-            Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        SchemaDatabase.Make(Path.Combine(m_Folder, "ClientDB09A.mdb"), "ClientDB09A")
         UseDataFolder(m_Folder)
         Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
         ClsUser.SetDetails("ADMINISTRATOR")

@@ -19,19 +19,9 @@ Friend Module TestDatabase
     End Property
 
     Private Function Create() As String
-        Dim root As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(root.FullName, "015_DACDAL"))
-            root = root.Parent
-        Loop
         Dim dir As String = Path.Combine(Path.GetTempPath(), "cm012_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        Using conn As New SqliteConnection("Data Source=" & Path.Combine(dir, "ClientDB09A.mdb"))
-            conn.Open()
-            Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = File.ReadAllText(Path.Combine(root.FullName, "015_DACDAL", "schema", "ClientDB09A.sql"))
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        SchemaDatabase.Make(Path.Combine(dir, "ClientDB09A.mdb"), "ClientDB09A")
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\CM+\Controls")
             key.SetValue("DataPath", dir)
         End Using
