@@ -4,6 +4,14 @@ namespace Brarozo.IfxLite
     public static class StringEx
     {
         /// <summary>
+        /// The path with one trailing backslash, e.g. "D:" gives "D:\"; a path that ends in one stays as it is.
+        /// </summary>
+        public static string AddTrailingSlash(this string path)
+        {
+            return path.EndsWith(@"\") ? path : path + @"\";
+        }
+
+        /// <summary>
         /// The text before the first <paramref name="c"/>; the whole text when it has none.
         /// </summary>
         public static string LeftOf(this string text, char c)

@@ -67,12 +67,35 @@ namespace Brarozo.IfxLite.Xml
         }
     }
 
+}
+
+namespace Brarozo.IfxLite
+{
     public static class XElementExtensions
     {
         public static string ReadStringAttributeOrDefault(this XElement element, XName name, string defaultValue)
         {
             var attribute = element.Attribute(name);
             return attribute == null ? defaultValue : attribute.Value;
+        }
+
+        /// <summary>
+        /// "true"/"false" (any case, also 1/0); a missing or unreadable attribute gives the default.
+        /// </summary>
+        public static bool ReadBoolAttributeOrDefault(this XElement element, XName name, bool defaultValue)
+        {
+            var attribute = element.Attribute(name);
+            if (attribute == null)
+            {
+                return defaultValue;
+            }
+            var text = attribute.Value.Trim();
+            bool value;
+            if (bool.TryParse(text, out value))
+            {
+                return value;
+            }
+            return text == "1" ? true : text == "0" ? false : defaultValue;
         }
     }
 }
