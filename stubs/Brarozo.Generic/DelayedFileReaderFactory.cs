@@ -6,7 +6,7 @@ using Brarozo.IfxLite;
 
 namespace Brarozo.Generic.Common.DelayedFile
 {
-    public interface IDelayedFileWatcher
+    public interface IDelayedFileExistanceWatcher
     {
         bool WatchForFileToBeCreated(ISimpleTraceLog helper, string path, string description, int intervalInMilliseconds, int maxTries);
     }
@@ -21,12 +21,15 @@ namespace Brarozo.Generic.Common.DelayedFile
 
     public interface IDelayedFileReadWaiter
     {
-        bool WaitForActiveFile(ISimpleTraceLog helper, IDelayedFileReader reader, string path, string description, bool canTrace, int maxTries);
+        /// <summary>
+        /// The path once the file can be read, or an empty string when it could not be read in time.
+        /// </summary>
+        string WaitForActiveFile(ISimpleTraceLog helper, IDelayedFileReader reader, string path, string description, bool canTrace, int maxTries);
     }
 
     public static class DelayedFileReaderFactory
     {
-        public static IDelayedFileWatcher FileWatcher { get; set; }
+        public static IDelayedFileExistanceWatcher FileWatcher { get; set; }
         public static IDelayedFileReader FileReader { get; set; }
         public static IDelayedFileReadWaiter FileReadWaiter { get; set; }
 
@@ -38,7 +41,7 @@ namespace Brarozo.Generic.Common.DelayedFile
         }
     }
 
-    internal class DelayedFileWatcher : IDelayedFileWatcher
+    internal class DelayedFileWatcher : IDelayedFileExistanceWatcher
     {
         /// <summary>
         /// Looks for the file up to <paramref name="maxTries"/> times, <paramref name="intervalInMilliseconds"/>
@@ -93,13 +96,13 @@ namespace Brarozo.Generic.Common.DelayedFile
         /// <summary>
         /// Tries up to <paramref name="maxTries"/> times, half a second apart, until the reader can open the file.
         /// </summary>
-        public bool WaitForActiveFile(ISimpleTraceLog helper, IDelayedFileReader reader, string path, string description, bool canTrace, int maxTries)
+        public string WaitForActiveFile(ISimpleTraceLog helper, IDelayedFileReader reader, string path, string description, bool canTrace, int maxTries)
         {
             for (var attempt = 0; attempt < maxTries; attempt++)
             {
                 if (reader.CanReadFile(path))
                 {
-                    return true;
+                    return path;
                 }
                 if (canTrace)
                 {
@@ -107,7 +110,7 @@ namespace Brarozo.Generic.Common.DelayedFile
                 }
                 Thread.Sleep(INTERVAL_IN_MILLISECONDS);
             }
-            return reader.CanReadFile(path);
+            return reader.CanReadFile(path) ? path : string.Empty;
         }
     }
 }
