@@ -15,6 +15,20 @@ Public Class clsFaultAndExceptionManager
     ''' </summary>
     Private Shared _ReturnCode As Integer = 0
 
+    ''' <summary>
+    ''' Where a handled error came from, passed to the handlers as its return code.
+    ''' </summary>
+    Public Enum eFAElocation
+        Classes_clsLogManager_WriteEntry = 2001
+        Classes_clsLogManager_WriteEntry2 = 2002
+        Classes_clsLogManager_ReadEntry = 2003
+        Classes_clsLogManager_ReadAllEntries = 2004
+        Classes_clsLogManager_ReadAllEntries2 = 2005
+        Classes_clsLogManager_ReadAllEntries3 = 2006
+        Classes_clsLogManager_UpdateRegister = 2007
+        Classes_clsLogManager_GetDates = 2008
+    End Enum
+
     Public Shared ReadOnly Property ReturnValue As Integer
         Get
             Return _ReturnCode

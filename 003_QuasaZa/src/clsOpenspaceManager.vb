@@ -396,7 +396,7 @@ Public Class clsOpenspaceManager
         Try
             Dim liRISClientReference As String = String.Empty
 
-            lStartDate = ClientManager_BLL.clsSystemManager.ReadTimeStamp(ClientManager_BLL.eTimeStampColumn.Openspace)
+            lStartDate = ClientManager_BLL.clsSystemManager.ReadTimeStamp(ClientManager_BLL.eTimeStampColumn.OpenspaceRead)
             If lStartDate.Equals(Date.MinValue) Then
                 clsLogManager.GetDates(liRISClientReference, lStartDate, lEndDate)
             Else
@@ -435,7 +435,7 @@ Public Class clsOpenspaceManager
             Next
             ' The timestamp moves forward only after every entry has been updated. Any failure
             ' leaves the old timestamp, so the next call re-queries the same window.
-            ClientManager_BLL.clsSystemManager.WriteTimestamp(ClientManager_BLL.eTimeStampColumn.Openspace)
+            ClientManager_BLL.clsSystemManager.WriteTimestamp(ClientManager_BLL.eTimeStampColumn.OpenspaceRead)
             lReturn = True
         Catch lFaultException As System.ServiceModel.FaultException
             clsFaultAndExceptionManager.FaultHandler(lFaultException, 90, False)
@@ -507,7 +507,7 @@ Public Class clsOpenspaceManager
             Dim lCreateClientRequest As New CreateClientRequest
             Dim CreateClientResult As CreateClientResult
             Dim lClientUserAddRequest As ClientUserAddRequest
-            Dim lClientUserAdditionResult As ClientUserAdditionResult
+            Dim lClientUserAdditionResult As ClientUserAddResult
             Dim lClientCompanyGUID As String = String.Empty
 
             With lCreateClientRequest
@@ -836,7 +836,7 @@ Public Class clsOpenspaceManager
         ' reports the portal as available. Only an exception gives False.
         Dim lReturn As Boolean = True
         Dim lSiteStatusRequest As GetSiteStatusRequest
-        Dim lSiteStatusResponse As GetSiteStatusResult
+        Dim lSiteStatusResponse As GetSiteStatusResponse
 
         Dim lFileServiceClient As New DFFileServiceClient("OpenspaceService1", _
                                                           GetOpenspaceServiceURL())

@@ -110,7 +110,7 @@ Public Class frmClientsOnOpenspace
         SelectClient()
     End Sub
 
-    Private Sub grd_ClientList_DoubleClick(sender As Object, e As System.EventArgs)
+    Private Sub grd_ClientList_DoubleClick(sender As Object, e As System.EventArgs) Handles grd_ClientList.DoubleClick
         SelectClient()
     End Sub
 

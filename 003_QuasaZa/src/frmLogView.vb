@@ -79,7 +79,7 @@ Public Class frmLogView
 
     Private Sub SetErrorMessage()
         If m_ErrorResult > 0 Then
-            Dim dtLastRun As Date = clsSystemManager.ReadTimeStamp(eTimeStampColumn.LastBRAROZOOpenspaceSync)
+            Dim dtLastRun As Date = clsSystemManager.ReadTimeStamp(eTimeStampColumn.OpenspaceRead)
             Dim strLastRun As String = String.Empty
 
             If dtLastRun <> Date.MinValue Then
@@ -112,14 +112,14 @@ Public Class frmLogView
         'Need the orglist for highlighting new entries
         GetOrgList()
 
-        clsSystemManager.RemoveAllLocks(eLockType.OpenSpace)
+        clsSystemManager.RemoveAllLocks(eLockType.osr)
 
         If clsSystemManager.LockExistsForOpenspaceRead() = True Then
             'Dont create a new one just loop
             m_JustLoop = True
         Else
             ' The lock opened here is closed in DoWork once GetFileStatus returns.
-            clsSystemManager.OpenLock(m_Stream, eLockType.OpenSpace)
+            clsSystemManager.OpenLock(m_Stream, eLockType.osr)
         End If
 
         bwk_GetStaus.RunWorkerAsync()
@@ -227,12 +227,12 @@ Public Class frmLogView
                     m_NoClose = clsOpenspaceManager.GetFileStatus(String.Empty, m_PartnerUsername, m_PartnerPassword, m_Usercode, m_MultiClient)
                 End If
 
-                clsSystemManager.CloseLock(m_Stream, eLockType.OpenSpace)
+                clsSystemManager.CloseLock(m_Stream, eLockType.osr)
             Else
 
                 ' Another reader holds the lock, so this waits until RemoveAllLocks reports
                 ' NoError.
-                While clsSystemManager.RemoveAllLocks(eLockType.OpenSpace) <> enumSystemManager.NoError
+                While clsSystemManager.RemoveAllLocks(eLockType.osr) <> enumSystemManager.NoError
                     Application.DoEvents()
                 End While
             End If

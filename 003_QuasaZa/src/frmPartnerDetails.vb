@@ -21,8 +21,8 @@ Public Class frmPartnerDetails
             'Link to either user table or group table and save
             Dim savedOK As Boolean
             Select Case m_UseCredentials
-                Case eOpenSpaceCredentials.UseUserDetail : savedOK = SaveToUser()
-                Case eOpenSpaceCredentials.UseGroupDetail : savedOK = SaveToGroup()
+                Case eOpenSpaceCredentials.Own : savedOK = SaveToUser()
+                Case eOpenSpaceCredentials.Group : savedOK = SaveToGroup()
                 ' Any other credential mode saves nothing and is treated as a failed save.
                 Case Else : savedOK = False
             End Select

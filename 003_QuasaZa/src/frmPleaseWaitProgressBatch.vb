@@ -99,6 +99,18 @@ Partial Public Class frmPleaseWaitProgressBatch
 
 #End Region
 
+    ''' <summary>
+    ''' Runs the job on the worker thread: one file (ToProcess) or the whole list (ToBatchProcess),
+    ''' with the worker passed on so the job can report progress. Joined by the constructors.
+    ''' </summary>
+    Private Sub bgw_Process_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        If TypeOf Me.myProcess Is ToProcess Then
+            CType(myProcess, ToProcess).Invoke(m_Fileinfo, m_Client, m_Username, m_Password, m_Test, m_Usercode, m_Convert, m_Last, m_Multiple, bgw_Process)
+        Else
+            CType(myProcess, ToBatchProcess).Invoke(m_FileList, bgw_Process)
+        End If
+    End Sub
+
     Private Sub bgw_Process_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgw_Process.ProgressChanged
         ' Batch jobs leave the label text unchanged.
         If TypeOf Me.myProcess Is ToProcess Then
