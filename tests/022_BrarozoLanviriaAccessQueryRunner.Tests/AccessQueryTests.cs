@@ -14,9 +14,10 @@ namespace Brarozo.Lanviria.AccessQuery.Tests
         {
             public readonly List<string> Lines = new List<string>();
 
-            public void TraceMessage(string format, params object[] args)
+            public string TraceMessage(string format, params object[] args)
             {
                 Lines.Add(args.Length == 0 ? format : string.Format(format, args));
+                return Lines[Lines.Count - 1];
             }
         }
 
