@@ -1,13 +1,19 @@
 // Stand-in for Brarozo.GenHealthCheck (the maker's framework, not in the repository): the contract of the schema map
 // that a product fills with its xml schemas.
 using System.Collections.Generic;
+using System.IO;
 
 namespace Brarozo.GenHealthCheck.XmlSchema
 {
     public enum SchemaType
     {
         PIHCConfig,
-        InstallerUserConfig
+        InstallerUserConfig,
+
+        /// <summary>
+        /// The PIHC config schema by the name the health check asks for it.
+        /// </summary>
+        PIHC = PIHCConfig
     }
 
     public class SchemaARISet
@@ -28,5 +34,7 @@ namespace Brarozo.GenHealthCheck.XmlSchema
         string FlavourType { get; set; }
 
         void InitialiseSchemaMap(List<SchemaARISet> sets);
+
+        Stream GetSchema(SchemaType schemaType);
     }
 }
