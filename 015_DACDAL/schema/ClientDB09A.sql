@@ -1527,9 +1527,9 @@ INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS1
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS2', 'Complete', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SJT', 'SJT1', 'General', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SBJ', 'SBJ1', 'General', NULL);
--- Client codes: TYPE 0 business, 1 individual (the options page only updates these rows).
+-- Client codes: TYPE 0 business, 1 individual (the options page only updates these rows; Default is one of its field lists).
 INSERT INTO [Client Code] ([TYPE], Prefix, [Default], Custom, [Number], Seperator, [End Code], Chars) VALUES (0, '', 'Name', '', '0001', '', '', 3);
-INSERT INTO [Client Code] ([TYPE], Prefix, [Default], Custom, [Number], Seperator, [End Code], Chars) VALUES (1, '', 'Name', '', '0001', '', '', 3);
+INSERT INTO [Client Code] ([TYPE], Prefix, [Default], Custom, [Number], Seperator, [End Code], Chars) VALUES (1, '', 'Surname', '', '0001', '', '', 3);
 INSERT INTO Defaultlink (Individual, Company) VALUES (0, 0);
 -- Officer types (the numbers FrmPersonMaintain.OfficerType uses).
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (1, 'Secretary');
