@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using Caliburn.Micro;
 using Brarozo.GenHealthCheck.Lanviria;
 using Brarozo.GenHealthCheck.Sequence.Framework;
+using Brarozo.Generic.Common.Types;
 
 
 namespace Brarozo.GenHealthCheck.Sequence

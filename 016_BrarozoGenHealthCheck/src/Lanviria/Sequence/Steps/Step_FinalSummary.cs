@@ -10,6 +10,7 @@ using Brarozo.GenHealthCheck.SingleTests;
 using Brarozo.Lanviria;
 using Caliburn.Micro;
 using Brarozo.IfxLite.DiskDriveInfo;
+using Brarozo.Generic.Common.Types;
 
 
 namespace Brarozo.GenHealthCheck.Lanviria.Sequence.Steps

@@ -5,6 +5,7 @@ using Brarozo.GenHealthCheck.Sequence.Framework;
 using Brarozo.IfxLite;
 using Caliburn.Micro;
 using Brarozo.GenHealthCheck.Sequence;
+using Brarozo.Generic.Common.Types;
 
 
 namespace Brarozo.GenHealthCheck.Lanviria.Sequence.Steps

@@ -8,6 +8,7 @@ using Brarozo.IfxLite;
 using Brarozo.GenHealthCheck.SingleTests.Scripting;
 using Brarozo.GenHealthCheck.SingleTests;
 using Brarozo.Lanviria;
+using Brarozo.Generic.Common.Types;
 
 
 namespace Brarozo.GenHealthCheck.Lanviria.Sequence.Steps
