@@ -7,6 +7,7 @@ using System.ComponentModel.Composition;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using Brarozo.GenHealthCheck.Sequence;
 using Brarozo.GenHealthCheck.Sequence.TestSteps;
 using Brarozo.IfxLite;
 using Brarozo.IfxLite.SimpleLogging;
@@ -102,23 +103,6 @@ namespace Brarozo.GenHealthCheck.SingleTests
         /// Set before the run to skip the test.
         /// </summary>
         public bool Cancel { get; set; }
-    }
-
-    public interface ISingleTest
-    {
-        ITestId Id { get; }
-        string Name { get; }
-        string Description { get; }
-        TestStatus Status { get; }
-        int ResultCode { get; }
-        string ResultText { get; }
-        IDictionary<string, string> Parameters { get; }
-        ITestRun CurrentTestRun { get; }
-
-        /// <summary>
-        /// Runs the test's handlers; a test whose handler set no final status ends failed.
-        /// </summary>
-        void Execute();
     }
 
     public class SingleTest : ISingleTest, ITestRun
@@ -424,6 +408,28 @@ namespace Brarozo.GenHealthCheck.SingleTests
             }
             return DriveInfo.GetDrives().FirstOrDefault(d => string.Equals(d.Name.TrimEnd('\\', '/'), root.TrimEnd('\\', '/'), StringComparison.OrdinalIgnoreCase) && d.IsReady);
         }
+    }
+}
+
+namespace Brarozo.GenHealthCheck.Sequence
+{
+    using Brarozo.GenHealthCheck.SingleTests;
+
+    public interface ISingleTest
+    {
+        ITestId Id { get; }
+        string Name { get; }
+        string Description { get; }
+        TestStatus Status { get; }
+        int ResultCode { get; }
+        string ResultText { get; }
+        IDictionary<string, string> Parameters { get; }
+        ITestRun CurrentTestRun { get; }
+
+        /// <summary>
+        /// Runs the test's handlers; a test whose handler set no final status ends failed.
+        /// </summary>
+        void Execute();
     }
 }
 
