@@ -20,7 +20,7 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
     /// user config file.
     /// </summary>
     [Export(), PartCreationPolicy(CreationPolicy.NonShared)]
-    public class StepNewLanviriaDataDirectoryViewModel : ValidatingSingleStepViewModel<StepNewLanviriaDataDirectoryViewModel>, IDisposable
+    public partial class StepNewLanviriaDataDirectoryViewModel : ValidatingSingleStepViewModel<StepNewLanviriaDataDirectoryViewModel>, IDisposable
     {
         #region IDisposable private data...
 

@@ -21,7 +21,7 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
     /// Lets the user pick the install folder. Setting it also resets the data folder beneath it.
     /// </summary>
     [Export(), PartCreationPolicy(CreationPolicy.NonShared)]
-    public class StepNewLanviriaInstallDirectoryViewModel : ValidatingSingleStepViewModel<StepNewLanviriaInstallDirectoryViewModel>, IDisposable
+    public partial class StepNewLanviriaInstallDirectoryViewModel : ValidatingSingleStepViewModel<StepNewLanviriaInstallDirectoryViewModel>, IDisposable
     {
         #region IDisposable private data...
 

@@ -11,15 +11,18 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
     /// <summary>
     /// Somewhere you can specify the installation directory
     /// </summary>
-    public class StepNewLanviriaInstallDirectoryViewModel : SingleStepViewModelBase
+    public partial class StepNewLanviriaInstallDirectoryViewModel
     {
         #region Constructor
 
         /// <summary>
-        /// Directory choice and validation come entirely from the base step.
+        /// Takes the step, its config file and the product name; directory choice and validation are in the other piece.
         /// </summary>
         public StepNewLanviriaInstallDirectoryViewModel(ISequenceItem c) : base(c)
         {
+            Step = c as IStep_NewInstallDirectory;
+            UserConfigFile = Step.Model.ActiveInstall.UserConfigFile as Brarozo.GenHealthCheck.Lanviria.ILanviriaUserConfigFile;
+            ProductName = (Step.Model.InstallerInfo as Brarozo.GenHealthCheck.Lanviria.ILanviriaCurrentInstallerInfo).ProductName;
         }
 
         #endregion  
