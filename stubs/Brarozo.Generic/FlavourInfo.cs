@@ -42,6 +42,13 @@ namespace Brarozo.Generic.Flavour
 
         public static readonly FlavourInfo PTP_TAX = new FlavourInfo("PTP_TAX", "PTP Tax");
 
+        /// <summary>
+        /// No flavour yet (empty names), until the installer knows its flavour.
+        /// </summary>
+        public FlavourInfo() : this(string.Empty, string.Empty)
+        {
+        }
+
         private FlavourInfo(string flavourType, string productBrarozo)
         {
             FlavourType = flavourType;

@@ -5,6 +5,8 @@ namespace Brarozo.IfxLite
     {
         Unknow,
         Yes,
-        No
+        No,
+        IsFailed = No,
+        IsSuccessful = Yes
     }
 }

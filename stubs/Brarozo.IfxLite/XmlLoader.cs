@@ -33,7 +33,7 @@ namespace Brarozo.IfxLite.Xml
         /// Loads <paramref name="path"/>, validating it against each schema stream that is not null. Every schema or
         /// validation error is kept in Exceptions.
         /// </summary>
-        public static XmlLoad Load(string path, Stream[] schemas)
+        public static XmlLoad Load(string path, IEnumerable<Stream> schemas)
         {
             var load = new XmlLoad();
             var settings = new XmlReaderSettings();

@@ -197,7 +197,7 @@ namespace Brarozo.Lanviria.Framework
         /// Throws when the parent key is missing; a missing value under an existing key gives an
         /// empty string. A value that is not a string type makes the cast throw.
         /// </summary>
-        public static string GetRegistryValueString(RegistryKey hive, string key)
+        public static string GetRegistryValueString(this RegistryKey hive, string key)
         {
             if (hive == null)
             {

@@ -1,10 +1,10 @@
-// Stand-in for Brarozo.IfxLite (the maker's framework, not in the repository): runs another program with no window,
-// collects what it prints and waits for it to end.
+// Stand-in for Brarozo.Generic (the maker's framework, not in the repository): runs another program with no window,
+// collects what it prints and waits for it to end; opens a file with a given program.
 using System;
 using System.Diagnostics;
 using System.Text;
 
-namespace Brarozo.IfxLite
+namespace Brarozo.Generic
 {
     public static class ExternalProcessFactory
     {
@@ -14,9 +14,21 @@ namespace Brarozo.IfxLite
         /// </summary>
         public static Func<string, string, StringBuilder, int, string, int> RunIsolatedExternalExecutable2 { get; set; }
 
+        /// <summary>
+        /// (exe, arguments, output) -> exit code, waiting for the program however long it runs.
+        /// </summary>
+        public static Func<string, string, StringBuilder, int> RunIsolatedExternalExecutable { get; set; }
+
+        /// <summary>
+        /// (program, file): starts the program on the file (e.g. a viewer on a page) without waiting for it.
+        /// </summary>
+        public static Action<string, string> RunExplorer { get; set; }
+
         static ExternalProcessFactory()
         {
             RunIsolatedExternalExecutable2 = RunIsolated;
+            RunIsolatedExternalExecutable = (exe, arguments, output) => RunIsolated(exe, arguments, output, System.Threading.Timeout.Infinite, null);
+            RunExplorer = (program, file) => Process.Start(new ProcessStartInfo(program, "\"" + file + "\"") { UseShellExecute = false }).Dispose();
         }
 
         /// <summary>
