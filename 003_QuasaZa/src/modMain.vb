@@ -64,6 +64,8 @@ Module modMain
         Dim ArgError As Long = 0
         Dim clientList As List(Of clsFileInfo) = Nothing
         Try
+            ' The Access engine (OleDb over SQLite) serves every query from here on; BLL casts Dac's readers to its own OleDb types.
+            System.Data.OleDb.OleDbFactory.Install("ClientManagerBLL")
             ' KEYNOTE - This variables needs to be set for decryption to work
             Utility.SetPassword("YOUR_ENCRYPTION_PASSWORD", "YOUR_ENCRYPTION_SALT")
             ' The registry value goes through CBool. A value it cannot convert throws and ends the
