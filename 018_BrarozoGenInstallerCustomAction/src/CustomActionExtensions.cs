@@ -18,7 +18,7 @@ namespace Brarozo.GenInstaller.CustomAction
 				throw new System.InvalidOperationException(string.Format("The root registry key AGlobal.Reg.REGKEY_INSTALL is unexpectedly empty when looking to get the key for {0}", key));
 			}
 
-			return Brarozo.IfxLite.RegistryUtils.RegistryEx.CombineKey(key, AGlobal.Reg.REGKEY_INSTALLER);
+			return Brarozo.Lanviria.Framework.LocalRegEx.CombineKey(key, AGlobal.Reg.REGKEY_INSTALLER);
 		}
 
 		/// <summary>

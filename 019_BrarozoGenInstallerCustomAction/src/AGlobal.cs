@@ -1302,8 +1302,18 @@ namespace Brarozo.GenInstaller.CustomAction
         IS_REPAIR_OR_REMOVE,
 
         /// <summary>
-        /// The final member, with implicit value 8.
+        /// Value 8.
         /// </summary>
-        IS_MIGRATE
+        IS_MIGRATE,
+
+        // The modes as the navigation helpers name them.
+        NEW,
+        UPDATE,
+        PATCH,
+        REPAIR,
+        REPAIR_OR_REMOVE,
+        UNINSTALL,
+        Silent,
+        ImportTestMode
     }
 }

@@ -8,6 +8,13 @@ namespace Brarozo.GenInstaller.CustomAction
         IS_INFO_MSG = 0,
         IS_WARNING_MSG,
         IS_ERROR_MSG,
-        IS_CANCEL_MSG
+        IS_CANCEL_MSG,
+        Standard,
+        Detail,
+        Information,
+        Informationl,
+        Warning,
+        Error,
+        UserCancel
     }
 }

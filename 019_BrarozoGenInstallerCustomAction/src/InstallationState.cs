@@ -18,7 +18,16 @@ namespace Brarozo.GenInstaller.CustomAction
         [Description("NonUIAbort")]
         STATE_NON_UI_ABORT = 4,
         [Description("WaitingForUserInput")]
-        STATE_WAITING_FOR_USER = 5 
+        STATE_WAITING_FOR_USER = 5,
+        [Description("Listening")]
+        Listening = 6,
+        [Description("Error")]
+        Error = 7,
+        [Description("ErrorAbort")]
+        ErrorAbort = 8,
+        [Description("UserCancel")]
+        UserCancel = 9,
+        NonUIAbort = STATE_NON_UI_ABORT
     }
 
 

@@ -3,13 +3,14 @@ using System.ComponentModel;
 namespace Brarozo.GenInstaller.CustomAction
 {
     /// <summary>
-    /// Each Description names the matching dialog; UNKNOWN_DLG is zero, so an unset value reads as
-    /// unknown.
+    /// Each Description names the matching dialog (a member without one goes by its name); None is zero, so an
+    /// unset value reads as none. Every member has its own value and text: the dialog helper maps both ways.
     /// </summary>
     public enum InstallerDialog
     {
+        None = 0,
         [Description("UnknownDialog")]
-        UNKNOWN_DLG = 0,
+        UNKNOWN_DLG,
         [Description("InstallWelcome")]
         INSTALLWELCOME_DLG,
         [Description("LicenseAgreement")]
@@ -61,6 +62,25 @@ namespace Brarozo.GenInstaller.CustomAction
         /// that was not found.
         /// </summary>
         [Description("NO_DIALOG_REQUIRED")]
-        NO_DIALOG_REQUIRED
+        NO_DIALOG_REQUIRED,
+        Welcome_Dialog,
+        LicenceAgreement,
+        LicenseAgreementDialog,
+        OldLicenceAgreementDialog,
+        Customer_Information_1,
+        Customer_Information_2,
+        Customer_Information_3,
+        Destination_Folder,
+        Select_Data_Files,
+        Patch_Setup_Type_As_Modify,
+        Repair_Setup_Type_ModifyRepair,
+        Silent_Install_ModifyRepair,
+        Silent_Remove,
+        Upgrade_Setup_Type_AsModify,
+        Execution_Point_1,
+        Execution_Point_2,
+        WizardError,
+        InitialisingInstaller,
+        NoDialogShown
     }
 }

@@ -7,7 +7,8 @@ namespace Brarozo.GenInstaller.CustomAction.Framework
 
     using Brarozo.GenInstaller.CustomAction;
     using Brarozo.IfxLite;
-    using Brarozo.IfxLite.RegistryUtils;
+    using Brarozo.Lanviria.Framework;
+    using RegistryEx = Brarozo.Lanviria.Framework.LocalRegEx;
 
     /// <summary>
     /// Exported to MEF as IRegHelper; the importing constructor needs a RegHiveName supplied by the

@@ -3,7 +3,7 @@ using System.ComponentModel.Composition;
 using System.Linq;
 using System.Text;
 using Brarozo.IfxLite;
-using Brarozo.IfxLite.RegistryUtils;
+using RegistryEx = Brarozo.Lanviria.Framework.LocalRegEx;
 using Brarozo.Logging.Web;
 using Brarozo.Logging.Web.Upload;
 using Microsoft.Deployment.WindowsInstaller;

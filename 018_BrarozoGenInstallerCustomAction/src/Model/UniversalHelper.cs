@@ -538,11 +538,11 @@ namespace Brarozo.GenInstaller.CustomAction.Model
       // the registry.
       if (!Model.MethodData.MustUseRegistryOnly)
       {
-        this.TraceMgr.InitialiseLogsFromSession(isFirstAttemptToLoad: true);
+        this.TraceMgr.InitialiseLogsFromSession(isFirstAttempt: true);
       }
       else
       {
-        this.TraceMgr.InitialiseLogsFromRegistry(isFirstAttemptToLoad: true);
+        this.TraceMgr.InitialiseLogsFromRegistry(isFirstAttempt: true);
       }
     }
 
