@@ -171,6 +171,7 @@ namespace Brarozo.GenHealthCheck.Model
     {
         private readonly IInstallInfoReader _reader;
         private bool _areModelsLoaded;
+        private IMsgBoxFactory _msgBoxFactory;
 
         [ImportingConstructor]
         public MasterModel(IGenHealthCheckModel healthModel, IInstallInfoReader reader, ISequenceModel sequenceModel, ITestReportPacker testReportPacker)
@@ -179,16 +180,23 @@ namespace Brarozo.GenHealthCheck.Model
             _reader = reader;
             SequenceModel = sequenceModel;
             TestReportPacker = testReportPacker;
-            MsgBoxFactory = new Brarozo.IfxLite.MsgBox.Wpf.MsgBoxFactory();
         }
 
         public IGenHealthCheckModel HealthModel { get; private set; }
         public ISequenceModel SequenceModel { get; private set; }
         public ITestReportPacker TestReportPacker { get; private set; }
         public IFlavourInfo Flavour { get; private set; }
-        public IMsgBoxFactory MsgBoxFactory { get; set; }
         public string LoadFailureMessage { get; set; }
         public bool UseShellOnInstallerLaunch { get; set; }
+
+        /// <summary>
+        /// The WPF message box unless set (made on first use, so the model also works without WPF).
+        /// </summary>
+        public IMsgBoxFactory MsgBoxFactory
+        {
+            get { return _msgBoxFactory ?? (_msgBoxFactory = new Brarozo.IfxLite.MsgBox.Wpf.MsgBoxFactory()); }
+            set { _msgBoxFactory = value; }
+        }
 
         public bool AreModelsLoaded
         {
