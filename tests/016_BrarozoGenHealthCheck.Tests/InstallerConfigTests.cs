@@ -1,0 +1,42 @@
+using System;
+using System.ComponentModel.Composition.Hosting;
+using System.IO;
+using System.Text;
+using System.Xml.Linq;
+using Brarozo.GenHealthCheck.Lanviria.Model;
+using Brarozo.GenHealthCheck.XmlSchema.Common.v1_0;
+using Brarozo.Lanviria.Common.Schema;
+using Xunit;
+
+namespace Brarozo.GenHealthCheck.Lanviria.Tests
+{
+    public class InstallerConfigTests
+    {
+        [Fact]
+        public void TheSavedConfigHandsTheInstallerItsFoldersCustomerPihcNodeAndReport()
+        {
+            var catalog = new AggregateCatalog(
+                new AssemblyCatalog(typeof(LanviriaUserConfigFile).Assembly),
+                new AssemblyCatalog(typeof(IGenHealthCheckModel).Assembly));
+            var master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
+            master.HealthModel.InstallerInfo = new LanviriaCurrentInstallerInfo { RawConfigDoc = new XElement(XPIHCNames.NODE_PIHC_CONFIG) };
+            var userConfig = (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+            userConfig.InstallDir = @"C:\Lanviria";
+            userConfig.DataDir = @"C:\Lanviria\Lanviria Data";
+            userConfig.CustomerReference = "ACME-0042";
+            var file = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"), "InstallerConfig.xml");
+
+            Assert.True(userConfig.SerializeToFile(file, master, new StringBuilder()));
+
+            var root = XDocument.Load(file).Root;
+            var installer = root.Element(XInstallerNames.INSTALLER_NODE);
+            Assert.Equal(@"C:\Lanviria", (string)installer.Attribute(XInstallerNames.INSTALL_DIR));
+            Assert.Equal(@"C:\Lanviria\Lanviria Data", (string)installer.Attribute(XInstallerNames.DATA_DIR));
+            var customer = installer.Element(XInstallerNames.CUSTOMER_NODE);
+            Assert.Equal("Unregistered", (string)customer.Attribute(XInstallerNames.COMPANY_NAME));
+            Assert.Equal("ACME-0042", (string)customer.Attribute(XInstallerNames.COMPANY_REF));
+            Assert.NotNull(root.Element(XPIHCNames.NODE_PIHC_CONFIG));
+            Assert.NotNull(root.Element(XTestReport.ROOT_NODE));
+        }
+    }
+}
