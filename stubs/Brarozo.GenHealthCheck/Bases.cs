@@ -248,6 +248,31 @@ namespace Brarozo.GenHealthCheck.XmlSchema
             var stream = AssemblyResourceItem.GetResource(items[0].Assembly, items[0].ResourceName);
             return stream == Stream.Null ? null : stream;
         }
+
+        /// <summary>
+        /// The schemas of that type, leaving out those their assembly was built without.
+        /// </summary>
+        public IEnumerable<Stream> GetSchemasForValidation(SchemaType schemaType)
+        {
+            List<AssemblyResourceItem> items;
+            if (!_map.TryGetValue(schemaType, out items))
+            {
+                yield break;
+            }
+            foreach (var item in items)
+            {
+                var stream = AssemblyResourceItem.GetResource(item.Assembly, item.ResourceName);
+                if (stream != Stream.Null)
+                {
+                    yield return stream;
+                }
+            }
+        }
+
+        public SchemaMapView ReadOnlySchemaMap
+        {
+            get { return new SchemaMapView(_map); }
+        }
     }
 }
 

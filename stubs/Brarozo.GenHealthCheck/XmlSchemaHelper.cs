@@ -13,7 +13,13 @@ namespace Brarozo.GenHealthCheck.XmlSchema
         /// <summary>
         /// The PIHC config schema by the name the health check asks for it.
         /// </summary>
-        PIHC = PIHCConfig
+        PIHC = PIHCConfig,
+
+        /// <summary>
+        /// The installer's user config schemas (with the test report and PIHC config) by the name the Lanviria
+        /// installer asks for them.
+        /// </summary>
+        Lanviria = InstallerUserConfig
     }
 
     public class SchemaARISet
@@ -36,5 +42,38 @@ namespace Brarozo.GenHealthCheck.XmlSchema
         void InitialiseSchemaMap(List<SchemaARISet> sets);
 
         Stream GetSchema(SchemaType schemaType);
+
+        /// <summary>
+        /// Every schema of that type that its assembly holds, to validate a document against.
+        /// </summary>
+        IEnumerable<Stream> GetSchemasForValidation(SchemaType schemaType);
+
+        /// <summary>
+        /// The map as it stands; its text lists each schema type with its resources.
+        /// </summary>
+        SchemaMapView ReadOnlySchemaMap { get; }
+    }
+
+    public class SchemaMapView
+    {
+        private readonly IDictionary<SchemaType, List<AssemblyResourceItem>> _map;
+
+        public SchemaMapView(IDictionary<SchemaType, List<AssemblyResourceItem>> map)
+        {
+            _map = map;
+        }
+
+        /// <summary>
+        /// E.g. "Schema map: PIHCConfig = [Brarozo.Lanviria.Schema.v1_0.PIHCConfig.xsd]", one type a line.
+        /// </summary>
+        public override string ToString()
+        {
+            var text = new System.Text.StringBuilder("Schema map:");
+            foreach (var entry in _map)
+            {
+                text.AppendLine().AppendFormat("{0} = [{1}]", entry.Key, string.Join(", ", entry.Value.ConvertAll(i => i.ResourceName)));
+            }
+            return text.ToString();
+        }
     }
 }
