@@ -17,6 +17,11 @@ namespace Brarozo.Generic
         IsChecked IsInstallDirValid { get; set; }
         string QuickFailureReason { get; set; }
         Version CurrentVersion { get; set; }
+
+        /// <summary>
+        /// The current version as text (e.g. "8.1.0.12"), empty when it is not known.
+        /// </summary>
+        string CurrentVersionAsText { get; }
     }
 
     public class BrarozoInstallDirectoryInfo : IInstallDirectoryInfo
@@ -34,5 +39,10 @@ namespace Brarozo.Generic
         public IsChecked IsInstallDirValid { get; set; }
         public string QuickFailureReason { get; set; }
         public Version CurrentVersion { get; set; }
+
+        public string CurrentVersionAsText
+        {
+            get { return CurrentVersion == null ? string.Empty : CurrentVersion.ToString(); }
+        }
     }
 }

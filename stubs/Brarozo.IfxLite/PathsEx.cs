@@ -12,7 +12,7 @@ namespace Brarozo.IfxLite
         /// Sets <paramref name="isValid"/> to true for a rooted path without invalid characters that the file system
         /// accepts; otherwise false, with the reasons appended to <paramref name="errors"/>.
         /// </summary>
-        public static void ValidatePath(string path, StringBuilder errors, ref bool isValid)
+        public static void ValidatePath(this string path, StringBuilder errors, ref bool isValid)
         {
             isValid = false;
             if (string.IsNullOrWhiteSpace(path))
