@@ -13,9 +13,10 @@ namespace Brarozo.GenInstaller.CustomAction
     using Brarozo.Generic;
     using Brarozo.Generic.Common;
     using Brarozo.GenHealthCheck;
+    using Brarozo.GenHealthCheck.Core.Extensions;
     using Brarozo.GenHealthCheck.XmlSchema;
     using Brarozo.IfxLite;
-    using Brarozo.IfxLite.RegistryUtils;
+    using RegistryEx = Brarozo.Lanviria.Framework.LocalRegEx;
     using Brarozo.Lanviria;
     using Brarozo.Lanviria.Common.Schema;
     using Brarozo.Lanviria.Framework;

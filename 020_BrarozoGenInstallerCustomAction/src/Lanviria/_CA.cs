@@ -7,6 +7,7 @@ using System.Text;
 using Brarozo.Generic;
 using Brarozo.Generic.Common;
 using Brarozo.Generic.Model;
+using Brarozo.GenHealthCheck.Core.Extensions;
 using Brarozo.GenInstaller.CustomAction.Framework;
 using Brarozo.Lanviria;
 using Brarozo.Lanviria.Detection;
@@ -16,7 +17,8 @@ using Microsoft.Win32;
 using Brarozo.IfxLite.DiskDriveInfo;
 using System.IO;
 using System.Xml.Linq;
-using Brarozo.IfxLite.RegistryUtils;
+using Brarozo.Lanviria.Framework;
+using RegistryEx = Brarozo.Lanviria.Framework.LocalRegEx;
 
 #endregion
 
@@ -318,7 +320,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
         )
         {
             var result = ActionResult.Failure;
-            var parentRegKey = Brarozo.IfxLite.RegistryUtils.RegistryEx.HKLM;
+            var parentRegKey = RegistryEx.HKLM;
 
             try
             {
@@ -356,7 +358,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
         {
             ActionResult retVal = ActionResult.Failure;
             var productKeyVal = "<not fetched>";
-            var parentRegKey = Brarozo.IfxLite.RegistryUtils.RegistryEx.HKLM;
+            var parentRegKey = RegistryEx.HKLM;
 
             try
             {

@@ -1,0 +1,10 @@
+// ReSharper disable once CheckNamespace
+namespace Brarozo.GenInstaller.CustomAction.Lanviria
+{
+    /// <summary>
+    /// The Lanviria installer's bespoke model, as its bespoke methods hand it out.
+    /// </summary>
+    public interface ILanviriaModel : IBespokeModel
+    {
+    }
+}
