@@ -16,6 +16,8 @@ Public Class frmUserList
     End Sub
 
     Protected Overrides Function GetItems() As IList
+        ' The users list is kept between reads: read it again so an added, renamed or deleted user shows.
+        AssignedToItems.Refresh()
         Return clsOptionsManager.GetSimpleUsersList
     End Function
 
