@@ -594,8 +594,8 @@ Partial Public Class FrmPersonMaintain
 
             If tblCountry.Rows.Count > 0 Then
                 For Each vrrowid In tblCountry.Rows
-                    ' Column 1 of the lookup row is the code and column 2 is the country name,
-                    ' matching the ValueMember and DisplayMember set below.
+                    ' Column 1 of the lookup row is the country name and column 2 is the code, in
+                    ' the order of the drop-down's columns (DisplayMember and ValueMember below).
                     Me.MCountryCombo.DropDownList.AddItem(New Object() {vrrowid.Item(1), vrrowid.Item(2)})
                     Me.MCountryCombo2.DropDownList.AddItem(New Object() {vrrowid.Item(1), vrrowid.Item(2)})
                     Me.MCountryCombo3.DropDownList.AddItem(New Object() {vrrowid.Item(1), vrrowid.Item(2)})

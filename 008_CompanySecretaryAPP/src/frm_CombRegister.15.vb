@@ -64,8 +64,8 @@ Partial Class frm_CombRegister
     End Sub
 
     ''' <summary>
-    ''' Codes go in column 1 and names in column 2. dicCountryCodes maps code to name, with a null
-    ''' code stored under "".
+    ''' Names go in column 1 and codes in column 2. dicCountryCodes maps name to code, with a null
+    ''' name stored under "".
     ''' </summary>
     Private Sub PopulateCountryList()
         Dim oCountries As New CountryLookups()
