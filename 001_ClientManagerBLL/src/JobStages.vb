@@ -20,6 +20,8 @@ Namespace JobStages
         ''' </summary>
         Public Function AddServiceNEW(ByVal JobName As String, ByVal RepID As String, ByVal Period As String,
                                       Optional ByVal Frequency As String = Nothing, Optional ByVal bByPassDeadlines As Boolean = False) As Long
+            ' The register's "Cosec" job is saved under its service item's name, the name the program finds it by.
+            If JobName.ToUpper = "COSEC" Then JobName = "Company Secretarial"
             Return clsServiceManager.AddLanviriaService(JobName, RepID, Period, Frequency, bByPassDeadlines)
         End Function
 

@@ -1981,7 +1981,7 @@ Public Class clsServiceManager
                     sGUIDField = "GUIDCT"
                 Case "PAYROLL"
                     sGUIDField = "GUIDPAY"
-                Case "COSEC"
+                Case "COSEC", "COMPANY SECRETARIAL"
                     sGUIDField = "REPID"
                 Case "ACCOUNTSPLUS", "ACCOUNTS PLUS"
                     sGUIDField = "GUIDAccountsPlus"
@@ -2031,7 +2031,7 @@ Public Class clsServiceManager
                             sGUIDField = "GUIDPAY"
                             oParam(0) = Dac.Parameter("@GUID", mClientGUIDs.Pay)
                             lServiceRefNo = 7
-                        Case "COSEC"
+                        Case "COSEC", "COMPANY SECRETARIAL"
                             lServiceRefNo = CInt(GetServiceItemRefNoFromName("Company Secretarial"))
                             If lServiceRefNo <> 0 Then
                                 ' Services has no RepID column: the client's own jobs are matched.
