@@ -12,7 +12,7 @@ set -euo pipefail
 HERE="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 EXE="$HERE/src/bin/${CONFIGURATION:-Debug}/net48/LanviriaUI.exe"
 
-"$HERE/../008_CompanySecretaryAPP/start.sh" --install-only "$EXE"
+"$HERE/../008_CompanySecretaryAPP/start.sh" --install-only
 
 AP="${LANVIRIA_AP_DATA:-$HOME/LanviriaAP}"
 mkdir -p "$AP"
