@@ -1228,7 +1228,7 @@ Namespace Janus.Windows.GridEX
                 ' Columns are added unfilled and filled once, when all are in.
                 View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 mShown.Clear()
-                Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Visible).ToList()
+                Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Shown).ToList()
                 For Each c As GridEXColumn In ordered
                     Dim dc As DataGridViewColumn
                     Select Case c.ColumnType

@@ -218,6 +218,17 @@ Namespace Janus.Windows.GridEX
         ''' <summary>True when the column was made because the code asked for a key the layout did not hold.</summary>
         Friend Property MadeOnRequest As Boolean
         Friend Property Table As GridEXTable
+        ''' <summary>The key of the column set the layout puts the column in (empty for none).</summary>
+        Friend Property ColumnSetKey As String = ""
+
+        ''' <summary>Shown: visible, and in no set or in a visible one.</summary>
+        Friend ReadOnly Property Shown As Boolean
+            Get
+                If Not mVisible OrElse String.IsNullOrEmpty(ColumnSetKey) OrElse Table Is Nothing Then Return mVisible
+                Dim s As GridEXColumnSet = Table.ColumnSets(ColumnSetKey)
+                Return s Is Nothing OrElse s.Visible
+            End Get
+        End Property
 
         Public Property Caption As String
             Get
@@ -403,20 +414,42 @@ Namespace Janus.Windows.GridEX
         End Sub
     End Class
 
-    ''' <summary>A named group of columns (kept; the grid shows columns without sets).</summary>
+    ''' <summary>A named group of columns: hiding it hides its columns (the grid shows them side by side).</summary>
     Public Class GridEXColumnSet
         Public Sub New()
         End Sub
 
         Public Property Key As String = ""
         Public Property Caption As String = ""
-        Public Property Visible As Boolean = True
+        Public Property Visible As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(value As Boolean)
+                If mVisible = value Then Return
+                mVisible = value
+                If Table IsNot Nothing Then Table.OnColumnsChanged()
+            End Set
+        End Property
+        Private mVisible As Boolean = True
         Public Property Width As Integer
         Public Property ColumnCount As Integer
+        Friend Property Table As GridEXTable
     End Class
 
     Public Class GridEXColumnSetCollection
         Inherits System.Collections.ObjectModel.Collection(Of GridEXColumnSet)
+
+        Private ReadOnly mTable As GridEXTable
+
+        Friend Sub New(table As GridEXTable)
+            mTable = table
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As GridEXColumnSet)
+            item.Table = mTable
+            MyBase.InsertItem(index, item)
+        End Sub
 
         Default Public Overloads ReadOnly Property Item(key As String) As GridEXColumnSet
             Get

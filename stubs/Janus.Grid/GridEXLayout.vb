@@ -2,7 +2,8 @@
 ' this repository. The layout string is this stand-in's own XML (the designers' layout strings were not kept):
 '   <GridEXLayout><Table Key="" DataMember="">
 '     <Column Key="Refno" DataMember="Refno" Caption="Ref" ColumnType="Text" EditType="NoEdit" Visible="True"
-'             Width="60" ActAsSelector="False" FormatString="" />
+'             Width="60" ActAsSelector="False" FormatString="" ColumnSet="" />
+'     <ColumnSet Key="Tax" Caption="Tax" Visible="True" />
 '   </Table></GridEXLayout>
 ' A string in another form is kept and ignored: the grid's columns then come from the bound data.
 
@@ -36,7 +37,10 @@ Namespace Janus.Windows.GridEX
                     New XAttribute("Caption", c.Caption), New XAttribute("ColumnType", c.ColumnType.ToString()),
                     New XAttribute("EditType", c.EditType.ToString()), New XAttribute("Visible", c.Visible),
                     New XAttribute("Width", c.Width), New XAttribute("ActAsSelector", c.ActAsSelector),
-                    New XAttribute("FormatString", c.FormatString)))
+                    New XAttribute("FormatString", c.FormatString), New XAttribute("ColumnSet", c.ColumnSetKey)))
+            Next
+            For Each cs As GridEXColumnSet In table.ColumnSets
+                t.Add(New XElement("ColumnSet", New XAttribute("Key", cs.Key), New XAttribute("Caption", cs.Caption), New XAttribute("Visible", cs.Visible)))
             Next
             For Each k As GridEXSortKey In table.SortKeys
                 If k.Column IsNot Nothing Then t.Add(New XElement("SortKey", New XAttribute("Column", k.Column.Key), New XAttribute("SortOrder", k.SortOrder.ToString())))
@@ -68,7 +72,12 @@ Namespace Janus.Windows.GridEX
                 If x.Attribute("Width") IsNot Nothing Then c.Width = CInt(x.Attribute("Width"))
                 If x.Attribute("ActAsSelector") IsNot Nothing Then c.ActAsSelector = CBool(x.Attribute("ActAsSelector"))
                 If x.Attribute("FormatString") IsNot Nothing Then c.FormatString = CStr(x.Attribute("FormatString"))
+                If x.Attribute("ColumnSet") IsNot Nothing Then c.ColumnSetKey = CStr(x.Attribute("ColumnSet"))
                 cols.Add(c)
+            Next
+            table.ColumnSets.Clear()
+            For Each x As XElement In t.Elements("ColumnSet")
+                table.ColumnSets.Add(New GridEXColumnSet With {.Key = CStr(x.Attribute("Key")), .Caption = CStr(x.Attribute("Caption")), .Visible = CStr(x.Attribute("Visible")) <> "False"})
             Next
             table.Columns.Clear()
             table.Columns.AddRange(cols.ToArray())

@@ -11,10 +11,11 @@ Namespace Janus.Windows.GridEX
             SortKeys = New GridEXSortKeyCollection(Me)
             Groups = New GridEXGroupCollection(Me)
             ChildTables = New GridEXTableCollection(Me)
+            ColumnSets = New GridEXColumnSetCollection(Me)
         End Sub
 
         Public ReadOnly Property Columns As GridEXColumnCollection
-        Public ReadOnly Property ColumnSets As New GridEXColumnSetCollection
+        Public ReadOnly Property ColumnSets As GridEXColumnSetCollection
         Public ReadOnly Property SortKeys As GridEXSortKeyCollection
         Public ReadOnly Property Groups As GridEXGroupCollection
         Public ReadOnly Property ChildTables As GridEXTableCollection

@@ -29,7 +29,7 @@ Namespace Janus.Windows.GridEX.Export
         ''' <summary>Writes the grid's shown columns and rows (or its selected rows) to the stream as an Excel XML workbook.</summary>
         Public Sub Export(stream As IO.Stream)
             If GridEX Is Nothing Then Throw New InvalidOperationException("GridEX is not set.")
-            Dim cols As List(Of GridEXColumn) = GridEX.RootTable.Columns.Where(Function(c) c.Visible AndAlso Not c.ActAsSelector).ToList()
+            Dim cols As List(Of GridEXColumn) = GridEX.RootTable.Columns.Where(Function(c) c.Shown AndAlso Not c.ActAsSelector).ToList()
             Dim rows As GridEXRow() = If(ExportMode = ExportMode.SelectedRows, GridEX.SelectedItems, GridEX.GetRows())
             Const ss As String = "urn:schemas-microsoft-com:office:spreadsheet"
             Dim settings As New XmlWriterSettings With {.Indent = True, .Encoding = New System.Text.UTF8Encoding(False), .CloseOutput = False}
@@ -143,7 +143,7 @@ Namespace Janus.Windows.GridEX
         Private Sub Start()
             If GridEX Is Nothing Then Throw New InvalidOperationException("GridEX is not set.")
             mRows = GridEX.GetRows()
-            mCols = GridEX.RootTable.Columns.Where(Function(c) c.Visible AndAlso Not c.ActAsSelector).ToList()
+            mCols = GridEX.RootTable.Columns.Where(Function(c) c.Shown AndAlso Not c.ActAsSelector).ToList()
             mNext = 0
             mPage = 0
         End Sub
