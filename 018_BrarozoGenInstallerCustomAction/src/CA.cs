@@ -127,7 +127,8 @@ namespace Brarozo.GenInstaller.CustomAction
 
         /// <summary>
         /// A silent install walks the dialogs itself: each dialog's values come from the config file (the
-        /// flavour's SpoofNextDlg), then the next dialog of the install's mode, until the execution point.
+        /// flavour's SpoofNextDlg), then the next dialog of the install's mode, until the execution point. The
+        /// licence page's Next leads to the customer page, as in the installer's own dialog sequence.
         /// </summary>
         public static ActionResult OnSilentInstall(Session session)
         {
@@ -158,7 +159,8 @@ namespace Brarozo.GenInstaller.CustomAction
                     {
                         break;
                     }
-                    helper["CURRENT_DIALOG"] = nav.NextDialog.ToDialogText();
+                    var next = nav.NextDialog == helper.GetLicenceAgreementDialog() ? InstallerDialog.Customer_Information_1 : nav.NextDialog;
+                    helper["CURRENT_DIALOG"] = next.ToDialogText();
                 }
             });
         }

@@ -21,18 +21,17 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
             var root = Path.Combine(Path.GetTempPath(), "020-tests-" + Guid.NewGuid().ToString("N"));
             var exeDir = Directory.CreateDirectory(Path.Combine(root, "Suite", "CM+")).FullName;
             var dataDir = Directory.CreateDirectory(Path.Combine(root, "Data", "CM+")).FullName;
+            using (var productKey = Registry.LocalMachine.CreateSubKey(ProductKeyKey))
             using (var controls = Registry.CurrentUser.CreateSubKey(CmControlsKey))
             {
+                var oldProductKey = productKey.GetValue("CurrentInstallSubTypeKey");
                 var oldExePath = controls.GetValue("exePath");
                 var oldDataPath = controls.GetValue("DataPath");
                 try
                 {
                     controls.SetValue("exePath", exeDir);
                     controls.SetValue("DataPath", dataDir);
-                    using (var productKey = Registry.LocalMachine.CreateSubKey(ProductKeyKey))
-                    {
-                        productKey.SetValue("CurrentInstallSubTypeKey", "KTIME_ACC");
-                    }
+                    productKey.SetValue("CurrentInstallSubTypeKey", "KTIME_ACC");
 
                     var session = new Session();
                     session["DIVERTED_TRACE_LOG_FILE_FULL_PATH"] = Path.Combine(root, "Lanviria_Trace.txt");
@@ -49,6 +48,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
                 {
                     Restore(controls, "exePath", oldExePath);
                     Restore(controls, "DataPath", oldDataPath);
+                    Restore(productKey, "CurrentInstallSubTypeKey", oldProductKey);
                     Directory.Delete(root, true);
                 }
             }
