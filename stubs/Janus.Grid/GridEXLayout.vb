@@ -73,6 +73,12 @@ Namespace Janus.Windows.GridEX
                 If x.Attribute("ActAsSelector") IsNot Nothing Then c.ActAsSelector = CBool(x.Attribute("ActAsSelector"))
                 If x.Attribute("FormatString") IsNot Nothing Then c.FormatString = CStr(x.Attribute("FormatString"))
                 If x.Attribute("ColumnSet") IsNot Nothing Then c.ColumnSetKey = CStr(x.Attribute("ColumnSet"))
+                ' The string holds no value lists: a column the table already has keeps its list.
+                Dim old As GridEXColumn = table.Columns.Find(c.Key)
+                If old IsNot Nothing AndAlso old.HasValueList Then
+                    c.HasValueList = True
+                    c.ValueList.AddRange(old.ValueList.ToArray())
+                End If
                 cols.Add(c)
             Next
             table.ColumnSets.Clear()
