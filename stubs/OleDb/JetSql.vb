@@ -26,8 +26,8 @@
 ' numbered by position, & joins text (Null as ""), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
 ' Mod is %, @@IDENTITY is last_insert_rowid(), [MS Access;DATABASE=...].[t] reads an attached file,
-' DELETE and UPDATE through joins are rewritten, TRANSFORM ... PIVOT (crosstab) gets a column per
-' value, and the DDL types take the forms above.
+' [t.c] is [t].[c], DELETE and UPDATE through joins are rewritten, TRANSFORM ... PIVOT (crosstab) gets
+' a column per value, and the DDL types take the forms above.
 ' LIKE keeps % and _ (the ANSI-92 wildcards Jet takes through OLE DB).
 Imports System.Globalization
 Imports System.IO
@@ -84,6 +84,8 @@ Namespace Global.System.Data.OleDb
 
         Private Const IsoDate As String = "yyyy-MM-dd HH:mm:ss"
         Private Shared ReadOnly IsoPattern As New Regex("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d$")
+        ''' <summary>[a.b]: a Jet name holds no dot, so Jet reads it as column b of table (or alias) a.</summary>
+        Private Shared ReadOnly DottedName As New Regex("^\[([^.\[\];]+)\.([^.\[\];]+)\]$")
 
         ''' <summary>VBA functions of Jet SQL that run as jet_* SQLite functions (JetFunctions).</summary>
         Private Shared ReadOnly JetFunctionNames As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
@@ -410,7 +412,14 @@ Namespace Global.System.Data.OleDb
                     j = s.IndexOf(If(c = "["c, "]"c, "`"c), i + 1)
                     If j < 0 Then j = s.Length - 1
                     j += 1
-                    list.Add(New JetNode(JetTok.Bracket, s.Substring(i, j - i)))
+                    Dim dotted As Match = DottedName.Match(s.Substring(i, j - i))
+                    If dotted.Success Then
+                        list.Add(New JetNode(JetTok.Bracket, "[" & dotted.Groups(1).Value & "]"))
+                        list.Add(New JetNode(JetTok.Op, "."))
+                        list.Add(New JetNode(JetTok.Bracket, "[" & dotted.Groups(2).Value & "]"))
+                    Else
+                        list.Add(New JetNode(JetTok.Bracket, s.Substring(i, j - i)))
+                    End If
                 ElseIf c = "#"c AndAlso s.IndexOf("#"c, i + 1) > 0 Then
                     j = s.IndexOf("#"c, i + 1) + 1
                     list.Add(TextNode(ToIso(DateLiteral(s.Substring(i + 1, j - i - 2)))))

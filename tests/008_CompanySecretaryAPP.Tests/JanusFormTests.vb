@@ -17,12 +17,15 @@ Public Class JanusFormTests
         m_Data.Dispose()
     End Sub
 
-    ''' <summary>Runs the work while a timer closes each dialog of the given type that opens, and tells how many did.</summary>
-    Private Shared Function CloseDialogs(Of T As Form)(work As Action) As Integer
+    ''' <summary>
+    ''' Runs the work while a timer closes each dialog of the given type (whose type name holds kind, if given) that
+    ''' opens, and tells how many did.
+    ''' </summary>
+    Private Shared Function CloseDialogs(Of T As Form)(work As Action, Optional kind As String = "") As Integer
         Dim closed As Integer
         Using closer As New Timer With {.Interval = 100}
             AddHandler closer.Tick, Sub()
-                                        For Each open As T In Application.OpenForms.OfType(Of T).ToList()
+                                        For Each open As T In Application.OpenForms.OfType(Of T).Where(Function(d) d.GetType().Name.Contains(kind)).ToList()
                                             closed += 1
                                             open.Close()
                                         Next
@@ -109,6 +112,27 @@ Public Class JanusFormTests
             main.Dispose()
             CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
         End Try
+    End Sub
+
+    ' Issue 7: a saved dividend opens on its Dividend tab; moving to Members (which lists those holding shares at the
+    ' dividend's date) runs the form's handler, which shows Print, and moving back hides it.
+    <Fact>
+    Public Sub DividendTabChangeRunsTheFormsHandler()
+        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, [Class], client_no, Share_Type) VALUES (1, 'Ordinary', 9, '0')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, PersonName) VALUES (9, 4, 'Ann Smith')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, PersonName) VALUES (9, 5, 'Bob Jones')")
+        Dac.ExecNonQuery("INSERT INTO CoShareAllotment (client_no, Member_no, TypeofShare, NumberofShares, DateAllocated) VALUES (9, 4, '1', 100, #2020-01-01#)")
+        Dac.ExecNonQuery("INSERT INTO CoShareAllotment (client_no, Member_no, TypeofShare, NumberofShares, DateAllocated) VALUES (9, 5, '1', 100, #2022-01-01#)")
+        Dac.ExecNonQuery("INSERT INTO Dividends (refno, client_no, DescriptionofDiv, dividendtype, Holdersat, paymentdate, TaxRate, TotalRate) VALUES (3, 9, 'Interim', '1', '2021-03-31 00:00:00', #2021-04-30#, 0, 250)")
+        General_SelectedClient.RefNo = 9
+        Using f As New FrmDividends With {.lRefno = 3}
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+            Assert.Equal({"Ann Smith"}, f.GrdMembers.GetRows().Select(Function(r) CStr(r.Cells("sName").Value)))
+            f.UiTabDividends.SelectedTab = f.UiTabMembers
+            Assert.True(f.BtnPrint.Visible)
+            f.UiTabDividends.SelectedIndex = 0
+            Assert.False(f.BtnPrint.Visible)
+        End Using
     End Sub
 
 End Class
