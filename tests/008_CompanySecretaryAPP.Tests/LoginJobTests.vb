@@ -88,6 +88,36 @@ Public Class LoginJobTests
         Assert.Equal("JSMITH", ClsUser.sUserCode)
     End Sub
 
+    ' J2: the staff list shows a user it has just added (the users list it reads is kept between reads).
+    <Fact>
+    Public Sub StaffListShowsTheUserItAdds()
+        Dim entries As New Queue(Of String)({"JSMITH", "Jane Smith"})
+        Using f As New frmUserList, typist As New Timer With {.Interval = 100}
+            AddHandler typist.Tick, Sub()
+                                        For Each d As frmValueDialog In Application.OpenForms.OfType(Of frmValueDialog).ToList()
+                                            d.tb_Value.Text = entries.Dequeue()
+                                            d.btn_OK.PerformClick()
+                                        Next
+                                    End Sub
+            f.Show()
+            typist.Start()
+            f.btn_Add.PerformClick()
+            Assert.Contains("Jane Smith", f.lstDisplay.Items.Cast(Of Object).Select(Function(x) f.lstDisplay.GetItemText(x)))
+        End Using
+    End Sub
+
+    ' Options on a new database: Close takes the page's values back and closes.
+    <Fact>
+    Public Sub OptionsCloseOnANewDatabase()
+        m_Reply = "No"
+        m_Answer.Start()
+        Using f As New frmOptions
+            f.Show()
+            f.btn_Close.PerformClick()
+            Assert.False(f.Visible)
+        End Using
+    End Sub
+
     ' J4: a start view chosen in My Settings is saved with the user.
     <Fact>
     Public Sub MySettingsAreSavedWithTheUser()

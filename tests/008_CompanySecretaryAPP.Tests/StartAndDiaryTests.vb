@@ -54,6 +54,14 @@ Public Class StartAndDiaryTests
         Assert.Equal("C001", list.Rows(0)("CLIENTID"))
     End Sub
 
+    ' The Cosec job the register adds with new annual return dates is the company secretarial job it then finds.
+    <Fact>
+    Public Sub RegistersCosecJobIsTheClientsCompanySecretarialJob()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (5, 'C005', 'Example Ltd', 'Private Company Limited by Shares', 'GUID-5')")
+        Call New JobStages.JobStage().AddService("Cosec", "GUID-5", "14/03/2027")
+        Assert.Equal("14/03/2027", clsServiceManager.GetServiceFromClient(5, "Company Secretarial", True).Year)
+    End Sub
+
     ' Side panels at log-in: a deadline three days away is an approaching deadline.
     <Fact>
     Public Sub ApproachingDeadlinesPanelTakesANearDeadline()
