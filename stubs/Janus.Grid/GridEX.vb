@@ -1129,8 +1129,8 @@ Namespace Janus.Windows.GridEX
             stream.Write(bytes, 0, bytes.Length)
         End Sub
 
-        ''' <summary>Reads a file SaveLayoutFile wrote: the columns (a file with none keeps the columns the data
-        ''' gives), then the named layouts in place of the grid's, the current one applied.</summary>
+        ''' <summary>Reads a file SaveLayoutFile wrote: the named layouts in place of the grid's, the current one
+        ''' applied, then the columns as they were saved (a file with none keeps the columns the data gives).</summary>
         Public Sub LoadLayoutFile(stream As IO.Stream)
             Dim text As String
             Using r As New IO.StreamReader(stream, System.Text.Encoding.UTF8, True, 4096, True)
