@@ -19,15 +19,15 @@ Public Class JanusFormTests
 
     ''' <summary>
     ''' Runs the work while a timer closes each dialog of the given type (whose type name holds kind, if given) that
-    ''' opens, and tells how many did.
+    ''' opens, or hands it to the answer, and tells how many did.
     ''' </summary>
-    Private Shared Function CloseDialogs(Of T As Form)(work As Action, Optional kind As String = "") As Integer
+    Private Shared Function CloseDialogs(Of T As Form)(work As Action, Optional kind As String = "", Optional answer As Action(Of T) = Nothing) As Integer
         Dim closed As Integer
         Using closer As New Timer With {.Interval = 100}
             AddHandler closer.Tick, Sub()
-                                        For Each open As T In Application.OpenForms.OfType(Of T).Where(Function(d) d.GetType().Name.Contains(kind)).ToList()
+                                        For Each open As T In Application.OpenForms.OfType(Of T).Where(Function(d) d.Visible AndAlso d.GetType().Name.Contains(kind)).ToList()
                                             closed += 1
-                                            open.Close()
+                                            If answer Is Nothing Then open.Close() Else answer(open)
                                         Next
                                     End Sub
             closer.Start()
@@ -38,12 +38,17 @@ Public Class JanusFormTests
 
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
+        ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
+    End Sub
+
+    ''' <summary>The left button's messages (down 0x201, up 0x202, double-click 0x203) on a cell of the grid.</summary>
+    Private Shared Sub ClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As Integer, messages As Integer())
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
-        Dim cell As Drawing.Rectangle = view.GetCellDisplayRectangle(0, row, False)
+        Dim cell As Drawing.Rectangle = view.GetCellDisplayRectangle(column, row, False)
         Dim at As New IntPtr((cell.Y + cell.Height \ 2) << 16 Or (cell.X + cell.Width \ 2))
         Cursor.Position = view.PointToScreen(New Drawing.Point(cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2))
         Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each msg As Integer In {&H201, &H202, &H203, &H202}
+        For Each msg As Integer In messages
             wndProc.Invoke(view, {Message.Create(view.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), at)})
         Next
         Application.DoEvents()
@@ -132,6 +137,33 @@ Public Class JanusFormTests
             Assert.True(f.BtnPrint.Visible)
             f.UiTabDividends.SelectedIndex = 0
             Assert.False(f.BtnPrint.Visible)
+        End Using
+    End Sub
+
+    ' Issue 6: a final bill for a client (its ID typed, then Enter) starts with all the client's unbilled time ticked
+    ' as WIP; a click that unticks one row's selector box leaves the grid's checked rows in the WIP total.
+    <Fact>
+    Public Sub UntickedWIPRowLeavesTheFinalBillsTotal()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [Status]) VALUES (9, 'C009', 'Acme Ltd', 'Active')")
+        For Each amount As Integer In {100, 250}
+            Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (ClientNo, charge, confirm, billeref, datesheet, totalamount) VALUES (9, -1, -1, '0', #2024-05-01#, " & amount & ")")
+        Next
+        Using f As New frmBillingView
+            f.Show()
+            f.tb_Client.Text = "C009"
+            Dim enter As MethodInfo = GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim finalBill = Sub(d As frmInvoiceSelect)
+                                d.rb_FinalBill.Checked = True
+                                d.btn_OK.PerformClick()
+                            End Sub
+            Assert.Equal(1, CloseDialogs(Sub() enter.Invoke(f.tb_Client, {New PreviewKeyDownEventArgs(Keys.Enter)}), "", finalBill))
+            Assert.Equal("Total WIP = £350.00", f.lblTotal.Text)
+
+            Dim view As DataGridView = f.grdWIP.Controls.OfType(Of DataGridView).First()
+            Dim selector As Integer = view.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.HeaderText = "Selector").Index
+            Dim row250 As Integer = Array.FindIndex(f.grdWIP.GetRows(), Function(r) CDbl(r.Cells("totalamount").Value) = 250)
+            ClickCell(f.grdWIP, row250, selector, {&H201, &H202})
+            Assert.Equal("Total WIP = £100.00", f.lblTotal.Text)
         End Using
     End Sub
 
