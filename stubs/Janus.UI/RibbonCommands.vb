@@ -59,6 +59,11 @@ Namespace Janus.Windows.Ribbon
         Protected Overrides Function GetKey(item As CommandBase) As String
             Return item.Key
         End Function
+
+        Protected Overrides Sub InsertItem(index As Integer, item As CommandBase)
+            If item.Siblings Is Nothing Then item.Siblings = Me
+            MyBase.InsertItem(index, item)
+        End Sub
     End Class
 
     ''' <summary>
@@ -95,6 +100,8 @@ Namespace Janus.Windows.Ribbon
         Public Property Icon As Icon
         Public Property CheckOnClick As Boolean
         Public Property ActAsOptionButton As Boolean
+        ''' <summary>The commands this one was first added to (an option button unchecks the others there).</summary>
+        Friend Property Siblings As CommandCollection
 
         ''' <summary>The sub-commands (a drop-down's menu, a button group's buttons).</summary>
         Public ReadOnly Property Commands As CommandCollection
@@ -173,6 +180,11 @@ Namespace Janus.Windows.Ribbon
             If ActAsOptionButton Then
                 mChecked = True
                 SyncItems()
+                If Siblings IsNot Nothing Then
+                    For Each c As CommandBase In Siblings
+                        If c IsNot Me AndAlso c.ActAsOptionButton Then c.Checked = False
+                    Next
+                End If
             ElseIf CheckOnClick Then
                 mChecked = Not mChecked
                 SyncItems()
