@@ -35,6 +35,9 @@ Public Class ReportTests
             controls.SetValue("exepath", folder & "/")
             controls.SetValue("PDF", folder & "/")
         End Using
+        ' The PDF folder is read once, when the program first touches CustomerGlobal; the start sets it as MDIMain does.
+        Dim oldPdfFolder As String = CustomerGlobal.PDF_Folder
+        CustomerGlobal.PDF_Folder = folder & "/"
         StartAndDiaryTests.UseDataFolder(folder)
         Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         ' The database passwords, as the program's start sets them (MDIMain).
@@ -64,6 +67,7 @@ Public Class ReportTests
             Assert.Contains("1 |  |  | 12 | High Street |  | Leeds |  |  | LS1 1AA", text)
             File.Delete(pdf)
         Finally
+            CustomerGlobal.PDF_Folder = oldPdfFolder
             For Each setting In oldSettings
                 If setting.Value Is Nothing Then DeleteSetting(setting.Key(0), setting.Key(1), setting.Key(2)) Else SaveSetting(setting.Key(0), setting.Key(1), setting.Key(2), setting.Value)
             Next
