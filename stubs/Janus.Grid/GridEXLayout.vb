@@ -83,7 +83,7 @@ Namespace Janus.Windows.GridEX
             Next
             table.ColumnSets.Clear()
             For Each x As XElement In t.Elements("ColumnSet")
-                table.ColumnSets.Add(New GridEXColumnSet With {.Key = CStr(x.Attribute("Key")), .Caption = CStr(x.Attribute("Caption")), .Visible = CStr(x.Attribute("Visible")) <> "False"})
+                table.ColumnSets.Add(New GridEXColumnSet With {.Key = CStr(x.Attribute("Key")), .Caption = CStr(x.Attribute("Caption")), .Visible = x.Attribute("Visible") Is Nothing OrElse CBool(x.Attribute("Visible"))})
             Next
             table.Columns.Clear()
             table.Columns.AddRange(cols.ToArray())
