@@ -119,10 +119,11 @@ Public Class JanusFormTests
         End Try
     End Sub
 
-    ' Issue 7: a saved dividend opens on its Dividend tab; moving to Members (which lists those holding shares at the
-    ' dividend's date) runs the form's handler, which shows Print, and moving back hides it.
-    <Fact>
-    Public Sub DividendTabChangeRunsTheFormsHandler()
+    ''' <summary>
+    ''' Company 9's dividend 3 on its ordinary shares, held at 31/03/2021 by Ann Smith (member 4) and not yet by Bob
+    ''' Jones (member 5, allotted later); company 9 is the selected client.
+    ''' </summary>
+    Private Shared Sub AddDividend()
         Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, [Class], client_no, Share_Type) VALUES (1, 'Ordinary', 9, '0')")
         Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, PersonName) VALUES (9, 4, 'Ann Smith')")
         Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, PersonName) VALUES (9, 5, 'Bob Jones')")
@@ -130,6 +131,13 @@ Public Class JanusFormTests
         Dac.ExecNonQuery("INSERT INTO CoShareAllotment (client_no, Member_no, TypeofShare, NumberofShares, DateAllocated) VALUES (9, 5, '1', 100, #2022-01-01#)")
         Dac.ExecNonQuery("INSERT INTO Dividends (refno, client_no, DescriptionofDiv, dividendtype, Holdersat, paymentdate, TaxRate, TotalRate) VALUES (3, 9, 'Interim', '1', '2021-03-31 00:00:00', #2021-04-30#, 0, 250)")
         General_SelectedClient.RefNo = 9
+    End Sub
+
+    ' Issue 7: a saved dividend opens on its Dividend tab; moving to Members (which lists those holding shares at the
+    ' dividend's date) runs the form's handler, which shows Print, and moving back hides it.
+    <Fact>
+    Public Sub DividendTabChangeRunsTheFormsHandler()
+        AddDividend()
         Using f As New FrmDividends With {.lRefno = 3}
             Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
             Assert.Equal({"Ann Smith"}, f.GrdMembers.GetRows().Select(Function(r) CStr(r.Cells("sName").Value)))
@@ -165,6 +173,22 @@ Public Class JanusFormTests
             ClickCell(f.grdWIP, row250, selector, {&H201, &H202})
             Assert.Equal("Total WIP = £100.00", f.lblTotal.Text)
         End Using
+    End Sub
+
+    ' Issue 6: in a saved dividend's Members grid (bound to the members' allocations), a click on Ann Smith's waiver box
+    ' reaches her bound allocation, and Save stores her allocation with the waiver.
+    <Fact>
+    Public Sub WaiverTickedInTheMembersGridIsSavedWithTheAllocation()
+        AddDividend()
+        Using f As New FrmDividends With {.lRefno = 3}
+            f.Show()
+            f.UiTabDividends.SelectedTab = f.UiTabMembers
+            Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
+            ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
+            Assert.True(DirectCast(f.GrdMembers.GetRow(0).DataRow, ClientManager_BLL.ClsMemberAllocation).bwaiverset)
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.bt_Save.PerformClick, "MessageBox"))
+        End Using
+        Assert.True(CBool(Dac.ExecScalar("SELECT Waiver FROM MemberAllocation WHERE DividendID = 3 AND OfficerID = 4")))
     End Sub
 
 End Class
