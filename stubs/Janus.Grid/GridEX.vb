@@ -1143,11 +1143,11 @@ Namespace Janus.Windows.GridEX
             End Try
             If file IsNot Nothing AndAlso file.Name.LocalName = "GridEXLayoutFile" Then
                 Dim columns As System.Xml.Linq.XElement = file.Element("GridEXLayout")
-                If columns IsNot Nothing AndAlso columns.Descendants("Column").Any() Then ReadColumns(columns.ToString())
                 Layouts.Clear()
                 For Each x As System.Xml.Linq.XElement In file.Elements("Layout")
                     Layouts.Add(New GridEXLayout With {.Key = CStr(x.Attribute("Key")), .LayoutString = x.Value, .IsCurrentLayout = CBool(x.Attribute("Current"))})
                 Next
+                If columns IsNot Nothing AndAlso columns.Descendants("Column").Any() Then ReadColumns(columns.ToString())
             Else
                 ReadColumns(text)
             End If
@@ -1353,7 +1353,7 @@ Namespace Janus.Windows.GridEX
                         e.Value = Nothing
                     End If
                 Case Else
-                    e.Value = c.FormatValue(v)
+                    e.Value = If(cell IsNot Nothing AndAlso cell.ShownText IsNot Nothing, cell.ShownText, c.FormatValue(v))
                     If TypeOf View.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then SyncComboItems(e.ColumnIndex, CStr(e.Value))
             End Select
         End Sub
@@ -1410,7 +1410,8 @@ Namespace Janus.Windows.GridEX
             If c Is Nothing OrElse r Is Nothing OrElse Not TypeOf View.Columns(columnIndex) Is DataGridViewCheckBoxColumn Then Return False
             If Not Editable(c) OrElse Not Enabled Then Return False
             Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
-            RaiseEvent EditingCell(Me, a)
+            ' The selector column is not edited: its box is the row's check state (RowCheckStateChanged).
+            If Not c.ActAsSelector Then RaiseEvent EditingCell(Me, a)
             If a.Cancel Then Return False
             SetItemValue(r, c, Not ToBoolean(GetItemValue(r, c)), True)
             Return True
@@ -1438,7 +1439,9 @@ Namespace Janus.Windows.GridEX
 
         Friend Sub ViewRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
             Dim r As GridEXRow = ShownRow(e.RowIndex)
-            If r IsNot Nothing Then RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
+            If r Is Nothing Then Return
+            r.ClearShownTexts()
+            RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
         End Sub
 
         Friend Sub ViewCellFormatting(e As DataGridViewCellFormattingEventArgs)
@@ -1712,6 +1715,8 @@ Namespace Janus.Windows.GridEX
 
         Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnRowHeaderMouseClick(e)
+            ' A click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it).
+            If e.RowIndex >= 0 AndAlso ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> e.RowIndex) Then CurrentCell = Rows(e.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
             mGrid.ViewRowHeaderClick(e.RowIndex)
         End Sub
 

@@ -133,6 +133,13 @@ Namespace Janus.Windows.GridEX
             Return c
         End Function
 
+        ''' <summary>Drops the texts set on the cells, before the row is formatted again.</summary>
+        Friend Sub ClearShownTexts()
+            For Each c As GridEXCell In mCells.Values
+                c.ShownText = Nothing
+            Next
+        End Sub
+
         Friend Function FindCell(column As GridEXColumn) As GridEXCell
             Dim c As GridEXCell = Nothing
             mCells.TryGetValue(column, c)
@@ -251,15 +258,16 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
-        ''' <summary>The text the cell shows.</summary>
+        ''' <summary>The text the cell shows: set (in FormattingRow) it changes what the cell shows until the row is next formatted, not its value.</summary>
         Public Property Text As String
             Get
-                Return Column.FormatValue(Value)
+                Return If(ShownText, Column.FormatValue(Value))
             End Get
             Set(value As String)
-                Row.GridEX.SetItemValue(Row, Column, value, False)
+                ShownText = value
             End Set
         End Property
+        Friend Property ShownText As String
 
         Public ReadOnly Property DataChanged As Boolean
             Get
