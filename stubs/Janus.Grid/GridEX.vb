@@ -304,6 +304,11 @@ Namespace Janus.Windows.GridEX
                     RetrieveStructureCore()
                     mAutoColumns = True
                 End If
+                ' A child table with no bound columns gets the fields of its relation's rows, as the root gets the list's.
+                For Each t As GridEXTable In mRoot.ChildTables.Where(Function(x) Not x.Columns.Any(Function(c) c.Bound)).ToList()
+                    Dim rel As PropertyDescriptor = mProps.Find(If(String.IsNullOrEmpty(t.DataMember), t.Key, t.DataMember), True)
+                    If rel IsNot Nothing Then t.Columns.AddRange(ListBindingHelper.GetListItemProperties(mList, {rel}).Cast(Of PropertyDescriptor).Where(Function(p) t.Columns.Find(p.Name) Is Nothing).Select(Function(p) ColumnFor(p, Nothing)).ToArray())
+                Next
             End If
             mPropOf.Clear()
             RebuildColumns()
@@ -378,15 +383,7 @@ Namespace Janus.Windows.GridEX
                             End If
                             Continue For
                         End If
-                        Dim c As New GridEXColumn(p.Name) With {.DataMember = p.Name, .DataType = p.PropertyType}
-                        Dim t As Type = If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)
-                        If t Is GetType(Boolean) Then
-                            c.ColumnType = ColumnType.CheckBox
-                            c.EditType = EditType.CheckBox
-                        End If
-                        If dt IsNot Nothing AndAlso dt.Columns.Contains(p.Name) Then c.Caption = dt.Columns(p.Name).Caption
-                        If p.IsReadOnly Then c.EditType = EditType.NoEdit
-                        cols.Add(c)
+                        cols.Add(ColumnFor(p, dt))
                     Next
                 End If
                 mRoot.Columns.Clear()
@@ -396,6 +393,19 @@ Namespace Janus.Windows.GridEX
                 mSuspendView -= 1
             End Try
         End Sub
+
+        ''' <summary>A column for a field of the bound rows (a check box for a Boolean field).</summary>
+        Private Shared Function ColumnFor(p As PropertyDescriptor, dt As DataTable) As GridEXColumn
+            Dim c As New GridEXColumn(p.Name) With {.DataMember = p.Name, .DataType = p.PropertyType}
+            Dim t As Type = If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)
+            If t Is GetType(Boolean) Then
+                c.ColumnType = ColumnType.CheckBox
+                c.EditType = EditType.CheckBox
+            End If
+            If dt IsNot Nothing AndAlso dt.Columns.Contains(p.Name) Then c.Caption = dt.Columns(p.Name).Caption
+            If p.IsReadOnly Then c.EditType = EditType.NoEdit
+            Return c
+        End Function
 
         Private Shared Function TableOf(list As IList) As DataTable
             Dim dv As DataView = TryCast(list, DataView)
@@ -616,6 +626,7 @@ Namespace Janus.Windows.GridEX
                 If row.OwnValues.TryGetValue(column, v) Then Return v
                 Return column.DefaultValue
             End If
+            If Not Holds(row, column) Then Return Nothing
             If row.ParentRow IsNot Nothing AndAlso Not row.OwnValues.ContainsKey(column) Then Return ChildValue(row, column)
             Dim p As PropertyDescriptor = PropOf(column)
             If p IsNot Nothing Then
@@ -628,6 +639,11 @@ Namespace Janus.Windows.GridEX
             Dim own As Object = Nothing
             If row.OwnValues.TryGetValue(column, own) Then Return own
             Return column.DefaultValue
+        End Function
+
+        ''' <summary>False for a child table's column in a parent row: it is no field of that row.</summary>
+        Private Function Holds(row As GridEXRow, column As GridEXColumn) As Boolean
+            Return row.ParentRow IsNot Nothing OrElse column.Table Is mRoot OrElse column.Table Is Nothing
         End Function
 
         ''' <summary>Writes a value to a row: to the bound field of its item, or to the unbound column.</summary>
@@ -1215,7 +1231,8 @@ Namespace Janus.Windows.GridEX
             Return True
         End Function
 
-        ''' <summary>Makes the DataGridView's columns from the root table's visible columns.</summary>
+        ''' <summary>Makes the DataGridView's columns from the root table's visible columns, then (in a hierarchical grid)
+        ''' those of the first child table that the root lacks, which its child rows fill.</summary>
         Friend Sub RebuildColumns()
             If mInit OrElse mSuspendView > 0 Then Return
             Dim cur As GridEXRow = CurrentRecord()
@@ -1229,6 +1246,7 @@ Namespace Janus.Windows.GridEX
                 View.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 mShown.Clear()
                 Dim ordered As List(Of GridEXColumn) = mRoot.Columns.Where(Function(c) c.Shown).ToList()
+                If Hierarchical AndAlso mRoot.ChildTables.Count > 0 Then ordered.AddRange(mRoot.ChildTables(0).Columns.Where(Function(c) c.Shown AndAlso mRoot.Columns.Find(c.Key) Is Nothing))
                 For Each c As GridEXColumn In ordered
                     Dim dc As DataGridViewColumn
                     Select Case c.ColumnType
@@ -1379,8 +1397,8 @@ Namespace Janus.Windows.GridEX
             Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
             Dim r As GridEXRow = ShownRow(e.RowIndex)
             If c Is Nothing OrElse r Is Nothing Then Return
-            Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
-            RaiseEvent EditingCell(Me, a)
+            Dim a As New EditingCellEventArgs(c, GetItemValue(r, c)) With {.Cancel = Not Holds(r, c)}
+            If Not a.Cancel Then RaiseEvent EditingCell(Me, a)
             e.Cancel = a.Cancel
             If Not e.Cancel Then SyncComboItems(e.ColumnIndex)
         End Sub
@@ -1408,7 +1426,7 @@ Namespace Janus.Windows.GridEX
             Dim c As GridEXColumn = ShownColumn(columnIndex)
             Dim r As GridEXRow = ShownRow(rowIndex)
             If c Is Nothing OrElse r Is Nothing OrElse Not TypeOf View.Columns(columnIndex) Is DataGridViewCheckBoxColumn Then Return False
-            If Not Editable(c) OrElse Not Enabled Then Return False
+            If Not Editable(c) OrElse Not Enabled OrElse Not Holds(r, c) Then Return False
             Dim a As New EditingCellEventArgs(c, GetItemValue(r, c))
             ' The selector column is not edited: its box is the row's check state (RowCheckStateChanged).
             If Not c.ActAsSelector Then RaiseEvent EditingCell(Me, a)
