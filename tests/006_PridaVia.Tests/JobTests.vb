@@ -77,10 +77,14 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' Issue 6: the employee is ticked as a user does it, by a click on his Send box in the grid bound to the employees.
     <Fact>
     Public Sub GeneratesAFilledLetterForEachTickedEmployeeAndTracesIt()
-        Using payroll As New PayrollCompany(refno:=2)
+        Using payroll As New PayrollCompany()
             Dim main = payroll.StartProgram()
+            Dim grid = Employees(main)
+            Dim send = grid.Controls.OfType(Of DataGridView).First().Columns("SendSelect").Index
+            GridClicks.ClickCell(grid, Array.FindIndex(grid.GetRows(), Function(r) CStr(r.Cells("SURNAME").Value) = "Jones"), send, {&H201, &H202})
             Dim template = Path.Combine(payroll.DataPath, "Templates", "Welcome.docx")
             MakeTemplate(template)
             Dim progress As New frmProgress With {.TemplatePath = PayrollCompany.Win(template), .ProgramContext = main.Context}

@@ -38,20 +38,7 @@ Public Class JanusFormTests
 
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
-        ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
-    End Sub
-
-    ''' <summary>The left button's messages (down 0x201, up 0x202, double-click 0x203) on a cell of the grid.</summary>
-    Private Shared Sub ClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As Integer, messages As Integer())
-        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
-        Dim cell As Drawing.Rectangle = view.GetCellDisplayRectangle(column, row, False)
-        Dim at As New IntPtr((cell.Y + cell.Height \ 2) << 16 Or (cell.X + cell.Width \ 2))
-        Cursor.Position = view.PointToScreen(New Drawing.Point(cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2))
-        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each msg As Integer In messages
-            wndProc.Invoke(view, {Message.Create(view.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), at)})
-        Next
-        Application.DoEvents()
+        GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
     End Sub
 
     ' Issue 6: the client list shows the clients it reads, and a double-click on a row opens that row's client
@@ -170,7 +157,7 @@ Public Class JanusFormTests
             Dim view As DataGridView = f.grdWIP.Controls.OfType(Of DataGridView).First()
             Dim selector As Integer = view.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.HeaderText = "Selector").Index
             Dim row250 As Integer = Array.FindIndex(f.grdWIP.GetRows(), Function(r) CDbl(r.Cells("totalamount").Value) = 250)
-            ClickCell(f.grdWIP, row250, selector, {&H201, &H202})
+            GridClicks.ClickCell(f.grdWIP, row250, selector, {&H201, &H202})
             Assert.Equal("Total WIP = £100.00", f.lblTotal.Text)
         End Using
     End Sub
@@ -184,7 +171,7 @@ Public Class JanusFormTests
             f.Show()
             f.UiTabDividends.SelectedTab = f.UiTabMembers
             Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
-            ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
+            GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
             Assert.True(DirectCast(f.GrdMembers.GetRow(0).DataRow, ClientManager_BLL.ClsMemberAllocation).bwaiverset)
             Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.bt_Save.PerformClick, "MessageBox"))
         End Using
