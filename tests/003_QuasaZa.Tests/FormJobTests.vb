@@ -32,7 +32,10 @@ End Class
 Public Class FormJobTests
     Implements IClassFixture(Of QuasaZaData)
 
+    Private ReadOnly m_Data As QuasaZaData
+
     Public Sub New(data As QuasaZaData)
+        m_Data = data
     End Sub
 
     ''' <summary>
@@ -81,5 +84,19 @@ Public Class FormJobTests
         End Using
         Dim oRow As DataRow = Dac.ExecuteFirstDataRow("SELECT OpenspaceUsername, ClientCompanyGUID, BRAROZOVisibleID FROM ClientStore WHERE RepID = @R", New Common.DbParameter() {Dac.Parameter("@R", "R7")})
         Assert.Equal({"Bell & Co", "G7", "BE1"}, oRow.ItemArray.Select(Function(v) CStr(v)))
+    End Sub
+
+    ''' <summary>
+    ''' One file sent in test mode (-t True -s npw), as Main sends it without the please-wait form:
+    ''' the file is only logged, with empty portal GUIDs.
+    ''' </summary>
+    <Fact>
+    Public Sub TestModeUploadIsOnlyLogged()
+        Dim sFile = Path.Combine(m_Data.Folder, "letter.pdf")
+        File.WriteAllText(sFile, "%PDF")
+        Dim oFile As New clsFileInfo With {.Product = 23, .Filename = sFile, .Description = "Engagement letter", .Client = New clsClientDetail()}
+        clsOpenspaceManager.ProcessFile(oFile, Nothing, "", "", True, "ADM", False, True, False, Nothing)
+        Dim oRow As DataRow = Dac.ExecuteFirstDataRow("SELECT Description, [Staff], BRAROZOFileGUID FROM OpenspaceLog WHERE FullPath = @F", New Common.DbParameter() {Dac.Parameter("@F", sFile)})
+        Assert.Equal({"Engagement letter", "ADM", Guid.Empty.ToString()}, oRow.ItemArray.Select(Function(v) CStr(v)))
     End Sub
 End Class
