@@ -1733,8 +1733,6 @@ Namespace Janus.Windows.GridEX
 
         Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnRowHeaderMouseClick(e)
-            ' A click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it).
-            If e.RowIndex >= 0 AndAlso ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> e.RowIndex) Then CurrentCell = Rows(e.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
             mGrid.ViewRowHeaderClick(e.RowIndex)
         End Sub
 
@@ -1829,6 +1827,9 @@ Namespace Janus.Windows.GridEX
                 If h.RowIndex >= 0 AndAlso h.ColumnIndex >= 0 AndAlso Not Rows(h.RowIndex).Selected Then CurrentCell = Rows(h.RowIndex).Cells(h.ColumnIndex)
             End If
             MyBase.OnMouseDown(e)
+            ' A left click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it).
+            Dim header As HitTestInfo = HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 AndAlso ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> header.RowIndex) Then CurrentCell = Rows(header.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
             mGrid.RaiseMouse(0, e)
         End Sub
 
