@@ -1235,6 +1235,11 @@ Namespace Janus.Windows.GridEX
         ''' those of the first child table that the root lacks, which its child rows fill.</summary>
         Friend Sub RebuildColumns()
             If mInit OrElse mSuspendView > 0 Then Return
+            ' A column made while a row is painted (FormattingRow asks for it) joins the view once the painting ends.
+            If mFormatting Then
+                BeginInvoke(New MethodInvoker(AddressOf RebuildColumns))
+                Return
+            End If
             Dim cur As GridEXRow = CurrentRecord()
             mSuspendView += 1
             Try
@@ -1459,8 +1464,16 @@ Namespace Janus.Windows.GridEX
             Dim r As GridEXRow = ShownRow(e.RowIndex)
             If r Is Nothing Then Return
             r.ClearShownTexts()
-            RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
+            mFormatting = True
+            Try
+                RaiseEvent FormattingRow(Me, New RowLoadEventArgs(r))
+            Finally
+                mFormatting = False
+            End Try
         End Sub
+
+        ''' <summary>True while FormattingRow runs inside the view's painting of a row.</summary>
+        Private mFormatting As Boolean
 
         Friend Sub ViewCellFormatting(e As DataGridViewCellFormattingEventArgs)
             Dim r As GridEXRow = ShownRow(e.RowIndex)
@@ -1731,11 +1744,6 @@ Namespace Janus.Windows.GridEX
             mGrid.ViewHeaderClick(e)
         End Sub
 
-        Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
-            MyBase.OnRowHeaderMouseClick(e)
-            mGrid.ViewRowHeaderClick(e.RowIndex)
-        End Sub
-
         Protected Overrides Sub OnRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
             MyBase.OnRowPostPaint(e)
             mGrid.ViewRowPostPaint(e)
@@ -1830,6 +1838,8 @@ Namespace Janus.Windows.GridEX
             ' A left click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it).
             Dim header As HitTestInfo = HitTest(e.X, e.Y)
             If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 AndAlso ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> header.RowIndex) Then CurrentCell = Rows(header.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
+            ' It also opens or closes the row's child rows.
+            If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 Then mGrid.ViewRowHeaderClick(header.RowIndex)
             mGrid.RaiseMouse(0, e)
         End Sub
 
