@@ -178,4 +178,38 @@ Public Class JanusFormTests
         Assert.True(CBool(Dac.ExecScalar("SELECT Waiver FROM MemberAllocation WHERE DividendID = 3 AND OfficerID = 4")))
     End Sub
 
+    ' Issue 6: on a new database the start writes the program's trial codes, under which an individual's Jobs grid
+    ' (a DataSet's Main jobs with their Subs rows) shows a job's Complete box; a click on it, the job's open stage
+    ' completed when asked, reaches the job's bound Subs row, and the form saves the job as complete.
+    <Fact>
+    Public Sub JobTickedCompleteInTheJobsGridIsSaved()
+        ' The data folder as the start makes it: errors the form logs go to LOGS.mdb.
+        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        Using main As New MDIMain
+            main.LoadDetails()
+        End Using
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (2, 'Bookkeeping', 0)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 2, '2024', #2024-04-06#, 0)")
+        Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, 0)")
+        General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
+        Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
+            f.Show()
+            f.UiLinks.SelectedTab = f.UiServices
+            ' A click on the job's row header opens its Subs rows; then its Complete box is ticked, the stages
+            ' completed (Yes) and no period end taken.
+            GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
+            Dim complete As Integer = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First().Columns("sComplete").Index
+            Dim tick = Sub() Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grd_JobsAndServices, 1, complete, {&H201, &H202}), "MessageBox"))
+            Assert.Equal(1, CloseDialogs(Of frmCoSecFilingDialog)(tick, "", Sub(d) d.btnYes.PerformClick()))
+            Dim job As DataRow = DirectCast(f.grd_JobsAndServices.DataSource, DataSet).Tables("Subs").Rows.Find(3)
+            Assert.True(CBool(job("sComplete")))
+            Assert.Equal(Date.Today, CDate(job("sDateComplete")))
+        End Using
+        Dim saved As DataRow = Dac.ExecuteFirstDataRow("SELECT sComplete, sDateComplete FROM Services WHERE RefNo = 3", Nothing)
+        Assert.True(CBool(saved("sComplete")))
+        Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
+    End Sub
+
 End Class
