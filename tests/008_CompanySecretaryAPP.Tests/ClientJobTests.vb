@@ -18,6 +18,8 @@ Public Class ClientJobTests
     Public Sub New()
         ' The event log a new company writes to, as the start script makes it beside the client database.
         SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        ' As the log-in does before the client list is set for the user.
+        fClientManager = New ClientManager_BLL.CMCoordinator(PMDebugVersion, PMDebugNationality)
         m_List.Show()
         m_List.SetFormForLoggedInUser()
     End Sub
@@ -50,6 +52,30 @@ Public Class ClientJobTests
         End Using
         If failed IsNot Nothing Then Throw New Exception("In the dialog: " & failed.ToString())
     End Sub
+
+    ''' <summary>Runs the work while a timer answers each message box with the given button (else its only one) and takes the warning.</summary>
+    Private Shared Sub Answering(reply As String, work As Action)
+        Using timer As New Timer With {.Interval = 200}
+            AddHandler timer.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList()
+                                           If TypeOf f Is frmShowWarning Then DirectCast(f, frmShowWarning).bt_Save.PerformClick()
+                                           If Not f.GetType().Name.Contains("MessageBox") Then Continue For
+                                           Dim buttons As List(Of Button) = f.Controls.OfType(Of Button).ToList()
+                                           Dim button As Button = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = reply), buttons.FirstOrDefault())
+                                           If button IsNot Nothing Then button.PerformClick()
+                                       Next
+                                   End Sub
+            timer.Start()
+            work()
+        End Using
+    End Sub
+
+    Private Function AddClient(code As String, name As String) As Long
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('" & code & "', '" & name & "', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dim refno As Long = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = '" & code & "'"))
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (" & refno & ")")
+        Return refno
+    End Function
 
     Private Function ClientNames() As List(Of String)
         Return m_List.dg_Clients.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
@@ -89,6 +115,78 @@ Public Class ClientJobTests
                                         Sub() m_List.dd_CreateCoShares.InvokeOnClick())
         Assert.Equal("Company limited by shares", Dac.ExecuteDataTable("SELECT [TYPE] FROM CLIENTSTORE WHERE [Name] = 'EXAMPLE TRADING LIMITED'", Nothing).Rows(0)(0))
         Assert.Contains("EXAMPLE TRADING LIMITED", ClientNames())
+    End Sub
+
+    ' J22: a client picked by a click on its row's header goes with Delete on the Clients tab, answered Yes, with its
+    ' contact; the other client stays.
+    <Fact>
+    Public Sub DeleteRemovesThePickedClient()
+        AddClient("C001", "Alpha Ltd")
+        Dim refno As Long = AddClient("C002", "Beta Ltd")
+        m_List.RefreshData(False, False)
+        GridClicks.ClickCell(m_List.dg_Clients, ClientNames().IndexOf("Beta Ltd"), -1, {&H201, &H202})
+        Answering("Yes", Sub() m_List.bt_Delete.InvokeOnClick())
+        Assert.Equal(0L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM Contact WHERE ClientNo = " & refno)))
+        Assert.Equal({"Alpha Ltd"}, ClientNames())
+    End Sub
+
+    ' J23: Delete > Multiple Client Delete lists the clients in FrmSelection; Delete Client there deletes the ticked ones.
+    <Fact>
+    Public Sub BulkDeleteRemovesTheTickedClients()
+        AddClient("C001", "Alpha Ltd")
+        AddClient("C002", "Beta Ltd")
+        AddClient("C003", "Gamma Ltd")
+        ' The delete runs in a BackgroundWorker, which reports back through the Windows Forms context, as in the program.
+        Dim context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Try
+            Answering("Yes", Sub() WithDialog(Of FrmSelection)(Sub(f)
+                                                                    Dim names As List(Of String) = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                                                    For Each name As String In {"Alpha Ltd", "Gamma Ltd"}
+                                                                        GridClicks.ClickCell(f.GRDSelection, names.IndexOf(name), 0, {&H201, &H202})
+                                                                    Next
+                                                                    f.btn_DeleteBulkClient.PerformClick()
+                                                                    While f.bwkr_BulkDelete.IsBusy
+                                                                        Application.DoEvents()
+                                                                    End While
+                                                                    f.bt_Close.PerformClick()
+                                                                End Sub,
+                                                                Sub() m_List.ddc_BulkDelete.InvokeOnClick()))
+        Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(context)
+        End Try
+        Assert.Equal({"Beta Ltd"}, Dac.ExecuteDataTable("SELECT [Name] FROM CLIENTSTORE WHERE Refno > 0", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Equal({"Beta Ltd"}, ClientNames())
+    End Sub
+
+    ' J16: a client opened from the list is the first in File > History, and its button there opens it again.
+    <Fact>
+    Public Sub RecentClientReopensFromTheHistory()
+        Dim history As String = GetSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", Nothing)
+        AddClient("C001", "Alpha Ltd")
+        Dim main As MDIMain = JanusFormTests.ShowMain()
+        Try
+            ' As the Clients tab shows its list.
+            GetType(MDIMain).GetMethod("SetForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {"rbtClients", "rbtClients"})
+            Dim list As frm_Client = main.MdiChildren.OfType(Of frm_Client).Single()
+            list.SetFormForLoggedInUser()
+            Dim opened As New List(Of String)
+            Dim closeClient As Action(Of FrmPersonMaintain) = Sub(f)
+                                                                  opened.Add(f.tb_Surname.Text)
+                                                                  f.Hide()
+                                                              End Sub
+            Answering("No", Sub() WithDialog(closeClient, Sub() list.OpenTheClient()))
+            main.Ribbon1.Controls.OfType(Of ToolStrip).Single(Function(s) s.Name = "RibbonTabStrip").Items("Backstage").PerformClick()
+            Assert.Equal("Alpha Ltd", main.bt_ClientHistory1.Text)
+            ' The button's handler, as a click runs it (the stand-in's backstage page is not shown, so the button can't take a click).
+            Dim openHistory As MethodInfo = GetType(MDIMain).GetMethod("OpenClientHistory", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Answering("No", Sub() WithDialog(closeClient, Sub() openHistory.Invoke(main, {main.bt_ClientHistory1, EventArgs.Empty})))
+            Assert.Equal({"Alpha Ltd", "Alpha Ltd"}, opened)
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            If history Is Nothing Then DeleteSetting("Cosec", "History") Else SaveSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", history)
+        End Try
     End Sub
 
 End Class
