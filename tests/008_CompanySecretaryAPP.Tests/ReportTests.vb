@@ -35,13 +35,11 @@ Public Class ReportTests
             controls.SetValue("exepath", folder & "/")
             controls.SetValue("PDF", folder & "/")
         End Using
-        ' The PDF folder is read once, when the program first touches CustomerGlobal; the start sets it as MDIMain does.
-        Dim oldPdfFolder As String = CustomerGlobal.PDF_Folder
-        CustomerGlobal.PDF_Folder = folder & "/"
         StartAndDiaryTests.UseDataFolder(folder)
         Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         ' The database passwords, as the program's start sets them (MDIMain).
         ClientManager_BLL.Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
+        Dim oldPdfFolder As String = UsePdfFolder(folder & "/")
         Try
             ' LLAD02 is fed the UKAddressLLP table of a ds_Crystal set (frmSAIL).
             Dim ds As New ds_Crystal
@@ -67,12 +65,22 @@ Public Class ReportTests
             Assert.Contains("1 |  |  | 12 | High Street |  | Leeds |  |  | LS1 1AA", text)
             File.Delete(pdf)
         Finally
-            CustomerGlobal.PDF_Folder = oldPdfFolder
+            UsePdfFolder(oldPdfFolder)
             For Each setting In oldSettings
                 If setting.Value Is Nothing Then DeleteSetting(setting.Key(0), setting.Key(1), setting.Key(2)) Else SaveSetting(setting.Key(0), setting.Key(1), setting.Key(2), setting.Value)
             Next
             Directory.Delete(folder, True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The PDF folder is read once, when the program first touches CustomerGlobal; this sets it as MDIMain's start
+    ''' does and gives the one before. A method of its own, because Mono may run CustomerGlobal's initializer when it
+    ''' compiles a method that names it, before the test has made the database.
+    ''' </summary>
+    Private Shared Function UsePdfFolder(ByVal pdfFolder As String) As String
+        UsePdfFolder = CustomerGlobal.PDF_Folder
+        CustomerGlobal.PDF_Folder = pdfFolder
+    End Function
 
 End Class
