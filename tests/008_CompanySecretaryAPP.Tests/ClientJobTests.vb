@@ -57,13 +57,10 @@ Public Class ClientJobTests
     Private Shared Sub Answering(reply As String, work As Action)
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList()
-                                           If TypeOf f Is frmShowWarning Then DirectCast(f, frmShowWarning).bt_Save.PerformClick()
-                                           If Not f.GetType().Name.Contains("MessageBox") Then Continue For
-                                           Dim buttons As List(Of Button) = f.Controls.OfType(Of Button).ToList()
-                                           Dim button As Button = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = reply), buttons.FirstOrDefault())
-                                           If button IsNot Nothing Then button.PerformClick()
+                                       For Each f As frmShowWarning In Application.OpenForms.OfType(Of frmShowWarning).Where(Function(x) x.Visible).ToList()
+                                           f.bt_Save.PerformClick()
                                        Next
+                                       LoginJobTests.AnswerMessageBoxes(reply)
                                    End Sub
             timer.Start()
             work()

@@ -21,15 +21,24 @@ Public Class LoginJobTests
         m_Data.Dispose()
     End Sub
 
-    ''' <summary>Clicks the button of an open message box whose caption is the reply (else its first button).</summary>
     Private Sub m_Answer_Tick(sender As Object, e As EventArgs) Handles m_Answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.GetType().Name.Contains("MessageBox") Then Continue For
+        AnswerMessageBoxes(m_Reply)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button of each open message box whose caption is the reply (else its first button, else closes
+    ''' it); gives the boxes' texts. The 008 tests' one message-box answerer, called from their timers.
+    ''' </summary>
+    Friend Shared Function AnswerMessageBoxes(reply As String) As List(Of String)
+        Dim asked As New List(Of String)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
+            asked.Add(String.Join("|", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
             Dim buttons As List(Of Button) = f.Controls.OfType(Of Button).ToList()
-            Dim b As Button = If(buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = m_Reply), buttons.FirstOrDefault())
+            Dim b As Button = If(buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = reply), buttons.FirstOrDefault())
             If b IsNot Nothing Then b.PerformClick() Else f.Close()
         Next
-    End Sub
+        Return asked
+    End Function
 
     ' J3: a password changed through frmPasswordChange is the one the log-in then takes.
     <Fact>
