@@ -1835,11 +1835,13 @@ Namespace Janus.Windows.GridEX
                 If h.RowIndex >= 0 AndAlso h.ColumnIndex >= 0 AndAlso Not Rows(h.RowIndex).Selected Then CurrentCell = Rows(h.RowIndex).Cells(h.ColumnIndex)
             End If
             MyBase.OnMouseDown(e)
-            ' A left click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it).
+            ' A left click on a row's header makes it the current row, as a click on one of its cells does (Mono only selects it),
+            ' and opens or closes the row's child rows.
             Dim header As HitTestInfo = HitTest(e.X, e.Y)
-            If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 AndAlso ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> header.RowIndex) Then CurrentCell = Rows(header.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
-            ' It also opens or closes the row's child rows.
-            If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 Then mGrid.ViewRowHeaderClick(header.RowIndex)
+            If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 Then
+                If ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> header.RowIndex) Then CurrentCell = Rows(header.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
+                mGrid.ViewRowHeaderClick(header.RowIndex)
+            End If
             mGrid.RaiseMouse(0, e)
         End Sub
 
