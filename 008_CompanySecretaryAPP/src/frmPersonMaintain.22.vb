@@ -232,7 +232,7 @@ Partial Public Class FrmPersonMaintain
         Dim ctxmnu_New As New ContextMenuStrip
         Dim ctxmnu_Top As ToolStripMenuItem
         Dim ctxmnu_subAdd As New ToolStripDropDown
-        Dim ctxmnu_SubItem As ToolStripButton
+        Dim ctxmnu_SubItem As ToolStripItem
 
 
         Dim colUICmd_Services As New Janus.Windows.UI.CommandBars.UIContextMenu

@@ -254,7 +254,7 @@ Exit_Sub:
         Dim ctxmnu_Services_AssociatedItems As List(Of clsServiceItem)
         Dim ctxmnu_Services_NoAdd_ddMain As ToolStripMenuItem
         Dim ctxmnu_Services_NoAdd_dd As New ToolStripDropDown
-        Dim ctxmnu_Services_NoAdd_Item As ToolStripButton
+        Dim ctxmnu_Services_NoAdd_Item As ToolStripItem
         Dim ctxmnu_Services_NoAdd_dd_Ribbon As New UIContextMenu
         Dim ctxmnu_Services_NoAdd_Item_Ribbon As UICommand
         ' Default image. tmpImg is only reassigned for Lanviria items with a listed name. An
