@@ -8,7 +8,8 @@
 '   LONG, INTEGER, INT                                                           Int32
 '   SHORT, SMALLINT                                                              Int16
 '   BYTE, TINYINT                                                                Byte
-'   YESNO, BIT, LOGICAL, BOOLEAN   stored -1 (True) / 0 (False), "DEFAULT 0"      Boolean (Null reads False)
+'   YESNO, BIT, LOGICAL, BOOLEAN   stored -1 (True) / 0 (False), never Null: declare
+'                                  "NOT NULL ON CONFLICT REPLACE DEFAULT 0"       Boolean (Null reads False)
 '   DATETIME, DATE, TIME           stored as text 'yyyy-MM-dd HH:mm:ss'           DateTime
 '   CURRENCY, MONEY, DECIMAL, NUMERIC                                            Decimal
 '   DOUBLE, FLOAT, NUMBER                                                        Double
@@ -852,7 +853,8 @@ Namespace Global.System.Data.OleDb
                 Case "MEMO", "LONGTEXT", "LONGCHAR", "NOTE", "NTEXT"
                     sNew = "LONGTEXT COLLATE NOCASE"
                 Case "YESNO", "BIT", "LOGICAL", "LOGICAL1", "BOOLEAN"
-                    sNew = w(1).Text & If(Regex.IsMatch(sRest, "(?i)\bDEFAULT\b"), "", " DEFAULT 0")
+                    sRest = Regex.Replace(sRest, "(?i)NOT\s+NULL", "")
+                    sNew = w(1).Text & " NOT NULL ON CONFLICT REPLACE" & If(Regex.IsMatch(sRest, "(?i)\bDEFAULT\b"), "", " DEFAULT 0")
                 Case Else
                     sNew = w(1).Text & sSize
             End Select
