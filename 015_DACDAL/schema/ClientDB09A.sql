@@ -123,7 +123,6 @@ CREATE TABLE CLIENTSTORE (
   DateLastChecked_Detail DATETIME,
   DateofBirth DATETIME,
   DESCRIPTION LONGTEXT COLLATE NOCASE,
-  DocPath TEXT(255) COLLATE NOCASE,
   DoormantCompany YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   EEA YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   EMAIL TEXT(255) COLLATE NOCASE,
@@ -1293,7 +1292,7 @@ CREATE TABLE Sys_ModulePermissions (
   opt_submission YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   SaveEmailAttachments YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
   TimeManagerAccess YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
-  UseCredentials YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0,
+  UseCredentials LONG DEFAULT 0,
   UseOpenSpace YESNO NOT NULL ON CONFLICT REPLACE DEFAULT 0
 );
 
@@ -1505,9 +1504,11 @@ WHERE JS.[Type] = 'job stage'
 -- Rows a new installation needs
 -- The upgrade level the program asks for (36) and tc = 0: the program makes its own trial codes at its first start.
 INSERT INTO SYSTEM_INFO (REFNO, db_upgrade_no, TC, AgreementCS, Telerik) VALUES (1, 36, 0, 0, 0);
--- The administrator, with no password, in a group that holds every permission.
+-- The administrator, with no password, in a group that holds every permission ("Admin": the security-group lists hide it).
 INSERT INTO SYS_USER (RefNo, [CODE], [Name], [PASSWORD], password_encrypted, password_notset, SUPERVISOR, PARTNER, TypeOfBar, [Search], [Notes], NoteNumber, [Staff], StaffSetting, TaskList, TaskComplete) VALUES (1, 'ADMINISTRATOR', 'Administrator', NULL, 0, 0, -1, 0, 0, 0, 0, 10, 'All', 'All', -1, 0);
-INSERT INTO Sys_Groups (RefNo, [Name], Priority) VALUES (1, 'Administrators', 1);
+INSERT INTO Sys_Groups (RefNo, [Name], Priority) VALUES (1, 'Admin', 1);
+-- The group frmUserList gives a new user (no permission rows: none granted).
+INSERT INTO Sys_Groups (RefNo, [Name], Priority) VALUES (2, 'Default', 0);
 INSERT INTO Sys_UserGroups (UserRefNo, GroupRefNo) VALUES (1, 1);
 INSERT INTO Sys_ModulePermissions (Group_Ref_No, opt_submission, cosec_access, TimeManagerAccess, bill_override, HMRCSubmission, UseOpenSpace, UseCredentials, DisableJobDelete, datamining, SaveEmailAttachments) VALUES (1, -1, -1, -1, -1, -1, 0, 0, 0, -1, -1);
 INSERT INTO Sys_MenuPermissions (GroupRefNo, PracticeDetails, [Letters], [Backup], [Repair], [Restore], [Settings], [Options], ClientID, TemplateSetup, [Notes]) VALUES (1, -1, -1, -1, -1, -1, -1, -1, -1, -1, -1);
@@ -1523,6 +1524,7 @@ INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP3
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('TYP', 'TYP4', 'Contact', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS1', 'Open', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS2', 'Complete', NULL);
+INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SCS', 'SCS3', 'Closed', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SJT', 'SJT1', 'General', NULL);
 INSERT INTO sys_Lookup ([TYPE], [CODE], Description, iIcon) VALUES ('SBJ', 'SBJ1', 'General', NULL);
 -- Client codes: TYPE 0 business, 1 individual (the options page only updates these rows; Default is one of its field lists).
@@ -1539,8 +1541,24 @@ INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (6, 'Partne
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (7, 'LLP Member');
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (8, 'Trustee');
 INSERT INTO CVOfficerTypes (CVOfficerTypeID, OfficerTypeName) VALUES (9, 'PSC');
--- The company-secretarial job.
-INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES ('Company Secretarial', -1, 2, 0, NULL, 0, 0, 0, 14);
+-- The product jobs modServices.AddService opens (Type: 0 individuals, 1 companies, 2 both); RefNo 1-7 are the numbers
+-- clsServiceManager.AddLanviriaService gives SA100 ... Payroll, the others are found by name.
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (1, 'SA100', -1, 0, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (2, 'SA800', -1, 1, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (3, 'SA900', -1, 1, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (4, 'AP', -1, 2, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (5, 'P11D', -1, 2, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (6, 'CT600', -1, 1, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (7, 'Payroll', -1, 2, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (8, 'Company Secretarial', -1, 2, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (9, 'Accounts Plus', -1, 2, 0, NULL, 0, 0, 0, 14);
+INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (10, 'VAT', -1, 2, 0, NULL, 0, 0, 0, 14);
+-- Relationships between clients that frmLink offers (Type 0), from the link names the code writes.
+INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('Director', 'Company', 0);
+INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('Partner', 'Partnership', 0);
+INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('Trustee', 'Trust', 0);
+-- The one settings row (022 reads and updates Config.UserID in it).
+INSERT INTO config ([password], userid) VALUES (NULL, NULL);
 -- Nationalities.
 INSERT INTO Nationality (Nationality) VALUES ('British');
 INSERT INTO Nationality (Nationality) VALUES ('Afghan');

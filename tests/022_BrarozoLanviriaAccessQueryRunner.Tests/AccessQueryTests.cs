@@ -22,7 +22,7 @@ namespace Brarozo.Lanviria.AccessQuery.Tests
         }
 
         /// <summary>
-        /// A data folder holding CM+\ClientDB09A.mdb made from the main program's schema, with one Config row.
+        /// A data folder holding CM+\ClientDB09A.mdb made from the main program's schema, its one Config row holding userId.
         /// </summary>
         private static string NewDataDir(string userId)
         {
@@ -36,7 +36,7 @@ namespace Brarozo.Lanviria.AccessQuery.Tests
                 {
                     command.ExecuteNonQuery();
                 }
-                using (var command = new SqliteCommand("INSERT INTO Config (UserID) VALUES (@id)", connection))
+                using (var command = new SqliteCommand("UPDATE Config SET UserID = @id", connection))
                 {
                     command.Parameters.AddWithValue("@id", userId);
                     command.ExecuteNonQuery();
