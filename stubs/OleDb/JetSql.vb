@@ -614,7 +614,8 @@ Namespace Global.System.Data.OleDb
             Dim sRaw As String = Nothing
             Select Case name.ToUpperInvariant()
                 Case "IIF"
-                    If args.Count = 3 Then sRaw = "(CASE WHEN (" & Render(args(0)) & ") THEN (" & Render(args(1)) & ") ELSE (" & Render(args(2)) & ") END)"
+                    ' With no false part Jet gives Null, as CASE does without ELSE.
+                    If args.Count = 2 OrElse args.Count = 3 Then sRaw = "(CASE WHEN (" & Render(args(0)) & ") THEN (" & Render(args(1)) & ")" & If(args.Count = 3, " ELSE (" & Render(args(2)) & ")", "") & " END)"
                 Case "NZ"
                     sRaw = "ifnull(" & Render(args(0)) & ", " & If(args.Count > 1, Render(args(1)), "''") & ")"
                 Case "ISNULL"
