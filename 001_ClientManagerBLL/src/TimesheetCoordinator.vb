@@ -947,7 +947,7 @@ Public Class TimesheetCoordinator
         sSQL.Append("(timesheet_id, date_amended, client_no, client_id, charge, staff, datesheet, " + _
                     "description, timesheet, unit_type, start_time, end_time, total_time, job_code, " + _
                     "unit, total_amount,confirm, billed, bill_ref, units, chargeable_type, job_rate_grade_id, rate_id) ")
-        sSQL.Append("SELECT t.refno, now, t.clientno, t.clientid, t.charge, t.staff, t.datesheet, " + _
+        sSQL.Append("SELECT t.refno, Now(), t.clientno, t.clientid, t.charge, t.staff, t.datesheet, " + _
                     "t.description, t.timesheet, t.unittype, t.starttime, t.endtime, t.totaltime, t.jobcode, " + _
                     "t.unit, t.totalamount, t.confirm, t.billed, t.billeref, t.units, t.chargeabletype, t.job_rate_grade_id, t.rate_id ")
         sSQL.Append("FROM timesheetbuildup t WHERE t.staff = @staff ")
