@@ -91,10 +91,31 @@ Namespace Global.System.Data.OleDb
             Return Strings.Format(Convert.ToDouble(v, CultureInfo.InvariantCulture), f)
         End Function
 
+        Private Shared Function IsoDate(ByVal s As String) As Boolean
+            Dim d As Date
+            Return Date.TryParseExact(s, "yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture, DateTimeStyles.None, d)
+        End Function
+
+        ''' <summary>a + b in Jet: text and text joined; a date (ISO text) and a number, the date so many days on;
+        ''' else the sum.</summary>
+        Private Shared Function Plus(ByVal x As Object, ByVal y As Object) As Object
+            If TypeOf x Is String AndAlso TypeOf y Is String Then Return CStr(x) & CStr(y)
+            If TypeOf x Is String AndAlso Not IsNumeric(x) Then Return JetSql.ToIso(ToDate(x).AddDays(Convert.ToDouble(y, CultureInfo.InvariantCulture)))
+            If TypeOf y Is String AndAlso Not IsNumeric(y) Then Return JetSql.ToIso(ToDate(y).AddDays(Convert.ToDouble(x, CultureInfo.InvariantCulture)))
+            If TypeOf x Is Long AndAlso TypeOf y Is Long Then Return CLng(x) + CLng(y)
+            Return Convert.ToDouble(x, CultureInfo.CurrentCulture) + Convert.ToDouble(y, CultureInfo.CurrentCulture)
+        End Function
+
         Public Shared Function Run(ByVal name As String, ByVal a As Object()) As Object
             Select Case name
                 Case "now" : Return JetSql.ToIso(Date.Now)
                 Case "date" : Return JetSql.ToIso(Date.Today)
+                Case "datearg"
+                    ' A text parameter against a date column (dates are kept as ISO text) is read as a date.
+                    Dim d As Date
+                    If TypeOf a(0) Is String AndAlso TypeOf a(1) Is String AndAlso IsoDate(CStr(a(0))) AndAlso Not IsoDate(CStr(a(1))) AndAlso
+                       Date.TryParse(CStr(a(1)), CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return JetSql.ToIso(d)
+                    Return a(1)
                 Case "isdate"
                     Dim d As Date
                     Return If(TypeOf a(0) Is String AndAlso (Date.TryParse(CStr(a(0)), d) OrElse Date.TryParse(CStr(a(0)), CultureInfo.InvariantCulture, DateTimeStyles.None, d)), -1L, 0L)
@@ -120,6 +141,7 @@ Namespace Global.System.Data.OleDb
                     Case "val" : Return Conversion.Val(Text(a(0)))
                     Case "cstr" : Return Text(a(0))
                     Case "clng", "cint" : Return CLng(Math.Round(Convert.ToDouble(a(0), CultureInfo.InvariantCulture), MidpointRounding.ToEven))
+                    Case "plus" : Return Plus(a(0), a(1))
                 End Select
             Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is ArgumentException OrElse TypeOf ex Is OverflowException
                 Return DBNull.Value
@@ -277,6 +299,22 @@ Namespace Global.System.Data.OleDb
         Inherits SqliteFunction
         Public Overrides Function Invoke(ByVal args As Object()) As Object
             Return JetFunctions.Run("cint", args)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="jet_plus", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Friend NotInheritable Class JetPlus
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(ByVal args As Object()) As Object
+            Return JetFunctions.Run("plus", args)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="jet_datearg", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Friend NotInheritable Class JetDatearg
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(ByVal args As Object()) As Object
+            Return JetFunctions.Run("datearg", args)
         End Function
     End Class
 

@@ -20,16 +20,19 @@
 '   LONGBINARY, OLEOBJECT, BLOB                                                  Byte()
 ' A column of an expression (no declared type) takes the type of its values: whole numbers Int32
 ' (Int64 when one does not fit), other numbers Double, text that is all 'yyyy-MM-dd HH:mm:ss'
-' DateTime, other text String.
+' DateTime, other text String; with no value, the type of its literals (ExpressionType), else String.
 ' A database password is the row of table MSysDbPassword (Pwd TEXT); no such table: no password.
 '
 ' The SQL: "..." and #date# literals become '...' text, True/False -1/0, ? and @name parameters are
-' numbered by position, & joins text (Null as ""), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
+' numbered by position, & joins text (Null as ""), + joins text or adds (jet_plus), a text parameter
+' compared with a date column is a date (jet_datearg), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
 ' Mod is %, @@IDENTITY is last_insert_rowid(), [MS Access;DATABASE=...].[t] reads an attached file,
 ' [t.c] is [t].[c], DELETE and UPDATE through joins are rewritten, TRANSFORM ... PIVOT (crosstab) gets
 ' a column per value, and the DDL types take the forms above.
-' LIKE keeps % and _ (the ANSI-92 wildcards Jet takes through OLE DB).
+' LIKE keeps % and _ (the ANSI-92 wildcards Jet takes through OLE DB). A UNION's ORDER BY names the
+' first SELECT's columns. A name SQLite finds no column for is, as in Jet, an alias of the same SELECT
+' list or else a parameter (the command translates again, UnresolvedNames).
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
@@ -162,7 +165,7 @@ Namespace Global.System.Data.OleDb
             Return If(m.Success, m.Groups(1).Value.ToUpperInvariant(), "")
         End Function
 
-        ''' <summary>The type of an expression column, from the values in it.</summary>
+        ''' <summary>The type of an expression column, from the values in it; Nothing when none shows it.</summary>
         Public Shared Function InferType(ByVal rows As List(Of Object()), ByVal i As Integer) As Type
             Dim bInt As Boolean, bBig As Boolean, bReal As Boolean, bText As Boolean, bDate As Boolean = True, bBlob As Boolean
             For Each row As Object() In rows
@@ -189,7 +192,50 @@ Namespace Global.System.Data.OleDb
             If bBlob Then Return GetType(Byte())
             If bReal Then Return GetType(Double)
             If bInt Then Return If(bBig, GetType(Long), GetType(Integer))
-            Return GetType(String)
+            Return Nothing
+        End Function
+
+        ''' <summary>The type Jet gives the statement's expression column of that name where no value shows it (an
+        ''' empty result): a number or text literal, or a CASE (IIf) whose results all are one; through SELECT * the
+        ''' saved queries (views) read. Nothing when it can't be told.</summary>
+        Public Shared Function ExpressionType(ByVal sql As String, ByVal column As String, ByVal query As Func(Of String, List(Of Object)), Optional ByVal depth As Integer = 0) As Type
+            Dim iCount As Integer
+            Dim nodes As List(Of JetNode) = Parse(Tokenize(sql, iCount))
+            Dim iSelect As Integer = nodes.FindIndex(Function(x) x.IsWord("SELECT"))
+            Dim iFrom As Integer = If(iSelect < 0, -1, nodes.FindIndex(iSelect, Function(x) x.IsWord("FROM")))
+            If iFrom < 0 OrElse depth > 4 Then Return Nothing
+            For Each item As List(Of JetNode) In SplitArgs(nodes.GetRange(iSelect + 1, iFrom - iSelect - 1))
+                Dim w As List(Of JetNode) = item.FindAll(Function(x) x.Kind <> JetTok.Space)
+                If w.Count = 0 Then Continue For
+                If w(w.Count - 1).IsOp("*") Then
+                    For Each n As JetNode In nodes.Skip(iFrom + 1).Where(Function(x) x.Kind = JetTok.Bracket OrElse x.Kind = JetTok.Word AndAlso Not Keywords.Contains(x.Text))
+                        Dim view As List(Of Object) = query("SELECT sql FROM sqlite_master WHERE type = 'view' AND name = '" & QueryName(n).Replace("'", "''") & "' COLLATE NOCASE")
+                        Dim t As Type = If(view.Count = 0, Nothing, ExpressionType(CStr(view(0)), column, query, depth + 1))
+                        If t IsNot Nothing Then Return t
+                    Next
+                ElseIf w.Count > 2 AndAlso w(w.Count - 2).IsWord("AS") AndAlso String.Equals(QueryName(w(w.Count - 1)), column, StringComparison.OrdinalIgnoreCase) Then
+                    Return LiteralType(w.GetRange(0, w.Count - 2))
+                End If
+            Next
+            Return Nothing
+        End Function
+
+        Private Shared Function LiteralType(ByVal nodes As List(Of JetNode)) As Type
+            Dim w As List(Of JetNode) = nodes.FindAll(Function(x) x.Kind <> JetTok.Space)
+            If w.Count = 2 AndAlso w(0).IsOp("-") Then w.RemoveAt(0)
+            If w.Count = 1 AndAlso w(0).Kind = JetTok.Number Then Return If(w(0).Text.Contains("."), GetType(Double), GetType(Integer))
+            If w.Count = 1 AndAlso w(0).Kind = JetTok.Text Then Return GetType(String)
+            If w.Count = 1 AndAlso w(0).Kind = JetTok.Group Then Return LiteralType(w(0).Items)
+            If w.Count = 0 OrElse Not w(0).IsWord("CASE") OrElse Not w(w.Count - 1).IsWord("END") Then Return Nothing
+            Dim t As Type = Nothing
+            For k As Integer = 1 To w.Count - 1
+                If Not w(k).IsWord("THEN", "ELSE") Then Continue For
+                Dim e As Integer = w.FindIndex(k + 1, Function(x) x.IsWord("WHEN", "ELSE", "END", "CASE"))
+                Dim r As Type = LiteralType(w.GetRange(k + 1, e - k - 1))
+                If r Is Nothing OrElse (t IsNot Nothing AndAlso t IsNot r) Then Return Nothing
+                t = r
+            Next
+            Return t
         End Function
 
         ''' <summary>A value read from SQLite, as the .NET type of its column.</summary>
@@ -359,10 +405,13 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>Jet SQL as SQLite runs it; placeholders comes back as the number of parameters
-        ''' (@p1, @p2 ... in the order Jet binds them). Nothing: a statement with nothing to do here.</summary>
-        Public Shared Function Translate(ByVal sql As String, ByVal attach As Func(Of String, String, String), ByVal query As Func(Of String, List(Of Object)), ByRef placeholders As Integer) As String
+        ''' (@p1, @p2 ... in the order Jet binds them). Nothing: a statement with nothing to do here.
+        ''' unresolved: the names SQLite found no column for (Unresolved).</summary>
+        Public Shared Function Translate(ByVal sql As String, ByVal attach As Func(Of String, String, String), ByVal query As Func(Of String, List(Of Object)), ByRef placeholders As Integer, Optional ByVal unresolved As ICollection(Of String) = Nothing) As String
             placeholders = 0
             Dim nodes As List(Of JetNode) = Parse(Tokenize(sql, placeholders))
+            If unresolved IsNot Nothing AndAlso unresolved.Count > 0 Then placeholders = UnresolvedNames(nodes, unresolved, placeholders)
+            UnionOrderBy(nodes)
             Dim first As List(Of JetNode) = Words(nodes, 3)
             If first.Count >= 2 AndAlso first(0).IsWord("ALTER") AndAlso first(1).IsWord("TABLE") Then
                 If Not AlterTable(nodes) Then Return Nothing
@@ -603,6 +652,8 @@ Namespace Global.System.Data.OleDb
                 End If
                 i += 1
             End While
+            DateParameters(nodes)
+            Addition(nodes)
             Top(nodes)
             Concatenation(nodes)
         End Sub
@@ -629,6 +680,253 @@ Namespace Global.System.Data.OleDb
             If sRaw Is Nothing Then Return False
             nodes.RemoveRange(i, g - i + 1)
             nodes.Insert(i, New JetNode(JetTok.Raw, sRaw))
+            Return True
+        End Function
+
+        ''' <summary>Words that end an operand: Addition and DateParameters read the names between them as columns.</summary>
+        Private Shared ReadOnly Keywords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+            "SELECT", "DISTINCT", "TOP", "PERCENT", "FROM", "WHERE", "GROUP", "BY", "HAVING", "ORDER", "ASC", "DESC", "AS",
+            "ON", "JOIN", "INNER", "LEFT", "RIGHT", "OUTER", "UNION", "ALL", "AND", "OR", "NOT", "XOR", "EQV", "IMP", "LIKE",
+            "BETWEEN", "IN", "IS", "CASE", "WHEN", "THEN", "ELSE", "END", "SET", "VALUES", "INSERT", "INTO", "UPDATE",
+            "DELETE", "EXISTS", "TRANSFORM", "PIVOT"}
+
+        ''' <summary>
+        ''' Names SQLite found no column for, as Jet reads them: a name given as an alias (AS name) in the same SELECT
+        ''' list stands for that item's expression; any other is a parameter, taken in its place among the others (a
+        ''' column listed for an INSERT stays). Gives the number of parameters.
+        ''' </summary>
+        Private Shared Function UnresolvedNames(ByVal nodes As List(Of JetNode), ByVal names As ICollection(Of String), ByVal placeholders As Integer) As Integer
+            Dim bParams As Boolean
+            For Each sName As String In names
+                If Not AliasUse(nodes, sName) Then bParams = NameParameters(nodes, sName.Split("."c)) OrElse bParams
+            Next
+            If Not bParams Then Return placeholders
+            placeholders = 0
+            Renumber(nodes, placeholders)
+            Return placeholders
+        End Function
+
+        ''' <summary>nodes(i) names name, unqualified, and is not an alias being given (AS name).</summary>
+        Private Shared Function IsName(ByVal nodes As List(Of JetNode), ByVal i As Integer, ByVal name As String) As Boolean
+            Dim n As JetNode = nodes(i)
+            If n.Kind <> JetTok.Word AndAlso n.Kind <> JetTok.Bracket Then Return False
+            If Not String.Equals(QueryName(n), name, StringComparison.OrdinalIgnoreCase) Then Return False
+            Dim p As Integer = PrevIndex(nodes, i)
+            Dim nx As Integer = NextIndex(nodes, i)
+            Return Not (p >= 0 AndAlso (nodes(p).IsOp(".") OrElse nodes(p).IsWord("AS"))) AndAlso Not (nx < nodes.Count AndAlso nodes(nx).IsOp("."))
+        End Function
+
+        ''' <summary>In a SELECT list that gives the alias name (expr AS name), the other items' uses of name become
+        ''' (expr). True when one was found.</summary>
+        Private Shared Function AliasUse(ByVal nodes As List(Of JetNode), ByVal name As String) As Boolean
+            Dim bDone As Boolean
+            For Each g As JetNode In nodes.Where(Function(x) x.Kind = JetTok.Group)
+                bDone = AliasUse(g.Items, name) OrElse bDone
+            Next
+            Dim iSelect As Integer = nodes.FindIndex(Function(x) x.IsWord("SELECT"))
+            If iSelect < 0 Then Return bDone
+            Dim iEnd As Integer = nodes.FindIndex(iSelect, Function(x) x.IsWord("FROM"))
+            If iEnd < 0 Then iEnd = nodes.Count
+            ' The aliased item: from the comma (or SELECT [DISTINCT] [TOP n]) before it to AS.
+            Dim iStart As Integer = NextIndex(nodes, iSelect)
+            While iStart < iEnd AndAlso (nodes(iStart).IsWord("DISTINCT", "DISTINCTROW", "ALL", "TOP") OrElse nodes(iStart).Kind = JetTok.Number AndAlso nodes(PrevIndex(nodes, iStart)).IsWord("TOP"))
+                iStart = NextIndex(nodes, iStart)
+            End While
+            Dim expr As List(Of JetNode) = Nothing
+            Dim iItem As Integer = iStart, iAlias As Integer = -1
+            For k As Integer = iStart To iEnd - 1
+                If nodes(k).IsOp(",") Then iItem = k + 1
+                If expr Is Nothing AndAlso (nodes(k).Kind = JetTok.Word OrElse nodes(k).Kind = JetTok.Bracket) AndAlso nodes(PrevIndex(nodes, k)).IsWord("AS") AndAlso
+                   String.Equals(QueryName(nodes(k)), name, StringComparison.OrdinalIgnoreCase) Then
+                    expr = nodes.GetRange(iItem, PrevIndex(nodes, k) - iItem)
+                    iAlias = k
+                End If
+            Next
+            If expr Is Nothing Then Return bDone
+            Dim iOwn As Integer = iAlias - expr.Count - 1
+            For j As Integer = iStart To iEnd - 1
+                If j >= iOwn AndAlso j <= iAlias Then Continue For
+                If ReplaceName(nodes, j, name, expr) Then bDone = True
+            Next
+            Return bDone
+        End Function
+
+        ''' <summary>nodes(j), or a use within it, that names name becomes (expr).</summary>
+        Private Shared Function ReplaceName(ByVal nodes As List(Of JetNode), ByVal j As Integer, ByVal name As String, ByVal expr As List(Of JetNode)) As Boolean
+            If nodes(j).Kind = JetTok.Group Then
+                Dim bFound As Boolean
+                For k As Integer = 0 To nodes(j).Items.Count - 1
+                    bFound = ReplaceName(nodes(j).Items, k, name, expr) OrElse bFound
+                Next
+                Return bFound
+            End If
+            If Not IsName(nodes, j, name) Then Return False
+            nodes(j) = New JetNode(JetTok.Group, Nothing) With {.Items = Clone(expr)}
+            Return True
+        End Function
+
+        Private Shared Function Clone(ByVal nodes As List(Of JetNode)) As List(Of JetNode)
+            Return nodes.ConvertAll(Function(x) New JetNode(x.Kind, x.Text) With {.Items = If(x.Items Is Nothing, Nothing, Clone(x.Items))})
+        End Function
+
+        ''' <summary>The uses of the name (parts: [table.]column) become parameters, but for the columns an INSERT
+        ''' lists. True when one was found.</summary>
+        Private Shared Function NameParameters(ByVal nodes As List(Of JetNode), ByVal parts As String()) As Boolean
+            Dim bFound As Boolean
+            For i As Integer = nodes.Count - 1 To 0 Step -1
+                Dim p As Integer = PrevIndex(nodes, i)
+                If nodes(i).Kind = JetTok.Group Then
+                    If Not (p > 0 AndAlso nodes(PrevIndex(nodes, p)).IsWord("INTO")) Then bFound = NameParameters(nodes(i).Items, parts) OrElse bFound
+                    Continue For
+                End If
+                If parts.Length = 1 Then
+                    If Not IsName(nodes, i, parts(0)) Then Continue For
+                Else
+                    If (nodes(i).Kind <> JetTok.Word AndAlso nodes(i).Kind <> JetTok.Bracket) OrElse p < 1 OrElse Not nodes(p).IsOp(".") Then Continue For
+                    Dim q As Integer = PrevIndex(nodes, p)
+                    If q < 0 OrElse Not String.Equals(QueryName(nodes(i)), parts(1), StringComparison.OrdinalIgnoreCase) OrElse
+                       Not String.Equals(QueryName(nodes(q)), parts(0), StringComparison.OrdinalIgnoreCase) Then Continue For
+                    nodes.RemoveRange(q, i - q)
+                    i = q
+                End If
+                nodes(i) = New JetNode(JetTok.Param, "")
+                bFound = True
+            Next
+            Return bFound
+        End Function
+
+        ''' <summary>The parameters numbered @p1, @p2 ... in the order they stand.</summary>
+        Private Shared Sub Renumber(ByVal nodes As List(Of JetNode), ByRef count As Integer)
+            For Each n As JetNode In nodes
+                If n.Kind = JetTok.Group Then Renumber(n.Items, count)
+                If n.Kind = JetTok.Param Then count += 1 : n.Text = "@p" & count.ToString()
+            Next
+        End Sub
+
+        ''' <summary>The ORDER BY of a UNION names the columns of its first SELECT (Q1.DateFrom as DateFrom): each
+        ''' such name becomes the column's number, which SQLite takes.</summary>
+        Private Shared Sub UnionOrderBy(ByVal nodes As List(Of JetNode))
+            Dim iUnion As Integer = nodes.FindLastIndex(Function(x) x.IsWord("UNION"))
+            Dim iOrder As Integer = nodes.FindLastIndex(Function(x) x.IsWord("ORDER"))
+            Dim iSelect As Integer = nodes.FindIndex(Function(x) x.IsWord("SELECT"))
+            If iUnion < 0 OrElse iOrder < iUnion OrElse iSelect < 0 Then Return
+            Dim iFrom As Integer = nodes.FindIndex(iSelect, Function(x) x.IsWord("FROM"))
+            If iFrom < 0 Then Return
+            Dim columns As New List(Of String)
+            For Each item As List(Of JetNode) In SplitArgs(nodes.GetRange(iSelect + 1, iFrom - iSelect - 1))
+                Dim w As JetNode = item.FindLast(Function(x) x.Kind <> JetTok.Space)
+                columns.Add(If(w Is Nothing, "", QueryName(w)))
+            Next
+            For i As Integer = NextIndex(nodes, NextIndex(nodes, iOrder)) To nodes.Count - 1
+                If nodes(i).Kind <> JetTok.Word AndAlso nodes(i).Kind <> JetTok.Bracket OrElse nodes(i).IsWord("ASC", "DESC") Then Continue For
+                Dim p As Integer = PrevIndex(nodes, i), nx As Integer = NextIndex(nodes, i)
+                If Not (nodes(p).IsOp(",") OrElse nodes(p).IsWord("BY")) OrElse nx < nodes.Count AndAlso Not (nodes(nx).IsOp(",") OrElse nodes(nx).IsOp(";") OrElse nodes(nx).IsWord("ASC", "DESC")) Then Continue For
+                Dim sName As String = QueryName(nodes(i))
+                Dim k As Integer = columns.FindIndex(Function(c) String.Equals(c, sName, StringComparison.OrdinalIgnoreCase))
+                If k >= 0 Then nodes(i) = New JetNode(JetTok.Number, (k + 1).ToString())
+            Next
+        End Sub
+
+        ''' <summary>Where an operand (a name, literal, parameter, bracket or function call, with its sign) ends; -1
+        ''' when none starts at i.</summary>
+        Private Shared Function OperandEnd(ByVal nodes As List(Of JetNode), ByVal i As Integer) As Integer
+            If i >= nodes.Count Then Return -1
+            Dim n As JetNode = nodes(i)
+            If n.IsOp("-") OrElse n.IsOp("+") Then Return OperandEnd(nodes, NextIndex(nodes, i))
+            If n.Kind = JetTok.Word AndAlso Keywords.Contains(n.Text) OrElse n.Kind = JetTok.Op OrElse n.Kind = JetTok.Space Then Return -1
+            Dim e As Integer = i
+            Do
+                Dim nx As Integer = NextIndex(nodes, e)
+                If nx >= nodes.Count Then Exit Do
+                If nodes(nx).IsOp(".") AndAlso NextIndex(nodes, nx) < nodes.Count Then
+                    e = NextIndex(nodes, nx)
+                ElseIf nodes(nx).Kind = JetTok.Group AndAlso nodes(e).Kind = JetTok.Word Then
+                    e = nx
+                    Exit Do
+                Else
+                    Exit Do
+                End If
+            Loop
+            Return e
+        End Function
+
+        ''' <summary>Where a term (operands joined by * / \ Mod ^) ends; -1 when none starts at i.</summary>
+        Private Shared Function TermEnd(ByVal nodes As List(Of JetNode), ByVal i As Integer) As Integer
+            Dim e As Integer = OperandEnd(nodes, i)
+            Dim nx As Integer = If(e < 0, nodes.Count, NextIndex(nodes, e))
+            While nx < nodes.Count AndAlso nodes(nx).Kind = JetTok.Op AndAlso "*/\%^".Contains(nodes(nx).Text) AndAlso nodes(nx).Text.Length = 1
+                Dim oe As Integer = OperandEnd(nodes, NextIndex(nodes, nx))
+                If oe < 0 Then Exit While
+                e = oe
+                nx = NextIndex(nodes, e)
+            End While
+            Return e
+        End Function
+
+        ''' <summary>a + b as Jet reads it: text and text joined, else a sum (Null gives Null). Each sum of the level
+        ''' becomes jet_plus calls, left to right.</summary>
+        Private Shared Sub Addition(ByVal nodes As List(Of JetNode))
+            Dim i As Integer = 0
+            While i < nodes.Count
+                Dim e As Integer = TermEnd(nodes, i)
+                If e < 0 Then i += 1 : Continue While
+                Dim sExpr As String = Render(nodes.GetRange(i, e - i + 1))
+                Dim bPlus As Boolean
+                Dim nx As Integer = NextIndex(nodes, e)
+                While nx < nodes.Count AndAlso (nodes(nx).IsOp("+") OrElse nodes(nx).IsOp("-"))
+                    Dim t As Integer = NextIndex(nodes, nx)
+                    Dim te As Integer = TermEnd(nodes, t)
+                    If te < 0 Then Exit While
+                    Dim sTerm As String = Render(nodes.GetRange(t, te - t + 1))
+                    If nodes(nx).IsOp("+") Then sExpr = "jet_plus(" & sExpr & ", " & sTerm & ")" : bPlus = True Else sExpr = "(" & sExpr & " - " & sTerm & ")"
+                    e = te
+                    nx = NextIndex(nodes, e)
+                End While
+                If bPlus Then
+                    nodes.RemoveRange(i, e - i + 1)
+                    nodes.Insert(i, New JetNode(JetTok.Raw, sExpr))
+                    bPlus = False
+                    e = i
+                End If
+                i = e + 1
+            End While
+        End Sub
+
+        ''' <summary>A parameter compared with a column (col op ? or ? op col) is read as a date where the column holds
+        ''' one, as Jet converts a text parameter to the date column's type: jet_datearg.</summary>
+        Private Shared Sub DateParameters(ByVal nodes As List(Of JetNode))
+            Dim cmp As String() = {"=", "<>", "<", ">", "<=", ">="}
+            For i As Integer = 0 To nodes.Count - 1
+                If nodes(i).Kind <> JetTok.Param Then Continue For
+                Dim p As Integer = PrevIndex(nodes, i), nx As Integer = NextIndex(nodes, i)
+                Dim sColumn As String = Nothing
+                If p > 0 AndAlso nodes(p).Kind = JetTok.Op AndAlso cmp.Contains(nodes(p).Text) AndAlso Not (nx < nodes.Count AndAlso nodes(nx).Kind = JetTok.Op AndAlso "+-*/&".Contains(nodes(nx).Text)) Then
+                    Dim e As Integer = PrevIndex(nodes, p), s As Integer = e
+                    While s >= 2 AndAlso nodes(s - 1).IsOp(".")
+                        s -= 2
+                    End While
+                    Dim b As Integer = PrevIndex(nodes, s)
+                    If ColumnAt(nodes, s, e) AndAlso Not (b >= 0 AndAlso nodes(b).Kind = JetTok.Op AndAlso "+-*/&.".Contains(nodes(b).Text)) Then sColumn = Render(nodes.GetRange(s, e - s + 1))
+                ElseIf nx < nodes.Count AndAlso nodes(nx).Kind = JetTok.Op AndAlso cmp.Contains(nodes(nx).Text) AndAlso Not (p >= 0 AndAlso nodes(p).Kind = JetTok.Op AndAlso "+-*/&".Contains(nodes(p).Text)) Then
+                    Dim s As Integer = NextIndex(nodes, nx), e As Integer = OperandEnd(nodes, s)
+                    Dim a As Integer = If(e < 0, nodes.Count, NextIndex(nodes, e))
+                    If e >= 0 AndAlso ColumnAt(nodes, s, e) AndAlso Not (a < nodes.Count AndAlso nodes(a).Kind = JetTok.Op AndAlso "+-*/&".Contains(nodes(a).Text)) Then sColumn = Render(nodes.GetRange(s, e - s + 1))
+                End If
+                If sColumn IsNot Nothing Then nodes(i) = New JetNode(JetTok.Raw, "jet_datearg(" & sColumn & ", " & nodes(i).Text & ")")
+            Next
+        End Sub
+
+        ''' <summary>nodes(s..e) is a column's name, [table.]column.</summary>
+        Private Shared Function ColumnAt(ByVal nodes As List(Of JetNode), ByVal s As Integer, ByVal e As Integer) As Boolean
+            If s < 0 OrElse e < s Then Return False
+            For k As Integer = s To e
+                Dim n As JetNode = nodes(k)
+                If (k - s) Mod 2 = 1 Then
+                    If Not n.IsOp(".") Then Return False
+                ElseIf Not (n.Kind = JetTok.Bracket OrElse n.Kind = JetTok.Word AndAlso Not Keywords.Contains(n.Text)) Then
+                    Return False
+                End If
+            Next
             Return True
         End Function
 

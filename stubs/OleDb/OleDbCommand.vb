@@ -151,19 +151,35 @@ Namespace Global.System.Data.OleDb
                 If p.Direction = ParameterDirection.Input OrElse p.Direction = ParameterDirection.InputOutput Then values.Add(p)
             Next
             Dim iPlaceholders As Integer
+            Dim query As Func(Of String, List(Of Object)) = Function(q) Column(Statement(q, conn, values, values.Count))
+            ' A name SQLite finds no column for is read again as Jet reads it (JetSql.UnresolvedNames).
+            Dim unresolved As New List(Of String)
             Try
-                Dim sSql As String = JetSql.Translate(If(CommandType = CommandType.TableDirect, "SELECT * FROM [" & m_CommandText & "]", m_CommandText),
-                                                      AddressOf conn.Attach, Function(q) Column(Statement(q, conn, values, values.Count)), iPlaceholders)
-                If sSql Is Nothing Then Return New OleDbDataReader(0, closer)
-                If values.Count < iPlaceholders Then Throw New OleDbException("No value given for one or more required parameters.")
-                Using cmd As SqliteCommand = Statement(sSql, conn, values, iPlaceholders)
-                    Using r As SqliteDataReader = cmd.ExecuteReader()
-                        Return OleDbDataReader.Buffer(r, closer)
-                    End Using
-                End Using
+                Do
+                    Dim sSql As String = JetSql.Translate(If(CommandType = CommandType.TableDirect, "SELECT * FROM [" & m_CommandText & "]", m_CommandText),
+                                                          AddressOf conn.Attach, query, iPlaceholders, unresolved)
+                    If sSql Is Nothing Then Return New OleDbDataReader(0, closer)
+                    If values.Count < iPlaceholders Then Throw New OleDbException("No value given for one or more required parameters.")
+                    Try
+                        Using cmd As SqliteCommand = Statement(sSql, conn, values, iPlaceholders)
+                            Using r As SqliteDataReader = cmd.ExecuteReader()
+                                Return OleDbDataReader.Buffer(r, closer, Function(c) JetSql.ExpressionType(sSql, c, query))
+                            End Using
+                        End Using
+                    Catch ex As SqliteException When IsUnresolved(ex, unresolved)
+                    End Try
+                Loop
             Catch ex As SqliteException
                 Throw New OleDbException(JetSql.JetMessage(ex.Message, m_CommandText), ex)
             End Try
+        End Function
+
+        ''' <summary>True, the name added, for SQLite's "no such column" on a name not yet read again.</summary>
+        Private Shared Function IsUnresolved(ByVal ex As SqliteException, ByVal names As List(Of String)) As Boolean
+            Dim m As Match = Regex.Match(ex.Message, "no such column: ([^\r\n]+)")
+            If Not m.Success OrElse names.Contains(m.Groups(1).Value.Trim()) Then Return False
+            names.Add(m.Groups(1).Value.Trim())
+            Return True
         End Function
 
         ''' <summary>The translated statement with the first n parameter values as @p1 ... @pn.</summary>

@@ -21,7 +21,7 @@ Namespace Global.System.Data.OleDb
             m_Closer = closer
         End Sub
 
-        Friend Shared Function Buffer(ByVal r As SqliteDataReader, ByVal closer As Action) As OleDbDataReader
+        Friend Shared Function Buffer(ByVal r As SqliteDataReader, ByVal closer As Action, Optional ByVal expressionType As Func(Of String, Type) = Nothing) As OleDbDataReader
             Dim reader As OleDbDataReader
             Do
                 If r.FieldCount > 0 OrElse Not r.NextResult() Then Exit Do
@@ -51,6 +51,8 @@ Namespace Global.System.Data.OleDb
             For i As Integer = 0 To n - 1
                 Dim t As Type = JetSql.ClrType(decl(i))
                 If t Is Nothing Then t = JetSql.InferType(raw, i)
+                If t Is Nothing AndAlso expressionType IsNot Nothing Then t = expressionType(names(i))
+                If t Is Nothing Then t = GetType(String)
                 reader.m_Types(i) = t
                 For Each row As Object() In raw
                     row(i) = JetSql.ToJet(row(i), t)
