@@ -22,6 +22,8 @@ Public Class DataFolder
         Directory.CreateDirectory(Path.Combine(Folder, "CHFiler"))
         SchemaDatabase.Make(Path.Combine(Folder, "ClientDB09A.mdb"), "ClientDB09A")
         SchemaDatabase.Make(Path.Combine(Folder, "CHFiler", "CHHistory.mdb"), "CHHistory")
+        ' The error log beside it, where the program's exception handler writes.
+        SchemaDatabase.Make(Path.Combine(Folder, "LOGS.mdb"), "LOGS")
         SaveSetting("CM+", "Controls", "DataPath", Folder)
         SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(Folder, "CHFiler"))
         ' The start's password step, which reads Clientstore first.

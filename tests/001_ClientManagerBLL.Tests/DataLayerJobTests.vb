@@ -1,0 +1,132 @@
+Imports ClientManager_BLL
+Imports ClientManager_BLL.ImportStuff
+Imports DAC_DAL
+
+''' <summary>
+''' Issue 18: the business layer's jobs that rest on the Access engine's reading of their SQL and on the rows a new
+''' database ships with, on the run's database made from the schema (DataFolder).
+''' </summary>
+<Collection("Data folder")>
+Public Class DataLayerJobTests
+
+    Public Sub New(ByVal data As DataFolder)
+        ClsUser.SetDetails("ADMINISTRATOR")
+    End Sub
+
+    ' An imported client leaves its Yes/No columns unset: stored as No, it shows in the client list and the export,
+    ' whose sole trader's name joins its parts with +.
+    <Fact>
+    Public Sub ImportedClientShowsInTheClientListAndTheExport()
+        Dim importer As New clsImporter
+        importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 1})
+        Dim fields As String() = Nothing
+        Assert.True(importer.ValidateMapping("IMP18,business,sole trade,Imported Trader", fields, 1))
+        importer.ValidateFields(fields, 1)
+        importer.ImportClientMapped(fields, "")
+
+        Dim list As DataTable = New ClientStoreBLL().bo_GetAllClientStoreDataDisplay2("", False, True)
+        Assert.Contains("IMP18", list.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CLIENTID"))))
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET [TYPE] = 'Sole Trader', Forename = 'Ann', Surname = 'Lee', BNAME = 'Lee Books' WHERE CLIENTID = 'IMP18'")
+        Dim export As DataTable = New ClientStoreBLL().GetAllClientsForExport("CS.CLIENTID = 'IMP18'")
+        Assert.Equal("Ann Lee(Lee Books)", export.Rows(0)("TraderName"))
+    End Sub
+
+    ' A client's communications list (its SQL names the communication's [DocPath]) loads, and Include Closed has a
+    ' Closed status to leave out.
+    <Fact>
+    Public Sub CommunicationsListLoadsAndClosedIsAStatus()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (1801, 'COM18', 'Comms Ltd')")
+        Dac.ExecNonQuery("INSERT INTO COMMUNICATIONS (ClientNo, [STAFF], DATEOFCOMM, SUBJECT, [STATUS]) VALUES (1801, 'ADMINISTRATOR', #2025-03-04#, 'Open letter', 'Open'), (1801, 'ADMINISTRATOR', #2025-03-05#, 'Old letter', 'Closed')")
+        Dim bErrored As Boolean
+        Assert.Equal(2, clsCommunicationFactory.GetCommunicationsForDisplay(1801, bErrored).Rows.Count)
+        Assert.False(bErrored)
+        Dim open As DataTable = clsCommunicationFactory.GetCommunicationsForUser("ADMINISTRATOR", "C.CLIENTNo = 1801 AND C.[Status] <> 'closed'", 10, 0, 0)
+        Assert.Equal("Open letter", open.Rows.Cast(Of DataRow).Single()("SUBJECT"))
+        Assert.Contains("Closed", clsOptionsManager.GetLookupList("SCS").Select(Function(x) x.Description))
+    End Sub
+
+    ' A group's OpenSpace credentials choice (none, own, group) is kept as it was saved.
+    <Fact>
+    Public Sub GroupCredentialsChoiceIsKept()
+        Dim permissions As New clsModulePermissions
+        permissions.LoadByGroup(1)
+        permissions.UseCredentials = eOpenSpaceCredentials.Group
+        permissions.Save()
+        Dim saved As New clsModulePermissions
+        saved.LoadByGroup(1)
+        Assert.Equal(eOpenSpaceCredentials.Group, saved.UseCredentials)
+    End Sub
+
+    ' A new database offers each product job by its client's kind, and a job a product adds by its number (CT600 is
+    ' 6) is that product's.
+    <Fact>
+    Public Sub ProductJobsAreOfferedAndAddedByTheirNumbers()
+        Dim forCompanies As List(Of String) = clsServiceManager.GetServiceItemListNotUsedByClient(0, ServiceItemFor.Companies).Select(Function(x) x.ServiceName).ToList()
+        Assert.Superset(New HashSet(Of String) From {"SA800", "SA900", "AP", "P11D", "CT600", "Payroll", "Company Secretarial", "Accounts Plus", "VAT"}, New HashSet(Of String)(forCompanies))
+        Assert.DoesNotContain("SA100", forCompanies)
+        Assert.Contains("SA100", clsServiceManager.GetServiceItemListNotUsedByClient(0, ServiceItemFor.Individuals).Select(Function(x) x.ServiceName))
+
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], GUIDCT) VALUES (1802, 'CT18', 'Tax Ltd', 'Company Limited by Shares', 'CT-GUID-18')")
+        Assert.True(clsServiceManager.AddLanviriaService("CT600", "CT-GUID-18", "31/03/2026") > 0)
+        Assert.Equal("CT600", clsServiceManager.GetServiceItemListUsedByClient(1802).Single().ServiceName)
+    End Sub
+
+    ' A client's details read in one pass name a sole trader by its business (the type's alias is used again).
+    <Fact>
+    Public Sub SoleTradersDetailsTakeItsBusinessName()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], BNAME) VALUES (1803, 'ST18', 'Ann Lee', 'sole trader', 'Lee Books')")
+        Dim client As New clsClient
+        client.setCompanyDetails(1803)
+        Assert.Equal("Lee Books", client.ClientName)
+    End Sub
+
+    ' A timesheet entry's rate is the grade's rate on or before the entry's date (passed as text).
+    <Fact>
+    Public Sub TimesheetRateIsTheGradesRateAtTheEntrysDate()
+        Dac.ExecNonQuery("INSERT INTO JobRateGrade (grade_id, job_id, rate_name) VALUES (18, 8, 'Standard')")
+        Dac.ExecNonQuery("INSERT INTO ChargeOutRate (amount, Grade_ID, rate_date, rate_name) VALUES (100, 18, #2024-01-01#, 'Standard'), (120, 18, #2025-06-01#, 'Standard')")
+        Dim grade As New Grade(0, 18, "Senior", Date.Today)
+        Assert.Equal(100.0, grade.getRateAmount(New clsServiceItem(8), #5/1/2025#))
+    End Sub
+
+    ' Pass All confirms the user's week and logs the entries it changed.
+    <Fact>
+    Public Sub PassAllConfirmsTheWeekAndLogsIt()
+        Dac.ExecNonQuery("INSERT INTO timesheetbuildup (staff, datesheet, new_datesheet, billed, confirm) VALUES ('PASS18', #2025-03-04#, #2025-03-04#, 0, 0)")
+        Call New TimesheetCoordinator().ModifyTimesheetsStatus("PASS18", #3/3/2025#, #3/9/2025#, True)
+        Assert.Equal("True", Dac.ExecScalarString("SELECT confirm FROM timesheetbuildup WHERE staff = 'PASS18'"))
+        Assert.Equal(1, Dac.ExecScalar("SELECT Count(*) FROM timesheetbuilduplog WHERE staff = 'PASS18'"))
+    End Sub
+
+    ' A dividend is saved with its total rate.
+    <Fact>
+    Public Sub DividendIsSavedWithItsRates()
+        Dim dividend As New ClsDividend.DividendPaid With {.ldivtype = 1, .ClientNo = 1804, .TaxRate = 10, .TotalRate = 2.5, .PaymentDate = #4/1/2025#, .Holdexdate = #3/1/2025#, .Signedby = "Ann Lee", .ExtraText = "", .DescriptionofDiv = "Interim"}
+        Call New ClsDividendData().InsertDividendsDetails(dividend)
+        Assert.Equal(2.5, Dac.ExecScalarvalue("SELECT TotalRate FROM Dividends WHERE client_no = 1804"))
+    End Sub
+
+    ' The PSC log lists the company's and its officers' statements by their dates.
+    <Fact>
+    Public Sub PscLogListsStatementsByDate()
+        Dac.ExecNonQuery("INSERT INTO PSC_QuantificationStatements (PSCType, StatementOrdinal, ConditionOrdinal, ConditionType, Statement) VALUES (1, 1, 8, 1, 'No registrable person')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerTypeID, PersonName) VALUES (1805, 1805, 9, 'Ann Lee')")
+        Dac.ExecNonQuery("INSERT INTO PSC_QuantificationStatementLog (CompanyRefNo, CVOfficerRefNo, PSCType, StatementOrdinal, ConditionOrdinal, ConditionType, DateFrom) VALUES (1805, 0, 1, 1, 8, 1, #2025-02-01#), (0, 1805, 1, 1, 8, 1, #2024-02-01#)")
+        Dim bErrored As Boolean = True
+        Dim log As DataTable = clsConditionManager.GetPSCHistory(1805, bErrored)
+        Assert.False(bErrored)
+        Assert.Equal({"Ann Lee", "Company Statement"}, log.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OfficerName"))))
+    End Sub
+
+    ' The diary's approaching deadlines, read when none is due and again after one is added, merge (Approaching
+    ' keeps its type).
+    <Fact>
+    Public Sub DiaryReadsMergeWhetherEmptyOrNot()
+        Dim shown As DataTable = clsTaskManager.GetTaskSyncSet(Date.Now.AddYears(1))
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, DeadlineDate, [Type], [Timestamp]) VALUES ('File accounts', #" & Date.Today.AddDays(3).ToString("yyyy-MM-dd") & "#, 'deadline', #" & Date.Today.AddYears(2).ToString("yyyy-MM-dd") & "#)")
+        Dim synced As DataTable = clsTaskManager.GetTaskSyncSet(Date.Now.AddYears(1))
+        shown.Merge(synced, False)
+        Assert.Equal(-1, shown.Rows.Cast(Of DataRow).Single()("Approaching"))
+    End Sub
+
+End Class
