@@ -121,7 +121,6 @@ Partial Class frmCodeAndDescriptionDialog
         '
         'ep_CANDD
         '
-        Me.ep_CANDD.BlinkRate = 0
         Me.ep_CANDD.BlinkStyle = System.Windows.Forms.ErrorBlinkStyle.NeverBlink
         Me.ep_CANDD.ContainerControl = Me
         '

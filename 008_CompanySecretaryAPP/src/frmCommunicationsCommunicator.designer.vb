@@ -415,7 +415,6 @@ Partial Class frmCommunicationsCommunicator
         '
         'ep_Comms
         '
-        Me.ep_Comms.BlinkRate = 0
         Me.ep_Comms.BlinkStyle = System.Windows.Forms.ErrorBlinkStyle.NeverBlink
         Me.ep_Comms.ContainerControl = Me
         '

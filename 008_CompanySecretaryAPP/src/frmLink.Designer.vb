@@ -104,7 +104,6 @@ Partial Class frmLink
         '
         'ep_Relationship
         '
-        Me.ep_Relationship.BlinkRate = 0
         Me.ep_Relationship.BlinkStyle = System.Windows.Forms.ErrorBlinkStyle.NeverBlink
         Me.ep_Relationship.ContainerControl = Me
         '
