@@ -128,9 +128,9 @@ Partial Public Class ClientStoreBLL
 
         Dim strSQL As New StringBuilder
         Dim strHW As New StringBuilder
-        ' param(32) gives 33 slots, indices 0 to 32, one per column. Adding a column means raising
+        ' param(33) gives 34 slots, indices 0 to 33, one per column. Adding a column means raising
         ' this bound and using the next index.
-        Dim param(32) As DbParameter
+        Dim param(33) As DbParameter
         Try
             ' strSQL collects column names and strHW collects placeholders. Both must be appended
             ' in the same order so each value lands in its column.
@@ -320,15 +320,19 @@ Partial Public Class ClientStoreBLL
             strHW.Append("@CCG, ")
 
 
-            ' This last column and its placeholder have no trailing comma. A column added after it
-            ' needs a comma added to this entry in both lists.
-            strSQL.Append("[ClientCompanyGUID] ")
+            strSQL.Append("[ClientCompanyGUID], ")
             If tbIn.IsClientCompanyGUIDNull Then
                 param(32) = Dac.Parameter("@OGUID", DBNull.Value)
             Else
                 param(32) = Dac.Parameter("@OGUID", tbIn.ClientCompanyGUID)
             End If
-            strHW.Append("@OGUID ")
+            strHW.Append("@OGUID, ")
+
+            ' This last column and its placeholder have no trailing comma. A column added after it
+            ' needs a comma added to this entry in both lists.
+            strSQL.Append("STATUS")
+            param(33) = Dac.Parameter("@STATUS", tbIn.STATUS)
+            strHW.Append("@STATUS")
 
             strSQL.Append(")")
             strSQL.Append(" VALUES ")
