@@ -400,6 +400,8 @@ Module ModGlobal
                             clsArch.ArchiveProducts(bForced, ClientID)
                         End If
                     End If
+                Case eCheckFor.UnArchive
+                    clsArch.ArchiveProducts(False, ClientID)
                 Case eCheckFor.Delete
                     ' Delete goes ahead only when the check returned no message, and the prompt
                     ' defaults to No.
