@@ -1606,7 +1606,7 @@ Partial Class MDIMain
         Me.clb_User_OtherUsers.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.clb_User_OtherUsers.Name = "clb_User_OtherUsers"
         Me.clb_User_OtherUsers.ScrollAlwaysVisible = True
-        Me.clb_User_OtherUsers.Size = New System.Drawing.Size(517, 2)
+        Me.clb_User_OtherUsers.Size = New System.Drawing.Size(517, 79)
         Me.clb_User_OtherUsers.TabIndex = 14
         '
         'Label25
