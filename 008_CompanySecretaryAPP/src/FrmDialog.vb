@@ -176,7 +176,7 @@ Public Class FrmDialog
 
         End If
 
-        WriteRegString("Xml", lblxmlpath.Text)
+        WriteRegString("XML", lblxmlpath.Text)
         WriteRegString("PDF", lblpdf.Text)
 
         ' save minuts and share certificate paths
