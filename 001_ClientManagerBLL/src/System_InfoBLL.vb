@@ -18,7 +18,7 @@ Public Class System_InfoBLL
     Private Shared fAgencySignature5 As String
 
     Private Shared flCurrentBuild As Long
-    Private Shared fUpdatePrompt As Boolean
+    Private Shared fUpdatePrompt As Long
     Private Shared fShareCertTemplatePath As String
     Private Shared fShareCertDocPath As String
     Private Shared fPDFDocumentsPath As String
@@ -141,8 +141,7 @@ Public Class System_InfoBLL
         End Set
     End Property
     ''' <summary>
-    ''' Exposes a Boolean field as Long: True reads back as -1, and any non-zero value assigned
-    ''' becomes True.
+    ''' The stored number: 2 is manual checking only, anything else automatic.
     ''' </summary>
     Shared Property PromptUpdate As Long
         Get
@@ -367,9 +366,8 @@ Public Class System_InfoBLL
         End If
 
         If Not oRow.Item("PromptUpdate").Equals(DBNull.Value) Then
-            ' CType maps 0 to False and any other stored number to True. setUpdatePrompt writes
-            ' only 0 or 2.
-            fUpdatePrompt = CType(oRow.Item("PromptUpdate"), Boolean)
+            ' setUpdatePrompt writes only 0 or 2.
+            fUpdatePrompt = CType(oRow.Item("PromptUpdate"), Long)
         Else
             fUpdatePrompt = True
         End If
@@ -438,6 +436,7 @@ Public Class System_InfoBLL
         Try
             SQL.AppendFormat("UPDATE SYSTEM_INFO SET Promptupdate = {0}", ivalue)
             DAC_DAL.Dac.ExecNonQuery(SQL.ToString)
+            fUpdatePrompt = ivalue
             ReturnVal = True
         Catch ex As Exception
             Throw ex
