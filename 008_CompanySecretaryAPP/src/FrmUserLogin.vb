@@ -63,6 +63,7 @@ Public Class FrmUserLogin
                     pwdChange.User = ClsUser.SystemUser
 
                     pwdChange.ShowDialog()
+                    pwdChange.Dispose()
                     SaveSetting("CM+", "LastLogin", "User", CType(MUser.Value, String))
                     Guidence()
                     TrackFeature("PracticeManager.User.Login")

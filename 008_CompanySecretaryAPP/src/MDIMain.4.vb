@@ -181,6 +181,7 @@ Partial Public Class MDIMain
 
         Dim pFrmLogin As New FrmUserLogin
         pFrmLogin.ShowDialog()
+        pFrmLogin.Dispose()
 
         Application.DoEvents()
         If Not (pFrmLogin.DialogResult = DialogResult.Cancel) Then

@@ -571,6 +571,7 @@ Partial Public Class frm_Client
         Dim form As New frmDataMine
         form.WindowState = FormWindowState.Maximized
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 
