@@ -120,6 +120,7 @@ Partial Public Class MDIMain
     Private Sub UpdateCheck_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles UpdateCheck.RunWorkerCompleted
 
         If lNewversion > 0 Then
+            cmdDownloadCheck.Tag = lNewversion
             cmdDownloadCheck.Visible = True
             LaunchUpdateScreen(lNewversion)
             UpdateCheck.Dispose()
