@@ -820,7 +820,8 @@ Public Class clsOpenspaceManager
             lReturn = "https://test.fileportal.example/FileServices.svc"
         End If
 
-        Return lReturn
+        ' CM+/Controls/OpenSpaceServiceURL, where set, is the service's address (the portal stand-in).
+        Return GetSetting("CM+", "Controls", "OpenSpaceServiceURL", lReturn)
     End Function
 
     Public Shared Function GetOpenspaceSiteURL() As String

@@ -26,12 +26,11 @@ Public Class frmPartnerDetails
                 ' Any other credential mode saves nothing and is treated as a failed save.
                 Case Else : savedOK = False
             End Select
-            ' A failed save closes with a result that is neither OK nor Cancel, so callers must
-            ' test for OK rather than for Cancel.
-            If savedOK Then Me.DialogResult = Windows.Forms.DialogResult.OK Else Me.DialogResult = CType(16, Windows.Forms.DialogResult)
+            ' A failed save closes as Cancel, the result the caller tests for: nothing was saved.
+            If savedOK Then Me.DialogResult = Windows.Forms.DialogResult.OK Else Me.DialogResult = Windows.Forms.DialogResult.Cancel
 
         Catch ex As Exception
-            Me.DialogResult = CType(16, Windows.Forms.DialogResult)
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
             clsFaultAndExceptionManager.ExceptionHandler(ex, 401, False)
         End Try
         Me.Close()
