@@ -1,12 +1,18 @@
-// Stand-in for Brarozo.IfxLite (the maker's framework, not in the repository): the message box that a silent
-// install shows instead of a window (it traces the box and answers with the button its caller chose), and the marker
-// that names the message box assembly for the installer's part catalog.
+// Stand-in for Brarozo.IfxLite (the maker's framework, not in the repository): the message box the programs show
+// through (its WPF form is Brarozo.IfxLite.MsgBox.Windows), the one that a silent install shows instead of a window
+// (it traces the box and answers with the button its caller chose), and the marker that names the message box
+// assembly for the installer's part catalog.
 using System.Windows;
 
 namespace Brarozo.IfxLite
 {
     public interface IMsgBoxStyle
     {
+    }
+
+    public interface IMsgBoxFactory
+    {
+        MessageBoxResult Show(string text, string caption, MessageBoxButton button, MessageBoxImage image);
     }
 
     public interface IMockMsgBoxFactory : IMsgBoxFactory
