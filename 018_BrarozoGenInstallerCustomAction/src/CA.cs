@@ -47,13 +47,16 @@ namespace Brarozo.GenInstaller.CustomAction
         {
             return SafeAction.SafeCustomActionWithSessionVariables(session, "SetFlavourAndSecure", "Failed to set the flavour and secure the registry", helper =>
             {
-                if (!helper.Model.RollbackKeys.CreateOrBackupRegistryRootAreas())
+                helper.Model.RollbackKeys.CreateOrBackupRegistryRootAreas();
+                if (!helper.CanContinue)
                 {
-                    helper.Result = helper.LogError("Failed to create the installer's registry area [{0}]", AGlobal.Reg.REGKEY_INSTALLER);
                     return;
                 }
 
-                helper.Model.TestSwitches.Test_ThrowRegAccessFaults();
+                if (helper.Model.TestSwitches.HasTestSwitchHere)
+                {
+                    helper.Model.TestSwitches.Test_ThrowRegAccessFaults();
+                }
 
                 var md = helper.Model.MethodData;
                 helper.SetAndTraceRegistryValueString("Z_Active\\Installer Version", md.ReleaseVersionTxt);
@@ -336,7 +339,8 @@ namespace Brarozo.GenInstaller.CustomAction
 
         /// <summary>
         /// The end of the dialogs: the install drive must have the flavour's minimum free space (FREESPACE_IS_OK);
-        /// then the install is committed and the flags and product settings are kept.
+        /// then the install is committed and the flags, the data folder (the flavour's own action) and the product
+        /// settings are kept.
         /// </summary>
         public static ActionResult EndOfUISequence(Session session)
         {
@@ -358,7 +362,11 @@ namespace Brarozo.GenInstaller.CustomAction
                 }
                 helper.Model.NavigationHelper.CopyInstallerFlagsToRegistry();
                 helper.SetAndTraceRegistryValueString("Z_Active\\Install Committed", AGlobal.YES_STRING);
-                helper.Result = helper.Bespoke.BespokeSaveProductSettings(helper);
+                helper.Result = helper.Bespoke.BespokeSaveDataPath(helper.SessionObject);
+                if (helper.CanContinue)
+                {
+                    helper.Result = helper.Bespoke.BespokeSaveProductSettings(helper);
+                }
             });
         }
 
@@ -382,11 +390,16 @@ namespace Brarozo.GenInstaller.CustomAction
         }
 
         /// <summary>
-        /// The session's mode where there is a session (REMOVE=ALL is UNINSTALL); the registry's otherwise.
+        /// The session's mode where there is a session (REMOVE=ALL is UNINSTALL); the registry's otherwise, where the
+        /// installer's flags (copied before the dialogs) tell REMOVE=ALL, as its Installation Mode holds no uninstall.
         /// </summary>
         public static GenericInstallMode GetInstallModeForDoRemoveAction(IUniversalHelper helper)
         {
-            return helper.Model.MethodData.MustUseRegistryOnly ? helper.GetInstallModeFromRegistry() : helper.GetInstallModeFromSession();
+            if (!helper.Model.MethodData.MustUseRegistryOnly)
+            {
+                return helper.GetInstallModeFromSession();
+            }
+            return helper.Model.NavigationHelper.IsRemoveAll ? GenericInstallMode.UNINSTALL : helper.GetInstallModeFromRegistry();
         }
 
         public static ActionResult StartOfExecution(Session session)

@@ -6,10 +6,16 @@ using Xunit;
 
 namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
 {
+    [Collection(InstallerRegistry)]
     public class ManualInstallTests
     {
+        /// <summary>
+        /// The tests that set the installer's registry values run one at a time.
+        /// </summary>
+        internal const string InstallerRegistry = "Installer registry";
+
         private const string ProductKeyKey = @"Software\BRAROZO Lanviria\Lanviria";
-        private const string CmControlsKey = @"Software\VB and VBA Program Settings\CM+\Controls";
+        internal const string CmControlsKey = @"Software\VB and VBA Program Settings\CM+\Controls";
 
         /// <summary>
         /// A manual install of the Accountant Suite over an old-style one (CM+\Controls in HKCU): the data folder
@@ -54,7 +60,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
             }
         }
 
-        private static void Restore(RegistryKey key, string name, object value)
+        internal static void Restore(RegistryKey key, string name, object value)
         {
             if (value == null)
             {

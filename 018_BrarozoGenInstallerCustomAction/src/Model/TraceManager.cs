@@ -907,6 +907,14 @@ namespace Brarozo.GenInstaller.CustomAction.Model
       return LogMessage(InstallLogMsgType.Standard, format, args);
     }
 
+    /// <summary>
+    /// A method's error, cancel or abort as the user log shows it (marked [CANCEL] for a cancel, [ERROR] otherwise).
+    /// </summary>
+    public string LogMessage(string function, string message, LogMsgType msgType)
+    {
+      return LogMessage(msgType == LogMsgType.UserCancel ? InstallLogMsgType.UserCancel : InstallLogMsgType.Error, "{0}", message);
+    }
+
     public string LogMessage(InstallLogMsgType msgType, string format, params object[] args)
     {
       string contents = string.Format(format, args);
