@@ -71,6 +71,24 @@ VB='Software\VB and VBA Program Settings'
     printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
+# The other products' databases that the program opens (Accounts Production, Tax, Corporation Tax), each in its own
+# folder with the registry value that points at it, as their installers leave them; each made from its schema where
+# it is missing. LANVIRIA_AP_DATA, LANVIRIA_TAX_DATA, LANVIRIA_CT_DATA: their folders (default ~/LanviriaAP ...).
+AP="${LANVIRIA_AP_DATA:-$HOME/LanviriaAP}"; TAX="${LANVIRIA_TAX_DATA:-$HOME/LanviriaTax}"; CT="${LANVIRIA_CT_DATA:-$HOME/LanviriaCT}"
+mkdir -p "$AP" "$TAX" "$CT"
+AP="$(cd "$AP" && pwd)"; TAX="$(cd "$TAX" && pwd)"; CT="$(cd "$CT" && pwd)"
+make_db "$HERE/../026_XeroApiExampleTokenStores/schema/KeyAccounts.sql" "$AP/KeyAccounts.mdb"
+# 001 looks for it as keyaccounts.mdb, 026 as KeyAccounts.mdb: one file under both names (Windows ignores the case).
+[ -e "$AP/keyaccounts.mdb" ] || ln -s KeyAccounts.mdb "$AP/keyaccounts.mdb"
+make_db "$SCHEMA/pstax2019.sql" "$TAX/pstax2019.mdb"
+make_db "$SCHEMA/pscorporation.sql" "$CT/pscorporation.mdb"
+make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
+{
+    printf '%s\t%s\t%s\n' "$VB\\AP 2010\\Controls" DataPath "$AP/"
+    printf '%s\t%s\t%s\n' "$VB\\Tax 2019\\Paths" taxData "$TAX/"
+    printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
+} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 
