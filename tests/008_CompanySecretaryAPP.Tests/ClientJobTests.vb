@@ -13,7 +13,7 @@ Public Class ClientJobTests
     Implements IDisposable
 
     Private ReadOnly m_Data As New StartAndDiaryTests
-    Private ReadOnly m_List As New frm_Client
+    Friend ReadOnly m_List As New frm_Client
 
     Public Sub New()
         ' The event log a new company writes to, as the start script makes it beside the client database.
@@ -33,7 +33,7 @@ Public Class ClientJobTests
     ''' Runs the work while a timer hands the first dialog of the given type that shows to the steps; a failed step
     ''' closes the dialog and fails the test.
     ''' </summary>
-    Private Shared Sub WithDialog(Of T As Form)(steps As Action(Of T), work As Action)
+    Friend Shared Sub WithDialog(Of T As Form)(steps As Action(Of T), work As Action)
         Dim failed As Exception = Nothing
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
@@ -54,7 +54,7 @@ Public Class ClientJobTests
     End Sub
 
     ''' <summary>Runs the work while a timer answers each message box with the given button (else its only one) and takes the warning.</summary>
-    Private Shared Sub Answering(reply As String, work As Action)
+    Friend Shared Sub Answering(reply As String, work As Action)
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
                                        For Each f As frmShowWarning In Application.OpenForms.OfType(Of frmShowWarning).Where(Function(x) x.Visible).ToList()
@@ -74,7 +74,7 @@ Public Class ClientJobTests
         Return refno
     End Function
 
-    Private Function ClientNames() As List(Of String)
+    Friend Function ClientNames() As List(Of String)
         Return m_List.dg_Clients.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
     End Function
 

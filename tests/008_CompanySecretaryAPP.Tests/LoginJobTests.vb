@@ -140,7 +140,7 @@ Public Class LoginJobTests
     End Sub
 
     ''' <summary>Runs a button's handler on the backstage page (the stand-in's backstage page is not shown, so the button can't take a click).</summary>
-    Private Shared Sub Click(main As MDIMain, handler As String)
+    Friend Shared Sub Click(main As MDIMain, handler As String)
         GetType(MDIMain).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})
     End Sub
 
