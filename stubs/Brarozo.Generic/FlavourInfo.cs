@@ -43,6 +43,19 @@ namespace Brarozo.Generic.Flavour
         public static readonly FlavourInfo PTP_TAX = new FlavourInfo("PTP_TAX", "PTP Tax");
 
         /// <summary>
+        /// The flavours the framework serves: the installer's own (Lanviria), and one for each product an installer's
+        /// PIHC config names by its product key (the flavour type the health check takes as the product key).
+        /// </summary>
+        private static readonly FlavourInfo[] Served =
+        {
+            Lanviria,
+            PTP_TAX,
+            new FlavourInfo("KTIME_ACC", "Lanviria Accountant Suite"),
+            new FlavourInfo("KTIME_PAY", "Lanviria Payroll"),
+            new FlavourInfo("KTIME_COMPAC", "Lanviria Compac")
+        };
+
+        /// <summary>
         /// No flavour yet (empty names), until the installer knows its flavour.
         /// </summary>
         public FlavourInfo() : this(string.Empty, string.Empty)
@@ -88,7 +101,7 @@ namespace Brarozo.Generic.Flavour
         /// </summary>
         public static IFlavourInfo FromFlavourType(string flavourType)
         {
-            var flavour = new[] { Lanviria, PTP_TAX }.FirstOrDefault(f => string.Equals(f.FlavourType, flavourType, StringComparison.OrdinalIgnoreCase));
+            var flavour = Served.FirstOrDefault(f => string.Equals(f.FlavourType, flavourType, StringComparison.OrdinalIgnoreCase));
             if (flavour == null)
             {
                 throw new ArgumentException(string.Format("[{0}] is not a flavour type", flavourType));
