@@ -437,8 +437,7 @@ namespace Brarozo.GenHealthCheck.SingleTests.Tests
 {
     using Brarozo.GenHealthCheck.SingleTests;
 
-    // The ids of the framework's own tests that the product's steps add. Their builders are the framework's and are not
-    // in the repository: asking for one gives GenHealthCheckException.
+    // The ids of the framework's own tests that the product's steps add (their builders are in GenericTests.cs).
 
     public static class TEST_GEN_HAS_REGISTRY_ACCESS_READ_HKLM_WRITE_HKCU_INFO
     {
