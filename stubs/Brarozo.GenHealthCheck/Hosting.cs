@@ -1,14 +1,19 @@
 // Stand-in for Brarozo.GenHealthCheck (the maker's health-check framework, not in the repository): the framework's
-// own MEF parts that hold the model together: the health model, the master model, the test framework (test builders
-// by id), what is known about the PC, the report packer and the command line.
+// own MEF parts that hold the model together: the health model, the master model (which saves the installer's config
+// file when the sequence asks to run the installer), the test framework (test builders by id), what is known about
+// the PC, the report packer and the command line.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel.Composition;
 using System.IO;
 using System.Linq;
 using System.Text;
+using System.Threading;
+using System.Threading.Tasks;
+using System.Windows;
 using System.Xml.Linq;
 using Brarozo.Generic.Flavour;
+using Brarozo.GenHealthCheck.AppProcessing;
 using Brarozo.Generic.Model;
 using Brarozo.GenHealthCheck.Sequence;
 using Brarozo.GenHealthCheck.SingleTests;
@@ -165,9 +170,14 @@ namespace Brarozo.GenHealthCheck.Model
         }
     }
 
+    /// <summary>
+    /// The run-installer step's request is heard here: the health check's settings are saved with the test report into
+    /// the installer's config file, the one the command line names (the installer itself, Windows Installer, is not
+    /// started here).
+    /// </summary>
     [Export(typeof(IMasterModel))]
     [PartCreationPolicy(CreationPolicy.Shared)]
-    public class MasterModel : PropertyChangedBase, IMasterModel
+    public class MasterModel : PropertyChangedBase, IMasterModel, IHandle<AppUIActionMsg>
     {
         private readonly IInstallInfoReader _reader;
         private bool _areModelsLoaded;
@@ -180,6 +190,24 @@ namespace Brarozo.GenHealthCheck.Model
             _reader = reader;
             SequenceModel = sequenceModel;
             TestReportPacker = testReportPacker;
+            AppEventAggregator.Current.SubscribeOnPublishedThread(this);
+        }
+
+        /// <summary>
+        /// Only a step of this model's own sequence is heard; a config file that cannot be saved is shown.
+        /// </summary>
+        public Task HandleAsync(AppUIActionMsg message, CancellationToken cancellationToken)
+        {
+            var step = message.Sender as ISequenceItem;
+            if (message.Action == AppUIAction.RunInstallerWithConfig && step != null && step.Model == HealthModel)
+            {
+                var errors = new StringBuilder();
+                if (!HealthModel.ActiveInstall.UserConfigFile.SerializeToFile(_reader.CmdLine.PIHCConfigFile, this, errors))
+                {
+                    MsgBoxFactory.Show(errors.ToString(), "The installer's configuration was not saved", MessageBoxButton.OK, MessageBoxImage.Error);
+                }
+            }
+            return Task.FromResult(0);
         }
 
         public IGenHealthCheckModel HealthModel { get; private set; }

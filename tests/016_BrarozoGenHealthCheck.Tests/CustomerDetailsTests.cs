@@ -26,7 +26,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
         /// A data folder with no install history, holding CM+\ClientDB09A.mdb made from the main program's schema with
         /// one Config row.
         /// </summary>
-        private static string NewDataDir(string userId)
+        internal static string NewDataDir(string userId)
         {
             var dataDir = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(Path.Combine(dataDir, "CM+"));
