@@ -442,7 +442,7 @@ Partial Class frmBillingView
         Me.tblLayoutBilling.RowCount = 3
         Me.tblLayoutBilling.RowStyles.Add(New System.Windows.Forms.RowStyle())
         Me.tblLayoutBilling.RowStyles.Add(New System.Windows.Forms.RowStyle())
-        Me.tblLayoutBilling.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 8.0!))
+        Me.tblLayoutBilling.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tblLayoutBilling.Size = New System.Drawing.Size(1204, 408)
         Me.tblLayoutBilling.TabIndex = 1
         '
