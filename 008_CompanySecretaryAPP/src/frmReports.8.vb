@@ -113,8 +113,8 @@ Partial Public Class frmReports
                         Return
                     End If
 
-                    ' Zip (Encrypted)
-                    Shell("""" & zipEXE & """ -a """ & cName & """ """ & doc.FileLocation & """ """ & doc.FileName & """ -p:" & chKey, AppWinStyle.MinimizedFocus, False, -1)
+                    ' Zip (Encrypted), waiting for the zip program, which reads the PDF deleted below
+                    Shell("""" & zipEXE & """ -a """ & cName & """ """ & doc.FileLocation & """ """ & doc.FileName & """ -p:" & chKey, AppWinStyle.MinimizedFocus, True, -1)
                     ' Delete
                     If File.Exists(fName) Then
                         File.Delete(fName)
