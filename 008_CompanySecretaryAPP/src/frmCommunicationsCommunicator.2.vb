@@ -409,7 +409,9 @@ Partial Public Class frmCommunicationsCommunicator
         ' hook up the combo Statuss
         cbo_Status.DataSource = statuss
         cbo_Status.DisplayMember = "DESCRIPTION"
-        cbo_Status.ValueMember = "CODE"
+        ' The communication keeps the text of its status and subject type (FormControlsToClass), so
+        ' UpdateDisplay selects them by that text.
+        cbo_Status.ValueMember = "DESCRIPTION"
         'hook up subjects
         cbo_Subject.DataSource = subjects
         cbo_Subject.DisplayMember = "DESCRIPTION"
@@ -417,7 +419,7 @@ Partial Public Class frmCommunicationsCommunicator
         'hook the subject type
         cbo_SubjectType.DataSource = subjectType
         cbo_SubjectType.DisplayMember = "DESCRIPTION"
-        cbo_SubjectType.ValueMember = "CODE"
+        cbo_SubjectType.ValueMember = "DESCRIPTION"
 
         'hook up staff
         cbo_Staff.DataSource = staffList

@@ -219,7 +219,7 @@ Partial Public Class frmCommunicationsCommunicator
             pTask = clsTaskManager.GetInstanceOf("Event")
             pTask.ID = m_Communication.ID
             pTask.ClientNo = m_Client_No
-            pTask.Description = m_Communication.Subject
+            pTask.Deadline = m_Communication.Subject
         End If
 
         Using pForm As New frmTask
