@@ -127,6 +127,9 @@ Public Class frmTask
             Exit Sub
         End If
         _Task.Deadline = tb_Subject.Text
+        ' An unscheduled job (or a deferred job's start reminder) is scheduled by the date given here: absTask stores
+        ' no date for an unassigned task.
+        If _Task.Status.ToLower = "unassigned" Then _Task.Status = "In Progress"
         _Task.DeadlineDate = dtp_Start.Value
         _Task.EndTime = dtp_End.Value
         _Task.Note = tb_Note.Text

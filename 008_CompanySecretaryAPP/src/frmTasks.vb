@@ -47,7 +47,12 @@ Public Class frmTasks
     End Sub
 
     Private Sub LoadTasks()
-        shd_Tasks.DataSource = clsTaskManager.GetTasksForUser
+        Dim pTasks As DataTable = clsTaskManager.GetTasksForUser
+        ' A deleted task keeps its row, stamped, until the next start removes it.
+        For Each pRow As DataRow In pTasks.Select("DeletedTimeStamp Is Not Null")
+            pTasks.Rows.Remove(pRow)
+        Next
+        shd_Tasks.DataSource = pTasks
     End Sub
 
     ''' <summary>
@@ -115,6 +120,29 @@ Public Class frmTasks
                     pTask.Save(False)
                 End If
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' A task deleted in the diary is deleted from the database, as the Today panel does (MDIMain): a job's reminder
+    ''' stays, and a task that recurs asks whether all its occurrences go.
+    ''' </summary>
+    Private Sub shd_Tasks_RemovingAppointment(ByVal sender As Object, ByVal e As Janus.Windows.Schedule.AppointmentCancelEventArgs) Handles shd_Tasks.RemovingAppointment
+        Dim pTask As absTask = clsTaskManager.GetInstanceOf("Event")
+        If Not pTask.Load(CType(e.Appointment.GetValue("RefNo"), Long)) Then Exit Sub
+        If pTask.Type.ToLower = "job" OrElse pTask.Type.ToLower = "job stage" Then
+            MsgBox("You cannot delete a " & pTask.Type.ToLower & " reminder.", vbInformation, "Delete " & pTask.Type)
+            e.Cancel = True
+            Exit Sub
+        End If
+        Dim bRecurs As Boolean = clsTaskManager.TaskIsRecurring(pTask) > 1
+        Dim pAnswer As MsgBoxResult = MsgBox(If(bRecurs, "This task is reoccurring." & vbCrLf & "Delete all occurances?", "Delete " & pTask.Deadline & "?"), _
+                                             MsgBoxStyle.Question Or If(bRecurs, MsgBoxStyle.YesNoCancel, MsgBoxStyle.YesNo), "Delete Task")
+        If pAnswer = MsgBoxResult.Cancel OrElse (pAnswer = MsgBoxResult.No AndAlso Not bRecurs) Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        clsTaskManager.DeleteTask(pTask, pAnswer = MsgBoxResult.Yes AndAlso bRecurs)
+        MDIMain.SYNC()
     End Sub
 
     Private Sub bt_NewTask_Click(ByVal sender As System.Object, ByVal e As Janus.Windows.Ribbon.CommandEventArgs) Handles bt_NewTask.Click
