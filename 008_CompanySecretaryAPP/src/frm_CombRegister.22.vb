@@ -444,7 +444,7 @@ Partial Public Class frm_CombRegister
                 Case "tp_links"
                     'No need to check for save as we will be populating off a stored database copy
 
-                    If clsSystemManager.CountSoftRelationshipsWithNoCounterAssociation = 0 Then
+                    If clsSystemManager.CountSoftRelationships > 0 AndAlso clsSystemManager.CountSoftRelationshipsWithNoCounterAssociation = 0 Then
 
                         Dim f As New frmLink
                         f.ClientRefNo = General_SelectedClient.RefNo
