@@ -71,6 +71,18 @@ VB='Software\VB and VBA Program Settings'
     printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
+# 003 QuasaZa, the document-portal helper, beside the main program, where 001's clsSystemManager starts it (the main
+# program's own files are kept). OPENSPACE_SERVICE_URL, if given, is the portal web service's address (e.g. the one
+# stubs/OpenspacePortal/start.sh writes; that script trusts its certificate), written as CM+\Controls\OpenSpaceServiceURL.
+QUASAZA="$HERE/../003_QuasaZa/src/bin/Debug/net48"
+if [ -f "$QUASAZA/QuasaZa.exe" ] && [ ! "$QUASAZA" -ef "$EXEDIR" ]; then
+    cp -n "$QUASAZA"/*.dll "$EXEDIR/"
+    cp "$QUASAZA"/QuasaZa.exe "$QUASAZA"/QuasaZa.exe.config "$EXEDIR/"
+fi
+if [ -n "${OPENSPACE_SERVICE_URL:-}" ]; then
+    csharp -e "var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@\"$VB\\CM+\\Controls\"); k.SetValue(\"OpenSpaceServiceURL\", \"$OPENSPACE_SERVICE_URL\"); k.Close();"
+fi
+
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 
