@@ -382,8 +382,9 @@ Public Class clsOpenspaceManager
         Dim lFileServiceClient As New DFFileServiceClient("OpenspaceService1", _
                                                           GetOpenspaceServiceURL())
         ' This lookup sits outside the Try, so a missing time zone ID throws to the caller instead
-        ' of going to the fault handlers.
-        Dim lTimeZone As System.TimeZoneInfo = System.TimeZoneInfo.FindSystemTimeZoneById("GMT Standard Time")
+        ' of going to the fault handlers. UK time is "GMT Standard Time" on Windows and
+        ' "Europe/London" where the zones carry their IANA names (Mono on Linux knows no other).
+        Dim lTimeZone As System.TimeZoneInfo = System.TimeZoneInfo.FindSystemTimeZoneById(If(System.IO.Path.DirectorySeparatorChar = "\"c, "GMT Standard Time", "Europe/London"))
         Dim lTimeOffset As DateTimeOffset
         Dim lTimeSpan As TimeSpan
 

@@ -79,9 +79,10 @@ Partial Public Class frmPleaseWaitProgressBatch
         RaiseEvent PleaseWaitCancelled()
     End Sub
 
-    Private Sub frmPleaseWaitProgress_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmPleaseWaitProgress_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         ' Activated fires each time the dialog regains focus, so the flag starts the job only
-        ' once; RunWorkerAsync throws while the worker is busy.
+        ' once; RunWorkerAsync throws while the worker is busy. Shown starts it where no window
+        ' manager activates the dialog (Mono raises no Activated then).
         If Not m_Activated Then
             m_Activated = True
             Application.DoEvents()
