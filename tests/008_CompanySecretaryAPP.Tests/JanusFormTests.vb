@@ -190,8 +190,8 @@ Public Class JanusFormTests
         End Using
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (2, 'Bookkeeping', 0)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 2, '2024', #2024-04-06#, 0)")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (20, 'Bookkeeping', 0)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 20, '2024', #2024-04-06#, 0)")
         Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, 0)")
         General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
         Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}

@@ -38,7 +38,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
                 {
                     command.ExecuteNonQuery();
                 }
-                using (var command = new SqliteCommand("INSERT INTO Config (UserID) VALUES (@id)", connection))
+                using (var command = new SqliteCommand("UPDATE Config SET UserID = @id", connection))
                 {
                     command.Parameters.AddWithValue("@id", userId);
                     command.ExecuteNonQuery();
