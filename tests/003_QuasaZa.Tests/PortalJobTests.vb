@@ -105,7 +105,10 @@ Public Class PortalJobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If m_Server IsNot Nothing AndAlso Not m_Server.HasExited Then m_Server.Kill()
+        If m_Server IsNot Nothing AndAlso Not m_Server.HasExited Then
+            m_Server.Kill()
+            m_Server.WaitForExit()
+        End If
         Directory.Delete(m_Child.Home, True)
     End Sub
 End Class
