@@ -976,8 +976,8 @@ Public Class clsSystemManager
 
             ' pExePath may be a folder or the path of an .exe. The file name is cut off so
             ' QuasaZa.exe is looked for beside it. Example: C:\Apps\Main.exe becomes
-            ' C:\Apps. A path ending in .exe with no backslash throws ArgumentOutOfRangeException.
-            If pExePath.ToLower.EndsWith(".exe") Then pExePath = pExePath.Substring(0, pExePath.LastIndexOf("\"c))
+            ' C:\Apps (cut at the system's directory separator).
+            If pExePath.ToLower.EndsWith(".exe") Then pExePath = pExePath.Substring(0, pExePath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
             If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExePath, "QuasaZa.exe"), ArgString) > 0 Then
                 Rv = False
@@ -1009,7 +1009,7 @@ Public Class clsSystemManager
         ' Boolean.ToString gives True or False.
         ArgString = ArgString & " -q " & pSilent.ToString
 
-        If pExePath.ToLower.EndsWith(".exe") Then pExePath = pExePath.Substring(0, pExePath.LastIndexOf("\"c))
+        If pExePath.ToLower.EndsWith(".exe") Then pExePath = pExePath.Substring(0, pExePath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExePath, "QuasaZa.exe"), ArgString) > 0 Then
             Rv = False
@@ -1026,7 +1026,7 @@ Public Class clsSystemManager
         ArgString = ArgString & " -bf " & Buttons.ToString
         ArgString = ArgString & " -sc " & QuoteArgument(ClsUser.sUserCode)
 
-        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf("\"c))
+        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExepath, "QuasaZa.exe"), ArgString) > 0 Then
             Rv = False
@@ -1061,7 +1061,7 @@ Public Class clsSystemManager
             ArgString = ArgString & " -email " & QuoteArgument(pClientEmail)
         End If
 
-        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf("\"c))
+        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExepath, "QuasaZa.exe"), ArgString) > 0 Then
             Rv = False
@@ -1097,7 +1097,7 @@ Public Class clsSystemManager
             ArgString = ArgString & " -email " & QuoteArgument(pClientEmail)
         End If
 
-        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf("\"c))
+        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExepath, "QuasaZa.exe"), ArgString) > 0 Then
             Rv = False
@@ -1122,7 +1122,7 @@ Public Class clsSystemManager
 
     Public Shared Function QuasaZaModuleExists(pExepath As String) As Boolean
         Dim Rv As Boolean = True
-        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf("\"c))
+        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
         If Not System.IO.File.Exists(System.IO.Path.Combine(pExepath, "QuasaZa.exe")) Then
             Rv = False
         End If
@@ -1287,7 +1287,7 @@ Public Class clsSystemManager
         ArgString = ArgString & " -pwd " & QuoteArgument(pPassword)
         ArgString = ArgString & " -usr " & QuoteArgument(pUsername)
 
-        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf("\"c))
+        If pExepath.ToLower.EndsWith(".exe") Then pExepath = pExepath.Substring(0, pExepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
         If GlobalFunctions.ShellandWaitCommand(System.IO.Path.Combine(pExepath, "QuasaZa.exe"), ArgString) > 0 Then
             Rv = False
         End If
