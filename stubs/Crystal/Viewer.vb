@@ -94,17 +94,26 @@ Namespace CrystalDecisions.Windows.Forms
         ''' <summary>Prints the listing on the default printer; with no printer installed there is nothing to print on.</summary>
         Public Sub PrintReport()
             If m_ReportSource Is Nothing OrElse PrinterSettings.InstalledPrinters.Count = 0 Then Return
-            Dim lines = m_Page.Lines
+            Dim lines As List(Of String) = Nothing
             Dim nextLine = 0
             Using document As New PrintDocument
                 AddHandler document.PrintPage, Sub(s, e)
-                                                   Dim y = e.MarginBounds.Top
-                                                   Do While nextLine < lines.Length AndAlso y < e.MarginBounds.Bottom
-                                                       e.Graphics.DrawString(lines(nextLine), m_Page.Font, Brushes.Black, e.MarginBounds.Left, y)
-                                                       y += m_Page.Font.Height
+                                                   ' Drawn in points within the margins (hundredths of an inch): Mono's printer takes its
+                                                   ' default unit as points, which put the right of the page past its edge.
+                                                   e.Graphics.PageUnit = GraphicsUnit.Point
+                                                   Dim area As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
+                                                   ' A line wider than the page goes on in the lines below it (the letters are all as wide).
+                                                   If lines Is Nothing Then
+                                                       Dim perLine = Math.Max(1, CInt(Math.Floor(area.Width * 100 / e.Graphics.MeasureString(New String("x"c, 100), m_Page.Font).Width)) - 1)
+                                                       lines = m_Page.Lines.SelectMany(Function(l) Enumerable.Range(0, Math.Max(1, (l.Length + perLine - 1) \ perLine)).Select(Function(i) Mid(l, i * perLine + 1, perLine))).ToList()
+                                                   End If
+                                                   Dim y = area.Top
+                                                   Do While nextLine < lines.Count AndAlso y < area.Bottom
+                                                       e.Graphics.DrawString(lines(nextLine), m_Page.Font, Brushes.Black, area.Left, y)
+                                                       y += e.Graphics.MeasureString("x", m_Page.Font).Height
                                                        nextLine += 1
                                                    Loop
-                                                   e.HasMorePages = nextLine < lines.Length
+                                                   e.HasMorePages = nextLine < lines.Count
                                                End Sub
                 document.Print()
             End Using
