@@ -270,6 +270,9 @@ Partial Public Class frmTimesheetGridView
 
         fFormLoading = False
 
+        ' The week's rows are loaded by now: the staff filter and the Work Summary are made from them, as Refresh does.
+        If fView = ViewType.Weekly Then UpdateStaffGrid()
+
     End Sub
 
 #Region "Menu Bar"
