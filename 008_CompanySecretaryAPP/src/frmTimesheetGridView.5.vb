@@ -510,7 +510,22 @@ Partial Public Class frmTimesheetGridView
         PrintPreviewDialog1.Width = screenWidth
         ' My.Computer.Screen is the primary screen, so the preview takes its full size.
         PrintPreviewDialog1.Height = screenHeight
+        ' Mono's preview dialog (a ToolBar, where .NET's has a ToolStrip) prints nothing from its Print button.
+        For Each oToolBar As ToolBar In PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+            RemoveHandler oToolBar.ButtonClick, AddressOf PreviewToolBar_ButtonClick
+            AddHandler oToolBar.ButtonClick, AddressOf PreviewToolBar_ButtonClick
+        Next
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the grid from the first button of Mono's preview tool bar, its Print button, to the printer: the preview
+    ''' leaves its own print controller on the document.
+    ''' </summary>
+    Private Sub PreviewToolBar_ButtonClick(sender As Object, e As ToolBarButtonClickEventArgs)
+        If CType(sender, ToolBar).Buttons.IndexOf(e.Button) <> 0 Then Exit Sub
+        GridEXPrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController()
+        GridEXPrintDocument1.Print()
     End Sub
 
     Private Sub GetWeeklyTimesheets()
