@@ -24,6 +24,8 @@ Public Class frmWorkflow
     Private oCS As New ClientStoreBLL
     Private m_Loading As Boolean = False
     Private m_ServiceItem As New clsServiceItem
+    ''' <summary>The stages deleted from a job's default workflow, which Save deletes from the database.</summary>
+    Private m_Removed As New List(Of clsDefaultJobStage)
 
     Public Property InitialStartDate() As Date
     Get
@@ -173,8 +175,7 @@ Private m_InitialStartDate As Date
 #End Region
 #Region "Delete button"
     Private Sub CheckDelete()
-        ' At least one stage always remains, because btn_Add_Click reads the last stage and would
-        ' fail on an empty list.
+        ' At least one stage always remains.
         Me.btn_Delete.Enabled = (Me.m_DefaultStages.Count > 1)
     End Sub
 #End Region
@@ -270,6 +271,7 @@ Private m_InitialStartDate As Date
         If MsgBox("Delete " & Me.m_DefaultStages(Me.grd_Stages.CurrentRow.RowIndex).Type & " - " & Me.m_DefaultStages(Me.grd_Stages.CurrentRow.RowIndex).DeadLine & vbCrLf & _
                   "from the workflow stages?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Workflow Stage") = MsgBoxResult.Yes Then
             Dim lCounter As Long = 0
+            Me.m_Removed.Add(Me.m_DefaultStages(Me.grd_Stages.CurrentRow.RowIndex))
             Me.grd_Stages.CurrentRow.Delete()
             ' Ordinals are renumbered from zero so they stay contiguous and match row indexes.
             ' Example: after deleting ordinal 1 from 0,1,2,3, the list is renumbered 0,1,2.
@@ -289,14 +291,16 @@ Private m_InitialStartDate As Date
         ' have has ordinal of 1 higher then last ordinal
         ' days deadline date is that + days of last one
         Dim oNew As New clsDefaultJobStage
+        ' A job with no stages yet (a new default workflow) starts from a stage of its own, today.
+        Dim oLast As clsDefaultJobStage = If(Me.m_DefaultStages.Count > 0, Me.m_DefaultStages((Me.m_DefaultStages.Count - 1)), New clsDefaultJobStage With {.Ordinal = -1, .Service = Me.m_Service.ServiceRefNo})
         With oNew
-            .Ordinal = Me.m_DefaultStages((Me.m_DefaultStages.Count - 1)).Ordinal + 1
+            .Ordinal = oLast.Ordinal + 1
             .Days = 0
             .DeadLine = "New Workflow Stage"
             ' Example: if the last stage is due 10 March with 14 days, the new stage is due 24
             ' March.
-            .DeadlineDate = Me.m_DefaultStages((Me.m_DefaultStages.Count - 1)).DeadlineDate.AddDays(Me.m_DefaultStages((Me.m_DefaultStages.Count - 1)).Days)
-            .Service = Me.m_DefaultStages((Me.m_DefaultStages.Count - 1)).Service
+            .DeadlineDate = oLast.DeadlineDate.AddDays(oLast.Days)
+            .Service = oLast.Service
             ' This must match an item in the cbo_Type drop-down for the grid to show it.
             .Type = "Job Stage"
             .Staff = ClsUser.sUserName
@@ -312,6 +316,18 @@ Private m_InitialStartDate As Date
     End Sub
 
     Private Sub btn_Save_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save.Click
+        If Me.m_Service.ClientNo = 0 AndAlso Me.m_Task Is Nothing Then
+            ' No client: the job's default workflow (Options > Jobs and Workflow), stored as it stands.
+            For Each oStage As clsDefaultJobStage In Me.m_Removed
+                clsServiceManager.DeleteDefaultJobStageFromDatabase(oStage)
+            Next
+            For Each oStage As clsDefaultJobStage In Me.m_DefaultStages
+                oStage.Save()
+            Next
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+            Exit Sub
+        End If
         ' The stages are created before the service is marked started and saved.
         clsServiceManager.CreateInitialJobStagesAndTasks(Me.m_Service, Me.m_DefaultStages)
 
