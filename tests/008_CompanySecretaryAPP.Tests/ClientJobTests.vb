@@ -33,7 +33,7 @@ Public Class ClientJobTests
     ''' Runs the work while a timer hands the first dialog of the given type that shows to the steps; a failed step
     ''' closes the dialog and fails the test.
     ''' </summary>
-    Private Shared Sub WithDialog(Of T As Form)(steps As Action(Of T), work As Action)
+    Friend Shared Sub WithDialog(Of T As Form)(steps As Action(Of T), work As Action)
         Dim failed As Exception = Nothing
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()

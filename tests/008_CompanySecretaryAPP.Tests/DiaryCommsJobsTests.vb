@@ -1,0 +1,227 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' Issue 21: communications, the diary, links and jobs as ADMINISTRATOR runs them from the program's forms, on the
+''' database of StartAndDiaryTests (made from the shipped schema) with one company client, C001.
+''' </summary>
+Public Class DiaryCommsJobsTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+    Private ReadOnly m_Client As Long
+
+    Public Sub New()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, REPID) VALUES ('C001', 'Alpha Ltd', 'Company limited by shares', 'ADMINISTRATOR', 'Active', 0, 0, 'GUID-1')")
+        m_Client = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'C001'"))
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Email], [1Salutation]) VALUES (" & m_Client & ", 'info@alpha.example', 'Dear Alpha')")
+        ' As opening the client does.
+        General_SelectedClient.RefNo = m_Client
+        General_SelectedClient.RepID = "GUID-1"
+        General_SelectedClient.ClientName = "Alpha Ltd"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ' The diary and the job forms tell the main form to synchronise: the instance they made goes with the test.
+        CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        m_Data.Dispose()
+    End Sub
+
+    ''' <summary>Runs the work while a timer answers each message box with the given button and gives their texts.</summary>
+    Private Shared Function Answering(reply As String, work As Action) As List(Of String)
+        Dim asked As New List(Of String)
+        Using timer As New Timer With {.Interval = 150}
+            AddHandler timer.Tick, Sub() asked.AddRange(LoginJobTests.AnswerMessageBoxes(reply))
+            timer.Start()
+            work()
+        End Using
+        Return asked
+    End Function
+
+    ''' <summary>A new communication of the client's Communications tab, as FrmPersonMaintain's Add makes it.</summary>
+    Private Function ClientCommunicator(type As String) As frmCommunicationsCommunicator
+        Dim comm As absCommunication = clsCommunicationFactory.GetCommunication(type, False)
+        comm.InitialiseCommunication(m_Client, "C001", Date.Today, "Open", "Low", "Out")
+        comm.Staff = ClsUser.SystemUser.Code
+        comm.Dirty = False
+        Return New frmCommunicationsCommunicator With {.Communicator = New clsCommunicationCommunicator, .ClientID = "C001", .Client_No = m_Client, .Communication = comm}
+    End Function
+
+    ' Communications (items 1, 2): a letter saved from the client's tab is listed on the Communications tab with its
+    ' Open status; one added there with no client chosen shows the code's own error on Save and is not stored.
+    <Fact>
+    Public Sub LetterForTheClientIsListedAndOneWithNoClientIsRefused()
+        Using f As frmCommunicationsCommunicator = ClientCommunicator("Letter")
+            f.Show()
+            f.cbo_Subject.Text = "Engagement letter"
+            f.btn_Save.InvokeOnClick()
+        End Using
+        Dim refused As String = Nothing
+        Using list As New frmCommunicationsUser
+            list.Show()
+            Dim row As Janus.Windows.GridEX.GridEXRow = list.grd_Comms.GetRows().Single()
+            Assert.Equal({"Engagement letter", "Open"}, {row.Cells("Subject").Value, row.Cells("Status").Value})
+            Answering("No", Sub() ClientJobTests.WithDialog(Of frmCommunicationsCommunicator)(Sub(d)
+                                                                                                   d.cbo_Subject.Text = "No client"
+                                                                                                   d.btn_Save.InvokeOnClick()
+                                                                                                   refused = d.ep_Comms.GetError(d.cbo_ClientIDs)
+                                                                                                   d.btn_Close.InvokeOnClick()
+                                                                                               End Sub, Sub() list.DDLetter.InvokeOnClick()))
+        End Using
+        Assert.Equal("Please select at least one client.", refused)
+        Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM COMMUNICATIONS")))
+    End Sub
+
+    ' Communications (items 4, 5): an email sent to the client (through the Outlook stand-in) keeps its subject type on
+    ' the form and when saved again for its reminder, and the reminder's frmTask shows the email's subject.
+    <Fact>
+    Public Sub SentEmailKeepsItsSubjectTypeAndItsReminderShowsTheSubject()
+        Dim drop As String = Path.Combine(Path.GetTempPath(), "drop-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("MAIL_DROP_FOLDER", drop)
+        Dim reminder As String = Nothing
+        Try
+            Using f As frmCommunicationsCommunicator = ClientCommunicator("Email")
+                f.Show()
+                f.cbo_EmailAddress.Text = "info@alpha.example"
+                f.cbo_Subject.Text = "Year end"
+                f.cbo_SubjectType.SelectedIndex = 0
+                f.rtb_Memo.Text = "Your accounts are ready."
+                f.btn_Process.InvokeOnClick()
+                Assert.Equal("General", f.cbo_SubjectType.Text)
+                ClientJobTests.WithDialog(Of frmTask)(Sub(t)
+                                                          reminder = t.tb_Subject.Text
+                                                          t.btn_Save.PerformClick()
+                                                      End Sub, Sub() f.btn_Reminder.InvokeOnClick())
+            End Using
+            Assert.Single(Directory.GetFiles(drop, "*.eml"))
+        Finally
+            Environment.SetEnvironmentVariable("MAIL_DROP_FOLDER", Nothing)
+            If Directory.Exists(drop) Then Directory.Delete(drop, True)
+        End Try
+        Assert.Equal("Year end", reminder)
+        Assert.Equal("General", Dac.ExecuteDataTable("SELECT SUBJECTYPE FROM COMMUNICATIONS", Nothing).Rows(0)(0))
+        Assert.Equal("Year end", Dac.ExecuteDataTable("SELECT Deadline FROM Deadlines", Nothing).Rows(0)(0))
+    End Sub
+
+    ' Diary (item 7): a task deleted in the Diary tab, answered Yes, is gone when the diary reads its tasks again; the
+    ' Today panel's job reminders can't be deleted there either.
+    <Fact>
+    Public Sub TaskDeletedInTheDiaryStaysDeleted()
+        Dim saved As absTask = clsTaskManager.GetInstanceOf("Event")
+        saved.Deadline = "Call the bank"
+        saved.DeadlineDate = Date.Today.AddHours(9)
+        saved.Staff = ClsUser.sUserName
+        saved.Save(False)
+        Using diary As New frmTasks
+            diary.Show()
+            Dim task As Janus.Windows.Schedule.ScheduleAppointment = diary.shd_Tasks.Appointments.Single()
+            Assert.Single(Answering("Yes", Sub() diary.shd_Tasks.Appointments.Remove(task)))
+            diary.MergeData(clsTaskManager.GetTasksForUser())
+            Assert.Empty(diary.shd_Tasks.Appointments)
+        End Using
+    End Sub
+
+    ' Diary (item 8): an unscheduled job opened from the side panel (frmTaskUnassigned) and given a date is in the
+    ' diary at that date.
+    <Fact>
+    Public Sub UnscheduledJobTakesTheDateGiven()
+        Dim item As clsServiceItem = clsServiceManager.GetServiceItem("VAT", True)
+        clsServiceManager.AddNonLanviriaService(m_Client, "GUID-1", "2026", item)
+        Dim task As absTask = clsTaskManager.GetInstanceOf("Event")
+        task.Load(CLng(Dac.ExecScalar("SELECT RefNo FROM Deadlines")))
+        Dim given As Date = Date.Today.AddDays(3).AddHours(10)
+        Using f As New frmTaskUnassigned With {.Task = task, .ClientID = "C001", .ClientRefNo = m_Client, .ClientName = "Alpha Ltd"}
+            f.Show()
+            f.dtp_Start.Value = given
+            f.dtp_End.Value = given.AddMinutes(30)
+            f.btn_Save.PerformClick()
+        End Using
+        Dim saved As DataRow = Dac.ExecuteDataTable("SELECT DeadlineDate, Status FROM Deadlines", Nothing).Rows(0)
+        Assert.Equal(given, CDate(saved("DeadlineDate")))
+        Assert.Equal("In Progress", saved("Status"))
+    End Sub
+
+    ' Links (item 10): with no relationships set, the register's Add on the Links tab shows the code's own "You have no
+    ' relationships set"; with them, frmLink links the client with another, both ways round.
+    <Fact>
+    Public Sub LinkNeedsARelationshipAndIsStoredBothWays()
+        SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Surname) VALUES ('SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'Smith')")
+        Dim relationships As DataTable = Dac.ExecuteDataTable("SELECT Relationship, CounterAssociation FROM Relationship", Nothing)
+        Dac.ExecNonQuery("DELETE FROM Relationship")
+        PMDebugNationality = Utility.DoesNationalityTableExist
+        fClientManager = New CMCoordinator(PMDebugVersion, PMDebugNationality)
+        Dim asked As List(Of String)
+        Using list As New frm_Client
+            list.Show()
+            list.SetFormForLoggedInUser()
+            list.dg_Clients.Row = list.dg_Clients.GetRows().ToList().FindIndex(Function(r) CStr(r.Cells("Name").Value) = "Alpha Ltd")
+            asked = ClientOpenJobTests.WithRegister("OK", Sub(r)
+                                                              r.TAB_CombinedRegister.SelectedTab = r.tp_Links
+                                                              ' A link dialog opened without relationships is closed, and the test fails on the message.
+                                                              ClientJobTests.WithDialog(Of frmLink)(Sub(l) l.Close(), Sub() r.rbtn_Add.InvokeOnClick())
+                                                              r.bt_Close.InvokeOnClick()
+                                                          End Sub, AddressOf list.OpenTheClient)
+        End Using
+        Assert.Single(asked)
+
+        For Each r As DataRow In relationships.Rows
+            Dac.ExecNonQuery("INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('" & CStr(r(0)) & "', '" & CStr(r(1)) & "', 0)")
+        Next
+        Using f As New frmLink With {.ClientRefNo = m_Client, .ClientID = "C001", .ClientName = "Alpha Ltd"}
+            f.Show()
+            ClientJobTests.WithDialog(Of FrmSelection)(Sub(d)
+                                                           GridClicks.ClickCell(d.GRDSelection, d.GRDSelection.GetRows().ToList().FindIndex(Function(x) CStr(x.Cells("Client ID").Value) = "SMI01"), 0, {&H201, &H202})
+                                                           d.bt_Select.PerformClick()
+                                                       End Sub, Sub() f.btn_SearchClients.PerformClick())
+            f.cbo_Relationships.SelectedIndex = clsOptionsManager.GetSingleSidedRelationships().FindIndex(Function(x) x.Name = "Director")
+            f.btn_Save.PerformClick()
+        End Using
+        Assert.Equal({"Company", "Director"}, Dac.ExecuteDataTable("SELECT DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    ' Jobs (item 13 and the practice's own jobs of item 12): a job added in Options > Jobs and Workflow gets its default
+    ' workflow in frmWorkflow; given to the client from the register's menu and started now, the job has those stages.
+    <Fact>
+    Public Sub PracticeJobStartsWithTheStagesOfItsDefaultWorkflow()
+        Using jobs As New frmServices
+            jobs.Show()
+            ClientJobTests.WithDialog(Of frmNewService)(Sub(d)
+                                                            d.tb_ServiceName.Text = "Bookkeeping"
+                                                            d.OK_Button.PerformClick()
+                                                        End Sub, Sub() jobs.btn_Add.PerformClick())
+            ClientJobTests.WithDialog(Of frmWorkflow)(Sub(d)
+                                                          d.btn_Add.PerformClick()
+                                                          d.btn_Add.PerformClick()
+                                                          d.btn_Save.PerformClick()
+                                                      End Sub, Sub() jobs.btn_Edit.PerformClick())
+        End Using
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmNonLanviria)(Sub(d) d.btn_Save.PerformClick(),
+                                                         Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("Bookkeeping", False)))
+        End Using
+        Dim job As clsService = clsServiceManager.GetServicesForClient(m_Client).Single()
+        Assert.Equal(2, clsServiceManager.GetServiceJobStagesForClient(job).Count)
+    End Sub
+
+    ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
+    ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
+    <Fact>
+    Public Sub VatJobNeedsItsLicenceAndStartsWithItsStages()
+        Dim vat As clsServiceItem = clsServiceManager.GetServiceItem("VAT", True)
+        Using register As New frm_CombRegister
+            Assert.Single(Answering("OK", Sub() modServices.AddService(register, Nothing, vat)))
+            Assert.Empty(clsServiceManager.GetServicesForClient(m_Client))
+            Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], [Number], [Product]) VALUES (-1, 5, 19)")
+            Dac.ExecNonQuery("INSERT INTO DefaultDeadline (Deadline, Service, Days, [Type], Staff, DateKey) VALUES ('Quarter return', " & vat.RefNo & ", 0, 'Job Stage', 'Administrator', 0)")
+            ClientJobTests.WithDialog(Of frmVAT)(Sub(d) d.btn_Save.PerformClick(), Sub() modServices.AddService(register, Nothing, vat))
+        End Using
+        Dim job As clsService = clsServiceManager.GetServicesForClient(m_Client).Single()
+        Assert.Equal("VAT", job.Name)
+        Assert.Equal("Quarter return", clsServiceManager.GetServiceJobStagesForClient(job).Single().Deadline)
+    End Sub
+
+End Class
