@@ -21,7 +21,7 @@ Public Class JanusFormTests
     ''' Runs the work while a timer closes each dialog of the given type (whose type name holds kind, if given) that
     ''' opens, or hands it to the answer, and tells how many did.
     ''' </summary>
-    Private Shared Function CloseDialogs(Of T As Form)(work As Action, Optional kind As String = "", Optional answer As Action(Of T) = Nothing) As Integer
+    Friend Shared Function CloseDialogs(Of T As Form)(work As Action, Optional kind As String = "", Optional answer As Action(Of T) = Nothing) As Integer
         Dim closed As Integer
         Using closer As New Timer With {.Interval = 100}
             AddHandler closer.Tick, Sub()
@@ -78,7 +78,7 @@ Public Class JanusFormTests
         Return main
     End Function
 
-    Private Shared Function RibbonItems(main As MDIMain, strip As String) As List(Of ToolStripItem)
+    Friend Shared Function RibbonItems(main As MDIMain, strip As String) As List(Of ToolStripItem)
         Application.DoEvents()
         Return main.Ribbon1.Controls.OfType(Of ToolStrip).Single(Function(s) s.Name = strip).Items.Cast(Of ToolStripItem).ToList()
     End Function

@@ -1,0 +1,121 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' Timesheets, billing and reports of the main program through their forms, on the database of StartAndDiaryTests
+''' (ADMINISTRATOR logged in).
+''' </summary>
+Public Class TimesheetBillingReportTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+
+    Public Sub New()
+        ' As the log-in makes it.
+        ModGlobal.fClientManager = New ClientManager_BLL.CMCoordinator(ModGlobal.PMDebugVersion, ModGlobal.PMDebugNationality)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Data.Dispose()
+    End Sub
+
+    ''' <summary>Answers a message box with its button of that text.</summary>
+    Private Shared Sub Answer(box As Form, button As String)
+        box.Controls.OfType(Of Button).Single(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+    End Sub
+
+    ' A final bill for a client's passed time, confirmed from its WIP tab, is listed in the session's bills, which have
+    ' the room of the Bill Details tab below the bill's fields.
+    <Fact>
+    Public Sub ConfirmedFinalBillIsListedInTheSessionBills()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [Status]) VALUES (9, 'C009', 'Acme Ltd', 'Active')")
+        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (ClientNo, charge, confirm, billeref, datesheet, totalamount) VALUES (9, -1, -1, '0', #2024-05-01#, 150)")
+        Using f As New frmBillingView
+            f.Show()
+            f.tb_Client.Text = "C009"
+            Dim enter As MethodInfo = GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+            JanusFormTests.CloseDialogs(Of frmInvoiceSelect)(Sub() enter.Invoke(f.tb_Client, {New PreviewKeyDownEventArgs(Keys.Enter)}), "",
+                                                             Sub(d)
+                                                                 d.rb_FinalBill.Checked = True
+                                                                 d.btn_OK.PerformClick()
+                                                             End Sub)
+            f.tb_BillTotal.Text = "200"
+            f.bt_Next.PerformClick()
+            Assert.Equal(1, JanusFormTests.CloseDialogs(Of Form)(AddressOf f.bt_ConfirmFinal.PerformClick, "MessageBox", Sub(d) Answer(d, "Yes")))
+
+            Dim bill As ClientManager_BLL.Invoice = DirectCast(f.grdInvoices.GetRows().Single().DataRow, ClientManager_BLL.Invoice)
+            Assert.Equal(200.0, bill.FinalBill)
+            Assert.Equal(150.0, bill.TimesheetTotal)
+            Assert.True(f.grdInvoices.Height > 100, "session bills " & f.grdInvoices.Height & " pixels high")
+        End Using
+        Assert.Equal(200.0, CDbl(Dac.ExecScalar("SELECT finalbill FROM InvoiceHeader WHERE clientrefno = 9")))
+    End Sub
+
+    ' A report exported to PDF with a password (Output Report, Export PDF) leaves a zip in the chosen folder that holds
+    ' the report's PDF, opened with the key the program makes of the password; the PDF itself is gone.
+    <Fact>
+    Public Sub PasswordExportLeavesAZipHoldingThePdf()
+        Dim folder As String = Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF")
+        ' The report path the start sets, at the blank reports it copies there.
+        Dim paths As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths")
+        Dim oldReportPath As Object = paths.GetValue("ReportPath")
+        paths.SetValue("ReportPath", Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
+        ' The zip program is run from the program's own folder, here the test host's: it is put there for the test.
+        Dim programFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
+        Dim added As New List(Of String)
+        For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll"}
+            If Not File.Exists(Path.Combine(programFolder, name)) Then
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(programFolder, name))
+                added.Add(Path.Combine(programFolder, name))
+            End If
+        Next
+        Try
+            Dim main As MDIMain = JanusFormTests.ShowMain()
+            Try
+                JanusFormTests.RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
+                Dim f As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
+                ' A click on Client Summary: Mono's tree tells of the click on the node, then selects it.
+                Dim clientSummary As TreeNode = f.tvReports.Nodes(0).Nodes(0)
+                GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.tvReports, {New TreeNodeMouseClickEventArgs(clientSummary, MouseButtons.Left, 1, 0, 0)})
+                f.tvReports.SelectedNode = clientSummary
+                f.btn_ShowReport.PerformClick()
+                f.mnu1.Show(f, Drawing.Point.Empty)
+                Dim export As ToolStripItem = f.mnu1.Items.Cast(Of ToolStripItem).Single(Function(i) i.Tag Is f.cmd_Export2)
+                Dim pdfOptions = Sub(d As frmPDFExport)
+                                     d.tb_Location.Text = folder
+                                     d.chk_Secure.Checked = True
+                                     d.tb_NewPassword.Text = "Secret1"
+                                     d.tb_ConfirmPassword.Text = "Secret1"
+                                     d.OK_Button.PerformClick()
+                                 End Sub
+                Dim saved As Integer
+                JanusFormTests.CloseDialogs(Of frmExportOption)(Sub() JanusFormTests.CloseDialogs(Of frmPDFExport)(Sub() saved = JanusFormTests.CloseDialogs(Of Form)(AddressOf export.PerformClick, "MessageBox"), "", pdfOptions), "", Sub(d) d.btn_OK.PerformClick())
+                Assert.Equal(1, saved)
+            Finally
+                main.Dispose()
+                CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            End Try
+            Assert.Empty(Directory.GetFiles(folder, "*.pdf"))
+            Dim key As String = Nothing
+            Assert.True(ClientManager_BLL.clsEncryptor.EncryptRijndael("Secret1", key))
+            Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(Directory.GetFiles(folder, "ClientSummary*.zip").Single()) With {.Password = key}
+                Dim entry As ICSharpCode.SharpZipLib.Zip.ZipEntry = zip.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Single()
+                Assert.True(entry.IsCrypted)
+                Assert.EndsWith(".pdf", entry.Name)
+                Using reader As New StreamReader(zip.GetInputStream(entry))
+                    Dim pdf As String = reader.ReadToEnd()
+                    Assert.StartsWith("%PDF", pdf)
+                    Assert.Contains("clientsummary_practicemanager_allclients", pdf)
+                End Using
+            End Using
+        Finally
+            added.ForEach(AddressOf File.Delete)
+            If oldReportPath Is Nothing Then paths.DeleteValue("ReportPath") Else paths.SetValue("ReportPath", oldReportPath)
+            paths.Close()
+        End Try
+    End Sub
+
+End Class
