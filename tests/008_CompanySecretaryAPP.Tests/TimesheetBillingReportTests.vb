@@ -22,11 +22,6 @@ Public Class TimesheetBillingReportTests
         m_Data.Dispose()
     End Sub
 
-    ''' <summary>Answers a message box with its button of that text.</summary>
-    Private Shared Sub Answer(box As Form, button As String)
-        box.Controls.OfType(Of Button).Single(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-    End Sub
-
     ' A final bill for a client's passed time, confirmed from its WIP tab, is listed in the session's bills, which have
     ' the room of the Bill Details tab below the bill's fields.
     <Fact>
@@ -44,7 +39,7 @@ Public Class TimesheetBillingReportTests
                                                              End Sub)
             f.tb_BillTotal.Text = "200"
             f.bt_Next.PerformClick()
-            Assert.Equal(1, JanusFormTests.CloseDialogs(Of Form)(AddressOf f.bt_ConfirmFinal.PerformClick, "MessageBox", Sub(d) Answer(d, "Yes")))
+            Assert.Equal(1, JanusFormTests.CloseDialogs(Of Form)(AddressOf f.bt_ConfirmFinal.PerformClick, "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes")))
 
             Dim bill As ClientManager_BLL.Invoice = DirectCast(f.grdInvoices.GetRows().Single().DataRow, ClientManager_BLL.Invoice)
             Assert.Equal(200.0, bill.FinalBill)
