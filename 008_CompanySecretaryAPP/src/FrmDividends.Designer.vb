@@ -306,7 +306,7 @@ Partial Class FrmDividends
         Me.cbexDatePaid.DropDownCalendar.VisualStyle = CType(1, Janus.Windows.CalendarCombo.VisualStyle)
         Me.cbexDatePaid.IsNullDate = True
         Me.cbexDatePaid.Location = New System.Drawing.Point(408, 296)
-        Me.cbexDatePaid.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cbexDatePaid.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cbexDatePaid.MinDate = New Date(2000, 2, 1, 0, 0, 0, 0)
         Me.cbexDatePaid.Name = "cbexDatePaid"
         Me.cbexDatePaid.Nullable = True
@@ -376,7 +376,7 @@ Partial Class FrmDividends
         Me.cbDate.DropDownCalendar.VisualStyle = CType(1, Janus.Windows.CalendarCombo.VisualStyle)
         Me.cbDate.IsNullDate = True
         Me.cbDate.Location = New System.Drawing.Point(408, 188)
-        Me.cbDate.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cbDate.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cbDate.MinDate = New Date(2000, 2, 1, 0, 0, 0, 0)
         Me.cbDate.Name = "cbDate"
         Me.cbDate.Nullable = True

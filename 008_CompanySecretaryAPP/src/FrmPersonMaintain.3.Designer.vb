@@ -1005,7 +1005,7 @@ Partial Class FrmPersonMaintain
         Me.cdateLeft.DropDownCalendar.VisualStyle = Janus.Windows.CalendarCombo.VisualStyle.Office2007
         Me.cdateLeft.IsNullDate = True
         Me.cdateLeft.Location = New System.Drawing.Point(157, 92)
-        Me.cdateLeft.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cdateLeft.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cdateLeft.MinDate = New Date(1950, 1, 1, 0, 0, 0, 0)
         Me.cdateLeft.Name = "cdateLeft"
         Me.cdateLeft.Nullable = True
@@ -1025,7 +1025,7 @@ Partial Class FrmPersonMaintain
         Me.OnlineMandatory.SetIconPadding(Me.cDateAppointed, 5)
         Me.cDateAppointed.IsNullDate = True
         Me.cDateAppointed.Location = New System.Drawing.Point(157, 62)
-        Me.cDateAppointed.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cDateAppointed.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cDateAppointed.MinDate = New Date(1870, 2, 1, 0, 0, 0, 0)
         Me.cDateAppointed.Name = "cDateAppointed"
         Me.cDateAppointed.Nullable = True

@@ -448,7 +448,7 @@ Partial Class FrmPersonMaintain
         Me.cc_ConditionsFrom.DropDownCalendar.VisualStyle = Janus.Windows.CalendarCombo.VisualStyle.Office2010
         Me.cc_ConditionsFrom.IsNullDate = True
         Me.cc_ConditionsFrom.Location = New System.Drawing.Point(152, 217)
-        Me.cc_ConditionsFrom.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cc_ConditionsFrom.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cc_ConditionsFrom.MinDate = New Date(2000, 2, 1, 0, 0, 0, 0)
         Me.cc_ConditionsFrom.Name = "cc_ConditionsFrom"
         Me.cc_ConditionsFrom.Nullable = True
@@ -655,7 +655,7 @@ Partial Class FrmPersonMaintain
         Me.cc_PSCTo.DropDownCalendar.VisualStyle = Janus.Windows.CalendarCombo.VisualStyle.Office2010
         Me.cc_PSCTo.IsNullDate = True
         Me.cc_PSCTo.Location = New System.Drawing.Point(157, 77)
-        Me.cc_PSCTo.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cc_PSCTo.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cc_PSCTo.MinDate = New Date(2000, 2, 1, 0, 0, 0, 0)
         Me.cc_PSCTo.Name = "cc_PSCTo"
         Me.cc_PSCTo.Nullable = True
@@ -675,7 +675,7 @@ Partial Class FrmPersonMaintain
         Me.OnlineMandatory.SetIconPadding(Me.cc_PSCFrom, 5)
         Me.cc_PSCFrom.IsNullDate = True
         Me.cc_PSCFrom.Location = New System.Drawing.Point(157, 47)
-        Me.cc_PSCFrom.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cc_PSCFrom.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cc_PSCFrom.MinDate = New Date(1870, 2, 1, 0, 0, 0, 0)
         Me.cc_PSCFrom.Name = "cc_PSCFrom"
         Me.cc_PSCFrom.Nullable = True

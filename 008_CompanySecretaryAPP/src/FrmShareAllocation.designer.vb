@@ -177,7 +177,7 @@ Partial Class FrmShareAllocation
         '
         Me.cbDatePaid.IsNullDate = True
         Me.cbDatePaid.Location = New System.Drawing.Point(168, 142)
-        Me.cbDatePaid.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cbDatePaid.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cbDatePaid.MinDate = New Date(1900, 2, 1, 0, 0, 0, 0)
         Me.cbDatePaid.Name = "cbDatePaid"
         Me.cbDatePaid.Nullable = True
@@ -300,7 +300,7 @@ Partial Class FrmShareAllocation
         '
         Me.cbDate.IsNullDate = True
         Me.cbDate.Location = New System.Drawing.Point(18, 142)
-        Me.cbDate.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.cbDate.MaxDate = New Date(9998, 12, 31, 0, 0, 0, 0)
         Me.cbDate.MinDate = New Date(1900, 2, 1, 0, 0, 0, 0)
         Me.cbDate.Name = "cbDate"
         Me.cbDate.Nullable = True

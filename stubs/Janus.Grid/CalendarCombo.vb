@@ -104,7 +104,18 @@ Namespace Janus.Windows.CalendarCombo
         Public Property NullButtonText As String = "None"
         Public Property TodayButtonText As String = "Today"
         Public Property ShowTodayButton As Boolean = True
+        Private mNullValue As Object
+
+        ''' <summary>The callers set it True for a box that holds no date.</summary>
         Public Property NullValue As Object
+            Get
+                Return mNullValue
+            End Get
+            Set(value As Object)
+                mNullValue = value
+                If TypeOf value Is Boolean AndAlso CBool(value) Then IsNullDate = True
+            End Set
+        End Property
         Public Property [ReadOnly] As Boolean
         Public Property UseCompatibleTextRendering As Boolean
         Public ReadOnly Property DropDownCalendar As New DropDownCalendar
@@ -147,7 +158,10 @@ Namespace Janus.Windows.CalendarCombo
                 Return mPicker.MinDate
             End Get
             Set(value As Date)
+                ' The picker moves its date into the range: a box with no date keeps none.
+                mLoading = True
                 mPicker.MinDate = If(value < DateTimePicker.MinimumDateTime, DateTimePicker.MinimumDateTime, value)
+                mLoading = False
             End Set
         End Property
 
@@ -156,7 +170,9 @@ Namespace Janus.Windows.CalendarCombo
                 Return mPicker.MaxDate
             End Get
             Set(value As Date)
+                mLoading = True
                 mPicker.MaxDate = If(value > DateTimePicker.MaximumDateTime, DateTimePicker.MaximumDateTime, value)
+                mLoading = False
             End Set
         End Property
 

@@ -1,0 +1,200 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' The company register's jobs (issue 23) as ADMINISTRATOR runs them: a company added from frm_Client's list, its
+''' register (frm_CombRegister) and the dialogs it opens (FrmSelection, FrmPersonMaintain ...), on the database of
+''' StartAndDiaryTests with a Company Secretarial licence row.
+''' </summary>
+Public Class RegisterJobTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+    Private ReadOnly m_List As New frm_Client
+    Private ReadOnly m_Licence As stuLicense = COSEC_License
+
+    Public Sub New()
+        SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        ' The test's own Company Secretarial licence row, as ClsRegistration.GetRegistrationPeriod reads it, and
+        ' the licence as MDIMain.checkregistrationdetails takes it at the start.
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], ExpDate, [Number], [Product], regdate, [Serial]) VALUES (-1, '" & Date.Today.AddYears(1).ToString("yyyy-MM-dd") & " 00:00:00', 50, 23, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'TEST-23')")
+        Dim reg As New ClsRegistration
+        reg.GetRegistrationPeriod(23)
+        COSEC_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
+        ' A product's service item beside Company Secretarial: the register shows its company-secretarial tabs
+        ' while one is left to add (the shipped look-up rows are issue 18's).
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], WarnDays) VALUES ('VAT', -1, 2, 14)")
+        PMDebugNationality = Utility.DoesNationalityTableExist
+        fClientManager = New CMCoordinator(PMDebugVersion, PMDebugNationality)
+        m_List.Show()
+        m_List.SetFormForLoggedInUser()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_List.Dispose()
+        COSEC_License = m_Licence
+        m_Data.Dispose()
+    End Sub
+
+#Region "Driving the dialogs"
+    ''' <summary>A step: what is done in the next form of its type that shows, once it has loaded.</summary>
+    Private Class DialogStep
+        Public FormType As Type
+        Public Act As Action(Of Form)
+    End Class
+
+    Private Shared Function InForm(Of T As Form)(act As Action(Of T)) As DialogStep
+        Return New DialogStep With {.FormType = GetType(T), .Act = Sub(f) act(DirectCast(f, T))}
+    End Function
+
+    ''' <summary>
+    ''' Runs the work while a timer hands each form, as it shows and has loaded, to the next step and answers each
+    ''' message box with the reply given for a part of its text (else No); gives the message boxes' texts. Mono's
+    ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
+    ''' first. A step that fails hides its form and fails the test.
+    ''' </summary>
+    Private Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim pending As New Queue(Of DialogStep)(steps)
+        Dim done As New HashSet(Of Form)
+        Dim seen As New Dictionary(Of Form, Integer)
+        Dim timers As New List(Of Timer)
+        Dim failed As Exception = Nothing
+        Dim tick As EventHandler = Nothing
+        Dim arm As Action = Sub()
+                                Dim t As New Timer With {.Interval = 150}
+                                AddHandler t.Tick, tick
+                                timers.Add(t)
+                                t.Start()
+                            End Sub
+        tick = Sub(sender, e)
+                   If sender IsNot timers.Last() Then Return
+                   For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
+                       ' Mono's message box draws its text, which it keeps in a field.
+                       Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                       asked.Add(text)
+                       LoginJobTests.AnswerMessageBoxes(If(replies.Where(Function(r) text.Contains(r.Key)).Select(Function(r) r.Value).FirstOrDefault(), "No"))
+                   Next
+                   If pending.Count = 0 Then Return
+                   Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x))
+                   If f Is Nothing Then Return
+                   seen(f) = If(seen.ContainsKey(f), seen(f), 0) + 1
+                   If seen(f) < 4 Then Return
+                   done.Add(f)
+                   Dim s As DialogStep = pending.Dequeue()
+                   Dim mine As Timer = DirectCast(sender, Timer)
+                   arm()
+                   Try
+                       s.Act(f)
+                   Catch ex As Exception
+                       If failed Is Nothing Then failed = ex
+                       f.Hide()
+                   End Try
+                   ' Back at this timer's level: the one started for the step's dialogs goes.
+                   Dim inner As Timer = timers(timers.IndexOf(mine) + 1)
+                   inner.Dispose()
+                   timers.Remove(inner)
+               End Sub
+        arm()
+        Try
+            work()
+        Finally
+            timers.ForEach(Sub(t) t.Dispose())
+        End Try
+        If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.ToString())
+        Assert.Empty(pending)
+        Return asked
+    End Function
+
+    Private Shared Function Replies(ParamArray pairs As String()) As Dictionary(Of String, String)
+        Dim d As New Dictionary(Of String, String)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            d(pairs(i)) = pairs(i + 1)
+        Next
+        Return d
+    End Function
+
+    ''' <summary>A register tab shown as the user picks it.</summary>
+    Private Shared Sub ShowTab(f As frm_CombRegister, page As Janus.Windows.UI.Tab.UITabPage)
+        f.TAB_CombinedRegister.SelectedTab = page
+        Application.DoEvents()
+    End Sub
+#End Region
+
+    ''' <summary>Steps that add a company limited by shares from the list, with its Company Secretarial job started, and leave its register open for the next steps.</summary>
+    Private Function AddCompany(name As String, register As Action(Of frm_CombRegister), ParamArray more As DialogStep()) As List(Of String)
+        Dim steps As New List(Of DialogStep) From {
+            InForm(Of frm_CombRegister)(Sub(f)
+                                            f.tb_CompanyName.Text = name
+                                            f.tb_Premise.Text = "2 Low Road"
+                                            f.tb_PostTown.Text = "York"
+                                            f.rbtn_Save.InvokeOnClick()
+                                            register(f)
+                                            f.Close()
+                                        End Sub),
+            InForm(Of frmCoSec)(Sub(f) f.btn_Save.PerformClick())}
+        steps.AddRange(more)
+        Return Driving(Replies("Company Secretarial service", "Yes"), Sub() m_List.dd_CreateCoShares.InvokeOnClick(), steps.ToArray())
+    End Function
+
+    ''' <summary>Steps that add a new person through FrmSelection's button and FrmPersonMaintain: the person, then the role's details, each saved.</summary>
+    Private Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
+        Return {InForm(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+                InForm(Of FrmPersonMaintain)(Sub(f)
+                                                 f.MTitle.Value = "Mr"
+                                                 f.cboGender.Text = "Male"
+                                                 f.tb_Forenames.Text = forename
+                                                 f.tb_Surname.Text = surname
+                                                 f.tb_Premise.Text = "1 High Street"
+                                                 f.tb_Town.Text = "Leeds"
+                                                 f.MCountryCombo.SelectedIndex = 0
+                                                 f.tb_DefaultOccupation.Text = "Builder"
+                                                 f.tb_DefaultOfficerForename.Text = forename
+                                                 f.tb_DefaultOfficerSurname.Text = surname
+                                                 f.rbtn_Save.InvokeOnClick()
+                                                 role(f)
+                                                 f.rbtn_Save.InvokeOnClick()
+                                                 f.btn_Close.InvokeOnClick()
+                                             End Sub)}
+    End Function
+
+    Private Shared Sub Director(f As FrmPersonMaintain)
+        f.rb_Is_Director.Checked = True
+        f.cDateAppointed.Value = Date.Today
+        f.cb_ConsentToAct.Checked = True
+    End Sub
+
+    ' Officers: two directors appointed today through the register's Add are listed with that date, not resigned,
+    ' also after one is opened again with Edit and saved.
+    <Fact>
+    Public Sub TwoDirectorsAppointedTodayAreListedNotResigned()
+        Dim listed As List(Of Janus.Windows.GridEX.GridEXRow) = Nothing
+        Dim steps As New List(Of DialogStep)
+        steps.AddRange(NewPerson("John", "Smith", AddressOf Director))
+        steps.AddRange(NewPerson("Anne", "Jones", AddressOf Director))
+        steps.Add(InForm(Of FrmPersonMaintain)(Sub(f)
+                                                   f.tb_OfficerOccupation.Text = "Director"
+                                                   f.rbtn_Save.InvokeOnClick()
+                                                   f.btn_Close.InvokeOnClick()
+                                               End Sub))
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                  ShowTab(f, f.tp_Officers)
+                                                  f.rbtn_Add.InvokeOnClick()
+                                                  f.rbtn_Add.InvokeOnClick()
+                                                  f.GrdOfficers.Row = 0
+                                                  f.rbtn_Edit.InvokeOnClick()
+                                                  listed = f.GrdOfficers.GetRows().ToList()
+                                              End Sub, steps.ToArray())
+        Assert.Equal({"Mr John Smith", "Mr Anne Jones"}, listed.Select(Function(r) CStr(r.Cells("PersonName").Value)))
+        Dim officers As DataTable = Dac.ExecuteDataTable("SELECT DateAppointed, DateResigned, Occupation FROM CVOfficers ORDER BY CVOfficerID", Nothing)
+        Assert.Equal("Director", officers.Rows(0)("Occupation"))
+        Assert.All(officers.Rows.Cast(Of DataRow), Sub(r)
+                                                        Assert.Equal(Date.Today, CDate(r("DateAppointed")).Date)
+                                                        Assert.True(IsDBNull(r("DateResigned")))
+                                                    End Sub)
+    End Sub
+
+End Class
