@@ -32,7 +32,7 @@ Public Class frm_SIC
         'Make the cells fit to the screen and style
         Try
             With dg_SIC
-                .Columns("Id").Visible = False
+                .Columns("ID").Visible = False
                 .RowHeadersVisible = False
                 .BackgroundColor = Color.White
                 .AllowUserToAddRows = False
