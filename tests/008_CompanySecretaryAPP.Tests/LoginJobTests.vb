@@ -100,18 +100,25 @@ Public Class LoginJobTests
     ' J2: the staff list shows a user it has just added (the users list it reads is kept between reads).
     <Fact>
     Public Sub StaffListShowsTheUserItAdds()
-        Dim entries As New Queue(Of String)({"JSMITH", "Jane Smith"})
-        Using f As New frmUserList, typist As New Timer With {.Interval = 100}
+        Using f As New frmUserList
+            f.Show()
+            AddStaffMember(f, "JSMITH", "Jane Smith")
+            Assert.Contains("Jane Smith", f.lstDisplay.Items.Cast(Of Object).Select(Function(x) f.lstDisplay.GetItemText(x)))
+        End Using
+    End Sub
+
+    ''' <summary>Adds a staff member as the user does: the staff list's Add, then the code and the name typed into its value dialogs.</summary>
+    Friend Shared Sub AddStaffMember(f As frmUserList, code As String, name As String)
+        Dim entries As New Queue(Of String)({code, name})
+        Using typist As New Timer With {.Interval = 100}
             AddHandler typist.Tick, Sub()
                                         For Each d As frmValueDialog In Application.OpenForms.OfType(Of frmValueDialog).ToList()
                                             d.tb_Value.Text = entries.Dequeue()
                                             d.btn_OK.PerformClick()
                                         Next
                                     End Sub
-            f.Show()
             typist.Start()
             f.btn_Add.PerformClick()
-            Assert.Contains("Jane Smith", f.lstDisplay.Items.Cast(Of Object).Select(Function(x) f.lstDisplay.GetItemText(x)))
         End Using
     End Sub
 
