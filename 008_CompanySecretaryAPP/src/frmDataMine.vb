@@ -842,6 +842,7 @@ Public Class frmDataMine
 
             .ShowDialog()
         End With
+        frmCommc.Dispose()
 
     End Function
 #End Region
