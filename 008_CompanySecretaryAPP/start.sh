@@ -49,7 +49,8 @@ make_db "$SCHEMA/CHHistory.sql" "$DATA/ORGFILES/Chhistory.mdb"
 
 # Registry values the code reads (HKCU\Software\VB and VBA Program Settings\<app>\<section>), written
 # through Mono's own registry (~/.mono/registry). Mono matches value names by case, so each name is
-# written in every case the code reads it in.
+# written in every case the code reads it in. The folders Options can change (a line ending in ?) are written only
+# where they are missing, as the installer leaves them.
 VB='Software\VB and VBA Program Settings'
 {
     for n in DataPath Datapath datapath dataPath; do
@@ -61,15 +62,15 @@ VB='Software\VB and VBA Program Settings'
     for n in DBPATH DBPath dbpath; do
         printf '%s\t%s\t%s\n' "$VB\\CH FILER\\Paths" "$n" "$DATA/CHFiler"
     done
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
     printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" exepath "$EXEDIR/"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
-} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
+} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 4, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); if (p.Length < 4 || k.GetValue(p[1]) == null) k.SetValue(p[1], p[2]); k.Close(); }'
 
 # The other products' databases that the program opens (Accounts Production, Tax, Corporation Tax), each in its own
 # folder with the registry value that points at it, as their installers leave them; each made from its schema where
