@@ -26,7 +26,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
         /// A data folder with no install history, holding CM+\ClientDB09A.mdb made from the main program's schema with
         /// one Config row.
         /// </summary>
-        private static string NewDataDir(string userId)
+        internal static string NewDataDir(string userId)
         {
             var dataDir = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(Path.Combine(dataDir, "CM+"));
@@ -38,7 +38,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
                 {
                     command.ExecuteNonQuery();
                 }
-                using (var command = new SqliteCommand("INSERT INTO Config (UserID) VALUES (@id)", connection))
+                using (var command = new SqliteCommand("UPDATE Config SET UserID = @id", connection))
                 {
                     command.Parameters.AddWithValue("@id", userId);
                     command.ExecuteNonQuery();
