@@ -1,9 +1,11 @@
 ' Stand-in for the Janus Windows Forms grid (Janus.Windows.GridEX.GridEX), written from the callers in this
 ' repository. It shows its rows through a Windows Forms DataGridView in virtual mode and keeps its own row list:
 ' it binds to a DataTable, DataView, DataSet with DataMember, or a list; filters and sorts the rows by its table's
-' FilterCondition and SortKeys (a click on a header sorts); edits write straight back to the bound items; it keeps
-' each row's check state (the ActAsSelector column) and the values of unbound columns; and it raises the events the
-' callers handle. Look-only settings (styles, themes, group settings) keep their value.
+' FilterCondition and SortKeys (a click on a header sorts); edits write straight back to the bound items and are
+' committed as a row (UpdatingRecord, RecordUpdated) when the row is left; a new record is a row of its own until it
+' is committed (AddingRecord, RecordAdded); it keeps each row's check state (the ActAsSelector column) and the values
+' of unbound columns; and it raises the events the callers handle. Look-only settings (styles, themes, group
+' settings) keep their value.
 
 Namespace Janus.Windows.GridEX
 
@@ -31,6 +33,14 @@ Namespace Janus.Windows.GridEX
         Private mDesignTimeLayout As GridEXLayout
         Private mCurrentLayout As GridEXLayout
         Private ReadOnly mBindingList As New List(Of IBindingList)
+        ''' <summary>The new record row (MoveToNewRecord), shown after the records until it is committed.</summary>
+        Private mNewRow As GridEXRow
+        ''' <summary>The row with edits not yet committed (a record or the new row), and the record's values before them.</summary>
+        Private mEditRow As GridEXRow
+        Private ReadOnly mOriginals As New Dictionary(Of GridEXColumn, Object)
+        Private mCommitting As Boolean
+        ''' <summary>Counts the builds of the shown rows (a commit whose handlers rebuilt them ends the move that caused it).</summary>
+        Private mViewBuilds As Integer
 
         Public Sub New()
             View = New GridView(Me)
@@ -99,7 +109,6 @@ Namespace Janus.Windows.GridEX
         Public ReadOnly Property HeaderFormatStyle As New GridEXFormatStyle
         Public Property SaveSettings As Boolean
         Public Property SettingsKey As String = ""
-        Public Property ScrollBars As ScrollBars = ScrollBars.Automatic
         Public Property TabKeyBehavior As TabKeyBehavior = TabKeyBehavior.ControlNavigation
         Public Property TableHeaders As InheritableBoolean = InheritableBoolean.Default
         Public Property ThemedAreas As ThemedArea = ThemedArea.All
@@ -129,6 +138,19 @@ Namespace Janus.Windows.GridEX
         Private mAllowEdit As InheritableBoolean = InheritableBoolean.Default
 
         Public Property AllowDelete As InheritableBoolean = InheritableBoolean.False
+
+        ''' <summary>The scroll bars the view may show (Automatic: either, as needed). None also stops Mono's view from
+        ''' showing and hiding its scroll bars at each painting of a grid whose columns fill it.</summary>
+        Public Property ScrollBars As ScrollBars
+            Get
+                Return mScrollBars
+            End Get
+            Set(value As ScrollBars)
+                mScrollBars = value
+                View.ScrollBars = If(value = ScrollBars.Automatic, Global.System.Windows.Forms.ScrollBars.Both, CType(value, Global.System.Windows.Forms.ScrollBars))
+            End Set
+        End Property
+        Private mScrollBars As ScrollBars = ScrollBars.Automatic
 
         Public Property SelectionMode As SelectionMode
             Get
@@ -179,6 +201,9 @@ Namespace Janus.Windows.GridEX
             End Get
             Set(value As Object)
                 mDataSource = value
+                ' Edits not committed belong to the rows of the list that goes.
+                mNewRow = Nothing
+                mEditRow = Nothing
                 Rebind()
             End Set
         End Property
@@ -518,12 +543,14 @@ Namespace Janus.Windows.GridEX
             For i As Integer = 0 To mRows.Count - 1
                 mRows(i).ViewIndex = i
             Next
+            If mNewRow IsNot Nothing Then mNewRow.ViewIndex = mRows.Count
+            mViewBuilds += 1
             mSuspendView += 1
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
                 View.RowCount = 0
-                If View.ColumnCount > 0 Then View.RowCount = mRows.Count
-                If current IsNot Nothing AndAlso current.ViewIndex >= 0 AndAlso current.ViewIndex < mRows.Count AndAlso mRows(current.ViewIndex) Is current Then
+                If View.ColumnCount > 0 Then View.RowCount = ShownCount
+                If current IsNot Nothing AndAlso ShownRow(current.ViewIndex) Is current Then
                     MoveToIndex(current.ViewIndex)
                 End If
             Finally
@@ -663,6 +690,8 @@ Namespace Janus.Windows.GridEX
             If column.ActAsSelector Then
                 row.IsChecked = ToBoolean(value)
             Else
+                ' What the user or the code (SetValue) writes to the current row is part of its edit.
+                If byUser OrElse row Is CurrentRecord() Then BeginRowEdit(row, column)
                 Dim p As PropertyDescriptor = If(TypeOf row.Item Is UnboundItem, Nothing, PropOf(column))
                 If row.ParentRow IsNot Nothing Then
                     Dim name As String = If(String.IsNullOrEmpty(column.DataMember), column.Key, column.DataMember)
@@ -671,6 +700,8 @@ Namespace Janus.Windows.GridEX
                     If cdrv IsNot Nothing AndAlso cdrv.Row.Table.Columns.Contains(name) Then p = TypeDescriptor.GetProperties(cdrv).Find(name, True)
                 End If
                 If p Is Nothing Then
+                    ' The new row keeps its values as the bound field's type, to be written to its item when it is added.
+                    If row Is mNewRow AndAlso PropOf(column) IsNot Nothing Then value = ConvertTo(value, PropOf(column).PropertyType, False)
                     row.OwnValues(column) = value
                     If column.MadeOnRequest AndAlso TypeOf value Is Boolean AndAlso column.ColumnType <> ColumnType.CheckBox Then
                         column.ColumnType = ColumnType.CheckBox
@@ -695,11 +726,92 @@ Namespace Janus.Windows.GridEX
             If byUser Then
                 RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(column))
                 RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
-                Dim ur As New CancelEventArgs
-                RaiseEvent UpdatingRecord(Me, ur)
-                RaiseEvent RecordUpdated(Me, EventArgs.Empty)
             End If
         End Sub
+
+        ''' <summary>Takes a write to a cell as part of its row's edit, keeping a record's value from before the edit.</summary>
+        Private Sub BeginRowEdit(row As GridEXRow, column As GridEXColumn)
+            If row IsNot mEditRow Then
+                mEditRow = row
+                mOriginals.Clear()
+            End If
+            If row IsNot mNewRow AndAlso Not mOriginals.ContainsKey(column) Then mOriginals(column) = GetItemValue(row, column)
+        End Sub
+
+        ''' <summary>Commits the row being edited: a new row's values become a new item of the bound list (AddingRecord,
+        ''' then RecordAdded on the added row), an edited record raises UpdatingRecord and RecordUpdated. False, the row
+        ''' staying as it is, when a handler cancels.</summary>
+        Private Function CommitRow() As Boolean
+            Dim r As GridEXRow = mEditRow
+            If r Is Nothing OrElse mCommitting Then Return True
+            mCommitting = True
+            Try
+                Dim e As New CancelEventArgs
+                If r Is mNewRow Then
+                    RaiseEvent AddingRecord(Me, e)
+                    If e.Cancel Then Return False
+                    ' A handler that cancelled the new row's edit (CancelCurrentEdit) leaves nothing to add.
+                    If r IsNot mNewRow Then Return True
+                    mEditRow = Nothing
+                    mNewRow = Nothing
+                    Dim added As GridEXRow = AddRecord(r)
+                    ApplyView()
+                    MoveToIndex(added.ViewIndex)
+                    RaiseEvent RecordAdded(Me, EventArgs.Empty)
+                Else
+                    RaiseEvent UpdatingRecord(Me, e)
+                    If e.Cancel Then Return False
+                    If mEditRow Is r Then mEditRow = Nothing
+                    RaiseEvent RecordUpdated(Me, EventArgs.Empty)
+                End If
+                Return True
+            Finally
+                mCommitting = False
+            End Try
+        End Function
+
+        ''' <summary>Adds an item with the new row's values to the bound list; the row that shows it.</summary>
+        Private Function AddRecord(newRow As GridEXRow) As GridEXRow
+            Dim b As IBindingList = TryCast(mList, IBindingList)
+            Dim item As Object
+            mSuspendView += 1
+            Try
+                If b IsNot Nothing AndAlso b.AllowNew Then
+                    item = b.AddNew()
+                Else
+                    item = Activator.CreateInstance(ListBindingHelper.GetListItemType(mList))
+                    mList.Add(item)
+                End If
+                Dim r As GridEXRow = RowFor(item)
+                For Each kv As KeyValuePair(Of GridEXColumn, Object) In newRow.OwnValues
+                    SetItemValue(r, kv.Key, kv.Value, False)
+                Next
+                Dim ie As IEditableObject = TryCast(item, IEditableObject)
+                If ie IsNot Nothing Then ie.EndEdit()
+                Return r
+            Finally
+                mSuspendView -= 1
+            End Try
+        End Function
+
+        ''' <summary>True when the bound list takes new items (a binding list that allows new, or a list of a type
+        ''' that can be made).</summary>
+        Private Function CanAddNew() As Boolean
+            If mList Is Nothing Then Return False
+            Dim b As IBindingList = TryCast(mList, IBindingList)
+            If b IsNot Nothing Then Return b.AllowNew
+            Return Not mList.IsFixedSize AndAlso Not mList.IsReadOnly AndAlso ListBindingHelper.GetListItemType(mList).GetConstructor(Type.EmptyTypes) IsNot Nothing
+        End Function
+
+        ''' <summary>The view leaves the current row: its edit is committed first. False keeps the row current (a
+        ''' handler cancelled, or rebuilt the rows, so that the row the view was going to is no longer there).</summary>
+        Friend Function ViewLeavingRow() As Boolean
+            If mSuspendView > 0 Then Return True
+            If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
+            If mEditRow Is Nothing Then Return True
+            Dim builds As Integer = mViewBuilds
+            Return CommitRow() AndAlso builds = mViewBuilds
+        End Function
 
         Private Shared Function ToBoolean(value As Object) As Boolean
             If value Is Nothing OrElse value Is DBNull.Value Then Return False
@@ -765,10 +877,11 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
+        ''' <summary>The current row (a record or the new row), Nothing when there is none.</summary>
         Private Function CurrentRecord() As GridEXRow
             Dim c As DataGridViewCell = View.CurrentCell
-            If c Is Nothing OrElse c.RowIndex < 0 OrElse c.RowIndex >= mRows.Count Then Return Nothing
-            Return mRows(c.RowIndex)
+            If c Is Nothing Then Return Nothing
+            Return ShownRow(c.RowIndex)
         End Function
 
         ''' <summary>The current row (the filter row after Row = -2), or Nothing.</summary>
@@ -824,7 +937,7 @@ Namespace Janus.Windows.GridEX
         Private Sub MoveToIndex(index As Integer)
             EnsureView()
             mOnFilterRow = False
-            If index < 0 OrElse index >= mRows.Count Then
+            If index < 0 OrElse index >= ShownCount Then
                 If index < 0 Then View.CurrentCell = Nothing
                 Return
             End If
@@ -969,20 +1082,15 @@ Namespace Janus.Windows.GridEX
             MoveToIndex(index)
         End Sub
 
-        ''' <summary>Adds a new record to the bound list (when it can make one) and moves to it.</summary>
+        ''' <summary>Moves to the new record row (made when the bound list takes new items), after committing the
+        ''' current row; the new row's values are added to the list when it is committed.</summary>
         Public Sub MoveToNewRecord()
-            Dim e As New CancelEventArgs
-            RaiseEvent AddingRecord(Me, e)
-            If e.Cancel Then Return
-            Dim b As IBindingList = TryCast(mList, IBindingList)
-            If b Is Nothing OrElse Not b.AllowNew Then Return
-            Dim item As Object = b.AddNew()
-            Dim ie As IEditableObject = TryCast(item, IEditableObject)
-            If ie IsNot Nothing Then ie.EndEdit()
-            ApplyView()
-            Dim r As GridEXRow = Nothing
-            If mRowOf.TryGetValue(KeyOf(item), r) Then MoveToIndex(r.ViewIndex)
-            RaiseEvent RecordAdded(Me, EventArgs.Empty)
+            If Not CanAddNew() OrElse Not CommitRow() Then Return
+            If mNewRow Is Nothing Then
+                mNewRow = New GridEXRow(Me, New UnboundItem, RowType.NewRecord)
+                ApplyView()
+            End If
+            MoveToIndex(mNewRow.ViewIndex)
         End Sub
 
         ''' <summary>Moves to the next row meeting the condition, from startRow in the direction (1 down, -1 up).</summary>
@@ -1040,22 +1148,35 @@ Namespace Janus.Windows.GridEX
             Return Nothing
         End Function
 
-        ''' <summary>Ends the edit in progress and applies the filter row; False when the edit
+        ''' <summary>Ends the edit in progress, commits the row's edit and applies the filter row; False when the edit
         ''' could not be committed.</summary>
         Public Function UpdateData() As Boolean
             If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
+            If Not CommitRow() Then Return False
             ApplyView()
             RaiseEvent FilterApplied(Me, EventArgs.Empty)
             Return True
         End Function
 
         Public Function Update() As Boolean
-            UpdateData()
-            Return True
+            Return UpdateData()
         End Function
 
+        ''' <summary>Drops the edit of the current row: a record gets back its values from before the edit, the new row goes.</summary>
         Public Sub CancelCurrentEdit()
             If View.IsCurrentCellInEditMode Then View.CancelEdit()
+            Dim r As GridEXRow = CurrentRecord()
+            If r Is Nothing OrElse r IsNot mEditRow AndAlso r IsNot mNewRow Then Return
+            If r Is mNewRow Then
+                mEditRow = Nothing
+                mNewRow = Nothing
+                ApplyView()
+                Return
+            End If
+            For Each kv As KeyValuePair(Of GridEXColumn, Object) In mOriginals.ToList()
+                SetItemValue(r, kv.Key, kv.Value, False)
+            Next
+            mEditRow = Nothing
         End Sub
 
         ''' <summary>Deletes the selected rows (the current row when none is selected).</summary>
@@ -1301,7 +1422,7 @@ Namespace Janus.Windows.GridEX
                 mSuspendView -= 1
             End Try
             ApplyView()
-            If cur IsNot Nothing AndAlso cur.ViewIndex >= 0 AndAlso cur.ViewIndex < mRows.Count AndAlso mRows(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
+            If cur IsNot Nothing AndAlso ShownRow(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
         End Sub
 
         ''' <summary>Gives a combo column the texts of its value list (and the text shown, so that it is valid).</summary>
@@ -1346,9 +1467,17 @@ Namespace Janus.Windows.GridEX
         End Function
 
         Friend Function ShownRow(index As Integer) As GridEXRow
+            If mNewRow IsNot Nothing AndAlso index = mRows.Count Then Return mNewRow
             If index < 0 OrElse index >= mRows.Count Then Return Nothing
             Return mRows(index)
         End Function
+
+        ''' <summary>The number of rows the view shows: the records and the new row.</summary>
+        Private ReadOnly Property ShownCount As Integer
+            Get
+                Return mRows.Count + If(mNewRow Is Nothing, 0, 1)
+            End Get
+        End Property
 
         Friend Sub ViewCellValueNeeded(e As DataGridViewCellValueEventArgs)
             Dim r As GridEXRow = ShownRow(e.RowIndex)
@@ -1714,6 +1843,16 @@ Namespace Janus.Windows.GridEX
             ShowCellToolTips = True
         End Sub
 
+        ''' <summary>Moving the current cell to another row commits the edit of the row it leaves.</summary>
+        Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+            If CurrentCell IsNot Nothing AndAlso rowIndex <> CurrentCell.RowIndex AndAlso Not mGrid.ViewLeavingRow() Then
+                mMoveRefused = True
+                Return False
+            End If
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        End Function
+        Private mMoveRefused As Boolean
+
         Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
             mGrid.ViewCellValueNeeded(e)
             MyBase.OnCellValueNeeded(e)
@@ -1830,6 +1969,7 @@ Namespace Janus.Windows.GridEX
         End Sub
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            mMoveRefused = False
             If e.Button = MouseButtons.Right Then
                 Dim h As HitTestInfo = HitTest(e.X, e.Y)
                 If h.RowIndex >= 0 AndAlso h.ColumnIndex >= 0 AndAlso Not Rows(h.RowIndex).Selected Then CurrentCell = Rows(h.RowIndex).Cells(h.ColumnIndex)
@@ -1841,6 +1981,11 @@ Namespace Janus.Windows.GridEX
             If e.Button = MouseButtons.Left AndAlso header.Type = DataGridViewHitTestType.RowHeader AndAlso header.RowIndex >= 0 Then
                 If ColumnCount > 0 AndAlso (CurrentCell Is Nothing OrElse CurrentCell.RowIndex <> header.RowIndex) Then CurrentCell = Rows(header.RowIndex).Cells(If(CurrentCell Is Nothing, 0, CurrentCell.ColumnIndex))
                 mGrid.ViewRowHeaderClick(header.RowIndex)
+            End If
+            ' A click that could not leave the current row (its commit was cancelled or rebuilt the rows) selects the current row, not the row clicked.
+            If mMoveRefused AndAlso CurrentCell IsNot Nothing Then
+                ClearSelection()
+                Rows(CurrentCell.RowIndex).Selected = True
             End If
             mGrid.RaiseMouse(0, e)
         End Sub

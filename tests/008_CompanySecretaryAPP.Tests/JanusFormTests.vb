@@ -212,4 +212,84 @@ Public Class JanusFormTests
         Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
     End Sub
 
+#Region "frmTimesheetGridView"
+
+    ''' <summary>
+    ''' Client 9, Acme Ltd, with its Bookkeeping job (a fixed cost of 120), and ADMINISTRATOR's billed timesheet entry
+    ''' of today for it (refno 1); ADMINISTRATOR's timesheet opens on this week.
+    ''' </summary>
+    Private Shared Function OpenTimesheets() As frmTimesheetGridView
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (2, 'Bookkeeping', 0, -1, 120)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 2, '" & Date.Today.Year & "')")
+        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, billeref, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
+                         "VALUES (1, 9, 'C009', 'C', -1, -1, -1, 'INV1', '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 50, 'ADMINISTRATOR', 'Bookkeeping', 'Billed work', '01:00:00', 10)")
+        ModGlobal.fClientManager = Nothing
+        Dim f As New frmTimesheetGridView
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed; the
+    ' client picked with the Client ID cell's button commits it as an entry of its own, and the billed entry above is
+    ' unchanged.
+    <Fact>
+    Public Sub TimesheetEntryAddedIsANewRowAndLeavesTheFirstRowAsItWas()
+        Using f As frmTimesheetGridView = OpenTimesheets()
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.btn_NewEntry.InvokeOnClick, "MessageBox"))
+            Assert.Equal(Janus.Windows.GridEX.RowType.NewRecord, f.grdTimesheets.CurrentRow.RowType)
+            Assert.Equal(1, CInt(Dac.ExecScalar("SELECT COUNT(*) FROM TimesheetBuildup")))
+
+            ' The first click shows the cell's button, the second clicks it; the client is picked in the list.
+            Dim clientId As Integer = f.grdTimesheets.Controls.OfType(Of DataGridView).First().Columns("clientid").Index
+            Dim newRow As Integer = f.grdTimesheets.CurrentRow.Position
+            Dim pick = Sub()
+                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
+                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
+                       End Sub
+            Assert.Equal(1, CloseDialogs(Of FrmSelection)(pick, "", Sub(d) d.bt_Select.PerformClick()))
+        End Using
+        Dim added As DataRow = Dac.ExecuteFirstDataRow("SELECT clientid, jobcode, staff, billed FROM TimesheetBuildup WHERE refno <> 1", Nothing)
+        Assert.Equal({"C009", "Bookkeeping", "ADMINISTRATOR"}, {added("clientid"), added("jobcode"), added("staff")})
+        Assert.False(CBool(added("billed")))
+        Dim first As DataRow = Dac.ExecuteFirstDataRow("SELECT description, billed, totalamount FROM TimesheetBuildup WHERE refno = 1", Nothing)
+        Assert.Equal({"Billed work", "True", "50"}, {CStr(first("description")), CStr(CBool(first("billed"))), CStr(first("totalamount"))})
+    End Sub
+
+    ''' <summary>Types a value into a cell of the grid's view, as the user does once the cell is current.</summary>
+    Private Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
+        view.CurrentCell = view.Rows(row).Cells(column)
+        view.BeginEdit(True)
+        view.EditingControl.Text = text
+    End Sub
+
+    ' Issue 19: an edited timesheet entry is committed once, when its row is left: a date outside the week is refused
+    ' (the row stays current, with its date as it was), then units typed in are saved with the job's fixed amount.
+    <Fact>
+    Public Sub TimesheetEditIsSavedOnceWhenItsRowIsLeft()
+        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
+                         "VALUES (2, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'Bookkeeping', 'Accounts', '00:00:00', 0)")
+        Using f As frmTimesheetGridView = OpenTimesheets()
+            Dim rows = f.grdTimesheets.GetRows()
+            Dim edited As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 2)
+            Dim other As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 1)
+            TypeInCell(f.grdTimesheets, edited, "datesheet", Date.Today.AddYears(-1).ToString("dd/MM/yyyy"))
+            Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox"))
+            Assert.Equal(2L, CLng(f.grdTimesheets.GetValue("refno")))
+            Assert.Equal(Date.Today, CDate(f.grdTimesheets.GetValue("datesheet")))
+
+            TypeInCell(f.grdTimesheets, edited, "units", "3")
+            f.grdTimesheets.Controls.OfType(Of DataGridView).First().EndEdit()
+            Assert.Equal(0, CInt(Dac.ExecScalar("SELECT units FROM TimesheetBuildup WHERE refno = 2")))
+            Assert.Equal(0, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox"))
+        End Using
+        Dim saved As DataRow = Dac.ExecuteFirstDataRow("SELECT units, totalamount FROM TimesheetBuildup WHERE refno = 2", Nothing)
+        Assert.Equal({3.0, 120.0}, {CDbl(saved("units")), CDbl(saved("totalamount"))})
+    End Sub
+
+#End Region
+
 End Class
