@@ -249,11 +249,19 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
+        ''' <summary>Applies a layout's columns; a blank layout leaves the columns to the bound data, as a grid with no
+        ''' layout has them.</summary>
         Private Sub ApplyLayout(layout As GridEXLayout)
-            If GridEXLayout.Read(layout.LayoutString, mRoot) Then
+            If String.IsNullOrWhiteSpace(layout.LayoutString) Then
+                mRoot.Columns.Clear()
+                mRoot.SortKeys.Clear()
+                mAutoColumns = True
+            ElseIf GridEXLayout.Read(layout.LayoutString, mRoot) Then
                 mAutoColumns = False
-                Rebind()
+            Else
+                Return
             End If
+            Rebind()
         End Sub
 #End Region
 

@@ -290,6 +290,19 @@ Public Class JanusFormTests
         Assert.Equal({3.0, 120.0}, {CDbl(saved("units")), CDbl(saved("totalamount"))})
     End Sub
 
+    ' Issue 19: the Summary view's layout is blank, so its grid shows the summary's own fields, a row a week, in place
+    ' of the weekly view's columns.
+    <Fact>
+    Public Sub TimesheetSummaryViewShowsTheSummarysColumns()
+        Using f As frmTimesheetGridView = OpenTimesheets()
+            f.cboView.ComboBox.SelectedIndex = 1
+            Dim keys = f.grdTimesheets.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Select(Function(c) c.Key).ToList()
+            Assert.Contains("WeekNo", keys)
+            Assert.DoesNotContain("clientid", keys)
+            Assert.StartsWith("WEEK 1 ", CStr(f.grdTimesheets.GetRow(0).Cells("WeekNo").Value))
+        End Using
+    End Sub
+
 #End Region
 
 End Class
