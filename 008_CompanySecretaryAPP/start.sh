@@ -89,6 +89,16 @@ make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
     printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
+# The P11D and Trusts products' databases, psp11d2019.mdb under P11D 2019\Paths\taxData (LANVIRIA_P11D_DATA, default
+# ~/LanviriaP11D) and PSTrusts2019.mdb under Trusts 2019\Paths\taxData (LANVIRIA_TRUSTS_DATA, default ~/LanviriaTrusts),
+# each made from its schema where it is missing: a P11D or SA900 job's licence check counts the returns there.
+P11D="${LANVIRIA_P11D_DATA:-$HOME/LanviriaP11D}"; TRUSTS="${LANVIRIA_TRUSTS_DATA:-$HOME/LanviriaTrusts}"
+mkdir -p "$P11D" "$TRUSTS"
+P11D="$(cd "$P11D" && pwd)"; TRUSTS="$(cd "$TRUSTS" && pwd)"
+make_db "$SCHEMA/psp11d2019.sql" "$P11D/psp11d2019.mdb"
+make_db "$SCHEMA/PSTrusts2019.sql" "$TRUSTS/PSTrusts2019.mdb"
+csharp -e "foreach (var p in new[] { new[] { @\"$VB\\P11D 2019\\Paths\", \"$P11D/\" }, new[] { @\"$VB\\Trusts 2019\\Paths\", \"$TRUSTS/\" } }) { var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(\"taxData\", p[1]); k.Close(); }"
+
 # 003 QuasaZa, the document-portal helper, beside the main program, where 001's clsSystemManager starts it (the main
 # program's own files are kept). OPENSPACE_SERVICE_URL, if given, is the portal web service's address (e.g. the one
 # stubs/OpenspacePortal/start.sh writes; that script trusts its certificate), written as CM+\Controls\OpenSpaceServiceURL.

@@ -1,7 +1,8 @@
 -- pstax2019.mdb, the Tax product's database (another product of the suite, in Tax 2019\Paths\taxData), as 001 reads
 -- it when clients are imported from it (clsProgramTAX: Import from the other products, SA100 and SA800) and archived:
--- its people and partners, the return pages that give an address or a business name, and the archive flag.
--- Column types as in ClientDB09A.sql.
+-- its people and partners, the return pages that give an address or a business name, and the archive flag; and as an
+-- SA100 or SA800 job writes it: the person or partnership with its return's first page, counted against the licence
+-- and read for the job's status. Column types as in ClientDB09A.sql.
 
 CREATE TABLE PERSONS (
   RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -18,7 +19,11 @@ CREATE TABLE PERSONS (
   REP_REF TEXT(50) COLLATE NOCASE,
   PARTCREATE YESNO DEFAULT 0,
   [PARTNER] YESNO DEFAULT 0,
-  ARCHIVED YESNO DEFAULT 0
+  ARCHIVED YESNO DEFAULT 0,
+  DateCreated DATETIME,
+  STATUS LONG,
+  REF TEXT(50) COLLATE NOCASE,
+  CLIENTREF TEXT(50) COLLATE NOCASE
 );
 
 CREATE TABLE PARTNERS (
@@ -43,6 +48,10 @@ CREATE TABLE [_TRN1_2019] (
   PERSONNO LONG,
   NINO TEXT(50) COLLATE NOCASE,
   UTR TEXT(50) COLLATE NOCASE,
+  Tax_Ref TEXT(50) COLLATE NOCASE,
+  Office_Num LONG,
+  REP_REF TEXT(50) COLLATE NOCASE,
+  EMP_REF TEXT(50) COLLATE NOCASE,
   AD1 TEXT(255) COLLATE NOCASE,
   AD2 TEXT(255) COLLATE NOCASE,
   AD3 TEXT(255) COLLATE NOCASE,
@@ -52,6 +61,9 @@ CREATE TABLE [_TRN1_2019] (
 
 CREATE TABLE TR1_2019 (
   PERSONNO LONG,
+  TaxRef TEXT(50) COLLATE NOCASE,
+  Office_Num LONG,
+  REF TEXT(50) COLLATE NOCASE,
   ISS_AD1 TEXT(255) COLLATE NOCASE,
   ISS_AD2 TEXT(255) COLLATE NOCASE,
   ISS_AD3 TEXT(255) COLLATE NOCASE,

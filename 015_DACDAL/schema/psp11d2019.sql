@@ -1,0 +1,33 @@
+-- psp11d2019.mdb, the P11D product's database (another product of the suite, in P11D 2019\Paths\taxData), as 001 reads
+-- and writes it (clsProgramP11D): the employer a P11D job creates and its employees, counted against the P11D licence
+-- and read for the job's status. Column types as in ClientDB09A.sql.
+
+CREATE TABLE CLIENTS (
+  RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Name] TEXT(255) COLLATE NOCASE,
+  Address_One TEXT(255) COLLATE NOCASE,
+  Address_Two TEXT(255) COLLATE NOCASE,
+  Address_Three TEXT(255) COLLATE NOCASE,
+  Address_Four TEXT(255) COLLATE NOCASE,
+  Postcode TEXT(50) COLLATE NOCASE,
+  Tax_District_No LONG,
+  PAYE_REF TEXT(50) COLLATE NOCASE,
+  ACCOUNTS_OFFICE_REF TEXT(50) COLLATE NOCASE,
+  CompanyRef TEXT(50) COLLATE NOCASE,
+  REPID TEXT(255) COLLATE NOCASE,
+  PartCreate YESNO DEFAULT 0,
+  STATUS LONG DEFAULT 0
+);
+
+CREATE TABLE PERSONS (
+  RefNo INTEGER PRIMARY KEY AUTOINCREMENT,
+  clientno LONG,
+  [NAME] TEXT(255) COLLATE NOCASE,
+  TITLE TEXT(50) COLLATE NOCASE,
+  EMPLOYEE_FIRST TEXT(255) COLLATE NOCASE,
+  EMPLOYEE_LAST TEXT(255) COLLATE NOCASE,
+  DOB DATETIME,
+  FEMALE YESNO DEFAULT 0,
+  REPID TEXT(255) COLLATE NOCASE,
+  STATUS LONG DEFAULT 0
+);
