@@ -99,6 +99,14 @@ make_db "$SCHEMA/psp11d2019.sql" "$P11D/psp11d2019.mdb"
 make_db "$SCHEMA/PSTrusts2019.sql" "$TRUSTS/PSTrusts2019.mdb"
 csharp -e "foreach (var p in new[] { new[] { @\"$VB\\P11D 2019\\Paths\", \"$P11D/\" }, new[] { @\"$VB\\Trusts 2019\\Paths\", \"$TRUSTS/\" } }) { var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(\"taxData\", p[1]); k.Close(); }"
 
+# The payroll product's part, as 006's start does it: its data folder (LANVIRIA_PAYROLL_DATA, default ~/LanviriaPayroll)
+# with Company.ini, the list of its companies that a Payroll job adds the client to (none where it is missing), and
+# %WINDIR%\LANVIRIA PAYROLL.INI naming the folder (Mono's Windows folder is "", so the file is in the root folder).
+PAYROLL="${LANVIRIA_PAYROLL_DATA:-$HOME/LanviriaPayroll}"
+mkdir -p "$PAYROLL"; PAYROLL="$(cd "$PAYROLL" && pwd)"
+[ -f "$PAYROLL/Company.ini" ] || printf '[Companies]\r\nNoCompanies=0\r\n' > "$PAYROLL/Company.ini"
+printf '[Controls]\r\nDataPath=%s\r\n' "$(echo "$PAYROLL" | tr '/' '\\')" > "/LANVIRIA PAYROLL.INI"
+
 # 003 QuasaZa, the document-portal helper, beside the main program, where 001's clsSystemManager starts it (the main
 # program's own files are kept). OPENSPACE_SERVICE_URL, if given, is the portal web service's address (e.g. the one
 # stubs/OpenspacePortal/start.sh writes; that script trusts its certificate), written as CM+\Controls\OpenSpaceServiceURL.
