@@ -150,7 +150,7 @@ Public Class Utility
         Try
             dr = Dac.ExecReader(sSQL)
             While dr.Read
-                grd = New Grade(dr("ref_no"), dr("grade_id"), dr("grade_name"), dr("applied_date"))
+                grd = New Grade(dr("ref_no"), dr("grade_id"), dr("grade_name"), GlobalFunctions.NzDate(dr("applied_date"), Date.MinValue).Value)
                 grd.setRates()
                 lst.Add(grd)
             End While

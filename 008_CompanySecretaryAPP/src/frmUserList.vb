@@ -2,8 +2,8 @@ Imports ClientManager_BLL
 
 ''' <summary>
 ''' The staff (system users). A new user gets a code and a name that no other user has, and the
-''' "default" security group; the password is set at the user's first log-in. A user with open
-''' timesheets cannot be deleted.
+''' "default" security group; the password is set at the user's first log-in. Edit renames a user and
+''' sets their grade. A user with open timesheets cannot be deleted.
 ''' </summary>
 Public Class frmUserList
     Inherits frmListMaintenance
@@ -45,13 +45,21 @@ Public Class frmUserList
         Return oUser.Save()
     End Function
 
+    ''' <summary>
+    ''' Renames the staff member and sets their grade, chosen with Select in the grades list (Options > Jobs and
+    ''' Workflow needs the user's grade; Close keeps the grade they have).
+    ''' </summary>
     Protected Overrides Function EditItem(ByVal pItem As Object) As Boolean
         Dim oUser As New clsSystemUser
         oUser.Load(CType(pItem, AssignedToItem).Refno)
         Dim sName As String = AskValue("Please enter the staff member's name", oUser.Name)
-        If sName.Length = 0 OrElse sName = oUser.Name OrElse Not NameIsFree(sName) Then Return False
+        If sName.Length = 0 OrElse (sName <> oUser.Name AndAlso Not NameIsFree(sName)) Then Return False
         oUser.Name = sName
-        Return oUser.Save()
+        Using frmGrades As New frmGradesAndRates
+            frmGrades.btn_Select.Visible = True
+            If frmGrades.ShowDialog() = DialogResult.OK Then oUser.GradeID = CType(frmGrades.SelectedItem, clsGrade).Grade_ID
+        End Using
+        Return oUser.Dirty AndAlso oUser.Save()
     End Function
 
     Private Function AskValue(ByVal pLabel As String, ByVal pValue As String) As String
