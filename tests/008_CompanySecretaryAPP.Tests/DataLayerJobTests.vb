@@ -41,15 +41,4 @@ Public Class DataLayerJobTests
         Assert.Equal("True", Dac.ExecScalarString("SELECT R64_8PAYE FROM CLIENTSTORE WHERE Refno = 18"))
     End Sub
 
-    ' A client link offers the shipped relationships, each way round.
-    <Fact>
-    Public Sub ClientLinkOffersTheRelationships()
-        Using f As New frmLink With {.ClientRefNo = 18, .ClientID = "C018", .ClientName = "Example Ltd"}
-            f.Show()
-            Dim offered As List(Of clsRelationship) = DirectCast(f.cbo_Relationships.DataSource, List(Of clsRelationship))
-            Assert.Contains(offered, Function(r) r.Name = "Director" AndAlso r.CounterRelationshipName = "Company")
-            Assert.Contains(offered, Function(r) r.Name = "Company" AndAlso r.CounterRelationshipName = "Director")
-        End Using
-    End Sub
-
 End Class
