@@ -98,7 +98,7 @@ Public Class PortalJobTests
         Next
 
         Dim sRead = "SELECT BRAROZOFileGUID, Status, ApprovalType, LastActivityUser, RejectionReason FROM OpenspaceLog ORDER BY RefNo"
-        Run("-s ""log"" -rn 0 -r """" -sc ""ADMINISTRATOR"" -q False", Function() Sql(sRead).Rows(0)("Status").ToString() <> "Uploaded")
+        Run("-s ""log"" -rn 0 -r """" -sc ""ADMINISTRATOR"" -q False", Function() Sql(sRead).Rows.Cast(Of DataRow).All(Function(r) r("Status").ToString() <> "Uploaded"))
 
         Assert.Equal({"F1|Approved|Generic approval|Ann Able|", "F2|Rejected|Custom approval|Ann Able|Wrong year end"},
                      Sql(sRead).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
