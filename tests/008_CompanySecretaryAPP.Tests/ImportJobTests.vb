@@ -1,0 +1,64 @@
+Imports System.IO
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Import from the other Lanviria products (issue 22 item 3) as ADMINISTRATOR runs it from File > Support Tools >
+''' Lanviria Products, on the data folder and client list of ClientJobTests: the Tax product's pstax2019.mdb in the
+''' folder Tax 2019\Paths\taxData names, beside the Accounts Production and Corporation Tax databases whose
+''' connections the program's start checks (clsClientM.SetUpDatabases), each made from its schema as the start makes it.
+''' </summary>
+Public Class ImportJobTests
+    Implements IDisposable
+
+    Private ReadOnly m_Clients As New ClientJobTests
+    Private ReadOnly m_Products As String = Path.Combine(Path.GetTempPath(), "cmproducts-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_Settings As String()() = {New String() {"AP 2010", "Controls", "DataPath"}, New String() {"CT", "Paths", "taxData"}, New String() {"Tax 2019", "Paths", "taxData"}}
+    Private ReadOnly m_OldValues As String() = m_Settings.Select(Function(s) GetSetting(s(0), s(1), s(2), Nothing)).ToArray()
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Products)
+        SchemaDatabase.Make(Path.Combine(m_Products, "keyaccounts.mdb"), Path.Combine("..", "..", "026_XeroApiExampleTokenStores", "schema", "KeyAccounts"))
+        For Each name As String In {"pscorporation", "pscorporationV3", "pstax2019"}
+            SchemaDatabase.Make(Path.Combine(m_Products, name & ".mdb"), name)
+        Next
+        For Each s As String() In m_Settings
+            SaveSetting(s(0), s(1), s(2), m_Products & "/")
+        Next
+        ClientManager_BLL.clsClientM.SetUpDatabases("<DB_PASSWORD_A>", "<DB_PASSWORD_C>", "<DB_PASSWORD_A>", "<DB_PASSWORD_D>", "<DB_PASSWORD_E>", "<DB_PASSWORD_E>", "<DB_PASSWORD_E>")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For i As Integer = 0 To m_Settings.Length - 1
+            If m_OldValues(i) Is Nothing Then DeleteSetting(m_Settings(i)(0), m_Settings(i)(1), m_Settings(i)(2)) Else SaveSetting(m_Settings(i)(0), m_Settings(i)(1), m_Settings(i)(2), m_OldValues(i))
+        Next
+        m_Clients.Dispose()
+        Directory.Delete(m_Products, True)
+    End Sub
+
+    ' A person in the Tax database, with the return's first page, is imported with SA100 ticked: listed with the
+    ' return's address and NI number, and with the SA100 job.
+    <Fact>
+    Public Sub TaxClientIsImportedWithItsSA100Job()
+        Using conn As New SqliteConnection("Data Source=" & Path.Combine(m_Products, "pstax2019.mdb")), cmd As SqliteCommand = conn.CreateCommand()
+            conn.Open()
+            cmd.CommandText = "INSERT INTO PERSONS (REPID, TITLE, FIRSTNAME, LASTNAME, NAME, FEMALE, TAXYEAR, UTR, REP_REF, [PARTNER]) VALUES ('TAX-1', 'Mrs', 'Ann', 'Taxpayer', 'Ann Taxpayer', -1, 2019, '1234567890', 'ANN01', 0);" &
+                              "INSERT INTO [_TRN1_2019] (PERSONNO, NINO, AD1, AD2, AD5) VALUES (1, 'AB123456C', '1 High Street', 'Townsville', 'AB1 2CD')"
+            cmd.ExecuteNonQuery()
+        End Using
+        Using f As New frmLanviriaSystemIntegration
+            f.Show()
+            f.cb_SA100Import.Checked = True
+            ClientJobTests.Answering("OK", Sub() f.btn_Import.PerformClick())
+            Assert.Contains("1 client imported.", f.tb_Results.Text)
+        End Using
+        m_Clients.m_List.RefreshData(False, False)
+        Assert.Contains("Ann Taxpayer", m_Clients.ClientNames())
+        Dim client As DataRow = Dac.ExecuteDataTable("SELECT CS.Refno, CS.NINO, C.[1Address1] FROM CLIENTSTORE CS INNER JOIN Contact C ON C.Clientno = CS.Refno WHERE CS.CLIENTID = 'ANN01'", Nothing).Rows(0)
+        Assert.Equal("AB123456C 1 High Street", client("NINO") & " " & client("1Address1"))
+        Assert.Equal("SA100", clsServiceManager.GetServiceItemListUsedByClient(CLng(client("Refno"))).Single().ServiceName)
+    End Sub
+
+End Class
