@@ -305,4 +305,22 @@ Public Class JanusFormTests
 
 #End Region
 
+#Region "frmSAIL"
+
+    ' Issue 19: frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
+    ' user picks gives its code.
+    <Fact>
+    Public Sub SailCountryListShowsTheCountriesByName()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Using f As New frmSAIL
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+            Assert.Equal({"England", "Wales"}, f.MCountryCombo.DropDownList.GetRows().Take(2).Select(Function(r) CStr(r.Cells("Country").Value)))
+            f.MCountryCombo.SelectedIndex = 1
+            Assert.Equal({"Wales", "GB-WLS"}, {f.MCountryCombo.Text, CStr(f.MCountryCombo.Value)})
+        End Using
+    End Sub
+
+#End Region
+
 End Class
