@@ -323,4 +323,26 @@ Public Class JanusFormTests
 
 #End Region
 
+#Region "MDIMain"
+
+    ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
+    ' client, not every field of the tasks' view.
+    <Fact>
+    Public Sub UnscheduledJobsPanelShowsTheJobAndItsClient()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (10, 'C010', 'Beta Ltd')")
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, [Type], Staff, Complete, Dismissed, ClientNo) VALUES ('Prepare the accounts', 'task', 'Administrator', 0, 0, 10)")
+        Dim main As MDIMain = ShowMain()
+        Try
+            main.RefreshSidePanels()
+            Dim view As DataGridView = main.grd_Unassigned.Controls.OfType(Of DataGridView).First()
+            Assert.Equal({"Job", "Client"}, view.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+            Assert.Equal({"Prepare the accounts", "Beta Ltd"}, {view.Rows(0).Cells(0).FormattedValue, view.Rows(0).Cells(1).FormattedValue})
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        End Try
+    End Sub
+
+#End Region
+
 End Class
