@@ -3,9 +3,10 @@
 ' from the columns named by TextMember, StartTimeMember, EndTimeMember, DescriptionMember and OwnerMember; GetValue and
 ' SetValue read and write the row. It draws DayColumns days from Date in slots of MinuteInterval minutes. A
 ' double-click on an empty slot raises DoubleClick (GetDateAt/GetTimeAt give that slot), on an appointment
-' AppointmentDoubleClick; dragging an appointment moves it, dragging its lower edge resizes it (AppointmentChanged);
-' Delete raises RemovingAppointment and then removes it and its row; Enter raises EditingAppointment, or on an empty
-' slot AddingAppointment (CalendarClick). A timer raises Reminder when an appointment's reminder time comes.
+' AppointmentDoubleClick; dragging an appointment moves it to the day and slot it is dropped on, dragging its lower
+' edge resizes it (AppointmentChanged); Delete raises RemovingAppointment and then removes it and its row; Enter raises
+' EditingAppointment, or on an empty slot AddingAppointment (CalendarClick). A timer raises Reminder when an
+' appointment's reminder time comes.
 ' Look-only settings keep their value.
 
 Namespace Janus.Windows.Schedule
@@ -540,6 +541,11 @@ Namespace Janus.Windows.Schedule
             Return Nothing
         End Function
 
+        ''' <summary>The day column under a horizontal position (counted from the first day shown).</summary>
+        Private Function DayColumnAt(x As Integer) As Integer
+            Return CInt(Math.Floor((x - TimeColumnWidth) / DayWidth))
+        End Function
+
         Private Function SlotAt(p As Point, ByRef day As Date, ByRef time As TimeSpan) As Boolean
             If p.X < TimeColumnWidth OrElse p.Y < HeaderHeight Then Return False
             Dim column As Integer = (p.X - TimeColumnWidth) \ DayWidth
@@ -613,7 +619,7 @@ Namespace Janus.Windows.Schedule
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
-            If mDragging IsNot Nothing AndAlso Math.Abs(e.Y - mDragOrigin.Y) >= SlotHeight \ 2 Then mDragMoved = True
+            If mDragging IsNot Nothing AndAlso (Math.Abs(e.Y - mDragOrigin.Y) >= SlotHeight \ 2 OrElse DayColumnAt(e.X) <> DayColumnAt(mDragOrigin.X)) Then mDragMoved = True
             If mDragging Is Nothing Then
                 Dim app As ScheduleAppointment = HitAppointment(e.Location)
                 Cursor = If(app IsNot Nothing AndAlso e.Y >= AppointmentBounds(app).Bottom - 5, Cursors.SizeNS, Cursors.Default)
@@ -626,8 +632,9 @@ Namespace Janus.Windows.Schedule
             mDragging = Nothing
             If app Is Nothing OrElse Not mDragMoved Then Return
             Dim slots As Integer = CInt(Math.Round((e.Y - mDragOrigin.Y) / SlotHeight))
-            If slots = 0 Then Return
-            Dim shift As TimeSpan = TimeSpan.FromMinutes(slots * mMinuteInterval)
+            Dim days As Integer = If(mDragResize, 0, DayColumnAt(e.X) - DayColumnAt(mDragOrigin.X))
+            If slots = 0 AndAlso days = 0 Then Return
+            Dim shift As TimeSpan = TimeSpan.FromMinutes(slots * mMinuteInterval).Add(TimeSpan.FromDays(days))
             If mDragResize Then
                 Dim newEnd As Date = app.EndTime.Add(shift)
                 If newEnd <= app.StartTime Then newEnd = app.StartTime.AddMinutes(mMinuteInterval)

@@ -345,4 +345,29 @@ Public Class JanusFormTests
 
 #End Region
 
+#Region "frmTasks"
+
+    ' Issue 19: in the diary's week, a task dragged from its day to the next keeps its time and is saved on the new day.
+    <Fact>
+    Public Sub DiaryTaskDraggedToTheNextDayIsSavedThere()
+        Dim nine As Date = Date.Today.AddHours(9)
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Refno, Deadline, [Type], Staff, Complete, Dismissed, DeadlineDate, EndTime) VALUES (5, 'Call the bank', 'task', 'Administrator', 0, 0, '" & nine.ToString("yyyy-MM-dd HH:mm:ss") & "', '" & nine.AddMinutes(15).ToString("yyyy-MM-dd HH:mm:ss") & "')")
+        Using f As New frmTasks
+            f.Show()
+            Application.DoEvents()
+            ' The task's slot at the top of the week, whose first day is today: a press on it, a move to the next day, a release.
+            Dim schedule As Janus.Windows.Schedule.Schedule = f.shd_Tasks
+            schedule.VerticalScrollPosition = CInt(nine.TimeOfDay.TotalMinutes / schedule.MinuteInterval)
+            Dim dayWidth As Integer = (schedule.ClientSize.Width - schedule.Controls.OfType(Of VScrollBar).First().Width - 50) \ schedule.DayColumns
+            Dim y As Integer = 22 + 10
+            Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each m In {(&H201, 50 + dayWidth \ 2), (&H200, 50 + dayWidth * 3 \ 2), (&H202, 50 + dayWidth * 3 \ 2)}
+                wndProc.Invoke(schedule, {Message.Create(schedule.Handle, m.Item1, If(m.Item1 = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(y << 16 Or m.Item2))})
+            Next
+        End Using
+        Assert.Equal(nine.AddDays(1), CDate(Dac.ExecuteFirstDataRow("SELECT DeadlineDate FROM Deadlines WHERE Refno = 5", Nothing)(0)))
+    End Sub
+
+#End Region
+
 End Class
