@@ -127,6 +127,10 @@ Namespace Janus.Windows.Ribbon
             Set(value As Boolean)
                 mVisible = value
                 SyncItems()
+                ' Mono lays a strip out again only for an item it has placed: one shown after it was hidden is placed now.
+                For Each item As ToolStripItem In mItems
+                    If item.Owner IsNot Nothing Then item.Owner.PerformLayout()
+                Next
             End Set
         End Property
 

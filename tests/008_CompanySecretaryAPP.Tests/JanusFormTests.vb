@@ -36,6 +36,18 @@ Public Class JanusFormTests
         Return closed
     End Function
 
+    ''' <summary>
+    ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
+    ''' (0x200), the button up (0x202).
+    ''' </summary>
+    Private Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each s In steps
+            wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
         GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
@@ -325,6 +337,31 @@ Public Class JanusFormTests
 
 #Region "MDIMain"
 
+    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
+    ' was hidden while the tab was shown.
+    <Fact>
+    Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
+        Dim reportPath As String = "Software\\VB and VBA Program Settings\\CM+\\Paths"
+        Dim old As Object = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).GetValue("ReportPath")
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", IO.Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
+        Dim main As MDIMain = ShowMain()
+        Try
+            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
+            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
+            ' A click on Client Summary under Client.
+            reports.tvReports.Nodes(0).Expand()
+            Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
+            Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
+            SendMouse(reports.tvReports, (&H201, at), (&H202, at))
+            reports.btn_ShowReport.PerformClick()
+            Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            If old Is Nothing Then Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).DeleteValue("ReportPath") Else Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", old)
+        End Try
+    End Sub
+
     ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
     ' client, not every field of the tasks' view.
     <Fact>
@@ -359,11 +396,8 @@ Public Class JanusFormTests
             Dim schedule As Janus.Windows.Schedule.Schedule = f.shd_Tasks
             schedule.VerticalScrollPosition = CInt(nine.TimeOfDay.TotalMinutes / schedule.MinuteInterval)
             Dim dayWidth As Integer = (schedule.ClientSize.Width - schedule.Controls.OfType(Of VScrollBar).First().Width - 50) \ schedule.DayColumns
-            Dim y As Integer = 22 + 10
-            Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-            For Each m In {(&H201, 50 + dayWidth \ 2), (&H200, 50 + dayWidth * 3 \ 2), (&H202, 50 + dayWidth * 3 \ 2)}
-                wndProc.Invoke(schedule, {Message.Create(schedule.Handle, m.Item1, If(m.Item1 = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(y << 16 Or m.Item2))})
-            Next
+            Dim today As New Drawing.Point(50 + dayWidth \ 2, 22 + 10), tomorrow As New Drawing.Point(today.X + dayWidth, today.Y)
+            SendMouse(schedule, (&H201, today), (&H200, tomorrow), (&H202, tomorrow))
         End Using
         Assert.Equal(nine.AddDays(1), CDate(Dac.ExecuteFirstDataRow("SELECT DeadlineDate FROM Deadlines WHERE Refno = 5", Nothing)(0)))
     End Sub
