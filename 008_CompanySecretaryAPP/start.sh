@@ -49,7 +49,8 @@ make_db "$SCHEMA/CHHistory.sql" "$DATA/ORGFILES/Chhistory.mdb"
 
 # Registry values the code reads (HKCU\Software\VB and VBA Program Settings\<app>\<section>), written
 # through Mono's own registry (~/.mono/registry). Mono matches value names by case, so each name is
-# written in every case the code reads it in.
+# written in every case the code reads it in. The folders Options can change (a line ending in ?) are written only
+# where they are missing, as the installer leaves them.
 VB='Software\VB and VBA Program Settings'
 {
     for n in DataPath Datapath datapath dataPath; do
@@ -61,15 +62,63 @@ VB='Software\VB and VBA Program Settings'
     for n in DBPATH DBPath dbpath; do
         printf '%s\t%s\t%s\n' "$VB\\CH FILER\\Paths" "$n" "$DATA/CHFiler"
     done
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
     printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" exepath "$EXEDIR/"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
+} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 4, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); if (p.Length < 4 || k.GetValue(p[1]) == null) k.SetValue(p[1], p[2]); k.Close(); }'
+
+# The other products' databases that the program opens (Accounts Production, Tax, Corporation Tax), each in its own
+# folder with the registry value that points at it, as their installers leave them; each made from its schema where
+# it is missing. LANVIRIA_AP_DATA, LANVIRIA_TAX_DATA, LANVIRIA_CT_DATA: their folders (default ~/LanviriaAP ...).
+AP="${LANVIRIA_AP_DATA:-$HOME/LanviriaAP}"; TAX="${LANVIRIA_TAX_DATA:-$HOME/LanviriaTax}"; CT="${LANVIRIA_CT_DATA:-$HOME/LanviriaCT}"
+mkdir -p "$AP" "$TAX" "$CT"
+AP="$(cd "$AP" && pwd)"; TAX="$(cd "$TAX" && pwd)"; CT="$(cd "$CT" && pwd)"
+make_db "$HERE/../026_XeroApiExampleTokenStores/schema/KeyAccounts.sql" "$AP/KeyAccounts.mdb"
+# 001 looks for it as keyaccounts.mdb, 026 as KeyAccounts.mdb: one file under both names (Windows ignores the case).
+[ -e "$AP/keyaccounts.mdb" ] || ln -s KeyAccounts.mdb "$AP/keyaccounts.mdb"
+make_db "$SCHEMA/pstax2019.sql" "$TAX/pstax2019.mdb"
+make_db "$SCHEMA/pscorporation.sql" "$CT/pscorporation.mdb"
+make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
+{
+    printf '%s\t%s\t%s\n' "$VB\\AP 2010\\Controls" DataPath "$AP/"
+    printf '%s\t%s\t%s\n' "$VB\\Tax 2019\\Paths" taxData "$TAX/"
+    printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
+# The P11D and Trusts products' databases, psp11d2019.mdb under P11D 2019\Paths\taxData (LANVIRIA_P11D_DATA, default
+# ~/LanviriaP11D) and PSTrusts2019.mdb under Trusts 2019\Paths\taxData (LANVIRIA_TRUSTS_DATA, default ~/LanviriaTrusts),
+# each made from its schema where it is missing: a P11D or SA900 job's licence check counts the returns there.
+P11D="${LANVIRIA_P11D_DATA:-$HOME/LanviriaP11D}"; TRUSTS="${LANVIRIA_TRUSTS_DATA:-$HOME/LanviriaTrusts}"
+mkdir -p "$P11D" "$TRUSTS"
+P11D="$(cd "$P11D" && pwd)"; TRUSTS="$(cd "$TRUSTS" && pwd)"
+make_db "$SCHEMA/psp11d2019.sql" "$P11D/psp11d2019.mdb"
+make_db "$SCHEMA/PSTrusts2019.sql" "$TRUSTS/PSTrusts2019.mdb"
+csharp -e "foreach (var p in new[] { new[] { @\"$VB\\P11D 2019\\Paths\", \"$P11D/\" }, new[] { @\"$VB\\Trusts 2019\\Paths\", \"$TRUSTS/\" } }) { var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(\"taxData\", p[1]); k.Close(); }"
+
+# The payroll product's part, as 006's start does it: its data folder (LANVIRIA_PAYROLL_DATA, default ~/LanviriaPayroll)
+# with Company.ini, the list of its companies that a Payroll job adds the client to (none where it is missing), and
+# %WINDIR%\LANVIRIA PAYROLL.INI naming the folder (Mono's Windows folder is "", so the file is in the root folder).
+PAYROLL="${LANVIRIA_PAYROLL_DATA:-$HOME/LanviriaPayroll}"
+mkdir -p "$PAYROLL"; PAYROLL="$(cd "$PAYROLL" && pwd)"
+[ -f "$PAYROLL/Company.ini" ] || printf '[Companies]\r\nNoCompanies=0\r\n' > "$PAYROLL/Company.ini"
+printf '[Controls]\r\nDataPath=%s\r\n' "$(echo "$PAYROLL" | tr '/' '\\')" > "/LANVIRIA PAYROLL.INI"
+
+# 003 QuasaZa, the document-portal helper, beside the main program, where 001's clsSystemManager starts it (the main
+# program's own files are kept). OPENSPACE_SERVICE_URL, if given, is the portal web service's address (e.g. the one
+# stubs/OpenspacePortal/start.sh writes; that script trusts its certificate), written as CM+\Controls\OpenSpaceServiceURL.
+QUASAZA="$HERE/../003_QuasaZa/src/bin/Debug/net48"
+if [ -f "$QUASAZA/QuasaZa.exe" ] && [ ! "$QUASAZA" -ef "$EXEDIR" ]; then
+    cp -n "$QUASAZA"/*.dll "$EXEDIR/"
+    cp "$QUASAZA"/QuasaZa.exe "$QUASAZA"/QuasaZa.exe.config "$EXEDIR/"
+fi
+if [ -n "${OPENSPACE_SERVICE_URL:-}" ]; then
+    csharp -e "var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@\"$VB\\CM+\\Controls\"); k.SetValue(\"OpenSpaceServiceURL\", \"$OPENSPACE_SERVICE_URL\"); k.Close();"
+fi
 
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
