@@ -233,8 +233,8 @@ Public Class JanusFormTests
     Private Shared Function OpenTimesheets() As frmTimesheetGridView
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (2, 'Bookkeeping', 0, -1, 120)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 2, '" & Date.Today.Year & "')")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (20, 'Bookkeeping', 0, -1, 120)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 20, '" & Date.Today.Year & "')")
         Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, billeref, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
                          "VALUES (1, 9, 'C009', 'C', -1, -1, -1, 'INV1', '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 50, 'ADMINISTRATOR', 'Bookkeeping', 'Billed work', '01:00:00', 10)")
         ModGlobal.fClientManager = Nothing
