@@ -259,7 +259,7 @@ Public Class JanusFormTests
     End Sub
 
     ''' <summary>Types a value into a cell of the grid's view, as the user does once the cell is current.</summary>
-    Private Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
+    Friend Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
         view.CurrentCell = view.Rows(row).Cells(column)
         view.BeginEdit(True)

@@ -22,6 +22,48 @@ Public Class TimesheetBillingReportTests
         m_Data.Dispose()
     End Sub
 
+    ' A timesheet entry added beside an earlier one of the week, for a client picked in the client list, its time then
+    ' typed in, takes its units and amount from the staff member's grade (15-minute units at 25, the grade's rate for the
+    ' job), and Pass All passes it.
+    <Fact>
+    Public Sub TimesheetEntryAddedAndPassedTakesItsAmountFromTheGrade()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'VAT', 10, '" & Date.Today.Year & "')")
+        Dac.ExecNonQuery("INSERT INTO Grade (Ref_No, Grade_ID, Grade_Name, Applied_Date) VALUES (1, 1, 'Senior', #2020-01-01#)")
+        Dac.ExecNonQuery("INSERT INTO ChargeOutRate (amount, Grade_ID, rate_date, rate_name) VALUES (25, 1, #2020-01-01#, 'Standard')")
+        Dac.ExecNonQuery("INSERT INTO JobRateGrade (grade_id, job_id, job_rate_grade_id, rate_name) VALUES (1, 10, 1, 'Standard')")
+        Dac.ExecNonQuery("UPDATE SYS_USER SET grade_id = 1, unit = 'minutes', [time] = 15 WHERE CODE = 'ADMINISTRATOR'")
+        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) VALUES (1, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'VAT', 'Earlier work', '00:00', 0)")
+        ' The staff list as a new start of the program reads it (the tests before may have read it without the grade).
+        ClientManager_BLL.AssignedToItems.Refresh()
+        ModGlobal.fClientManager = Nothing
+        Using f As New frmTimesheetGridView
+            f.Show()
+            Application.DoEvents()
+            f.btn_NewEntry.InvokeOnClick()
+            ' The first click shows the Client ID cell's button, the second clicks it; the entry is kept with no time yet.
+            Dim view As DataGridView = f.grdTimesheets.Controls.OfType(Of DataGridView).First()
+            Dim newRow As Integer = f.grdTimesheets.CurrentRow.Position
+            Dim pick = Sub()
+                           GridClicks.ClickCell(f.grdTimesheets, newRow, view.Columns("clientid").Index, {&H201, &H202})
+                           GridClicks.ClickCell(f.grdTimesheets, newRow, view.Columns("clientid").Index, {&H201, &H202})
+                       End Sub
+            JanusFormTests.CloseDialogs(Of Form)(Sub() JanusFormTests.CloseDialogs(Of FrmSelection)(pick, "", Sub(d) d.bt_Select.PerformClick()), "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes"))
+            Dim entry As Integer = Array.FindIndex(f.grdTimesheets.GetRows(), Function(r) CLng(r.Cells("refno").Value) <> 1)
+            JanusFormTests.CloseDialogs(Of Form)(Sub()
+                                                     JanusFormTests.TypeInCell(f.grdTimesheets, entry, "totaltime", "01:30")
+                                                     view.EndEdit()
+                                                     f.grdTimesheets.UpdateData()
+                                                     f.btnPassTimesheets.InvokeOnClick()
+                                                 End Sub, "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes"))
+        End Using
+        Dim saved As DataRow = Dac.ExecuteFirstDataRow("SELECT jobcode, totaltime, units, totalamount, confirm FROM TimesheetBuildup WHERE refno <> 1", Nothing)
+        Assert.Equal({"VAT", "01:30:00"}, {CStr(saved("jobcode")), CStr(saved("totaltime"))})
+        Assert.Equal({6.0, 150.0}, {CDbl(saved("units")), CDbl(saved("totalamount"))})
+        Assert.True(CBool(saved("confirm")))
+    End Sub
+
     ' A final bill for a client's passed time, confirmed from its WIP tab, is listed in the session's bills, which have
     ' the room of the Bill Details tab below the bill's fields.
     <Fact>
