@@ -71,6 +71,23 @@ VB='Software\VB and VBA Program Settings'
     printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
+# Companies House filing: the Run key that FrmPoller and the filing checker write to (Windows has it), the checker's
+# folder (CH FIler\Paths\exepath, which FrmPoller starts it from), the history database also under the spelling the
+# checker opens (chhistory.mdb, a link to the same file), and, given CH_GATEWAY_URL (e.g. http://127.0.0.1:8790, the
+# stand-in stubs/CHGateway), the gateways' addresses: Companies House's XML gateway, live and test, HMRC's Transaction
+# Engine, live and test, and the REST API. Without CH_GATEWAY_URL the programs call the real ones.
+[ -e "$DATA/CHFiler/chhistory.mdb" ] || ln -s CHHistory.mdb "$DATA/CHFiler/chhistory.mdb"
+{
+    printf '%s\t%s\t%s\n' "$VB\\CH FIler\\Paths" exepath "$(cd "$HERE/../009_MimeVan/src/bin/${CONFIGURATION:-Debug}/net48" 2>/dev/null && pwd)/"
+    if [ -n "${CH_GATEWAY_URL:-}" ]; then
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHTestGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCTestGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHApiUrl "$CH_GATEWAY_URL"
+    fi
+} | csharp -e 'Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run").Close(); string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 

@@ -9,6 +9,12 @@ Imports System.Web.Script.Serialization
 Public Class Downloader
 
     Private m_APIKey As String
+    ''' <summary>The API's address: CM+\Controls\CHApiUrl where it is set, else Companies House's own.</summary>
+    Private Shared ReadOnly Property ApiBaseUrl As String
+        Get
+            Return GetSetting("CM+", "Controls", "CHApiUrl", "https://api.companieshouse.gov.uk")
+        End Get
+    End Property
     Private m_serializer As JavaScriptSerializer
     Private oCompanyDownload As CH_DownloadConverter.CompanyProfile.CompanyDownload
     Private oRegOfficeAddDownload As Registered_Office_Address
@@ -166,7 +172,7 @@ Public Class Downloader
                 Case DownloadType.CorporatePSC
 
             End Select
-            request = DirectCast(WebRequest.Create(sURI), HttpWebRequest)
+            request = DirectCast(WebRequest.Create(sURI.Replace("https://api.companieshouse.gov.uk", ApiBaseUrl)), HttpWebRequest)
             request.ContentType = "application/json"
             ' The whole key string is Base64-encoded as the Basic credential; nothing is appended
             ' to it.
@@ -259,7 +265,7 @@ Public Class Downloader
                 Case Else
                     sURI = ""
             End Select
-            request = DirectCast(WebRequest.Create(sURI), HttpWebRequest)
+            request = DirectCast(WebRequest.Create(sURI.Replace("https://api.companieshouse.gov.uk", ApiBaseUrl)), HttpWebRequest)
             request.ContentType = "application/json"
             data = System.Text.Encoding.UTF8.GetBytes(m_APIKey)
             ' Only DocumentContent asks for a PDF. Its body is still read as UTF-8 text.
@@ -355,7 +361,7 @@ Public Class Downloader
                 Case Else
                     sURI = ""
             End Select
-            request = DirectCast(WebRequest.Create(sURI), HttpWebRequest)
+            request = DirectCast(WebRequest.Create(sURI.Replace("https://api.companieshouse.gov.uk", ApiBaseUrl)), HttpWebRequest)
             request.ContentType = "application/json"
             data = System.Text.Encoding.UTF8.GetBytes(m_APIKey)
 
@@ -516,26 +522,7 @@ Public Class Downloader
         Dim sJSON As String
         Dim sSavePath As String
 
-        ' The PSC types are read from fixed local files, so sFind1 and sFind2 are ignored for
-        ' them. Every other type is requested from the API.
-        Select Case eType
-            Case DownloadType.CorporatePSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestCorporateEntities.txt")
-            Case DownloadType.IndividualPSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestIndividualEntities.txt")
-            Case DownloadType.LegalPersonPSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestLegalPersons.txt")
-            Case DownloadType.ListPSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestPSCList.txt")
-            Case DownloadType.ListStatementPSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestStatementList.txt")
-            Case DownloadType.StatementPSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestStatement.txt")
-            Case DownloadType.SuperSecurePSC
-                sJSON = GetJSONStringFromFile("J:\Development\Dalvoria\Download JSON classes\TestSuperSecure.txt")
-            Case Else
-                sJSON = GetJSONStringFromCompaniesHouse(eType, sFind1, sFind2)
-        End Select
+        sJSON = GetJSONStringFromCompaniesHouse(eType, sFind1, sFind2)
 
         ' GetSetting reads the VB application settings for "CM+", section "Paths", key "JSON". If
         ' the key is missing it returns "", which SaveDownload turns into "\", the root of the

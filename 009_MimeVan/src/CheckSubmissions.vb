@@ -1019,7 +1019,7 @@ Public Class CheckSubmissions
     ''' </summary>
     Function SubmitCH(ByVal strfilename As String) As String
         Dim xmlDoc As XmlDocument
-        Dim StrUri As String = "https://xmlgw.companieshouse.gov.uk/v1-0/xmlgw/Gateway"
+        Dim StrUri As String = GetSetting("CM+", "Controls", "CHGatewayUrl", "https://xmlgw.companieshouse.gov.uk/v1-0/xmlgw/Gateway")
         Dim uri As Uri
         Try
 

@@ -316,16 +316,16 @@ Public Class CHOutput_64_8Details
                     ' Set the submission URL for PMR64-8 XML Data
                     If PMDebugVersion Then
                         If PMDebug Then
-                            RespondPoint = "https://test-transaction-engine.tax.service.gov.uk/submission"
+                            RespondPoint = GetSetting("CM+", "Controls", "HMRCTestGatewayUrl", "https://test-transaction-engine.tax.service.gov.uk/submission")
                         Else
-                            RespondPoint = "https://transaction-engine.tax.service.gov.uk/submission"
+                            RespondPoint = GetSetting("CM+", "Controls", "HMRCGatewayUrl", "https://transaction-engine.tax.service.gov.uk/submission")
                         End If
                         MessageBox.Show("url = " & RespondPoint)
                     Else
                         If PMDebug Then
-                            RespondPoint = "https://test-transaction-engine.tax.service.gov.uk/submission"
+                            RespondPoint = GetSetting("CM+", "Controls", "HMRCTestGatewayUrl", "https://test-transaction-engine.tax.service.gov.uk/submission")
                         Else
-                            RespondPoint = "https://transaction-engine.tax.service.gov.uk/submission"
+                            RespondPoint = GetSetting("CM+", "Controls", "HMRCGatewayUrl", "https://transaction-engine.tax.service.gov.uk/submission")
                         End If
                     End If
                 Else

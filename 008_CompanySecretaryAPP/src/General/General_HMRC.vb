@@ -262,9 +262,9 @@ Public Class CompaniesHouse
         ' A stored value of "1" selects the test gateway. When the setting is missing, the default
         ' "0" selects the live endpoint.
         If GetSetting("CM+", "Controls", "PMUseTestGateway", "0") = "1" Then
-            _ResponseEndPoint = Transport.CH_Default_EndPoint_Alpha
+            _ResponseEndPoint = GetSetting("CM+", "Controls", "CHTestGatewayUrl", Transport.CH_Default_EndPoint_Alpha)
         Else
-            _ResponseEndPoint = Transport.CH_Default_EndPoint
+            _ResponseEndPoint = GetSetting("CM+", "Controls", "CHGatewayUrl", Transport.CH_Default_EndPoint)
         End If
     End Sub
 
