@@ -57,7 +57,7 @@ Namespace CHOutputClasses
 
             ' "CompanyDetails" becomes the message Class. It has 14 characters, inside the 4 to 32
             ' range that Class_ checks.
-            Err = re.Create_XML(ErrListIn, PathIn, "CompanyDetails", el, General.CustomerGlobal.SenderId_OutputFiles, General.CustomerGlobal.Password_OutputFiles, "", "")
+            Err = re.Create_XML(ErrListIn, PathIn, "CompanyDetails", el, General.CustomerGlobal.SenderID_GeneralFiles, General.CustomerGlobal.Password_GeneralFiles, "", "")
 
             Return Err
 
