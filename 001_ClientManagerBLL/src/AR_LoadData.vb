@@ -262,7 +262,7 @@ Public Class AR_LoadData
         ' A start date counts only when it is given and is not 1/1/1900; otherwise every allotment
         ' up to the made-up date is returned.
         If (StartOfPeriod_In <> Nothing) AndAlso (StartOfPeriod_In <> Nothing) AndAlso (StartOfPeriod_In <> #1/1/1900#) Then
-            ReDim params(7)
+            ReDim params(9)
             params(0) = Dac.Parameter("@ClientRefno", CompanyId_In)
             ' Despite the names, the ...Start parameters carry the made-up date, which is the
             ' upper bound, and the ...End ones carry the start of period, the lower bound.
@@ -273,14 +273,17 @@ Public Class AR_LoadData
             params(5) = Dac.Parameter("@ClientRefnocomp", CompanyId_In)
             params(6) = Dac.Parameter("@DateAllocatedStartComp", MadeUpToDate_In)
             params(7) = Dac.Parameter("@DateAllocatedEndComp", StartOfPeriod_In)
+            params(8) = Dac.Parameter("@DateAllocatedStart2Comp", MadeUpToDate_In)
+            params(9) = Dac.Parameter("@DateAllocatedEnd2Comp", StartOfPeriod_In)
         Else
             ' Output all shareholders without date filter
-            ReDim params(4)
+            ReDim params(5)
             params(0) = Dac.Parameter("@ClientRefno", CompanyId_In)
             params(1) = Dac.Parameter("@DateAllocatedStart", MadeUpToDate_In)
             params(2) = Dac.Parameter("@DateAllocatedStart2", MadeUpToDate_In)
             params(3) = Dac.Parameter("@ClientRefnocomp", CompanyId_In)
             params(4) = Dac.Parameter("@DateAllocatedStartComp", MadeUpToDate_In)
+            params(5) = Dac.Parameter("@DateAllocatedStart2Comp", MadeUpToDate_In)
         End If
 
         sbSQL.Append("ALLOT.NumberofShares As NumberHeld, ALLOT.Member_No As Refno, ALLOT.DateAllocated As TransferDate, ALLOT.Method, ALLOT.TypeofShare As CAP_Refno, iif(isnull(ALLOT.Officer_No)=true,0,ALLOT.Officer_No) AS OFFICERNO,")
@@ -326,9 +329,9 @@ Public Class AR_LoadData
         sbSQL.Append(" INNER JOIN  Contact CO ON ALLOT.Member_no = CO.Clientno)")
 
         If (StartOfPeriod_In <> Nothing) AndAlso (StartOfPeriod_In <> Nothing) AndAlso (StartOfPeriod_In <> #1/1/1900#) Then
-            sbSQL.Append(" WHERE CS.[Type] not IN ('Individual','Sole Trader') AND ALLOT.TypeOfShare = CAP.Ref_no AND ALLOT.client_no = @ClientRefnocomp AND ((ALLOT.DateAllocated <= @DateAllocatedStart AND ALLOT.DateAllocated >= @DateAllocatedEnd) OR (ALLOT.BFwdDateAllocated <= @DateAllocatedStart2 AND ALLOT.BFwdDateAllocated >= @DateAllocatedEnd2))")
+            sbSQL.Append(" WHERE CS.[Type] not IN ('Individual','Sole Trader') AND ALLOT.TypeOfShare = CAP.Ref_no AND ALLOT.client_no = @ClientRefnocomp AND ((ALLOT.DateAllocated <= @DateAllocatedStartComp AND ALLOT.DateAllocated >= @DateAllocatedEndComp) OR (ALLOT.BFwdDateAllocated <= @DateAllocatedStart2Comp AND ALLOT.BFwdDateAllocated >= @DateAllocatedEnd2Comp))")
         Else
-            sbSQL.Append(" WHERE CS.[Type] not IN ('Individual','Sole Trader') AND ALLOT.TypeOfShare = CAP.Ref_no AND ALLOT.client_no = @ClientRefnocomp AND (ALLOT.DateAllocated <= @DateAllocatedStart OR ALLOT.BFwdDateAllocated <= @DateAllocatedStart2)")
+            sbSQL.Append(" WHERE CS.[Type] not IN ('Individual','Sole Trader') AND ALLOT.TypeOfShare = CAP.Ref_no AND ALLOT.client_no = @ClientRefnocomp AND (ALLOT.DateAllocated <= @DateAllocatedStartComp OR ALLOT.BFwdDateAllocated <= @DateAllocatedStart2Comp)")
         End If
 
         ' Ascending quantity puts disposals, stored as negative quantities, before holdings; the
