@@ -102,7 +102,11 @@ Partial Class frm_CH_FormGenerator
         Me.dg_SelectFormsList.AllowUserToResizeRows = False
         Me.dg_SelectFormsList.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
         Me.dg_SelectFormsList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dg_SelectFormsList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cb_Presenter, Me.ln_Preview})
+        ' The form actions' object-valued properties are bound to columns of their own (Mono makes none for them).
+        Me.dg_SelectFormsList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cb_Presenter, Me.ln_Preview,
+            New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "Form_CH_FilerFields", .DataPropertyName = "Form_CH_FilerFields", .Visible = False},
+            New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "FormCrystalTable", .DataPropertyName = "FormCrystalTable", .Visible = False},
+            New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = "Form_CH_FilerTransport", .DataPropertyName = "Form_CH_FilerTransport", .Visible = False}})
         Me.dg_SelectFormsList.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dg_SelectFormsList.Location = New System.Drawing.Point(0, 0)
         Me.dg_SelectFormsList.MultiSelect = False

@@ -1,0 +1,212 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' The Companies House filing jobs (issue 24) as ADMINISTRATOR runs them from a company's register, against the
+''' gateway stand-in (stubs/CHGateway) that the test starts with its own copy of the companies, on the database of
+''' StartAndDiaryTests with a Company Secretarial licence row and the stand-in's presenter in the options.
+''' </summary>
+Public Class CompaniesHouseFilingTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+    Private ReadOnly m_List As New frm_Client
+    Private ReadOnly m_Gateway As Process
+    Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
+
+    Public Sub New()
+        Dim data As String = GetSetting("CM+", "Controls", "DataPath")
+        SchemaDatabase.Make(Path.Combine(data, "LOGS.mdb"), "LOGS")
+        For Each folder As String In {"CHFiler", "XML", "PDF"}
+            Directory.CreateDirectory(Path.Combine(data, folder))
+        Next
+        SchemaDatabase.Make(Path.Combine(data, "CHFiler", "CHHistory.mdb"), "CHHistory")
+        SaveSetting("CH FILER", "Paths", "DBPATH", Path.Combine(data, "CHFiler"))
+        SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(data, "CHFiler"))
+        ' As the start and the log-in do: the licence read at the start, the folders and presenter of the options.
+        Dac.ExecNonQuery("INSERT INTO RegDetails (Active, ExpDate, [Number], Product, regdate, Serial) VALUES (-1, #31/12/2099#, 10, 23, #01/01/2020#, 'CS-TEST')")
+        COSEC_License.Active = True
+        ' A job the practice offers beside company secretarial work (the register shows its company secretarial tabs
+        ' only while another job is on offer; the schema is to seed them).
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], WarnDays) VALUES ('Bookkeeping', 0, 2, 14)")
+        Dac.ExecNonQuery("UPDATE SYSTEM_INFO SET Cosec_PresenterId = '00000000001', Cosec_AuthCode = 'ABC123', CH_Email = 'presenter@example.com'")
+        UsePresenter(data)
+
+        ' The stand-in on a free port of this machine, and the settings that point the program at it.
+        Dim root As String = SchemaDatabase.RepositoryRoot()
+        File.Copy(Path.Combine(root, "stubs", "CHGateway", "companies.xml"), m_Companies)
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        m_Gateway = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(root, "stubs", "CHGateway", "bin", "Debug", "net48", "CHGateway.exe") & """ --port " & port &
+                                                       " --data """ & m_Companies & """ --presenter 00000000001 ABC123 --hmrc AGENT0001 secret1 --api-key key") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        m_Gateway.StandardOutput.ReadLine()
+        Dim url As String = "http://127.0.0.1:" & port
+        ' As StartAndDiaryTests.UseDataFolder writes this key (Mono keeps one copy of it per open handle).
+        Dim controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\CM+\Controls", True)
+        controls.SetValue("CHGatewayUrl", url & "/v1-0/xmlgw/Gateway")
+        controls.SetValue("HMRCTestGatewayUrl", url & "/submission")
+        controls.SetValue("HMRCGatewayUrl", url & "/submission")
+        ' The data check first asks whether the internet can be reached: through the stand-in, as http_proxy does.
+        WebRequest.DefaultWebProxy = New WebProxy(url)
+
+        fClientManager = New ClientManager_BLL.CMCoordinator(PMDebugVersion, PMDebugNationality)
+        m_List.Show()
+        m_List.SetFormForLoggedInUser()
+    End Sub
+
+    ''' <summary>
+    ''' The folders and the presenter of the options, as the program holds them once read. A method of its own, because
+    ''' Mono may run CustomerGlobal's initializer when it compiles a method that names it, before the database exists.
+    ''' </summary>
+    Private Shared Sub UsePresenter(data As String)
+        General.CustomerGlobal.XML_Folder = Path.Combine(data, "XML") & "/"
+        General.CustomerGlobal.PDF_Folder = Path.Combine(data, "PDF") & "/"
+        General.CustomerGlobal.RefreshCredentialsDictionary()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_List.Dispose()
+        m_Gateway.Kill()
+        m_Gateway.WaitForExit()
+        File.Delete(m_Companies)
+        For Each name As String In {"CHGatewayUrl", "HMRCTestGatewayUrl", "HMRCGatewayUrl"}
+            DeleteSetting("CM+", "Controls", name)
+        Next
+        WebRequest.DefaultWebProxy = Nothing
+        m_Data.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the work while a timer hands each form that shows (once it has loaded) to the step given for its type,
+    ''' answers message boxes with the reply and starts the company secretarial job the register offers; gives the
+    ''' message boxes' texts. A failed step closes its form and fails the test.
+    ''' </summary>
+    Private Shared Function Running(reply As String, work As Action, ParamArray steps() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim failed As Exception = Nothing
+        Dim timers As New List(Of Timer)
+        ' A timer does not tick again while its handler waits in a dialog, so each step runs under a timer of its own.
+        Dim watch As Action = Nothing
+        watch = Sub()
+                    Dim timer As New Timer With {.Interval = 150}
+                    timers.Add(timer)
+                    AddHandler timer.Tick, Sub()
+                                               asked.AddRange(LoginJobTests.AnswerMessageBoxes(reply))
+                                               For Each job As frmCoSec In Application.OpenForms.OfType(Of frmCoSec).Where(Function(x) x.Visible).ToList()
+                                                   job.btn_Save.PerformClick()
+                                               Next
+                                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()))
+                                               If f Is Nothing Then Return
+                                               f.Tag = "done"
+                                               watch()
+                                               Try
+                                                   steps.First(Function(s) s.Key Is f.GetType()).Value.Invoke(f)
+                                               Catch ex As Exception
+                                                   failed = ex
+                                                   f.Close()
+                                               End Try
+                                           End Sub
+                    timer.Start()
+                End Sub
+        watch()
+        Try
+            work()
+        Finally
+            timers.ForEach(Sub(t) t.Dispose())
+        End Try
+        If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.ToString())
+        Return asked
+    End Function
+
+    ''' <summary>A step for the forms of type T.</summary>
+    Private Shared Function Step_(Of T As Form)(act As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T)))
+    End Function
+
+    ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
+    Private Sub AddCompany()
+        Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
+                Step_(Of frm_CombRegister)(Sub(f)
+                                               Dim typed As New Dictionary(Of TextBox, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
+                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, "01234567"}, {f.tb_CAC, "A1B2C3"}}
+                                               For Each box As KeyValuePair(Of TextBox, String) In typed
+                                                   box.Key.Text = box.Value
+                                               Next
+                                               f.MCountryCombo.SelectedIndex = 0
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.Close()
+                                           End Sub))
+        m_List.RefreshData(False, False)
+        m_List.dg_Clients.Row = 0
+    End Sub
+
+    ''' <summary>
+    ''' Opens the company's register from the client list and saves the change the steps make there, then files each
+    ''' form the filing screen offers with the button named, keeps its PDF, and closes the screen and the poller's
+    ''' offer; gives the forms offered, and the filing screen's statuses and error messages.
+    ''' </summary>
+    Private Function FileFromTheRegister(change As Action(Of frm_CombRegister), button As String) As List(Of String)
+        Dim seen As New List(Of String)
+        Running("Yes", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           change(f)
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
+            Step_(Of frm_CH_FormGenerator)(Sub(f)
+                                               seen.AddRange(f.FormActions.Select(Function(a) a.FormName))
+                                               For i As Integer = 0 To f.dg_SelectFormsList.RowCount - 1
+                                                   f.dg_SelectFormsList.CurrentCell = f.dg_SelectFormsList.Rows(i).Cells("FormName")
+                                                   DirectCast(f.Controls.Find(button, True).Single(), Button).PerformClick()
+                                                   seen.Add(f.Status.Text)
+                                               Next
+                                               f.bt_Close.PerformClick()
+                                           End Sub),
+            Step_(Of frmPDFExport)(Sub(f) f.OK_Button.PerformClick()),
+            Step_(Of frm_Error)(Sub(f)
+                                    seen.Add(f.tb_ErrorMessage.Text)
+                                    f.bt_Cancel.PerformClick()
+                                End Sub),
+            Step_(Of FrmPoller)(Sub(f) f.BtnClose.PerformClick()))
+        Return seen
+    End Function
+
+    ''' <summary>The company as the stand-in holds it now.</summary>
+    Private Function HeldCompany() As XElement
+        Return XDocument.Load(m_Companies).Root.Elements("Company").Single(Function(c) c.Descendants(Xmlgw + "CompanyNumber").First().Value = "01234567").Element(Xmlgw + "CompanyData")
+    End Function
+
+    Private Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
+
+    ' J2: a new registered office saved in the register is offered as AD01; e-filed, the gateway accepts it and
+    ' changes the company's registered office, the status poll records it as accepted, and its PDF is kept.
+    <Fact>
+    Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister(Sub(f)
+                                                              ' As the user types each line and moves on.
+                                                              f.ActiveControl = f.tb_Premise
+                                                              f.tb_Premise.Text = "2 Low Road"
+                                                              f.ActiveControl = f.tb_PostTown
+                                                              f.tb_PostTown.Text = "Leeds"
+                                                              f.ActiveControl = f.tb_PostCode
+                                                              f.tb_PostCode.Text = "LS1 1AA"
+                                                              f.ActiveControl = f.tb_County
+                                                          End Sub, "bt_eFile")
+        Assert.Equal("AD01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
+        Assert.Equal("ACCEPT", Dac.ExecuteDataTable("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AD01'", Nothing).Rows(0)(0))
+        Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "AD01*.pdf"))
+    End Sub
+
+End Class
