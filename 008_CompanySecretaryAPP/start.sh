@@ -90,6 +90,23 @@ make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
     printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
+# Companies House filing: the Run key that FrmPoller and the filing checker write to (Windows has it), the checker's
+# folder (CH FIler\Paths\exepath, which FrmPoller starts it from), the history database also under the spelling the
+# checker opens (chhistory.mdb, a link to the same file), and, given CH_GATEWAY_URL (e.g. http://127.0.0.1:8790, the
+# stand-in stubs/CHGateway), the gateways' addresses: Companies House's XML gateway, live and test, HMRC's Transaction
+# Engine, live and test, and the REST API. Without CH_GATEWAY_URL the programs call the real ones.
+[ -e "$DATA/CHFiler/chhistory.mdb" ] || ln -s CHHistory.mdb "$DATA/CHFiler/chhistory.mdb"
+{
+    printf '%s\t%s\t%s\n' "$VB\\CH FIler\\Paths" exepath "$(cd "$HERE/../009_MimeVan/src/bin/${CONFIGURATION:-Debug}/net48" 2>/dev/null && pwd)/"
+    if [ -n "${CH_GATEWAY_URL:-}" ]; then
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHTestGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCTestGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHApiUrl "$CH_GATEWAY_URL"
+    fi
+} | csharp -e 'Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run").Close(); string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
 # The P11D and Trusts products' databases, psp11d2019.mdb under P11D 2019\Paths\taxData (LANVIRIA_P11D_DATA, default
 # ~/LanviriaP11D) and PSTrusts2019.mdb under Trusts 2019\Paths\taxData (LANVIRIA_TRUSTS_DATA, default ~/LanviriaTrusts),
 # each made from its schema where it is missing: a P11D or SA900 job's licence check counts the returns there.
