@@ -19,6 +19,9 @@ Namespace Janus.Windows.GridEX
         Private mDataSource As Object
         Private mDataMember As String = ""
         Private mList As IList
+        ''' <summary>The items of a bound list that tells nothing of its changes (no IBindingList), as read when bound or
+        ''' refetched, with those the grid itself added or deleted; Nothing for a binding list.</summary>
+        Private mItems As List(Of Object)
         Private mProps As PropertyDescriptorCollection
         Private ReadOnly mPropOf As New Dictionary(Of GridEXColumn, PropertyDescriptor)
         Private ReadOnly mRows As New List(Of GridEXRow)
@@ -324,6 +327,7 @@ Namespace Janus.Windows.GridEX
             Next
             mBindingList.Clear()
             mList = ResolveList(mDataSource, mDataMember)
+            ReadItems()
             mProps = Nothing
             If mList IsNot Nothing Then
                 mProps = ListBindingHelper.GetListItemProperties(mList)
@@ -455,6 +459,12 @@ Namespace Janus.Windows.GridEX
             ApplyView()
             MyBase.Refresh()
         End Sub
+
+        ''' <summary>Reads the items of a bound list that tells nothing of its changes (an item its owner adds to it
+        ''' later, such as a new row's object, is not a row of the grid until the list is bound or refetched).</summary>
+        Private Sub ReadItems()
+            mItems = If(mList Is Nothing OrElse TypeOf mList Is IBindingList, Nothing, mList.Cast(Of Object).ToList())
+        End Sub
 #End Region
 
 #Region "Unbound rows"
@@ -503,7 +513,7 @@ Namespace Janus.Windows.GridEX
             Dim current As GridEXRow = CurrentRecord()
             Dim items As New List(Of Object)
             If mList IsNot Nothing Then
-                For Each o As Object In mList
+                For Each o As Object In If(mItems, mList)
                     items.Add(o)
                 Next
             End If
@@ -789,6 +799,7 @@ Namespace Janus.Windows.GridEX
                 Else
                     item = Activator.CreateInstance(ListBindingHelper.GetListItemType(mList))
                     mList.Add(item)
+                    If mItems IsNot Nothing Then mItems.Add(item)
                 End If
                 Dim r As GridEXRow = RowFor(item)
                 For Each kv As KeyValuePair(Of GridEXColumn, Object) In newRow.OwnValues
@@ -816,7 +827,7 @@ Namespace Janus.Windows.GridEX
         Friend Function ViewLeavingRow() As Boolean
             If mSuspendView > 0 Then Return True
             If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
-            If mEditRow Is Nothing Then Return True
+            If mEditRow Is Nothing OrElse mEditRow IsNot CurrentRecord() Then Return True
             Dim builds As Integer = mViewBuilds
             Return CommitRow() AndAlso builds = mViewBuilds
         End Function
@@ -855,6 +866,7 @@ Namespace Janus.Windows.GridEX
                     drv.Delete()
                 ElseIf mList IsNot Nothing AndAlso Not mList.IsFixedSize Then
                     mList.Remove(row.Item)
+                    If mItems IsNot Nothing Then mItems.Remove(row.Item)
                 End If
             End If
             ApplyView()
@@ -1031,28 +1043,45 @@ Namespace Janus.Windows.GridEX
         End Property
 
         Public Function GetValue(column As GridEXColumn) As Object
+            Dim typed As Object = Nothing
+            If Typing(column, typed) Then Return typed
             Return GetItemValue(CurrentRow, column)
         End Function
 
         Public Function GetValue(key As String) As Object
-            Return GetItemValue(CurrentRow, mRoot.Columns(key))
+            Return GetValue(mRoot.Columns(key))
         End Function
 
         Public Function GetValue(index As Integer) As Object
-            Return GetItemValue(CurrentRow, mRoot.Columns(index))
+            Return GetValue(mRoot.Columns(index))
         End Function
 
         Public Sub SetValue(column As GridEXColumn, value As Object)
             SetItemValue(CurrentRow, column, value, False)
+            If Typing(column, Nothing) Then View.EditingControl.Text = column.FormatValue(value)
         End Sub
 
         Public Sub SetValue(key As String, value As Object)
-            SetItemValue(CurrentRow, mRoot.Columns(key), value, False)
+            SetValue(mRoot.Columns(key), value)
         End Sub
 
         Public Sub SetValue(index As Integer, value As Object)
-            SetItemValue(CurrentRow, mRoot.Columns(index), value, False)
+            SetValue(mRoot.Columns(index), value)
         End Sub
+
+        ''' <summary>True while the column's current cell is being typed in: its value is the text typed (as the field's
+        ''' type where it reads as one), which the cell takes when its edit ends, so that a key handler reads and
+        ''' sets what is typed before the cell takes it.</summary>
+        Private Function Typing(column As GridEXColumn, ByRef typed As Object) As Boolean
+            If column Is Nothing OrElse Not View.IsCurrentCellInEditMode OrElse ShownColumn(View.CurrentCell.ColumnIndex) IsNot column OrElse Not TypeOf View.EditingControl Is TextBox Then Return False
+            typed = View.EditingControl.Text
+            Dim p As PropertyDescriptor = PropOf(column)
+            Try
+                If p IsNot Nothing Then typed = ConvertTo(typed, p.PropertyType, False)
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            End Try
+            Return True
+        End Function
 
         Public Sub MoveFirst()
             MoveToIndex(0)
@@ -1349,6 +1378,7 @@ Namespace Janus.Windows.GridEX
             Finally
                 mSuspendView -= 1
             End Try
+            View.InvalidateColumn(i)
         End Sub
 
         Private Function Editable(c As GridEXColumn) As Boolean
@@ -1392,9 +1422,7 @@ Namespace Janus.Windows.GridEX
                             dc = New DataGridViewImageColumn() With {.ValuesAreIcons = False}
                             DirectCast(dc, DataGridViewImageColumn).DefaultCellStyle.NullValue = Nothing
                         Case Else
-                            If c.ButtonStyle = ButtonStyle.TextButton OrElse c.ButtonStyle = ButtonStyle.EllipsisButton Then
-                                dc = New DataGridViewButtonColumn() With {.UseColumnTextForButtonValue = False}
-                            ElseIf c.ActAsSelector Then
+                            If c.ActAsSelector Then
                                 dc = New DataGridViewCheckBoxColumn()
                             ElseIf (c.EditType = EditType.Combo OrElse c.EditType = EditType.DropDownList) AndAlso Editable(c) Then
                                 dc = New DataGridViewComboBoxColumn() With {.DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, .FlatStyle = FlatStyle.Flat}
@@ -1443,9 +1471,32 @@ Namespace Janus.Windows.GridEX
             If text IsNot Nothing AndAlso Not cc.Items.Contains(text) Then cc.Items.Add(text)
         End Sub
 
+        ''' <summary>The bounds, in the view, of the button a column with an ellipsis or text button shows in its
+        ''' current cell; empty for any other cell.</summary>
+        Friend Function CellButtonBounds(rowIndex As Integer, columnIndex As Integer) As Rectangle
+            Dim c As GridEXColumn = ShownColumn(columnIndex)
+            Dim cur As DataGridViewCell = View.CurrentCell
+            If c Is Nothing OrElse cur Is Nothing OrElse cur.RowIndex <> rowIndex OrElse cur.ColumnIndex <> columnIndex Then Return Rectangle.Empty
+            If c.ButtonStyle <> ButtonStyle.EllipsisButton AndAlso c.ButtonStyle <> ButtonStyle.TextButton Then Return Rectangle.Empty
+            Dim cell As Rectangle = View.GetCellDisplayRectangle(columnIndex, rowIndex, False)
+            Dim w As Integer = If(c.ButtonStyle = ButtonStyle.TextButton AndAlso c.ButtonText <> "", TextRenderer.MeasureText(c.ButtonText, View.Font).Width + 6, 18)
+            w = Math.Min(w, cell.Width)
+            Return New Rectangle(cell.Right - w - 1, cell.Y + 1, w, cell.Height - 3)
+        End Function
+
         Friend Sub ViewCellPainting(e As DataGridViewCellPaintingEventArgs)
             Dim r As GridEXRow = ShownRow(e.RowIndex)
             Dim c As GridEXColumn = ShownColumn(e.ColumnIndex)
+            Dim button As Rectangle = CellButtonBounds(e.RowIndex, e.ColumnIndex)
+            If Not button.IsEmpty Then
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim shown As Rectangle = View.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+                button.Offset(e.CellBounds.X - shown.X, e.CellBounds.Y - shown.Y)
+                ControlPaint.DrawButton(e.Graphics, button, ButtonState.Normal)
+                TextRenderer.DrawText(e.Graphics, If(c.ButtonStyle = ButtonStyle.TextButton AndAlso c.ButtonText <> "", c.ButtonText, "..."), View.Font, button, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                e.Handled = True
+                Return
+            End If
             If r Is Nothing OrElse c Is Nothing OrElse c.ColumnType = ColumnType.Image OrElse ImageList Is Nothing Then Return
             Dim cell As GridEXCell = r.FindCell(c)
             If cell Is Nothing OrElse cell.ImageIndex < 0 OrElse cell.ImageIndex >= ImageList.Images.Count Then Return
@@ -1552,10 +1603,16 @@ Namespace Janus.Windows.GridEX
             Select Case True
                 Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewLinkColumn
                     RaiseEvent LinkClicked(Me, New ColumnActionEventArgs(c))
-                Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewButtonColumn
-                    Dim cell As GridEXCell = r.FindCell(c)
-                    If cell Is Nothing OrElse cell.ButtonEnabled Then RaiseEvent ColumnButtonClick(Me, New ColumnActionEventArgs(c))
             End Select
+        End Sub
+
+        ''' <summary>A click on the button of the current cell.</summary>
+        Friend Sub ViewCellButtonClick(columnIndex As Integer)
+            Dim c As GridEXColumn = ShownColumn(columnIndex)
+            Dim r As GridEXRow = CurrentRecord()
+            If c Is Nothing OrElse r Is Nothing Then Return
+            Dim cell As GridEXCell = r.FindCell(c)
+            If cell Is Nothing OrElse cell.ButtonEnabled Then RaiseEvent ColumnButtonClick(Me, New ColumnActionEventArgs(c))
         End Sub
 
         ''' <summary>A click on an editable check box cell turns its value over.</summary>
@@ -1963,8 +2020,19 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             If e.KeyCode = Keys.Space AndAlso CurrentCell IsNot Nothing AndAlso mGrid.ToggleCheckBox(CurrentCell.RowIndex, CurrentCell.ColumnIndex) Then e.Handled = True
             MyBase.OnKeyDown(e)
-            mGrid.RaiseKey(0, e)
+            If e.KeyCode <> Keys.Enter Then mGrid.RaiseKey(0, e)
         End Sub
+
+        ''' <summary>Enter (also while a cell is edited, when the view takes it first) is the grid's KeyDown before anything
+        ''' else, the cell still being typed in; unless a handler takes it, the cell takes what is typed and the grid
+        ''' moves on to the next cell (EnterKeyBehavior NextCell) or down, as the view does.</summary>
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            If e.KeyCode <> Keys.Enter Then Return MyBase.ProcessDataGridViewKey(e)
+            mGrid.RaiseKey(0, e)
+            If e.Handled OrElse Not EndEdit() Then Return True
+            If mGrid.EnterKeyBehavior = EnterKeyBehavior.NextCell Then Return ProcessTabKey(Keys.Tab)
+            Return MyBase.ProcessDataGridViewKey(e)
+        End Function
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             MyBase.OnKeyUp(e)
@@ -1976,8 +2044,28 @@ Namespace Janus.Windows.GridEX
             mGrid.RaiseKeyPress(e)
         End Sub
 
+        ''' <summary>A cell showing a button keeps it beside its editor.</summary>
+        Public Overrides Function BeginEdit(selectAll As Boolean) As Boolean
+            If Not MyBase.BeginEdit(selectAll) Then Return False
+            Dim button As Rectangle = If(CurrentCell Is Nothing, Rectangle.Empty, mGrid.CellButtonBounds(CurrentCell.RowIndex, CurrentCell.ColumnIndex))
+            If Not button.IsEmpty AndAlso EditingControl IsNot Nothing Then EditingControl.Width = Math.Max(button.X - EditingControl.Left, 1)
+            Return True
+        End Function
+
+        ''' <summary>The column of the cell whose button the left button went down on (-1: none).</summary>
+        Private mButtonDown As Integer = -1
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            ' A click gives the view the keyboard, also where Mono left its form's focus on a dialog closed since.
+            If Not Focused Then Focus()
             mMoveRefused = False
+            mButtonDown = -1
+            If e.Button = MouseButtons.Left AndAlso CurrentCell IsNot Nothing AndAlso mGrid.CellButtonBounds(CurrentCell.RowIndex, CurrentCell.ColumnIndex).Contains(e.Location) Then
+                ' A press on the current cell's button ends its edit and does not start another.
+                If EndEdit() Then mButtonDown = CurrentCell.ColumnIndex
+                mGrid.RaiseMouse(0, e)
+                Return
+            End If
             If e.Button = MouseButtons.Right Then
                 Dim h As HitTestInfo = HitTest(e.X, e.Y)
                 If h.RowIndex >= 0 AndAlso h.ColumnIndex >= 0 AndAlso Not Rows(h.RowIndex).Selected Then CurrentCell = Rows(h.RowIndex).Cells(h.ColumnIndex)
@@ -2001,6 +2089,9 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
             mGrid.RaiseMouse(1, e)
+            Dim pressed As Integer = mButtonDown
+            mButtonDown = -1
+            If pressed >= 0 AndAlso CurrentCell IsNot Nothing AndAlso mGrid.CellButtonBounds(CurrentCell.RowIndex, pressed).Contains(e.Location) Then mGrid.ViewCellButtonClick(pressed)
         End Sub
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)

@@ -176,7 +176,7 @@ Namespace Janus.Windows.GridEX
             Set(value As ButtonStyle)
                 If mButtonStyle = value Then Return
                 mButtonStyle = value
-                Changed(True)
+                Changed()
             End Set
         End Property
         Private mButtonStyle As ButtonStyle = ButtonStyle.NoButton

@@ -228,9 +228,14 @@ Public Class JanusFormTests
 
     ''' <summary>
     ''' Client 9, Acme Ltd, with its Bookkeeping job (a fixed cost of 120), and ADMINISTRATOR's billed timesheet entry
-    ''' of today for it (refno 1); ADMINISTRATOR's timesheet opens on this week.
+    ''' of today for it (refno 1), and if asked an unpassed entry of today (refno 2, Accounts, no time yet);
+    ''' ADMINISTRATOR's timesheet opens on this week.
     ''' </summary>
-    Private Shared Function OpenTimesheets() As frmTimesheetGridView
+    Private Shared Function OpenTimesheets(Optional unpassedEntry As Boolean = False) As frmTimesheetGridView
+        If unpassedEntry Then
+            Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
+                             "VALUES (2, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'Bookkeeping', 'Accounts', '00:00:00', 0)")
+        End If
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
         Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (20, 'Bookkeeping', 0, -1, 120)")
@@ -244,23 +249,26 @@ Public Class JanusFormTests
         Return f
     End Function
 
-    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed; the
-    ' client picked with the Client ID cell's button commits it as an entry of its own, and the billed entry above is
-    ' unchanged.
+    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed: a
+    ' click on its Client ID shows the cell's button and leaves the row pending, its cell still taking a typed ID; the
+    ' client picked with the button commits it as an entry of its own, and the billed entry above is unchanged.
     <Fact>
     Public Sub TimesheetEntryAddedIsANewRowAndLeavesTheFirstRowAsItWas()
         Using f As frmTimesheetGridView = OpenTimesheets()
             Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.btn_NewEntry.InvokeOnClick, "MessageBox"))
             Assert.Equal(Janus.Windows.GridEX.RowType.NewRecord, f.grdTimesheets.CurrentRow.RowType)
-            Assert.Equal(1, CInt(Dac.ExecScalar("SELECT COUNT(*) FROM TimesheetBuildup")))
 
-            ' The first click shows the cell's button, the second clicks it; the client is picked in the list.
-            Dim clientId As Integer = f.grdTimesheets.Controls.OfType(Of DataGridView).First().Columns("clientid").Index
+            Dim view As DataGridView = f.grdTimesheets.Controls.OfType(Of DataGridView).First()
+            Dim clientId As Integer = view.Columns("clientid").Index
             Dim newRow As Integer = f.grdTimesheets.CurrentRow.Position
-            Dim pick = Sub()
-                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
-                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
-                       End Sub
+            Assert.Equal(0, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202}), "MessageBox"))
+            Assert.Equal(Janus.Windows.GridEX.RowType.NewRecord, f.grdTimesheets.CurrentRow.RowType)
+            Assert.Equal(1, CInt(Dac.ExecScalar("SELECT COUNT(*) FROM TimesheetBuildup")))
+            Assert.True(view.BeginEdit(True))
+            view.CancelEdit()
+
+            ' The button, at the cell's right, opens the client list.
+            Dim pick = Sub() GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202}, 8)
             Assert.Equal(1, CloseDialogs(Of FrmSelection)(pick, "", Sub(d) d.bt_Select.PerformClick()))
         End Using
         Dim added As DataRow = Dac.ExecuteFirstDataRow("SELECT clientid, jobcode, staff, billed FROM TimesheetBuildup WHERE refno <> 1", Nothing)
@@ -270,6 +278,11 @@ Public Class JanusFormTests
         Assert.Equal({"Billed work", "True", "50"}, {CStr(first("description")), CStr(CBool(first("billed"))), CStr(first("totalamount"))})
     End Sub
 
+    ''' <summary>The position in the timesheet grid of the entry with the reference number.</summary>
+    Private Shared Function RowOf(f As frmTimesheetGridView, refno As Long) As Integer
+        Return Array.FindIndex(f.grdTimesheets.GetRows(), Function(r) CLng(r.Cells("refno").Value) = refno)
+    End Function
+
     ''' <summary>Types a value into a cell of the grid's view, as the user does once the cell is current.</summary>
     Friend Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
@@ -278,16 +291,36 @@ Public Class JanusFormTests
         view.EditingControl.Text = text
     End Sub
 
+    ''' <summary>A key pressed in the grid as the keyboard sends it: to the cell's editor while a cell is edited, else to
+    ''' the grid's view; what the control's key processing does not take is its key message.</summary>
+    Friend Shared Sub PressKey(grid As Janus.Windows.GridEX.GridEX, key As Keys)
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
+        Dim target As Control = If(view.EditingControl, view)
+        Dim m As Message = Message.Create(target.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If Not target.PreProcessMessage(m) Then GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {m})
+        Application.DoEvents()
+    End Sub
+
+    ' Issue 19: Return in a timesheet cell reaches the form's key handler first, as in the grid: a time typed as 0:45 in
+    ' an entry is made 00:45 by the form's time check while the entry stays current, and is saved when its row is left.
+    <Fact>
+    Public Sub TimesheetTimeEnteredWithReturnIsCheckedByTheForm()
+        Using f As frmTimesheetGridView = OpenTimesheets(True)
+            Dim edited As Integer = RowOf(f, 2), other As Integer = RowOf(f, 1)
+            TypeInCell(f.grdTimesheets, edited, "totaltime", "0:45")
+            Assert.Equal(0, CloseDialogs(Of Form)(Sub() PressKey(f.grdTimesheets, Keys.Enter), "MessageBox"))
+            Assert.Equal({"2", "00:45"}, {CStr(f.grdTimesheets.GetValue("refno")), CStr(f.grdTimesheets.GetValue("totaltime"))})
+            CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes"))
+        End Using
+        Assert.Equal("00:45:00", CStr(Dac.ExecuteFirstDataRow("SELECT totaltime FROM TimesheetBuildup WHERE refno = 2", Nothing)(0)))
+    End Sub
+
     ' Issue 19: an edited timesheet entry is committed once, when its row is left: a date outside the week is refused
     ' (the row stays current, with its date as it was), then units typed in are saved with the job's fixed amount.
     <Fact>
     Public Sub TimesheetEditIsSavedOnceWhenItsRowIsLeft()
-        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
-                         "VALUES (2, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'Bookkeeping', 'Accounts', '00:00:00', 0)")
-        Using f As frmTimesheetGridView = OpenTimesheets()
-            Dim rows = f.grdTimesheets.GetRows()
-            Dim edited As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 2)
-            Dim other As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 1)
+        Using f As frmTimesheetGridView = OpenTimesheets(True)
+            Dim edited As Integer = RowOf(f, 2), other As Integer = RowOf(f, 1)
             TypeInCell(f.grdTimesheets, edited, "datesheet", Date.Today.AddYears(-1).ToString("dd/MM/yyyy"))
             Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox"))
             Assert.Equal(2L, CLng(f.grdTimesheets.GetValue("refno")))

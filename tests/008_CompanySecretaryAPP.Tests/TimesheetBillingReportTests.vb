@@ -47,7 +47,7 @@ Public Class TimesheetBillingReportTests
             Dim newRow As Integer = f.grdTimesheets.CurrentRow.Position
             Dim pick = Sub()
                            GridClicks.ClickCell(f.grdTimesheets, newRow, view.Columns("clientid").Index, {&H201, &H202})
-                           GridClicks.ClickCell(f.grdTimesheets, newRow, view.Columns("clientid").Index, {&H201, &H202})
+                           GridClicks.ClickCell(f.grdTimesheets, newRow, view.Columns("clientid").Index, {&H201, &H202}, 8)
                        End Sub
             JanusFormTests.CloseDialogs(Of Form)(Sub() JanusFormTests.CloseDialogs(Of FrmSelection)(pick, "", Sub(d) d.bt_Select.PerformClick()), "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes"))
             Dim entry As Integer = Array.FindIndex(f.grdTimesheets.GetRows(), Function(r) CLng(r.Cells("refno").Value) <> 1)
