@@ -155,7 +155,17 @@ Namespace Janus.Windows.GridEX
 
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
-            e.HasMorePages = PrintOnePage(e.Graphics, e.MarginBounds, True)
+            Dim area As Rectangle = e.MarginBounds
+            ' Mono's printer takes hundredths of an inch as points, and gives a landscape page's bounds upright: the
+            ' drawing is scaled to points, and the margins are laid on the page as it is turned.
+            If Not PrintController.IsPreview Then
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                e.Graphics.ScaleTransform(0.72F, 0.72F)
+                Dim page As Size = e.PageBounds.Size, m As Margins = e.PageSettings.Margins
+                If e.PageSettings.Landscape AndAlso page.Height > page.Width Then page = New Size(page.Height, page.Width)
+                area = New Rectangle(m.Left, m.Top, page.Width - m.Left - m.Right, page.Height - m.Top - m.Bottom)
+            End If
+            e.HasMorePages = PrintOnePage(e.Graphics, area, True)
             If Not e.HasMorePages Then _TotalPages = mPage
         End Sub
 
