@@ -91,6 +91,42 @@ Public Class TimesheetBillingReportTests
         Assert.Equal(200.0, CDbl(Dac.ExecScalar("SELECT finalbill FROM InvoiceHeader WHERE clientrefno = 9")))
     End Sub
 
+    ''' <summary>
+    ''' Runs the work with the zip program in the program's own folder, where the code runs it from (here the test
+    ''' host's, so it is put there for the test).
+    ''' </summary>
+    Private Shared Sub WithZipProgram(work As Action)
+        Dim programFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
+        Dim added As New List(Of String)
+        For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll"}
+            If Not File.Exists(Path.Combine(programFolder, name)) Then
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(programFolder, name))
+                added.Add(Path.Combine(programFolder, name))
+            End If
+        Next
+        Try
+            work()
+        Finally
+            added.ForEach(AddressOf File.Delete)
+        End Try
+    End Sub
+
+    ''' <summary>The text of the one PDF a zip holds, protected by the key the program makes of the password.</summary>
+    Private Shared Function ZippedPdf(zipFile As String, password As String) As String
+        Dim key As String = Nothing
+        Assert.True(ClientManager_BLL.clsEncryptor.EncryptRijndael(password, key))
+        Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(zipFile) With {.Password = key}
+            Dim entry As ICSharpCode.SharpZipLib.Zip.ZipEntry = zip.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Single()
+            Assert.True(entry.IsCrypted)
+            Assert.EndsWith(".pdf", entry.Name)
+            Using reader As New StreamReader(zip.GetInputStream(entry))
+                Dim pdf As String = reader.ReadToEnd()
+                Assert.StartsWith("%PDF", pdf)
+                Return pdf
+            End Using
+        End Using
+    End Function
+
     ' A report exported to PDF with a password (Output Report, Export PDF) leaves a zip in the chosen folder that holds
     ' the report's PDF, opened with the key the program makes of the password; the PDF itself is gone.
     <Fact>
@@ -100,15 +136,6 @@ Public Class TimesheetBillingReportTests
         Dim paths As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths")
         Dim oldReportPath As Object = paths.GetValue("ReportPath")
         paths.SetValue("ReportPath", Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
-        ' The zip program is run from the program's own folder, here the test host's: it is put there for the test.
-        Dim programFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
-        Dim added As New List(Of String)
-        For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll"}
-            If Not File.Exists(Path.Combine(programFolder, name)) Then
-                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(programFolder, name))
-                added.Add(Path.Combine(programFolder, name))
-            End If
-        Next
         Try
             Dim main As MDIMain = JanusFormTests.ShowMain()
             Try
@@ -129,30 +156,46 @@ Public Class TimesheetBillingReportTests
                                      d.OK_Button.PerformClick()
                                  End Sub
                 Dim saved As Integer
-                JanusFormTests.CloseDialogs(Of frmExportOption)(Sub() JanusFormTests.CloseDialogs(Of frmPDFExport)(Sub() saved = JanusFormTests.CloseDialogs(Of Form)(AddressOf export.PerformClick, "MessageBox"), "", pdfOptions), "", Sub(d) d.btn_OK.PerformClick())
+                WithZipProgram(Sub() JanusFormTests.CloseDialogs(Of frmExportOption)(Sub() JanusFormTests.CloseDialogs(Of frmPDFExport)(Sub() saved = JanusFormTests.CloseDialogs(Of Form)(AddressOf export.PerformClick, "MessageBox"), "", pdfOptions), "", Sub(d) d.btn_OK.PerformClick()))
                 Assert.Equal(1, saved)
             Finally
                 main.Dispose()
                 CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
             End Try
             Assert.Empty(Directory.GetFiles(folder, "*.pdf"))
-            Dim key As String = Nothing
-            Assert.True(ClientManager_BLL.clsEncryptor.EncryptRijndael("Secret1", key))
-            Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(Directory.GetFiles(folder, "ClientSummary*.zip").Single()) With {.Password = key}
-                Dim entry As ICSharpCode.SharpZipLib.Zip.ZipEntry = zip.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Single()
-                Assert.True(entry.IsCrypted)
-                Assert.EndsWith(".pdf", entry.Name)
-                Using reader As New StreamReader(zip.GetInputStream(entry))
-                    Dim pdf As String = reader.ReadToEnd()
-                    Assert.StartsWith("%PDF", pdf)
-                    Assert.Contains("clientsummary_practicemanager_allclients", pdf)
-                End Using
-            End Using
+            Assert.Contains("clientsummary_practicemanager_allclients", ZippedPdf(Directory.GetFiles(folder, "ClientSummary*.zip").Single(), "Secret1"))
         Finally
-            added.ForEach(AddressOf File.Delete)
             If oldReportPath Is Nothing Then paths.DeleteValue("ReportPath") Else paths.SetValue("ReportPath", oldReportPath)
             paths.Close()
         End Try
+    End Sub
+
+    ' A Companies House form made as a password-protected PDF (the filing screen's Produce Form has the report factory
+    ' export it) leaves a zip holding the form's PDF, the PDF itself gone; opened again with the stored key (as the
+    ' filing history's View does), the PDF is there when the call returns.
+    <Fact>
+    Public Sub SecuredFormPdfIsZippedAndOpensAgain()
+        Dim folder As String = Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF")
+        Directory.CreateDirectory(folder)
+        Dim report As String = Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports", "AD01.rpt")
+        Dim errors As New List(Of General.CompSec_Errors)
+        Dim key As String = Nothing
+        Assert.True(ClientManager_BLL.clsEncryptor.EncryptRijndael("Secret1", key))
+        Dim opened As String = Nothing
+        ' The local application data folder, where the document is opened, as Windows names it.
+        Environment.SetEnvironmentVariable("LOCALAPPDATA", folder)
+        Try
+            WithZipProgram(Sub()
+                               Assert.False(New General_ReportFactory().ProduceReport(errors, New DataTable("AD01"), "AD01", report, "", False, New ClientManager_BLL.ClsRegistration(),
+                                                                                      New ClientManager_BLL.clsDocumentSecure("AD01.pdf", folder, True, "Secret1")))
+                               Assert.Empty(Directory.GetFiles(folder, "*.pdf"))
+                               opened = General.Helpers.ExtractZipFile(key, Path.Combine(folder, "AD01.zip"), FileTypes.PDF)
+                           End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
+        End Try
+        Assert.StartsWith("%PDF", File.ReadAllText(opened))
+        Assert.Contains("AD01", File.ReadAllText(opened))
     End Sub
 
 End Class

@@ -1577,7 +1577,7 @@ Public Class Helpers
                                 + ZipFullName + """ """ _
                                 + oPDF.FileLocation + """ """ _
                                 + oPDF.FileName + """ -p:" _
-                                + RijndaelKey, AppWinStyle.MinimizedFocus, False)
+                                + RijndaelKey, AppWinStyle.MinimizedFocus, True, -1)
 
                 ' clear up temp death
                 If System.IO.File.Exists(PDFfullName) Then
@@ -1623,7 +1623,7 @@ Public Class Helpers
         Try
 
             ' extract the zip
-            Shell("""" + AppName + """ -x """ + sFilePath + """ """ + sTmpDir + """ -p:" + sPwd, AppWinStyle.MinimizedFocus, False)
+            Shell("""" + AppName + """ -x """ + sFilePath + """ """ + sTmpDir + """ -p:" + sPwd, AppWinStyle.MinimizedFocus, True, -1)
 
             ' The returned path is built from the expected file name, not read back from the
             ' extracted output.
