@@ -25,7 +25,8 @@
 '
 ' The SQL: "..." and #date# literals become '...' text, True/False -1/0, ? and @name parameters are
 ' numbered by position, & joins text (Null as ""), + joins text or adds (jet_plus), a text parameter
-' compared with a date column is a date (jet_datearg), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
+' compared with a date column is a date (jet_datearg), one written into a date column is stored as the date
+' Jet makes of it (DateWrites; a year below 100 as 2000-2029 or 1930-1999), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
 ' Mod is %, @@IDENTITY is last_insert_rowid(), [MS Access;DATABASE=...].[t] reads an attached file,
 ' [t.c] is [t].[c], DELETE and UPDATE through joins are rewritten, TRANSFORM ... PIVOT (crosstab) gets
@@ -294,12 +295,13 @@ Namespace Global.System.Data.OleDb
             Return v
         End Function
 
-        ''' <summary>A date as Jet reads one: ISO text, or the forms the current culture writes.</summary>
+        ''' <summary>A date as Jet reads one: ISO text, or the forms the current culture writes; a year below 100 (Jet
+        ''' holds 100 to 9999) is read as OLE Automation reads it, 0-29 as 2000-2029 and 30-99 as 1930-1999.</summary>
         Public Shared Function ParseDate(ByVal s As String) As Date
             Dim d As Date
-            If Date.TryParseExact(s, {IsoDate, "yyyy-MM-dd", "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-ddTHH:mm:ss"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
-            If Date.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return d
-            Return Date.Parse(s, CultureInfo.InvariantCulture)
+            If Not Date.TryParseExact(s, {IsoDate, "yyyy-MM-dd", "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-ddTHH:mm:ss"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) AndAlso
+               Not Date.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then d = Date.Parse(s, CultureInfo.InvariantCulture)
+            Return If(d.Year < 100, d.AddYears(If(d.Year < 30, 2000, 1900)), d)
         End Function
 
         Public Shared Function ToIso(ByVal d As Date) As String
@@ -419,6 +421,7 @@ Namespace Global.System.Data.OleDb
                 CreateTable(nodes)
             End If
             SavedQueryQualifiers(nodes)
+            DateWrites(nodes, query)
             Xlate(nodes, attach)
             If first.Count > 0 AndAlso first(0).IsWord("TRANSFORM") Then nodes = Crosstab(nodes, query)
             If first.Count > 0 AndAlso first(0).IsWord("DELETE") Then nodes = DeleteJoin(nodes)
@@ -890,6 +893,36 @@ Namespace Global.System.Data.OleDb
                 End If
                 i = e + 1
             End While
+        End Sub
+
+        ''' <summary>A parameter an INSERT's VALUES or an UPDATE's SET writes into a Date/Time column is stored as the date
+        ''' Jet makes of it (jet_cdate: text read as Jet reads a date); text that is no date stays as it is.</summary>
+        Private Shared Sub DateWrites(ByVal nodes As List(Of JetNode), ByVal query As Func(Of String, List(Of Object)))
+            Dim w As List(Of JetNode) = Words(nodes, 4)
+            Dim bInsert As Boolean = w.Count = 4 AndAlso w(0).IsWord("INSERT") AndAlso w(3).Kind = JetTok.Group
+            If Not bInsert AndAlso Not (w.Count = 4 AndAlso w(0).IsWord("UPDATE") AndAlso w(2).IsWord("SET")) Then Return
+            Dim columns As New List(Of List(Of JetNode)), values As New List(Of List(Of JetNode))
+            If bInsert Then
+                Dim v As Integer = nodes.FindIndex(Function(x) x.IsWord("VALUES"))
+                If v < 0 OrElse NextIndex(nodes, v) >= nodes.Count Then Return
+                columns = SplitArgs(w(3).Items)
+                values = SplitArgs(nodes(NextIndex(nodes, v)).Items)
+            Else
+                Dim iSet As Integer = nodes.IndexOf(w(2)), iWhere As Integer = nodes.FindIndex(Function(x) x.IsWord("WHERE"))
+                For Each a As List(Of JetNode) In SplitArgs(nodes.GetRange(iSet + 1, If(iWhere < 0, nodes.Count, iWhere) - iSet - 1))
+                    Dim e As Integer = a.FindIndex(Function(x) x.IsOp("="))
+                    If e > 0 Then columns.Add(a.GetRange(0, e)) : values.Add(a.GetRange(e + 1, a.Count - e - 1))
+                Next
+            End If
+            Dim dates As List(Of Object) = query("SELECT lower(name) FROM pragma_table_info('" & w(If(bInsert, 2, 1)).Text.Trim("["c, "]"c, "`"c).Replace("'", "''") &
+                                                 "') WHERE upper(type) IN ('DATETIME', 'DATE', 'TIME', 'TIMESTAMP', 'SMALLDATETIME')")
+            For k As Integer = 0 To Math.Min(columns.Count, values.Count) - 1
+                Dim c As List(Of JetNode) = Words(columns(k), 2), x As List(Of JetNode) = Words(values(k), 2)
+                If c.Count = 1 AndAlso x.Count = 1 AndAlso x(0).Kind = JetTok.Param AndAlso dates.Contains(c(0).Text.Trim("["c, "]"c, "`"c).ToLowerInvariant()) Then
+                    x(0).Text = "coalesce(jet_cdate(" & x(0).Text & "), " & x(0).Text & ")"
+                    x(0).Kind = JetTok.Raw
+                End If
+            Next
         End Sub
 
         ''' <summary>A parameter compared with a column (col op ? or ? op col) is read as a date where the column holds

@@ -45,7 +45,7 @@ Public Class PortalJobTests
     End Sub
 
     Private Function Run(sArgs As String, Optional fDone As Func(Of Boolean) = Nothing) As Integer
-        StartPortal()
+        If m_Server Is Nothing Then StartPortal()
         Using oProxy = ChildProgram.RefusingProxy()
             Return m_Child.Run(GetType(clsFileInfo).Assembly, sArgs, oProxy, fDone)
         End Using
@@ -102,6 +102,27 @@ Public Class PortalJobTests
 
         Assert.Equal({"F1|Approved|Generic approval|Ann Able|", "F2|Rejected|Custom approval|Ann Able|Wrong year end"},
                      Sql(sRead).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+    End Sub
+
+    ''' <summary>
+    ''' Files the program sent (a batch) are read by the log view: their log rows' last activity, written as the text of
+    ''' an empty date, is the date Jet makes of it, so the first status read asks the portal for that day and ends, and
+    ''' the next takes each file's status from the portal.
+    ''' </summary>
+    <Fact>
+    Public Sub LogViewReadsTheFilesTheProgramSent()
+        Dim sList = Path.Combine(m_Data, "batch.txt")
+        For Each sName In {"accounts.pdf", "report.pdf"}
+            File.WriteAllText(Path.Combine(m_Data, sName), "%PDF-1.4")
+            File.AppendAllText(sList, "23,R1," & sName & "," & Path.Combine(m_Data, sName) & ",ADMINISTRATOR" & vbLf)
+        Next
+        Assert.Equal(0, Run("-b True -f """ & sList & """ -sc ""ADMINISTRATOR"""))
+
+        Dim sLog = "-s ""log"" -rn 0 -r """" -sc ""ADMINISTRATOR"" -q False"
+        Run(sLog, Function() Sql("SELECT OpenSpaceRead FROM SYS_TIMESTAMPS WHERE OpenSpaceRead IS NOT NULL").Rows.Count > 0)
+        Dim fStatuses = Function() Sql("SELECT Status FROM OpenspaceLog").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString())
+        Run(sLog, Function() fStatuses().All(Function(s) s = "ApprovalRequested"))
+        Assert.Equal({"ApprovalRequested", "ApprovalRequested"}, fStatuses())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
