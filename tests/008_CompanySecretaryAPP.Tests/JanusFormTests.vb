@@ -36,6 +36,18 @@ Public Class JanusFormTests
         Return closed
     End Function
 
+    ''' <summary>
+    ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
+    ''' (0x200), the button up (0x202).
+    ''' </summary>
+    Private Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each s In steps
+            wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
         GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
@@ -221,8 +233,8 @@ Public Class JanusFormTests
     Private Shared Function OpenTimesheets() As frmTimesheetGridView
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (2, 'Bookkeeping', 0, -1, 120)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 2, '" & Date.Today.Year & "')")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (20, 'Bookkeeping', 0, -1, 120)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 20, '" & Date.Today.Year & "')")
         Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, billeref, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
                          "VALUES (1, 9, 'C009', 'C', -1, -1, -1, 'INV1', '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 50, 'ADMINISTRATOR', 'Bookkeeping', 'Billed work', '01:00:00', 10)")
         ModGlobal.fClientManager = Nothing
@@ -259,7 +271,7 @@ Public Class JanusFormTests
     End Sub
 
     ''' <summary>Types a value into a cell of the grid's view, as the user does once the cell is current.</summary>
-    Private Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
+    Friend Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
         view.CurrentCell = view.Rows(row).Cells(column)
         view.BeginEdit(True)
@@ -301,6 +313,93 @@ Public Class JanusFormTests
             Assert.DoesNotContain("clientid", keys)
             Assert.StartsWith("WEEK 1 ", CStr(f.grdTimesheets.GetRow(0).Cells("WeekNo").Value))
         End Using
+    End Sub
+
+#End Region
+
+#Region "frmSAIL"
+
+    ' Issue 19: frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
+    ' user picks gives its code.
+    <Fact>
+    Public Sub SailCountryListShowsTheCountriesByName()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Using f As New frmSAIL
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+            Assert.Equal({"England", "Wales"}, f.MCountryCombo.DropDownList.GetRows().Take(2).Select(Function(r) CStr(r.Cells("Country").Value)))
+            f.MCountryCombo.SelectedIndex = 1
+            Assert.Equal({"Wales", "GB-WLS"}, {f.MCountryCombo.Text, CStr(f.MCountryCombo.Value)})
+        End Using
+    End Sub
+
+#End Region
+
+#Region "MDIMain"
+
+    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
+    ' was hidden while the tab was shown.
+    <Fact>
+    Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
+        Dim reportPath As String = "Software\\VB and VBA Program Settings\\CM+\\Paths"
+        Dim old As Object = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).GetValue("ReportPath")
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", IO.Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
+        Dim main As MDIMain = ShowMain()
+        Try
+            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
+            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
+            ' A click on Client Summary under Client.
+            reports.tvReports.Nodes(0).Expand()
+            Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
+            Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
+            SendMouse(reports.tvReports, (&H201, at), (&H202, at))
+            reports.btn_ShowReport.PerformClick()
+            Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            If old Is Nothing Then Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).DeleteValue("ReportPath") Else Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", old)
+        End Try
+    End Sub
+
+    ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
+    ' client, not every field of the tasks' view.
+    <Fact>
+    Public Sub UnscheduledJobsPanelShowsTheJobAndItsClient()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (10, 'C010', 'Beta Ltd')")
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, [Type], Staff, Complete, Dismissed, ClientNo) VALUES ('Prepare the accounts', 'task', 'Administrator', 0, 0, 10)")
+        Dim main As MDIMain = ShowMain()
+        Try
+            main.RefreshSidePanels()
+            Dim view As DataGridView = main.grd_Unassigned.Controls.OfType(Of DataGridView).First()
+            Assert.Equal({"Job", "Client"}, view.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+            Assert.Equal({"Prepare the accounts", "Beta Ltd"}, {view.Rows(0).Cells(0).FormattedValue, view.Rows(0).Cells(1).FormattedValue})
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        End Try
+    End Sub
+
+#End Region
+
+#Region "frmTasks"
+
+    ' Issue 19: in the diary's week, a task dragged from its day to the next keeps its time and is saved on the new day.
+    <Fact>
+    Public Sub DiaryTaskDraggedToTheNextDayIsSavedThere()
+        Dim nine As Date = Date.Today.AddHours(9)
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Refno, Deadline, [Type], Staff, Complete, Dismissed, DeadlineDate, EndTime) VALUES (5, 'Call the bank', 'task', 'Administrator', 0, 0, '" & nine.ToString("yyyy-MM-dd HH:mm:ss") & "', '" & nine.AddMinutes(15).ToString("yyyy-MM-dd HH:mm:ss") & "')")
+        Using f As New frmTasks
+            f.Show()
+            Application.DoEvents()
+            ' The task's slot at the top of the week, whose first day is today: a press on it, a move to the next day, a release.
+            Dim schedule As Janus.Windows.Schedule.Schedule = f.shd_Tasks
+            schedule.VerticalScrollPosition = CInt(nine.TimeOfDay.TotalMinutes / schedule.MinuteInterval)
+            Dim dayWidth As Integer = (schedule.ClientSize.Width - schedule.Controls.OfType(Of VScrollBar).First().Width - 50) \ schedule.DayColumns
+            Dim today As New Drawing.Point(50 + dayWidth \ 2, 22 + 10), tomorrow As New Drawing.Point(today.X + dayWidth, today.Y)
+            SendMouse(schedule, (&H201, today), (&H200, tomorrow), (&H202, tomorrow))
+        End Using
+        Assert.Equal(nine.AddDays(1), CDate(Dac.ExecuteFirstDataRow("SELECT DeadlineDate FROM Deadlines WHERE Refno = 5", Nothing)(0)))
     End Sub
 
 #End Region
