@@ -245,9 +245,9 @@ Partial Public Class FrmPersonMaintain
     Private Sub AddEditLink(ByVal lrefno As Long)
 
         'check number of soft relationships there are with no soft relationship in the other direction
-        If clsSystemManager.CountSoftRelationshipsWithNoCounterAssociation() = 0 Then
-            ' Reached only when no soft relationship lacks its counter relationship. Otherwise
-            ' the user is told to add those first.
+        If clsSystemManager.CountSoftRelationships > 0 AndAlso clsSystemManager.CountSoftRelationshipsWithNoCounterAssociation() = 0 Then
+            ' Reached only when relationships are set and none lacks its counter relationship.
+            ' Otherwise the user is told to add those first.
             Dim LinkForm As New frmLink
             With LinkForm
                 .ClientRefNo = Me.PersonKey
@@ -261,6 +261,12 @@ Partial Public Class FrmPersonMaintain
             LinkForm.Dispose()
             ' The grid is reloaded whether the dialog saved or was cancelled.
             ShowLinks()
+        ElseIf clsSystemManager.CountSoftRelationships = 0 Then
+            If ClsUser.sUserCode.ToLower = "administrator" Then
+                MsgBox("You have no relationships set." & vbNewLine & vbNewLine & "Please go to options and add a relationship first.", MsgBoxStyle.Information, "Links")
+            Else
+                MsgBox("You have no relationships set." & vbNewLine & vbNewLine & "Please get your system administrator to add the relationship first.", MsgBoxStyle.Information, "Links")
+            End If
         Else
             ' The comparison ignores case, so any casing of "administrator" gets the message
             ' pointing to options.

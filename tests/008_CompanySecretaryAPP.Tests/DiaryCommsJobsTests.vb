@@ -31,7 +31,7 @@ Public Class DiaryCommsJobsTests
     End Sub
 
     ''' <summary>Runs the work while a timer answers each message box with the given button and gives their texts.</summary>
-    Private Shared Function Answering(reply As String, work As Action) As List(Of String)
+    Friend Shared Function Answering(reply As String, work As Action) As List(Of String)
         Dim asked As New List(Of String)
         Using timer As New Timer With {.Interval = 150}
             AddHandler timer.Tick, Sub() asked.AddRange(LoginJobTests.AnswerMessageBoxes(reply))
@@ -181,6 +181,66 @@ Public Class DiaryCommsJobsTests
             f.btn_Save.PerformClick()
         End Using
         Assert.Equal({"Company", "Director"}, Dac.ExecuteDataTable("SELECT DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    ' Links (item 10) from the person form: with no relationships set, Add on its Links tab shows the code's own "You
+    ' have no relationships set" and opens no link form.
+    <Fact>
+    Public Sub PersonsLinkNeedsARelationship()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Forename, Surname) VALUES ('SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'John', 'Smith')")
+        Dac.ExecNonQuery("DELETE FROM Relationship")
+        Dim person As Long = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'"))
+        General_SelectedClient.RefNo = person
+        General_SelectedClient.Type = "Individual"
+        General_SelectedClient.ClientName = "John Smith"
+        Dim asked As List(Of String)
+        ' As the client list opens an individual.
+        Using f As New FrmPersonMaintain With {.RefNoIn = person, .OfficerKey = 0, .EntityType = "Individual", .IsHuman = True, .Is_LLP = False,
+                                               .Is_Guarantee = False, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
+            f.Show()
+            Application.DoEvents()
+            f.UiLinks.SelectedTab = f.UiLink
+            ' A link form opened without relationships is closed, and the test fails on the message.
+            asked = Answering("OK", Sub() ClientJobTests.WithDialog(Of frmLink)(Sub(l) l.Close(), Sub() f.rbtn_Add.InvokeOnClick()))
+        End Using
+        Assert.Single(asked)
+    End Sub
+
+    ' Jobs (item 13): Options > Jobs and Workflow asks for the user's grade; a grade added in the grades list and chosen
+    ' for the user in Options > Staff opens it once the user has logged in again, and the users are read with it.
+    <Fact>
+    Public Sub StaffMemberGivenAGradeOpensJobsAndWorkflow()
+        Dim entries As New Queue(Of String)({"Administrator", "Partner"})
+        Dim opened As Boolean
+        Using options As New frmOptions, typist As New Timer With {.Interval = 100}
+            AddHandler typist.Tick, Sub()
+                                        For Each d As frmValueDialog In Application.OpenForms.OfType(Of frmValueDialog).Where(Function(x) x.Visible).ToList()
+                                            d.tb_Value.Text = entries.Dequeue()
+                                            d.btn_OK.PerformClick()
+                                        Next
+                                    End Sub
+            options.Show()
+            options.pnlServices.Visible = True
+            options.pnlUser.Visible = True
+            Assert.Single(Answering("OK", Sub() options.btn_Services.PerformClick()))
+            typist.Start()
+            ClientJobTests.WithDialog(Of frmUserList)(Sub(staff)
+                                                          ClientJobTests.WithDialog(Of frmGradesAndRates)(Sub(grades)
+                                                                                                              grades.btn_Add.PerformClick()
+                                                                                                              grades.btn_Select.PerformClick()
+                                                                                                          End Sub, Sub() staff.btn_Edit.PerformClick())
+                                                          staff.Close()
+                                                      End Sub, Sub() options.btn_User_Maintain.PerformClick())
+            ClsUser.SetDetails("ADMINISTRATOR")
+            Assert.Empty(Answering("OK", Sub() ClientJobTests.WithDialog(Of frmServices)(Sub(jobs)
+                                                                                             opened = True
+                                                                                             jobs.Close()
+                                                                                         End Sub, Sub() options.btn_Services.PerformClick())))
+        End Using
+        Assert.True(opened)
+        Dim users As List(Of AssignedToItem) = Nothing
+        Assert.Empty(Answering("OK", Sub() users = Utility.getAllusers()))
+        Assert.Equal("Partner", users.Single(Function(u) u.Refno = ClsUser.SystemUser.RefNo).Grade.GradeName)
     End Sub
 
     ' Jobs (item 13 and the practice's own jobs of item 12): a job added in Options > Jobs and Workflow gets its default

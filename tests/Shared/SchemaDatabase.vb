@@ -19,12 +19,15 @@ Public NotInheritable Class SchemaDatabase
         Return root.FullName
     End Function
 
-    ''' <summary>Writes the database file from the schema of that name (ClientDB09A, CHHistory, LOGS).</summary>
-    Public Shared Sub Make(ByVal file As String, ByVal schema As String)
+    ''' <summary>
+    ''' Writes the database file from the schema of that name (ClientDB09A, CHHistory, LOGS), in the part's schema folder
+    ''' given (015_DACDAL's where none is).
+    ''' </summary>
+    Public Shared Sub Make(ByVal file As String, ByVal schema As String, Optional ByVal part As String = "015_DACDAL")
         Using conn As New SqliteConnection("Data Source=" & file)
             conn.Open()
             Using cmd As SqliteCommand = conn.CreateCommand()
-                cmd.CommandText = IO.File.ReadAllText(Path.Combine(RepositoryRoot(), "015_DACDAL", "schema", schema & ".sql"))
+                cmd.CommandText = IO.File.ReadAllText(Path.Combine(RepositoryRoot(), part, "schema", schema & ".sql"))
                 cmd.ExecuteNonQuery()
             End Using
         End Using
