@@ -49,7 +49,8 @@ make_db "$SCHEMA/CHHistory.sql" "$DATA/ORGFILES/Chhistory.mdb"
 
 # Registry values the code reads (HKCU\Software\VB and VBA Program Settings\<app>\<section>), written
 # through Mono's own registry (~/.mono/registry). Mono matches value names by case, so each name is
-# written in every case the code reads it in.
+# written in every case the code reads it in. The folders Options can change (a line ending in ?) are written only
+# where they are missing, as the installer leaves them.
 VB='Software\VB and VBA Program Settings'
 {
     for n in DataPath Datapath datapath dataPath; do
@@ -61,15 +62,15 @@ VB='Software\VB and VBA Program Settings'
     for n in DBPATH DBPath dbpath; do
         printf '%s\t%s\t%s\n' "$VB\\CH FILER\\Paths" "$n" "$DATA/CHFiler"
     done
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
-    printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XML "$DATA/XML/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" PDF "$DATA/PDF/"
+    printf '%s\t%s\t%s\t?\n' "$VB\\COSEC\\Controls" XSL "$DATA/XSL/"
     printf '%s\t%s\t%s\n' "$VB\\COSEC\\Controls" exepath "$EXEDIR/"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
-    printf '%s\t%s\t%s\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
-} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesDocuments "$DATA/minutesDocuments"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" minutesTemplates "$DATA/minutesTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertTemplates "$DATA/ShareCertificateTemplates"
+    printf '%s\t%s\t%s\t?\n' "$VB\\CoSec\\Paths" shareCertDocuments "$DATA/ShareCertificateDocuments"
+} | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 4, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); if (p.Length < 4 || k.GetValue(p[1]) == null) k.SetValue(p[1], p[2]); k.Close(); }'
 
 # The other products' databases that the program opens (Accounts Production, Tax, Corporation Tax), each in its own
 # folder with the registry value that points at it, as their installers leave them; each made from its schema where
@@ -88,6 +89,23 @@ make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
     printf '%s\t%s\t%s\n' "$VB\\Tax 2019\\Paths" taxData "$TAX/"
     printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
+
+# Companies House filing: the Run key that FrmPoller and the filing checker write to (Windows has it), the checker's
+# folder (CH FIler\Paths\exepath, which FrmPoller starts it from), the history database also under the spelling the
+# checker opens (chhistory.mdb, a link to the same file), and, given CH_GATEWAY_URL (e.g. http://127.0.0.1:8790, the
+# stand-in stubs/CHGateway), the gateways' addresses: Companies House's XML gateway, live and test, HMRC's Transaction
+# Engine, live and test, and the REST API. Without CH_GATEWAY_URL the programs call the real ones.
+[ -e "$DATA/CHFiler/chhistory.mdb" ] || ln -s CHHistory.mdb "$DATA/CHFiler/chhistory.mdb"
+{
+    printf '%s\t%s\t%s\n' "$VB\\CH FIler\\Paths" exepath "$(cd "$HERE/../009_MimeVan/src/bin/${CONFIGURATION:-Debug}/net48" 2>/dev/null && pwd)/"
+    if [ -n "${CH_GATEWAY_URL:-}" ]; then
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHTestGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" HMRCTestGatewayUrl "$CH_GATEWAY_URL/submission"
+        printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHApiUrl "$CH_GATEWAY_URL"
+    fi
+} | csharp -e 'Microsoft.Win32.Registry.CurrentUser.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run").Close(); string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
 # The P11D and Trusts products' databases, psp11d2019.mdb under P11D 2019\Paths\taxData (LANVIRIA_P11D_DATA, default
 # ~/LanviriaP11D) and PSTrusts2019.mdb under Trusts 2019\Paths\taxData (LANVIRIA_TRUSTS_DATA, default ~/LanviriaTrusts),

@@ -33,22 +33,6 @@ Public Class ProductJobTests
         ' As MDIMain's start does.
         clsClientM.SetUpDatabases("<DB_PASSWORD_A>", "<DB_PASSWORD_C>", "<DB_PASSWORD_A>", "<DB_PASSWORD_D>", "<DB_PASSWORD_E>", "<DB_PASSWORD_E>", "<DB_PASSWORD_E>")
 
-        ' The client's product GUIDs, which a product job writes wherever the client is named (clsReflection.
-        ' UpdateTablesContainingGUIDs), in the tables whose shipped schema lacks them yet (data-layer issue 18).
-        Dim guids As String() = {"GUIDAP", "GUIDCT", "GUIDP11D", "GUIDPay", "GUIDTAX", "GUIDTRUSTS"}
-        Dim missing As New List(Of String) From {"CREATE TABLE QUICKNOTE (RefNo COUNTER, clientno LONG)"}
-        For Each table As String In {"QUICKNOTE", "COMMUNICATIONS", "TimeSheetBuildup", "LinkManagement"}
-            missing.AddRange(guids.Select(Function(c) "ALTER TABLE " & table & " ADD COLUMN " & c & " TEXT(255)"))
-        Next
-        missing.AddRange(guids.Select(Function(c) "ALTER TABLE LinkManagement ADD COLUMN " & c.Replace("GUID", "GUIDASS") & " TEXT(255)"))
-        For Each sql As String In missing
-            Try
-                Dac.ExecNonQuery(sql)
-            Catch ex As Exception
-                ' Shipped already.
-            End Try
-        Next
-
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, REPID) VALUES ('C001', 'Alpha Ltd', 'Company limited by shares', 'ADMINISTRATOR', 'Active', 0, 0, 'GUID-1')")
         m_Client = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'C001'"))
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1], [3Address1]) VALUES (" & m_Client & ", '1 High St', '1 High St')")
