@@ -25,6 +25,8 @@ Public Class frmPSCRegisterLog
         Dim tbl As DataTable = clsConditionManager.GetPSCHistory(m_CompanyRefNo, bErrored)
         If bErrored OrElse tbl Is Nothing Then
             MessageBox.Show("The PSC register log could not be read.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' The log goes with its message: left open it stays modal over the register with nothing to show.
+            Me.Close()
             Exit Sub
         End If
         grd_PSCLog.DataSource = tbl
