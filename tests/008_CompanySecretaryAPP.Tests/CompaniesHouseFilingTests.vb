@@ -32,9 +32,6 @@ Public Class CompaniesHouseFilingTests
         ' As the start and the log-in do: the licence read at the start, the folders and presenter of the options.
         Dac.ExecNonQuery("INSERT INTO RegDetails (Active, ExpDate, [Number], Product, regdate, Serial) VALUES (-1, #31/12/2099#, 10, 23, #01/01/2020#, 'CS-TEST')")
         COSEC_License.Active = True
-        ' A job the practice offers beside company secretarial work (the register shows its company secretarial tabs
-        ' only while another job is on offer; the schema is to seed them).
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], WarnDays) VALUES ('Bookkeeping', 0, 2, 14)")
         Dac.ExecNonQuery("UPDATE SYSTEM_INFO SET Cosec_PresenterId = '00000000001', Cosec_AuthCode = 'ABC123', CH_Email = 'presenter@example.com'")
         UsePresenter(data)
 
@@ -57,6 +54,7 @@ Public Class CompaniesHouseFilingTests
         ' The data check first asks whether the internet can be reached: through the stand-in, as http_proxy does.
         WebRequest.DefaultWebProxy = New WebProxy(url)
 
+        PMDebugNationality = Utility.DoesNationalityTableExist
         fClientManager = New ClientManager_BLL.CMCoordinator(PMDebugVersion, PMDebugNationality)
         m_List.Show()
         m_List.SetFormForLoggedInUser()
@@ -93,18 +91,26 @@ Public Class CompaniesHouseFilingTests
         Dim asked As New List(Of String)
         Dim failed As Exception = Nothing
         Dim timers As New List(Of Timer)
+        Dim shown As New Dictionary(Of Form, Integer)
         ' A timer does not tick again while its handler waits in a dialog, so each step runs under a timer of its own.
         Dim watch As Action = Nothing
         watch = Sub()
                     Dim timer As New Timer With {.Interval = 150}
                     timers.Add(timer)
                     AddHandler timer.Tick, Sub()
-                                               asked.AddRange(LoginJobTests.AnswerMessageBoxes(reply))
+                                               For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
+                                                   ' Mono's message box draws its text, which it keeps in a field.
+                                                   asked.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                                               Next
+                                               LoginJobTests.AnswerMessageBoxes(reply)
                                                For Each job As frmCoSec In Application.OpenForms.OfType(Of frmCoSec).Where(Function(x) x.Visible).ToList()
                                                    job.btn_Save.PerformClick()
                                                Next
                                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()))
                                                If f Is Nothing Then Return
+                                               ' Shown a few ticks, so that it has also run its Shown handlers.
+                                               shown(f) = If(shown.ContainsKey(f), shown(f), 0) + 1
+                                               If shown(f) < 4 Then Return
                                                f.Tag = "done"
                                                watch()
                                                Try
@@ -131,15 +137,19 @@ Public Class CompaniesHouseFilingTests
         Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T)))
     End Function
 
+    ''' <summary>Types each text into its box, as the user fills a form.</summary>
+    Private Shared Sub Typing(ByVal typed As Dictionary(Of TextBoxBase, String))
+        For Each box As KeyValuePair(Of TextBoxBase, String) In typed
+            box.Key.Text = box.Value
+        Next
+    End Sub
+
     ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
     Private Sub AddCompany()
         Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
                 Step_(Of frm_CombRegister)(Sub(f)
-                                               Dim typed As New Dictionary(Of TextBox, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
-                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, "01234567"}, {f.tb_CAC, "A1B2C3"}}
-                                               For Each box As KeyValuePair(Of TextBox, String) In typed
-                                                   box.Key.Text = box.Value
-                                               Next
+                                               Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
+                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, "01234567"}, {f.tb_CAC, "A1B2C3"}})
                                                f.MCountryCombo.SelectedIndex = 0
                                                f.rbtn_Save.InvokeOnClick()
                                                f.Close()
@@ -149,18 +159,13 @@ Public Class CompaniesHouseFilingTests
     End Sub
 
     ''' <summary>
-    ''' Opens the company's register from the client list and saves the change the steps make there, then files each
-    ''' form the filing screen offers with the button named, keeps its PDF, and closes the screen and the poller's
-    ''' offer; gives the forms offered, and the filing screen's statuses and error messages.
+    ''' Opens the company's register from the client list, where the first step works, then, as the register offers
+    ''' the filing, files each form the filing screen shows with the button named, keeps its PDF, and closes the screen
+    ''' and the poller's offer; gives the forms offered and the filing screen's statuses and error messages.
     ''' </summary>
-    Private Function FileFromTheRegister(change As Action(Of frm_CombRegister), button As String) As List(Of String)
+    Private Function FileFromTheRegister(button As String, ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
         Dim seen As New List(Of String)
-        Running("Yes", AddressOf m_List.OpenTheClient,
-            Step_(Of frm_CombRegister)(Sub(f)
-                                           change(f)
-                                           f.rbtn_Save.InvokeOnClick()
-                                           f.bt_Close.InvokeOnClick()
-                                       End Sub),
+        seen.AddRange(Running("Yes", AddressOf m_List.OpenTheClient, work.Concat({
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
             Step_(Of frm_CH_FormGenerator)(Sub(f)
                                                seen.AddRange(f.FormActions.Select(Function(a) a.FormName))
@@ -176,7 +181,7 @@ Public Class CompaniesHouseFilingTests
                                     seen.Add(f.tb_ErrorMessage.Text)
                                     f.bt_Cancel.PerformClick()
                                 End Sub),
-            Step_(Of FrmPoller)(Sub(f) f.BtnClose.PerformClick()))
+            Step_(Of FrmPoller)(Sub(f) f.BtnClose.PerformClick())}).ToArray()))
         Return seen
     End Function
 
@@ -187,26 +192,67 @@ Public Class CompaniesHouseFilingTests
 
     Private Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
 
+    Private Shared Function FirstValue(sql As String) As Object
+        Return Dac.ExecuteDataTable(sql, Nothing).Rows(0)(0)
+    End Function
+
     ' J2: a new registered office saved in the register is offered as AD01; e-filed, the gateway accepts it and
     ' changes the company's registered office, the status poll records it as accepted, and its PDF is kept.
     <Fact>
     Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister(Sub(f)
-                                                              ' As the user types each line and moves on.
-                                                              f.ActiveControl = f.tb_Premise
-                                                              f.tb_Premise.Text = "2 Low Road"
-                                                              f.ActiveControl = f.tb_PostTown
-                                                              f.tb_PostTown.Text = "Leeds"
-                                                              f.ActiveControl = f.tb_PostCode
-                                                              f.tb_PostCode.Text = "LS1 1AA"
-                                                              f.ActiveControl = f.tb_County
-                                                          End Sub, "bt_eFile")
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Step_(Of frm_CombRegister)(Sub(f)
+                                                                                                    ' As the user types each line and moves on.
+                                                                                                    For Each line In {(f.tb_Premise, "2 Low Road"), (f.tb_PostTown, "Leeds"), (f.tb_PostCode, "LS1 1AA")}
+                                                                                                        f.ActiveControl = line.Item1
+                                                                                                        line.Item1.Text = line.Item2
+                                                                                                    Next
+                                                                                                    f.ActiveControl = f.tb_County
+                                                                                                    f.rbtn_Save.InvokeOnClick()
+                                                                                                    f.bt_Close.InvokeOnClick()
+                                                                                                End Sub))
         Assert.Equal("AD01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
-        Assert.Equal("ACCEPT", Dac.ExecuteDataTable("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AD01'", Nothing).Rows(0)(0))
+        Assert.Equal("ACCEPT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AD01'"))
         Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "AD01*.pdf"))
+    End Sub
+
+    ' J4: a director appointed from the register's Officers tab is offered as AP01; the gateway rejects it, as she is
+    ' appointed before the company was incorporated: the rejection is shown with its reason and kept in the e-log.
+    <Fact>
+    Public Sub OfficerAppointedBeforeIncorporationIsRejectedWithItsReason()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                           f.rbtn_Add.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.MTitle.Value = "Ms"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
+                                                {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
+                                            f.cboGender.Text = "Female"
+                                            f.cbo_Nationality.Text = "British"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.rb_Is_Director.Checked = True
+                                            ' As the user enters the date and moves on.
+                                            f.ActiveControl = f.cDateAppointed
+                                            f.cDateAppointed.Value = New Date(2010, 1, 4)
+                                            f.ActiveControl = f.cb_ConsentToAct
+                                            f.cb_ConsentToAct.Checked = True
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub))
+        Dim reason As String = "The appointment date is before the company was incorporated"
+        Assert.Equal("AP01", seen(0))
+        Assert.Contains(seen, Function(x) x.Contains(reason))
+        Assert.Equal("REJECT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AP01'"))
+        Assert.StartsWith(reason, CStr(FirstValue("SELECT Description FROM eLog_Rejections")))
+        Assert.DoesNotContain("Black", HeldCompany().Element(Xmlgw + "Officers").Value)
     End Sub
 
 End Class
