@@ -1,8 +1,12 @@
-' The classes that Downloader deserialises the register's REST replies into. Only what Downloader reads is
-' declared: the other replies are kept as their type alone (the serialiser skips fields a class does not declare).
+' The classes that Downloader deserialises the register's REST replies into. Only what Downloader and its example
+' read is declared: the other replies are kept as their type alone (the serialiser skips fields a class does not
+' declare).
 
 Namespace CompanyProfile
     Public Class CompanyDownload
+        Public Property company_name As String
+        Public Property company_number As String
+        Public Property company_status As String
     End Class
 End Namespace
 
@@ -11,6 +15,13 @@ End Class
 
 Namespace OfficerList
     Public Class OfficerDownload
+        Public Property items As List(Of Officer)
+    End Class
+
+    Public Class Officer
+        Public Property name As String
+        Public Property officer_role As String
+        Public Property appointed_on As String
     End Class
 End Namespace
 

@@ -589,6 +589,8 @@ Public Class Downloader
                 sPath = sPath + "searchcompanydownload_" + sDate + "_" + sTime + ".txt"
             Case DownloadType.CHError
                 sPath = sPath + "errordownload_" + sDate + "_" + sTime + ".txt"
+            Case DownloadType.CorporatePSC, DownloadType.IndividualPSC, DownloadType.LegalPersonPSC, DownloadType.ListPSC, DownloadType.StatementPSC, DownloadType.ListStatementPSC, DownloadType.SuperSecurePSC
+                sPath = sPath + "pscdownload_" + sDate + "_" + sTime + ".txt"
             Case DownloadType.Insovency
             ' Insovency, Charges and every type with no case here leave sPath as the folder
             ' itself. Opening a writer on a folder path fails, and the exception propagates out of

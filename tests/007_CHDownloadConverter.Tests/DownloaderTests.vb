@@ -43,4 +43,19 @@ Public Class DownloaderTests
             Assert.IsType(Of CHError)(answer)
         End Using
     End Sub
+    ' The PSCs of a company come from the API at the address CM+\Controls\CHApiUrl names.
+    <Fact>
+    Public Sub PersonsWithSignificantControlComeFromTheApi()
+        NewJsonFolder()
+        Using server As New LocalHttpServer(Function(target) Json("{""items"":[],""total_results"":0}"))
+            SaveSetting("CM+", "Controls", "CHApiUrl", server.BaseUrl)
+            Try
+                Dim answer = New Downloader("key").GetObjectFromCH(Downloader.DownloadType.ListPSC, "01234567")
+                Assert.IsType(Of PSC.ListOfPSC)(answer)
+                Assert.Equal({"/company/01234567/persons-with-significant-control"}, server.Requests.ToArray())
+            Finally
+                DeleteSetting("CM+", "Controls", "CHApiUrl")
+            End Try
+        End Using
+    End Sub
 End Class
