@@ -94,9 +94,12 @@ make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
 # folder (CH FIler\Paths\exepath, which FrmPoller starts it from), the history database also under the spelling the
 # checker opens (chhistory.mdb, a link to the same file), and, given CH_GATEWAY_URL (e.g. http://127.0.0.1:8790, the
 # stand-in stubs/CHGateway), the gateways' addresses: Companies House's XML gateway, live and test, HMRC's Transaction
-# Engine, live and test, and the REST API. Without CH_GATEWAY_URL the programs call the real ones.
+# Engine, live and test, and the REST API, whose replies 007 keeps in JSON. Without CH_GATEWAY_URL the programs call
+# the real ones.
 [ -e "$DATA/CHFiler/chhistory.mdb" ] || ln -s CHHistory.mdb "$DATA/CHFiler/chhistory.mdb"
+mkdir -p "$DATA/JSON"
 {
+    printf '%s\t%s\t%s\n' "$VB\\CM+\\Paths" JSON "$DATA/JSON/"
     printf '%s\t%s\t%s\n' "$VB\\CH FIler\\Paths" exepath "$(cd "$HERE/../009_MimeVan/src/bin/${CONFIGURATION:-Debug}/net48" 2>/dev/null && pwd)/"
     if [ -n "${CH_GATEWAY_URL:-}" ]; then
         printf '%s\t%s\t%s\n' "$VB\\CM+\\Controls" CHGatewayUrl "$CH_GATEWAY_URL/v1-0/xmlgw/Gateway"
