@@ -199,8 +199,8 @@ Public Class ClsAllocationofShares
 
             ' ToTable with True returns distinct rows over the listed columns only. OfficerTypeID,
             ' DateAppointed and DateResigned are dropped, so rows that differ only in those
-            ' columns collapse into one.
-            nReturn = dt.AsDataView.ToTable(True, "Name", "ClientID", "SumOfNumberOfShares", _
+            ' columns collapse into one. (The table's own view: Mono has no AsDataView.)
+            nReturn = dt.DefaultView.ToTable(True, "Name", "ClientID", "SumOfNumberOfShares", _
                                                    "CompanyID", "Client_No", "OfficerRefNo", "Officer_No", _
                                                    "JointShareHolding", "IsCorporation")
         Catch ex As Exception

@@ -301,12 +301,9 @@ Public Class FrmShareAllocation
 
             .MemberNo = lMember
             .ClientNo = lClientId
-            ' The officer number is stored only for joint holdings; otherwise 0.
-            If m_Joint Then
-                .Officer_No = m_lOfficer
-            Else
-                .Officer_No = 0
-            End If
+            ' The lot carries the holding's shares key, as a transfer's lots do: the holder's Shares grid
+            ' reads his lots by that key (with 0 the new lot did not show until the holder was saved again).
+            .Officer_No = m_lOfficer
 
             .JointShareHolding = m_Joint
 
