@@ -24,9 +24,10 @@ Public Class RegisterJobTests
         Dim reg As New ClsRegistration
         reg.GetRegistrationPeriod(23)
         COSEC_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
-        ' A product's service item beside Company Secretarial: the register shows its company-secretarial tabs
-        ' while one is left to add (the shipped look-up rows are issue 18's).
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria, [Type], WarnDays) VALUES ('VAT', -1, 2, 14)")
+        ' The PSC statuses under the PSC type and condition kind the register saves a status with
+        ' (FrmPersonMaintain.PopulateOfficer); the shipped rows hold 0 and 0 (issue 18's schema).
+        Dac.ExecNonQuery("UPDATE PSC_QuantificationStatements SET PSCType = 1, ConditionType = 6 WHERE ConditionOrdinal = 9")
+        clsConditionManager.Refresh()
         PMDebugNationality = Utility.DoesNationalityTableExist
         fClientManager = New CMCoordinator(PMDebugVersion, PMDebugNationality)
         m_List.Show()
@@ -54,7 +55,7 @@ Public Class RegisterJobTests
     ''' Runs the work while a timer hands each form, as it shows and has loaded, to the next step and answers each
     ''' message box with the reply given for a part of its text (else No); gives the message boxes' texts. Mono's
     ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
-    ''' first. A step that fails hides its form and fails the test.
+    ''' first. A step that fails disposes of its form and fails the test.
     ''' </summary>
     Private Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
         Dim asked As New List(Of String)
@@ -91,7 +92,7 @@ Public Class RegisterJobTests
                        s.Act(f)
                    Catch ex As Exception
                        If failed Is Nothing Then failed = ex
-                       f.Hide()
+                       f.Dispose()
                    End Try
                    ' Back at this timer's level: the one started for the step's dialogs goes.
                    Dim inner As Timer = timers(timers.IndexOf(mine) + 1)
@@ -99,9 +100,13 @@ Public Class RegisterJobTests
                    timers.Remove(inner)
                End Sub
         arm()
+        ' Background workers report back through the Windows Forms context, as in the program.
+        Dim context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Try
             work()
         Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(context)
             timers.ForEach(Sub(t) t.Dispose())
         End Try
         If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.ToString())
@@ -195,6 +200,79 @@ Public Class RegisterJobTests
                                                         Assert.Equal(Date.Today, CDate(r("DateAppointed")).Date)
                                                         Assert.True(IsDBNull(r("DateResigned")))
                                                     End Sub)
+    End Sub
+
+    ' PSCs: a corporate PSC added through the register's PSCs tab is saved with its status and conditions from
+    ' today (the change left to commit later), and shows them when it is opened again with Edit.
+    <Fact(Skip:="Waits on the Access engine stand-in (a named parameter used again) and the Janus stand-in (lists on a hidden tab page, a bound value of another type) (issue 23 item 3)")>
+    Public Sub CorporatePSCIsSavedWithItsConditions()
+        Dim shown As String = Nothing
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                  ShowTab(f, f.tp_PSCs)
+                                                  f.rbtn_Add.InvokeOnClick()
+                                                  f.grd_PSCs.Row = 0
+                                                  f.rbtn_Edit.InvokeOnClick()
+                                              End Sub,
+                   InForm(Of FrmSelection)(Sub(f) f.bt_AddCorporatePerson.PerformClick()),
+                   InForm(Of FrmPersonMaintain)(Sub(f)
+                                                    f.tb_Surname.Text = "HOLDING CO LIMITED"
+                                                    f.tb_Premise.Text = "3 Mill Lane"
+                                                    f.tb_Town.Text = "Hull"
+                                                    f.MCountryCombo.SelectedIndex = 0
+                                                    f.tb_RegistrationNo.Text = "07654321"
+                                                    f.tb_DefaultOfficerForename.Text = "Holding"
+                                                    f.tb_DefaultOfficerSurname.Text = "Co"
+                                                    f.rbtn_Save.InvokeOnClick()
+                                                    f.cc_PSCFrom.Value = Date.Today
+                                                    f.cbo_PSCStatus.SelectedIndex = 0
+                                                    f.cbo_Condition1.SelectedIndex = 2
+                                                    f.cb_Condition3.Checked = True
+                                                    f.cc_ConditionsFrom.Value = Date.Today
+                                                    f.rbtn_Save.InvokeOnClick()
+                                                    f.btn_Close.InvokeOnClick()
+                                                End Sub),
+                   InForm(Of frmDialogWithDate)(Sub(f) f.btnRemind.PerformClick()),
+                   InForm(Of FrmPersonMaintain)(Sub(f)
+                                                    shown = f.cbo_PSCStatus.Text & "|" & f.cbo_Condition1.Text & "|" & f.cb_Condition3.Checked.ToString()
+                                                    f.btn_Close.InvokeOnClick()
+                                                End Sub))
+        Assert.Equal("PSC Details Confirmed|50 to 75 Percent|True", shown)
+        Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT DateAppointed FROM CVOfficers WHERE OfficerTypeID = 9", Nothing).Rows(0)(0)).Date)
+    End Sub
+
+    ' Shares: ordinary shares allotted to a shareholder added through the register show on the holder's Shares tab.
+    <Fact>
+    Public Sub AllotmentShowsOnTheHolder()
+        Dim holding As List(Of String) = Nothing
+        Dim steps As New List(Of DialogStep) From {
+            InForm(Of Frm_ShareClassNew)(Sub(f)
+                                             f.txtClass.Text = "Ordinary"
+                                             f.txtNominalVal.Value = 1
+                                             f.txtAuthShare.Value = 100
+                                             f.edVotingRights.Text = "One vote per share"
+                                             f.bt_Save.PerformClick()
+                                             f.bt_Close.PerformClick()
+                                         End Sub)}
+        steps.AddRange(NewPerson("John", "Smith", Sub(f)
+                                                      f.UiLinks.SelectedTab = f.UiTabShare
+                                                      f.rbtn_Add.InvokeOnClick()
+                                                      holding = f.GrdAllocated.GetRows().Select(Function(r) r.Cells("NumberofShares").Text & " " & r.Cells("Ltype").Text).ToList()
+                                                  End Sub))
+        steps.Add(InForm(Of FrmShareAllocation)(Sub(f)
+                                                    f.cbDate.Value = Date.Today
+                                                    f.txtNoofShares.Value = 60
+                                                    f.txtAmountPayable.Value = 1
+                                                    f.cbDatePaid.Value = Date.Today
+                                                    f.TxtTotalPaid.Value = 60
+                                                    f.bt_Save.PerformClick()
+                                                End Sub))
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                  ShowTab(f, f.tp_Share_Types)
+                                                  f.rbtn_Add.InvokeOnClick()
+                                                  ShowTab(f, f.tp_ShareHolders)
+                                                  f.rbtn_Add.InvokeOnClick()
+                                              End Sub, steps.ToArray())
+        Assert.Equal({"60 Ordinary"}, holding)
     End Sub
 
 End Class
