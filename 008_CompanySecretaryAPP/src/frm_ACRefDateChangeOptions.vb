@@ -131,6 +131,8 @@ Public Class frm_ACRefDateChangeOptions
     Private Sub bt_Cancel_Click(sender As System.Object, e As System.EventArgs) Handles bt_Cancel.Click
         Response = True
         DoContinue = False
+        ' Cancel leaves the fields as they are: unvalidated (Mono validates them on Close, and an empty date kept it open).
+        Me.AutoValidate = Windows.Forms.AutoValidate.Disable
         Me.Close()
     End Sub
     ''' <summary>

@@ -230,6 +230,8 @@ Partial Class frm_NameChangeOptions
         'frm_NameChangeOptions
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        ' Laid out at its fixed size as designed: scaled to another font (Mono's), its dates and their pickers fell outside.
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.bForm_CenterScreen = True
         Me.bForm_Fixed_Height = 493
         Me.bForm_Fixed_Width = 450
