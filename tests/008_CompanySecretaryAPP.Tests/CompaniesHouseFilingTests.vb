@@ -27,8 +27,9 @@ Public Class CompaniesHouseFilingTests
             Directory.CreateDirectory(Path.Combine(data, folder))
         Next
         SchemaDatabase.Make(Path.Combine(data, "CHFiler", "CHHistory.mdb"), "CHHistory")
-        SaveSetting("CH FILER", "Paths", "DBPATH", Path.Combine(data, "CHFiler"))
+        ' The history database's folder, also under the spelling ConnectionClass reads it by (Mono keeps each spelling apart).
         SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(data, "CHFiler"))
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True).SetValue("DBPath", Path.Combine(data, "CHFiler"))
         ' As the start and the log-in do: the licence read at the start, the folders and presenter of the options.
         Dac.ExecNonQuery("INSERT INTO RegDetails (Active, ExpDate, [Number], Product, regdate, Serial) VALUES (-1, #31/12/2099#, 10, 23, #01/01/2020#, 'CS-TEST')")
         COSEC_License.Active = True
@@ -46,7 +47,7 @@ Public Class CompaniesHouseFilingTests
                                                        " --data """ & m_Companies & """ --presenter 00000000001 ABC123 --hmrc AGENT0001 secret1 --api-key key") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         m_Gateway.StandardOutput.ReadLine()
         Dim url As String = "http://127.0.0.1:" & port
-        ' As StartAndDiaryTests.UseDataFolder writes this key (Mono keeps one copy of it per open handle).
+        ' As StartAndDiaryTests.UseDataFolder writes this key, under the spelling its readers use (Mono keeps each apart).
         Dim controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\CM+\Controls", True)
         controls.SetValue("CHGatewayUrl", url & "/v1-0/xmlgw/Gateway")
         controls.SetValue("HMRCTestGatewayUrl", url & "/submission")
@@ -144,6 +145,19 @@ Public Class CompaniesHouseFilingTests
         Next
     End Sub
 
+    ''' <summary>The register's step: each box given its text as the user types it and moves on, then Save and Close.</summary>
+    Private Shared Function Editing(boxes As Func(Of frm_CombRegister, Dictionary(Of TextBoxBase, String))) As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of frm_CombRegister)(Sub(f)
+                                              For Each box As KeyValuePair(Of TextBoxBase, String) In boxes(f)
+                                                  f.ActiveControl = box.Key
+                                                  box.Key.Text = box.Value
+                                              Next
+                                              f.ActiveControl = f.tb_ClientRef
+                                              f.rbtn_Save.InvokeOnClick()
+                                              f.bt_Close.InvokeOnClick()
+                                          End Sub)
+    End Function
+
     ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
     Private Sub AddCompany()
         Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
@@ -201,16 +215,8 @@ Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Step_(Of frm_CombRegister)(Sub(f)
-                                                                                                    ' As the user types each line and moves on.
-                                                                                                    For Each line In {(f.tb_Premise, "2 Low Road"), (f.tb_PostTown, "Leeds"), (f.tb_PostCode, "LS1 1AA")}
-                                                                                                        f.ActiveControl = line.Item1
-                                                                                                        line.Item1.Text = line.Item2
-                                                                                                    Next
-                                                                                                    f.ActiveControl = f.tb_County
-                                                                                                    f.rbtn_Save.InvokeOnClick()
-                                                                                                    f.bt_Close.InvokeOnClick()
-                                                                                                End Sub))
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {
+                                                              {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}))
         Assert.Equal("AD01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
@@ -253,6 +259,41 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("REJECT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AP01'"))
         Assert.StartsWith(reason, CStr(FirstValue("SELECT Description FROM eLog_Rejections")))
         Assert.DoesNotContain("Black", HeldCompany().Element(Xmlgw + "Officers").Value)
+    End Sub
+
+    ' J2: the next accounts' date moved on the Dates tab is offered as AA01 through its options dialog, which comes
+    ' with both dates; e-filed, the gateway accepts it and takes the company's new accounting reference date.
+    <Fact>
+    Public Sub AccountingReferenceDateChangeIsFiledAndApplied()
+        AddCompany()
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #03/31/2027#")
+        Dim dates As String = ""
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_NextAccountsMadeUpTo, "30/06/2027"}}),
+            Step_(Of frm_ACRefDateChangeOptions)(Sub(f)
+                                                     dates = f.tb_OldDate.Text & " " & f.tb_NewDate.Text
+                                                     f.bt_Continue.PerformClick()
+                                                 End Sub))
+        Assert.Equal("31/03/2027 30/06/2027", dates)
+        Assert.Equal("AA01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
+    End Sub
+
+    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
+    ' date); e-filed, the gateway accepts it and the company takes the name.
+    <Fact>
+    Public Sub ChangeOfNameIsFiledAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING UK LIMITED"}}),
+            Step_(Of frm_NameChangeOptions)(Sub(f)
+                                                f.tb_ResolutionDate.Text = Date.Today.ToString("dd/MM/yyyy")
+                                                f.bt_Continue.PerformClick()
+                                            End Sub))
+        Assert.Equal("NM01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
 End Class
