@@ -143,5 +143,7 @@ fi
 echo "data folder $DATA; program folder $EXEDIR"
 if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 
-# The program reads and writes dates as UK text (dd/MM/yyyy, e.g. Convert.ToDateTime("31/12/" & year)).
+# The program reads and writes dates as UK text (dd/MM/yyyy, e.g. Convert.ToDateTime("31/12/" & year)). LOCALAPPDATA,
+# which Windows sets, is where a secured document is opened (KTTmp).
+export LOCALAPPDATA="${LOCALAPPDATA:-$HOME/.local/share}"
 LANG=en_GB.UTF-8 MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"
