@@ -139,7 +139,7 @@ Namespace Global.System.Data.OleDb
                     Case "ucase" : Return Text(a(0)).ToUpper()
                     Case "lcase" : Return Text(a(0)).ToLower()
                     Case "val" : Return Conversion.Val(Text(a(0)))
-                    Case "cstr" : Return Text(a(0))
+                    Case "cstr" : Return If(TypeOf a(0) Is String AndAlso IsoDate(CStr(a(0))), CStr(ToDate(a(0))), Text(a(0)))
                     Case "clng", "cint" : Return CLng(Math.Round(Convert.ToDouble(a(0), CultureInfo.InvariantCulture), MidpointRounding.ToEven))
                     Case "plus" : Return Plus(a(0), a(1))
                 End Select

@@ -24,7 +24,7 @@
 ' A database password is the row of table MSysDbPassword (Pwd TEXT); no such table: no password.
 '
 ' The SQL: "..." and #date# literals become '...' text, True/False -1/0, ? and @name parameters are
-' numbered by position, & joins text (Null as ""), + joins text or adds (jet_plus), a text parameter
+' numbered by position, & joins text (Null as "", a date as CStr writes it), + joins text or adds (jet_plus), a text parameter
 ' compared with a date column is a date (jet_datearg), one written into a date column is stored as the date
 ' Jet makes of it (DateWrites; a year below 100 as 2000-2029 or 1930-1999), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
@@ -989,7 +989,7 @@ Namespace Global.System.Data.OleDb
             End While
         End Sub
 
-        ''' <summary>a &amp; b: text joined with Null taken as "".</summary>
+        ''' <summary>a &amp; b: text joined with Null taken as "" and a date as Jet's text of it (jet_cstr).</summary>
         Private Shared Sub Concatenation(ByVal nodes As List(Of JetNode))
             Dim i As Integer = 0
             While i < nodes.Count
@@ -1016,7 +1016,7 @@ Namespace Global.System.Data.OleDb
                 Dim sLeft As String = Render(nodes.GetRange(a, PrevIndex(nodes, i) - a + 1))
                 Dim sRight As String = Render(nodes.GetRange(b, e - b + 1))
                 nodes.RemoveRange(a, e - a + 1)
-                nodes.Insert(a, New JetNode(JetTok.Raw, "(ifnull(" & sLeft & ",'') || ifnull(" & sRight & ",''))"))
+                nodes.Insert(a, New JetNode(JetTok.Raw, "(ifnull(jet_cstr(" & sLeft & "),'') || ifnull(jet_cstr(" & sRight & "),''))"))
                 i = a + 1
             End While
         End Sub

@@ -79,6 +79,21 @@ Public Class ProductJobTests
         Assert.Equal({ClientGuid("GUIDCT"), "C001", "Alpha Ltd"}, {company("REPID"), company("Client_ID"), company("Company_Name")})
     End Sub
 
+    ' CT600: a started job, whose return the Corporation Tax database holds with a status for the job's period, can't
+    ' be deleted: the program says so and the job stays (the status is found by the period Jet writes of the dates).
+    <Fact>
+    Public Sub StartedCorporationTaxJobCannotBeDeleted()
+        Licence(OtherProduct.CT)
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmCT600)(Sub(d) d.btn_Save.PerformClick(), Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("CT600", True)))
+        End Using
+        Dim deleted As Boolean = True
+        ' The one message, "The job cannot be deleted.", has an OK button only.
+        Assert.Equal({"OK"}, DiaryCommsJobsTests.Answering("Yes", Sub() deleted = modServices.DeleteService(clsServiceManager.GetServicesForClient(m_Client).Single())))
+        Assert.False(deleted)
+        Assert.Single(clsServiceManager.GetServicesForClient(m_Client))
+    End Sub
+
     ' Accounts Production: the job started writes the company and its accounts period into the Accounts Production
     ' database under the client's AP GUID, and the job's year is that period.
     <Fact>
