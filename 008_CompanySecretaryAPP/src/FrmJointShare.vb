@@ -69,7 +69,7 @@ Public Class FrmJointShare
 
     ''' <summary>
     ''' This is true when the grid shows at least one joint holder. It can be read after close,
-    ''' because the form is hidden rather than closed.
+    ''' because the closed dialog keeps its grid.
     ''' </summary>
     ReadOnly Property HasJointNames() As Boolean
         Get
@@ -430,16 +430,15 @@ Public Class FrmJointShare
     End Sub
 
     ''' <summary>
-    ''' The first close is cancelled, the changes are saved and the form is only hidden, so the
-    ''' caller can still read JointChanged and HasJointNames. bHide lets the next Close go through
-    ''' without a second save. Closing by any route, including the title bar, saves.
+    ''' The first close saves the changes; the closed dialog keeps its grid, so the caller can still
+    ''' read JointChanged and HasJointNames. bHide lets the caller's Close go through without a
+    ''' second save. Closing by any route, including the title bar, saves. (Cancelled and hidden
+    ''' instead, the dialog stayed modal under Mono and the holder's form could not be used.)
     ''' </summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If bHide = False Then
-            e.Cancel = True
             Db_Save_JointShareNames()
             bHide = True
-            Me.Hide()
         End If
     End Sub
 
