@@ -104,6 +104,7 @@ Partial Class FrmDividends
         Me.btn_DeleteMinutes.Size = New System.Drawing.Size(97, 33)
         Me.btn_DeleteMinutes.TabIndex = 4
         Me.btn_DeleteMinutes.Text = "Delete"
+        Me.btn_DeleteMinutes.Visible = False
         '
         'btnCreateMinutes
         '
@@ -116,6 +117,7 @@ Partial Class FrmDividends
         Me.btnCreateMinutes.Text = "New"
         Me.ToolTip1.SetToolTip(Me.btnCreateMinutes, "Create Minutes")
         Me.btnCreateMinutes.UseVisualStyleBackColor = True
+        Me.btnCreateMinutes.Visible = False
         '
         'btnEditDoc
         '
