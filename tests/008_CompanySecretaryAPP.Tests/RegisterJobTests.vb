@@ -240,10 +240,11 @@ Public Class RegisterJobTests
         Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT DateAppointed FROM CVOfficers WHERE OfficerTypeID = 9", Nothing).Rows(0)(0)).Date)
     End Sub
 
-    ' Shares: ordinary shares allotted to a shareholder added through the register show on the holder's Shares tab.
-    <Fact>
-    Public Sub AllotmentShowsOnTheHolder()
-        Dim holding As List(Of String) = Nothing
+    ''' <summary>
+    ''' Steps that add the Ordinary share class on the register's Share Types tab and a shareholder on its Shareholders
+    ''' tab, allotted 60 shares today on his Shares tab; the holder's form is handed to the step before it closes.
+    ''' </summary>
+    Private Shared Function Shareholder(onShares As Action(Of FrmPersonMaintain)) As List(Of DialogStep)
         Dim steps As New List(Of DialogStep) From {
             InForm(Of Frm_ShareClassNew)(Sub(f)
                                              f.txtClass.Text = "Ordinary"
@@ -256,7 +257,7 @@ Public Class RegisterJobTests
         steps.AddRange(NewPerson("John", "Smith", Sub(f)
                                                       f.UiLinks.SelectedTab = f.UiTabShare
                                                       f.rbtn_Add.InvokeOnClick()
-                                                      holding = f.GrdAllocated.GetRows().Select(Function(r) r.Cells("NumberofShares").Text & " " & r.Cells("Ltype").Text).ToList()
+                                                      If onShares IsNot Nothing Then onShares(f)
                                                   End Sub))
         steps.Add(InForm(Of FrmShareAllocation)(Sub(f)
                                                     f.cbDate.Value = Date.Today
@@ -266,13 +267,57 @@ Public Class RegisterJobTests
                                                     f.TxtTotalPaid.Value = 60
                                                     f.bt_Save.PerformClick()
                                                 End Sub))
-        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
-                                                  ShowTab(f, f.tp_Share_Types)
-                                                  f.rbtn_Add.InvokeOnClick()
-                                                  ShowTab(f, f.tp_ShareHolders)
-                                                  f.rbtn_Add.InvokeOnClick()
-                                              End Sub, steps.ToArray())
+        Return steps
+    End Function
+
+    ''' <summary>On the register: the share class, then the shareholder (the steps of Shareholder).</summary>
+    Private Shared Sub AddShareholder(f As frm_CombRegister)
+        ShowTab(f, f.tp_Share_Types)
+        f.rbtn_Add.InvokeOnClick()
+        ShowTab(f, f.tp_ShareHolders)
+        f.rbtn_Add.InvokeOnClick()
+    End Sub
+
+    ' Shares: ordinary shares allotted to a shareholder added through the register show on the holder's Shares tab.
+    <Fact>
+    Public Sub AllotmentShowsOnTheHolder()
+        Dim holding As List(Of String) = Nothing
+        AddCompany("EXAMPLE TRADING LIMITED", AddressOf AddShareholder,
+                   Shareholder(Sub(f) holding = f.GrdAllocated.GetRows().Select(Function(r) r.Cells("NumberofShares").Text & " " & r.Cells("Ltype").Text).ToList()).ToArray())
         Assert.Equal({"60 Ordinary"}, holding)
+    End Sub
+
+    ' Dividends: a dividend declared on the register's Dividends tab is saved for the holders of its class, and a
+    ' waiver ticked on its Members tab is saved with it: the holder is paid nothing and the register lists it.
+    <Fact>
+    Public Sub DividendIsSavedWithAWaiver()
+        Dim listed As Integer
+        Dim steps As List(Of DialogStep) = Shareholder(Nothing)
+        steps.Add(InForm(Of FrmDividends)(Sub(f)
+                                              f.txtDivDesc.Text = "Interim dividend"
+                                              f.txtTotalAmount.Value = 120
+                                              f.cbDate.Value = Date.Today
+                                              f.cbexDatePaid.Value = Date.Today
+                                              ' Save as the mouse reaches it: the button at its place.
+                                              Dim atSave As New Drawing.Point(f.bt_Save.Left + f.bt_Save.Width \ 2, f.bt_Save.Top + f.bt_Save.Height \ 2)
+                                              DirectCast(f.bt_Save.Parent.GetChildAtPoint(atSave, GetChildAtPointSkip.Invisible), Button).PerformClick()
+                                              f.UiTabDividends.SelectedTab = f.UiTabMembers
+                                              Application.DoEvents()
+                                              Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
+                                              GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
+                                              f.bt_Save.PerformClick()
+                                              f.bt_Close.PerformClick()
+                                          End Sub))
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                  AddShareholder(f)
+                                                  f.rib_CombReg.SelectedTab = f.rtab_MainComms
+                                                  ShowTab(f, f.tp_Dividends)
+                                                  f.rbtn_CAdd.InvokeOnClick()
+                                                  listed = f.GrdDividends.RowCount
+                                              End Sub, steps.ToArray())
+        Assert.Equal(1, listed)
+        Dim holder As DataRow = Dac.ExecuteDataTable("SELECT m.NumberofShares, m.Waiver, m.DividendPaid FROM MemberAllocation m INNER JOIN Dividends d ON m.DividendID = d.refno WHERE d.TotalRate = 120", Nothing).Rows(0)
+        Assert.Equal({60L, 1L, 0L}, {CLng(holder(0)), Math.Abs(CLng(holder(1))), CLng(holder(2))})
     End Sub
 
 End Class
