@@ -36,6 +36,18 @@ Public Class JanusFormTests
         Return closed
     End Function
 
+    ''' <summary>
+    ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
+    ''' (0x200), the button up (0x202).
+    ''' </summary>
+    Private Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each s In steps
+            wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
         GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
@@ -216,13 +228,18 @@ Public Class JanusFormTests
 
     ''' <summary>
     ''' Client 9, Acme Ltd, with its Bookkeeping job (a fixed cost of 120), and ADMINISTRATOR's billed timesheet entry
-    ''' of today for it (refno 1); ADMINISTRATOR's timesheet opens on this week.
+    ''' of today for it (refno 1), and if asked an unpassed entry of today (refno 2, Accounts, no time yet);
+    ''' ADMINISTRATOR's timesheet opens on this week.
     ''' </summary>
-    Private Shared Function OpenTimesheets() As frmTimesheetGridView
+    Private Shared Function OpenTimesheets(Optional unpassedEntry As Boolean = False) As frmTimesheetGridView
+        If unpassedEntry Then
+            Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
+                             "VALUES (2, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'Bookkeeping', 'Accounts', '00:00:00', 0)")
+        End If
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES (9, 'C009', 'Acme Ltd', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (9)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (2, 'Bookkeeping', 0, -1, 120)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 2, '" & Date.Today.Year & "')")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, FixedCost, FixedAmount) VALUES (20, 'Bookkeeping', 0, -1, 120)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year]) VALUES (3, 9, 'Bookkeeping', 20, '" & Date.Today.Year & "')")
         Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, billeref, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
                          "VALUES (1, 9, 'C009', 'C', -1, -1, -1, 'INV1', '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 50, 'ADMINISTRATOR', 'Bookkeeping', 'Billed work', '01:00:00', 10)")
         ModGlobal.fClientManager = Nothing
@@ -232,23 +249,26 @@ Public Class JanusFormTests
         Return f
     End Function
 
-    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed; the
-    ' client picked with the Client ID cell's button commits it as an entry of its own, and the billed entry above is
-    ' unchanged.
+    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed: a
+    ' click on its Client ID shows the cell's button and leaves the row pending, its cell still taking a typed ID; the
+    ' client picked with the button commits it as an entry of its own, and the billed entry above is unchanged.
     <Fact>
     Public Sub TimesheetEntryAddedIsANewRowAndLeavesTheFirstRowAsItWas()
         Using f As frmTimesheetGridView = OpenTimesheets()
             Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.btn_NewEntry.InvokeOnClick, "MessageBox"))
             Assert.Equal(Janus.Windows.GridEX.RowType.NewRecord, f.grdTimesheets.CurrentRow.RowType)
-            Assert.Equal(1, CInt(Dac.ExecScalar("SELECT COUNT(*) FROM TimesheetBuildup")))
 
-            ' The first click shows the cell's button, the second clicks it; the client is picked in the list.
-            Dim clientId As Integer = f.grdTimesheets.Controls.OfType(Of DataGridView).First().Columns("clientid").Index
+            Dim view As DataGridView = f.grdTimesheets.Controls.OfType(Of DataGridView).First()
+            Dim clientId As Integer = view.Columns("clientid").Index
             Dim newRow As Integer = f.grdTimesheets.CurrentRow.Position
-            Dim pick = Sub()
-                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
-                           GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202})
-                       End Sub
+            Assert.Equal(0, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202}), "MessageBox"))
+            Assert.Equal(Janus.Windows.GridEX.RowType.NewRecord, f.grdTimesheets.CurrentRow.RowType)
+            Assert.Equal(1, CInt(Dac.ExecScalar("SELECT COUNT(*) FROM TimesheetBuildup")))
+            Assert.True(view.BeginEdit(True))
+            view.CancelEdit()
+
+            ' The button, at the cell's right, opens the client list.
+            Dim pick = Sub() GridClicks.ClickCell(f.grdTimesheets, newRow, clientId, {&H201, &H202}, 8)
             Assert.Equal(1, CloseDialogs(Of FrmSelection)(pick, "", Sub(d) d.bt_Select.PerformClick()))
         End Using
         Dim added As DataRow = Dac.ExecuteFirstDataRow("SELECT clientid, jobcode, staff, billed FROM TimesheetBuildup WHERE refno <> 1", Nothing)
@@ -258,24 +278,49 @@ Public Class JanusFormTests
         Assert.Equal({"Billed work", "True", "50"}, {CStr(first("description")), CStr(CBool(first("billed"))), CStr(first("totalamount"))})
     End Sub
 
+    ''' <summary>The position in the timesheet grid of the entry with the reference number.</summary>
+    Private Shared Function RowOf(f As frmTimesheetGridView, refno As Long) As Integer
+        Return Array.FindIndex(f.grdTimesheets.GetRows(), Function(r) CLng(r.Cells("refno").Value) = refno)
+    End Function
+
     ''' <summary>Types a value into a cell of the grid's view, as the user does once the cell is current.</summary>
-    Private Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
+    Friend Shared Sub TypeInCell(grid As Janus.Windows.GridEX.GridEX, row As Integer, column As String, text As String)
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
         view.CurrentCell = view.Rows(row).Cells(column)
         view.BeginEdit(True)
         view.EditingControl.Text = text
     End Sub
 
+    ''' <summary>A key pressed in the grid as the keyboard sends it: to the cell's editor while a cell is edited, else to
+    ''' the grid's view; what the control's key processing does not take is its key message.</summary>
+    Friend Shared Sub PressKey(grid As Janus.Windows.GridEX.GridEX, key As Keys)
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
+        Dim target As Control = If(view.EditingControl, view)
+        Dim m As Message = Message.Create(target.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If Not target.PreProcessMessage(m) Then GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {m})
+        Application.DoEvents()
+    End Sub
+
+    ' Issue 19: Return in a timesheet cell reaches the form's key handler first, as in the grid: a time typed as 0:45 in
+    ' an entry is made 00:45 by the form's time check while the entry stays current, and is saved when its row is left.
+    <Fact>
+    Public Sub TimesheetTimeEnteredWithReturnIsCheckedByTheForm()
+        Using f As frmTimesheetGridView = OpenTimesheets(True)
+            Dim edited As Integer = RowOf(f, 2), other As Integer = RowOf(f, 1)
+            TypeInCell(f.grdTimesheets, edited, "totaltime", "0:45")
+            Assert.Equal(0, CloseDialogs(Of Form)(Sub() PressKey(f.grdTimesheets, Keys.Enter), "MessageBox"))
+            Assert.Equal({"2", "00:45"}, {CStr(f.grdTimesheets.GetValue("refno")), CStr(f.grdTimesheets.GetValue("totaltime"))})
+            CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox", Sub(d) LoginJobTests.AnswerMessageBoxes("Yes"))
+        End Using
+        Assert.Equal("00:45:00", CStr(Dac.ExecuteFirstDataRow("SELECT totaltime FROM TimesheetBuildup WHERE refno = 2", Nothing)(0)))
+    End Sub
+
     ' Issue 19: an edited timesheet entry is committed once, when its row is left: a date outside the week is refused
     ' (the row stays current, with its date as it was), then units typed in are saved with the job's fixed amount.
     <Fact>
     Public Sub TimesheetEditIsSavedOnceWhenItsRowIsLeft()
-        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (refno, ClientNo, clientid, chargeabletype, charge, confirm, billed, new_datesheet, totalamount, staff, jobcode, description, totaltime, units) " &
-                         "VALUES (2, 9, 'C009', 'C', -1, 0, 0, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 0, 'ADMINISTRATOR', 'Bookkeeping', 'Accounts', '00:00:00', 0)")
-        Using f As frmTimesheetGridView = OpenTimesheets()
-            Dim rows = f.grdTimesheets.GetRows()
-            Dim edited As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 2)
-            Dim other As Integer = Array.FindIndex(rows, Function(r) CLng(r.Cells("refno").Value) = 1)
+        Using f As frmTimesheetGridView = OpenTimesheets(True)
+            Dim edited As Integer = RowOf(f, 2), other As Integer = RowOf(f, 1)
             TypeInCell(f.grdTimesheets, edited, "datesheet", Date.Today.AddYears(-1).ToString("dd/MM/yyyy"))
             Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grdTimesheets, other, 0, {&H201, &H202}), "MessageBox"))
             Assert.Equal(2L, CLng(f.grdTimesheets.GetValue("refno")))
@@ -301,6 +346,93 @@ Public Class JanusFormTests
             Assert.DoesNotContain("clientid", keys)
             Assert.StartsWith("WEEK 1 ", CStr(f.grdTimesheets.GetRow(0).Cells("WeekNo").Value))
         End Using
+    End Sub
+
+#End Region
+
+#Region "frmSAIL"
+
+    ' Issue 19: frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
+    ' user picks gives its code.
+    <Fact>
+    Public Sub SailCountryListShowsTheCountriesByName()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Using f As New frmSAIL
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+            Assert.Equal({"England", "Wales"}, f.MCountryCombo.DropDownList.GetRows().Take(2).Select(Function(r) CStr(r.Cells("Country").Value)))
+            f.MCountryCombo.SelectedIndex = 1
+            Assert.Equal({"Wales", "GB-WLS"}, {f.MCountryCombo.Text, CStr(f.MCountryCombo.Value)})
+        End Using
+    End Sub
+
+#End Region
+
+#Region "MDIMain"
+
+    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
+    ' was hidden while the tab was shown.
+    <Fact>
+    Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
+        Dim reportPath As String = "Software\\VB and VBA Program Settings\\CM+\\Paths"
+        Dim old As Object = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).GetValue("ReportPath")
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", IO.Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
+        Dim main As MDIMain = ShowMain()
+        Try
+            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
+            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
+            ' A click on Client Summary under Client.
+            reports.tvReports.Nodes(0).Expand()
+            Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
+            Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
+            SendMouse(reports.tvReports, (&H201, at), (&H202, at))
+            reports.btn_ShowReport.PerformClick()
+            Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            If old Is Nothing Then Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).DeleteValue("ReportPath") Else Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", old)
+        End Try
+    End Sub
+
+    ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
+    ' client, not every field of the tasks' view.
+    <Fact>
+    Public Sub UnscheduledJobsPanelShowsTheJobAndItsClient()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (10, 'C010', 'Beta Ltd')")
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, [Type], Staff, Complete, Dismissed, ClientNo) VALUES ('Prepare the accounts', 'task', 'Administrator', 0, 0, 10)")
+        Dim main As MDIMain = ShowMain()
+        Try
+            main.RefreshSidePanels()
+            Dim view As DataGridView = main.grd_Unassigned.Controls.OfType(Of DataGridView).First()
+            Assert.Equal({"Job", "Client"}, view.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+            Assert.Equal({"Prepare the accounts", "Beta Ltd"}, {view.Rows(0).Cells(0).FormattedValue, view.Rows(0).Cells(1).FormattedValue})
+        Finally
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        End Try
+    End Sub
+
+#End Region
+
+#Region "frmTasks"
+
+    ' Issue 19: in the diary's week, a task dragged from its day to the next keeps its time and is saved on the new day.
+    <Fact>
+    Public Sub DiaryTaskDraggedToTheNextDayIsSavedThere()
+        Dim nine As Date = Date.Today.AddHours(9)
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Refno, Deadline, [Type], Staff, Complete, Dismissed, DeadlineDate, EndTime) VALUES (5, 'Call the bank', 'task', 'Administrator', 0, 0, '" & nine.ToString("yyyy-MM-dd HH:mm:ss") & "', '" & nine.AddMinutes(15).ToString("yyyy-MM-dd HH:mm:ss") & "')")
+        Using f As New frmTasks
+            f.Show()
+            Application.DoEvents()
+            ' The task's slot at the top of the week, whose first day is today: a press on it, a move to the next day, a release.
+            Dim schedule As Janus.Windows.Schedule.Schedule = f.shd_Tasks
+            schedule.VerticalScrollPosition = CInt(nine.TimeOfDay.TotalMinutes / schedule.MinuteInterval)
+            Dim dayWidth As Integer = (schedule.ClientSize.Width - schedule.Controls.OfType(Of VScrollBar).First().Width - 50) \ schedule.DayColumns
+            Dim today As New Drawing.Point(50 + dayWidth \ 2, 22 + 10), tomorrow As New Drawing.Point(today.X + dayWidth, today.Y)
+            SendMouse(schedule, (&H201, today), (&H200, tomorrow), (&H202, tomorrow))
+        End Using
+        Assert.Equal(nine.AddDays(1), CDate(Dac.ExecuteFirstDataRow("SELECT DeadlineDate FROM Deadlines WHERE Refno = 5", Nothing)(0)))
     End Sub
 
 #End Region

@@ -1,0 +1,299 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' The Companies House filing jobs (issue 24) as ADMINISTRATOR runs them from a company's register, against the
+''' gateway stand-in (stubs/CHGateway) that the test starts with its own copy of the companies, on the database of
+''' StartAndDiaryTests with a Company Secretarial licence row and the stand-in's presenter in the options.
+''' </summary>
+Public Class CompaniesHouseFilingTests
+    Implements IDisposable
+
+    Private ReadOnly m_Data As New StartAndDiaryTests
+    Private ReadOnly m_List As New frm_Client
+    Private ReadOnly m_Gateway As Process
+    Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
+
+    Public Sub New()
+        Dim data As String = GetSetting("CM+", "Controls", "DataPath")
+        SchemaDatabase.Make(Path.Combine(data, "LOGS.mdb"), "LOGS")
+        For Each folder As String In {"CHFiler", "XML", "PDF"}
+            Directory.CreateDirectory(Path.Combine(data, folder))
+        Next
+        SchemaDatabase.Make(Path.Combine(data, "CHFiler", "CHHistory.mdb"), "CHHistory")
+        ' The history database's folder, also under the spelling ConnectionClass reads it by (Mono keeps each spelling apart).
+        SaveSetting("CH FILER", "Paths", "DBPath", Path.Combine(data, "CHFiler"))
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True).SetValue("DBPath", Path.Combine(data, "CHFiler"))
+        ' As the start and the log-in do: the licence read at the start, the folders and presenter of the options.
+        Dac.ExecNonQuery("INSERT INTO RegDetails (Active, ExpDate, [Number], Product, regdate, Serial) VALUES (-1, #31/12/2099#, 10, 23, #01/01/2020#, 'CS-TEST')")
+        COSEC_License.Active = True
+        Dac.ExecNonQuery("UPDATE SYSTEM_INFO SET Cosec_PresenterId = '00000000001', Cosec_AuthCode = 'ABC123', CH_Email = 'presenter@example.com'")
+        UsePresenter(data)
+
+        ' The stand-in on a free port of this machine, and the settings that point the program at it.
+        Dim root As String = SchemaDatabase.RepositoryRoot()
+        File.Copy(Path.Combine(root, "stubs", "CHGateway", "companies.xml"), m_Companies)
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        m_Gateway = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(root, "stubs", "CHGateway", "bin", "Debug", "net48", "CHGateway.exe") & """ --port " & port &
+                                                       " --data """ & m_Companies & """ --presenter 00000000001 ABC123 --hmrc AGENT0001 secret1 --api-key key") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        m_Gateway.StandardOutput.ReadLine()
+        Dim url As String = "http://127.0.0.1:" & port
+        ' As StartAndDiaryTests.UseDataFolder writes this key, under the spelling its readers use (Mono keeps each apart).
+        Dim controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\CM+\Controls", True)
+        controls.SetValue("CHGatewayUrl", url & "/v1-0/xmlgw/Gateway")
+        controls.SetValue("HMRCTestGatewayUrl", url & "/submission")
+        controls.SetValue("HMRCGatewayUrl", url & "/submission")
+        ' The data check first asks whether the internet can be reached: through the stand-in, as http_proxy does.
+        WebRequest.DefaultWebProxy = New WebProxy(url)
+
+        PMDebugNationality = Utility.DoesNationalityTableExist
+        fClientManager = New ClientManager_BLL.CMCoordinator(PMDebugVersion, PMDebugNationality)
+        m_List.Show()
+        m_List.SetFormForLoggedInUser()
+    End Sub
+
+    ''' <summary>
+    ''' The folders and the presenter of the options, as the program holds them once read. A method of its own, because
+    ''' Mono may run CustomerGlobal's initializer when it compiles a method that names it, before the database exists.
+    ''' </summary>
+    Private Shared Sub UsePresenter(data As String)
+        General.CustomerGlobal.XML_Folder = Path.Combine(data, "XML") & "/"
+        General.CustomerGlobal.PDF_Folder = Path.Combine(data, "PDF") & "/"
+        General.CustomerGlobal.RefreshCredentialsDictionary()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_List.Dispose()
+        m_Gateway.Kill()
+        m_Gateway.WaitForExit()
+        File.Delete(m_Companies)
+        For Each name As String In {"CHGatewayUrl", "HMRCTestGatewayUrl", "HMRCGatewayUrl"}
+            DeleteSetting("CM+", "Controls", name)
+        Next
+        WebRequest.DefaultWebProxy = Nothing
+        m_Data.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the work while a timer hands each form that shows (once it has loaded) to the step given for its type,
+    ''' answers message boxes with the reply and starts the company secretarial job the register offers; gives the
+    ''' message boxes' texts. A failed step closes its form and fails the test.
+    ''' </summary>
+    Private Shared Function Running(reply As String, work As Action, ParamArray steps() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim failed As Exception = Nothing
+        Dim timers As New List(Of Timer)
+        Dim shown As New Dictionary(Of Form, Integer)
+        ' A timer does not tick again while its handler waits in a dialog, so each step runs under a timer of its own.
+        Dim watch As Action = Nothing
+        watch = Sub()
+                    Dim timer As New Timer With {.Interval = 150}
+                    timers.Add(timer)
+                    AddHandler timer.Tick, Sub()
+                                               For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
+                                                   ' Mono's message box draws its text, which it keeps in a field.
+                                                   asked.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                                               Next
+                                               LoginJobTests.AnswerMessageBoxes(reply)
+                                               For Each job As frmCoSec In Application.OpenForms.OfType(Of frmCoSec).Where(Function(x) x.Visible).ToList()
+                                                   job.btn_Save.PerformClick()
+                                               Next
+                                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()))
+                                               If f Is Nothing Then Return
+                                               ' Shown a few ticks, so that it has also run its Shown handlers.
+                                               shown(f) = If(shown.ContainsKey(f), shown(f), 0) + 1
+                                               If shown(f) < 4 Then Return
+                                               f.Tag = "done"
+                                               watch()
+                                               Try
+                                                   steps.First(Function(s) s.Key Is f.GetType()).Value.Invoke(f)
+                                               Catch ex As Exception
+                                                   failed = ex
+                                                   f.Close()
+                                               End Try
+                                           End Sub
+                    timer.Start()
+                End Sub
+        watch()
+        Try
+            work()
+        Finally
+            timers.ForEach(Sub(t) t.Dispose())
+        End Try
+        If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.ToString())
+        Return asked
+    End Function
+
+    ''' <summary>A step for the forms of type T.</summary>
+    Private Shared Function Step_(Of T As Form)(act As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T)))
+    End Function
+
+    ''' <summary>Types each text into its box, as the user fills a form.</summary>
+    Private Shared Sub Typing(ByVal typed As Dictionary(Of TextBoxBase, String))
+        For Each box As KeyValuePair(Of TextBoxBase, String) In typed
+            box.Key.Text = box.Value
+        Next
+    End Sub
+
+    ''' <summary>The register's step: each box given its text as the user types it and moves on, then Save and Close.</summary>
+    Private Shared Function Editing(boxes As Func(Of frm_CombRegister, Dictionary(Of TextBoxBase, String))) As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of frm_CombRegister)(Sub(f)
+                                              For Each box As KeyValuePair(Of TextBoxBase, String) In boxes(f)
+                                                  f.ActiveControl = box.Key
+                                                  box.Key.Text = box.Value
+                                              Next
+                                              f.ActiveControl = f.tb_ClientRef
+                                              f.rbtn_Save.InvokeOnClick()
+                                              f.bt_Close.InvokeOnClick()
+                                          End Sub)
+    End Function
+
+    ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
+    Private Sub AddCompany()
+        Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
+                Step_(Of frm_CombRegister)(Sub(f)
+                                               Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
+                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, "01234567"}, {f.tb_CAC, "A1B2C3"}})
+                                               f.MCountryCombo.SelectedIndex = 0
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.Close()
+                                           End Sub))
+        m_List.RefreshData(False, False)
+        m_List.dg_Clients.Row = 0
+    End Sub
+
+    ''' <summary>
+    ''' Opens the company's register from the client list, where the first step works, then, as the register offers
+    ''' the filing, files each form the filing screen shows with the button named, keeps its PDF, and closes the screen
+    ''' and the poller's offer; gives the forms offered and the filing screen's statuses and error messages.
+    ''' </summary>
+    Private Function FileFromTheRegister(button As String, ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim seen As New List(Of String)
+        seen.AddRange(Running("Yes", AddressOf m_List.OpenTheClient, work.Concat({
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
+            Step_(Of frm_CH_FormGenerator)(Sub(f)
+                                               seen.AddRange(f.FormActions.Select(Function(a) a.FormName))
+                                               For i As Integer = 0 To f.dg_SelectFormsList.RowCount - 1
+                                                   f.dg_SelectFormsList.CurrentCell = f.dg_SelectFormsList.Rows(i).Cells("FormName")
+                                                   DirectCast(f.Controls.Find(button, True).Single(), Button).PerformClick()
+                                                   seen.Add(f.Status.Text)
+                                               Next
+                                               f.bt_Close.PerformClick()
+                                           End Sub),
+            Step_(Of frmPDFExport)(Sub(f) f.OK_Button.PerformClick()),
+            Step_(Of frm_Error)(Sub(f)
+                                    seen.Add(f.tb_ErrorMessage.Text)
+                                    f.bt_Cancel.PerformClick()
+                                End Sub),
+            Step_(Of FrmPoller)(Sub(f) f.BtnClose.PerformClick())}).ToArray()))
+        Return seen
+    End Function
+
+    ''' <summary>The company as the stand-in holds it now.</summary>
+    Private Function HeldCompany() As XElement
+        Return XDocument.Load(m_Companies).Root.Elements("Company").Single(Function(c) c.Descendants(Xmlgw + "CompanyNumber").First().Value = "01234567").Element(Xmlgw + "CompanyData")
+    End Function
+
+    Private Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
+
+    Private Shared Function FirstValue(sql As String) As Object
+        Return Dac.ExecuteDataTable(sql, Nothing).Rows(0)(0)
+    End Function
+
+    ' J2: a new registered office saved in the register is offered as AD01; e-filed, the gateway accepts it and
+    ' changes the company's registered office, the status poll records it as accepted, and its PDF is kept.
+    <Fact>
+    Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {
+                                                              {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}))
+        Assert.Equal("AD01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
+        Assert.Equal("ACCEPT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AD01'"))
+        Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "AD01*.pdf"))
+    End Sub
+
+    ' J4: a director appointed from the register's Officers tab is offered as AP01; the gateway rejects it, as she is
+    ' appointed before the company was incorporated: the rejection is shown with its reason and kept in the e-log.
+    <Fact>
+    Public Sub OfficerAppointedBeforeIncorporationIsRejectedWithItsReason()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                           f.rbtn_Add.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.MTitle.Value = "Ms"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
+                                                {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
+                                            f.cboGender.Text = "Female"
+                                            f.cbo_Nationality.Text = "British"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.rb_Is_Director.Checked = True
+                                            ' As the user enters the date and moves on.
+                                            f.ActiveControl = f.cDateAppointed
+                                            f.cDateAppointed.Value = New Date(2010, 1, 4)
+                                            f.ActiveControl = f.cb_ConsentToAct
+                                            f.cb_ConsentToAct.Checked = True
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub))
+        Dim reason As String = "The appointment date is before the company was incorporated"
+        Assert.Equal("AP01", seen(0))
+        Assert.Contains(seen, Function(x) x.Contains(reason))
+        Assert.Equal("REJECT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AP01'"))
+        Assert.StartsWith(reason, CStr(FirstValue("SELECT Description FROM eLog_Rejections")))
+        Assert.DoesNotContain("Black", HeldCompany().Element(Xmlgw + "Officers").Value)
+    End Sub
+
+    ' J2: the next accounts' date moved on the Dates tab is offered as AA01 through its options dialog, which comes
+    ' with both dates; e-filed, the gateway accepts it and takes the company's new accounting reference date.
+    <Fact>
+    Public Sub AccountingReferenceDateChangeIsFiledAndApplied()
+        AddCompany()
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #03/31/2027#")
+        Dim dates As String = ""
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_NextAccountsMadeUpTo, "30/06/2027"}}),
+            Step_(Of frm_ACRefDateChangeOptions)(Sub(f)
+                                                     dates = f.tb_OldDate.Text & " " & f.tb_NewDate.Text
+                                                     f.bt_Continue.PerformClick()
+                                                 End Sub))
+        Assert.Equal("31/03/2027 30/06/2027", dates)
+        Assert.Equal("AA01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
+    End Sub
+
+    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
+    ' date); e-filed, the gateway accepts it and the company takes the name.
+    <Fact>
+    Public Sub ChangeOfNameIsFiledAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING UK LIMITED"}}),
+            Step_(Of frm_NameChangeOptions)(Sub(f)
+                                                f.tb_ResolutionDate.Text = Date.Today.ToString("dd/MM/yyyy")
+                                                f.bt_Continue.PerformClick()
+                                            End Sub))
+        Assert.Equal("NM01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
+    End Sub
+
+End Class
