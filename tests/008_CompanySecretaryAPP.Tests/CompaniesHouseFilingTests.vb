@@ -18,6 +18,7 @@ Public Class CompaniesHouseFilingTests
     Private ReadOnly m_Data As New StartAndDiaryTests
     Private ReadOnly m_List As New frm_Client
     Private ReadOnly m_Gateway As Process
+    Private ReadOnly m_Licensed As Boolean
     Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
 
     Public Sub New()
@@ -32,6 +33,7 @@ Public Class CompaniesHouseFilingTests
         Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True).SetValue("DBPath", Path.Combine(data, "CHFiler"))
         ' As the start and the log-in do: the licence read at the start, the folders and presenter of the options.
         Dac.ExecNonQuery("INSERT INTO RegDetails (Active, ExpDate, [Number], Product, regdate, Serial) VALUES (-1, #31/12/2099#, 10, 23, #01/01/2020#, 'CS-TEST')")
+        m_Licensed = COSEC_License.Active
         COSEC_License.Active = True
         Dac.ExecNonQuery("UPDATE SYSTEM_INFO SET Cosec_PresenterId = '00000000001', Cosec_AuthCode = 'ABC123', CH_Email = 'presenter@example.com'")
         UsePresenter(data)
@@ -80,6 +82,7 @@ Public Class CompaniesHouseFilingTests
             DeleteSetting("CM+", "Controls", name)
         Next
         WebRequest.DefaultWebProxy = Nothing
+        COSEC_License.Active = m_Licensed
         m_Data.Dispose()
     End Sub
 
