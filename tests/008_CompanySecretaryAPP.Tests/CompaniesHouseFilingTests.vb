@@ -19,6 +19,7 @@ Public Class CompaniesHouseFilingTests
     Private ReadOnly m_List As New frm_Client
     Private ReadOnly m_Gateway As Process
     Private ReadOnly m_Licensed As Boolean
+    Private ReadOnly m_ExePath As Object
     Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
 
     Public Sub New()
@@ -37,6 +38,16 @@ Public Class CompaniesHouseFilingTests
         COSEC_License.Active = True
         Dac.ExecNonQuery("UPDATE SYSTEM_INFO SET Cosec_PresenterId = '00000000001', Cosec_AuthCode = 'ABC123', CH_Email = 'presenter@example.com'")
         UsePresenter(data)
+        ' As the start puts the report files beside the program, where the report factory loads them (COSEC exepath).
+        Dim reports As String = Path.Combine(data, "Reports 2015")
+        Directory.CreateDirectory(reports)
+        For Each report As String In Directory.GetFiles(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports"), "*.rpt")
+            File.Copy(report, Path.Combine(reports, Path.GetFileName(report)))
+        Next
+        Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
+            m_ExePath = cosec.GetValue("exepath")
+            cosec.SetValue("exepath", data & "/")
+        End Using
 
         ' The stand-in on a free port of this machine, and the settings that point the program at it.
         Dim root As String = SchemaDatabase.RepositoryRoot()
@@ -82,6 +93,9 @@ Public Class CompaniesHouseFilingTests
             DeleteSetting("CM+", "Controls", name)
         Next
         WebRequest.DefaultWebProxy = Nothing
+        Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
+            If m_ExePath Is Nothing Then cosec.DeleteValue("exepath", False) Else cosec.SetValue("exepath", m_ExePath)
+        End Using
         COSEC_License.Active = m_Licensed
         m_Data.Dispose()
     End Sub
