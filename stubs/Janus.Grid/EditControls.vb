@@ -320,7 +320,13 @@ Namespace Janus.Windows.EditControls
             End Get
             Set(value As Object)
                 If DataSource IsNot Nothing Then
+                    ' Mono finds a bound value only of the same type (a Long finds no Integer key): else the item whose value has its text.
                     MyBase.SelectedValue = value
+                    If value IsNot Nothing AndAlso MyBase.SelectedIndex < 0 Then
+                        For i As Integer = 0 To MyBase.Items.Count - 1
+                            If String.Equals(CStr(FilterItemOnProperty(MyBase.Items(i), ValueMember)), value.ToString()) Then SelectedIndex = i : Return
+                        Next
+                    End If
                     Return
                 End If
                 For i As Integer = 0 To Items.Count - 1

@@ -47,6 +47,17 @@ Namespace Janus.Windows.UI.Tab
         Private mImage As Image
         Friend Owner As UITab
 
+        ' A hidden page, out of the TabControl, binds its lists through its UITab's BindingContext, as while it was in it.
+        Public Overrides Property BindingContext As BindingContext
+            Get
+                If MyBase.BindingContext Is Nothing AndAlso Parent Is Nothing AndAlso Owner IsNot Nothing Then Return Owner.BindingContext
+                Return MyBase.BindingContext
+            End Get
+            Set(value As BindingContext)
+                MyBase.BindingContext = value
+            End Set
+        End Property
+
         Public Property Key As String = ""
 
         Public Property TabVisible As Boolean

@@ -24,7 +24,7 @@
 ' A database password is the row of table MSysDbPassword (Pwd TEXT); no such table: no password.
 '
 ' The SQL: "..." and #date# literals become '...' text, True/False -1/0, ? and @name parameters are
-' numbered by position, & joins text (Null as "", a date as CStr writes it), + joins text or adds (jet_plus), a text parameter
+' numbered by position (a @name used again is the same parameter, as Jet binds each name once), & joins text (Null as "", a date as CStr writes it), + joins text or adds (jet_plus), a text parameter
 ' compared with a date column is a date (jet_datearg), one written into a date column is stored as the date
 ' Jet makes of it (DateWrites; a year below 100 as 2000-2029 or 1930-1999), TOP n becomes LIMIT n, DISTINCTROW goes, IIf,
 ' Nz and IsNull become CASE/ifnull, the VBA functions run as jet_* SQLite functions (JetFunctions),
@@ -439,6 +439,7 @@ Namespace Global.System.Data.OleDb
 
         Private Shared Function Tokenize(ByVal s As String, ByRef placeholders As Integer) As List(Of JetNode)
             Dim list As New List(Of JetNode)
+            Dim named As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
             Dim i As Integer = 0
             While i < s.Length
                 Dim c As Char = s(i)
@@ -496,7 +497,15 @@ Namespace Global.System.Data.OleDb
                             j += 1
                         End While
                     End If
+                    ' A @name used again in the statement is the same parameter: Jet binds each name once.
+                    Dim n As String = s.Substring(i, j - i)
+                    If c = "@"c AndAlso n.Length > 1 AndAlso named.ContainsKey(n) Then
+                        list.Add(New JetNode(JetTok.Param, "@p" & named(n).ToString()))
+                        i = j
+                        Continue While
+                    End If
                     placeholders += 1
+                    If c = "@"c AndAlso n.Length > 1 Then named(n) = placeholders
                     list.Add(New JetNode(JetTok.Param, "@p" & placeholders.ToString()))
                 Else
                     If j < s.Length AndAlso ((c = "<"c AndAlso (s(j) = ">"c OrElse s(j) = "="c)) OrElse (c = ">"c AndAlso s(j) = "="c) OrElse (c = "!"c AndAlso s(j) = "="c)) Then j += 1
@@ -799,10 +808,16 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>The parameters numbered @p1, @p2 ... in the order they stand.</summary>
-        Private Shared Sub Renumber(ByVal nodes As List(Of JetNode), ByRef count As Integer)
+        Private Shared Sub Renumber(ByVal nodes As List(Of JetNode), ByRef count As Integer, Optional ByVal given As Dictionary(Of String, String) = Nothing)
+            If given Is Nothing Then given = New Dictionary(Of String, String)
             For Each n As JetNode In nodes
-                If n.Kind = JetTok.Group Then Renumber(n.Items, count)
-                If n.Kind = JetTok.Param Then count += 1 : n.Text = "@p" & count.ToString()
+                If n.Kind = JetTok.Group Then Renumber(n.Items, count, given)
+                If n.Kind <> JetTok.Param Then Continue For
+                ' A @name used again keeps the one number.
+                If n.Text <> "" AndAlso given.ContainsKey(n.Text) Then n.Text = given(n.Text) : Continue For
+                count += 1
+                If n.Text <> "" Then given(n.Text) = "@p" & count.ToString()
+                n.Text = "@p" & count.ToString()
             Next
         End Sub
 

@@ -204,7 +204,7 @@ Public Class RegisterJobTests
 
     ' PSCs: a corporate PSC added through the register's PSCs tab is saved with its status and conditions from
     ' today (the change left to commit later), and shows them when it is opened again with Edit.
-    <Fact(Skip:="Waits on the Access engine stand-in (a named parameter used again) and the Janus stand-in (lists on a hidden tab page, a bound value of another type) (issue 23 item 3)")>
+    <Fact>
     Public Sub CorporatePSCIsSavedWithItsConditions()
         Dim shown As String = Nothing
         AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
