@@ -59,7 +59,8 @@ Partial Public Class MinuteDetails
             Dim i As Integer
             Dim fname As String
 
-            i = InStrRev(ftemplate, "\")
+            ' A path may part its folders with "/" (Mono's) as well as "\".
+            i = InStrRev(Replace(ftemplate, "/", "\"), "\")
             fname = Mid(ftemplate, i + 1, Len(ftemplate))
 
             ' The template file name must contain a dot, because everything before the first dot

@@ -727,9 +727,8 @@ Public Class FrmDividends
                 Dim zipApp As String = Utility.SetFilePath(u, "Lanviria Zip.exe")
                 If clsEncryptor.EncryptRijndael(frmOfficerSelection.PDFSecureObject.Password, password) Then
 
-                    ' Shell is called with Wait False, so the archive is not finished when the
-                    ' code moves on.
-                    Shell("""" & zipApp & """" & " -a " & """" & filePathodc & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileLocation & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileName & """" & " -p:" & password, AppWinStyle.NormalNoFocus, False)
+                    ' Shell waits for the zip program, which reads the document.
+                    Shell("""" & zipApp & """" & " -a " & """" & filePathodc & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileLocation & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileName & """" & " -p:" & password, AppWinStyle.NormalNoFocus, True)
                     If Not m_dicFilesGDPR.ContainsKey(filePath) Then
                         m_dicFilesGDPR.Add(filePath, IO.File.GetLastWriteTime(filePath))
                     End If

@@ -372,10 +372,9 @@ Partial Public Class frm_CombRegister
                                     ' still recorded above.
                                     If clsEncryptor.EncryptRijndael(frmOfficerSelection.PDFSecureObject.Password, sTempPassword) Then
                                         ' Every path is wrapped in quotes so spaces survive on the
-                                        ' command line. Shell does not wait by default, so the
-                                        ' archiver may still be writing the zip when the grid
-                                        ' refresh and background work below start.
-                                        Shell("""" & Path & """" & " -a " & """" & strZippedFileName & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileLocation & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileName & """" & " -p:" & sTempPassword)
+                                        ' command line. Shell waits for the archiver, which reads the
+                                        ' document that the background work below opens.
+                                        Shell("""" & Path & """" & " -a " & """" & strZippedFileName & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileLocation & """" & " " & """" & frmOfficerSelection.PDFSecureObject.FileName & """" & " -p:" & sTempPassword, AppWinStyle.MinimizedFocus, True, -1)
                                     End If
 
                                 End If

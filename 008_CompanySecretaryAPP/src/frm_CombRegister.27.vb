@@ -104,8 +104,8 @@ Partial Public Class frm_CombRegister
                                 ' The zip is protected with the encrypted form of the password,
                                 ' and that same encrypted string is stored in DocFilePassword
                                 ' below. The stored value is therefore what opens the archive.
-                                ' Shell returns without waiting for the zip tool to finish.
-                                Shell("""" & zipPath & """ -a """ & securedFilePath & """ """ & secDoc.FileLocation & """ """ & secDoc.FileName & """ -p:" & encodedPass, AppWinStyle.MinimizedFocus)
+                                ' Shell waits for the zip tool, which reads the document.
+                                Shell("""" & zipPath & """ -a """ & securedFilePath & """ """ & secDoc.FileLocation & """ """ & secDoc.FileName & """ -p:" & encodedPass, AppWinStyle.MinimizedFocus, True, -1)
                             End If
                             certificate.DocFilePassword = encodedPass
                             ' For protected certificates FileLocation points at the zip. That zip

@@ -42,12 +42,12 @@ Public Class RegisterJobTests
 
 #Region "Driving the dialogs"
     ''' <summary>A step: what is done in the next form of its type that shows, once it has loaded.</summary>
-    Private Class DialogStep
+    Friend Class DialogStep
         Public FormType As Type
         Public Act As Action(Of Form)
     End Class
 
-    Private Shared Function InForm(Of T As Form)(act As Action(Of T)) As DialogStep
+    Friend Shared Function InForm(Of T As Form)(act As Action(Of T)) As DialogStep
         Return New DialogStep With {.FormType = GetType(T), .Act = Sub(f) act(DirectCast(f, T))}
     End Function
 
@@ -123,14 +123,14 @@ Public Class RegisterJobTests
     End Function
 
     ''' <summary>A register tab shown as the user picks it.</summary>
-    Private Shared Sub ShowTab(f As frm_CombRegister, page As Janus.Windows.UI.Tab.UITabPage)
+    Friend Shared Sub ShowTab(f As frm_CombRegister, page As Janus.Windows.UI.Tab.UITabPage)
         f.TAB_CombinedRegister.SelectedTab = page
         Application.DoEvents()
     End Sub
 #End Region
 
     ''' <summary>Steps that add a company limited by shares from the list, with its Company Secretarial job started, and leave its register open for the next steps.</summary>
-    Private Function AddCompany(name As String, register As Action(Of frm_CombRegister), ParamArray more As DialogStep()) As List(Of String)
+    Friend Function AddCompany(name As String, register As Action(Of frm_CombRegister), ParamArray more As DialogStep()) As List(Of String)
         Dim steps As New List(Of DialogStep) From {
             InForm(Of frm_CombRegister)(Sub(f)
                                             f.tb_CompanyName.Text = name
@@ -146,7 +146,7 @@ Public Class RegisterJobTests
     End Function
 
     ''' <summary>Steps that add a new person through FrmSelection's button and FrmPersonMaintain: the person, then the role's details, each saved.</summary>
-    Private Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
+    Friend Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
         Return {InForm(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
                 InForm(Of FrmPersonMaintain)(Sub(f)
                                                  f.MTitle.Value = "Mr"
@@ -166,7 +166,7 @@ Public Class RegisterJobTests
                                              End Sub)}
     End Function
 
-    Private Shared Sub Director(f As FrmPersonMaintain)
+    Friend Shared Sub Director(f As FrmPersonMaintain)
         f.rb_Is_Director.Checked = True
         f.cDateAppointed.Value = Date.Today
         f.cb_ConsentToAct.Checked = True

@@ -95,7 +95,7 @@ Public Class TimesheetBillingReportTests
     ''' Runs the work with the zip program in the program's own folder, where the code runs it from (here the test
     ''' host's, so it is put there for the test).
     ''' </summary>
-    Private Shared Sub WithZipProgram(work As Action)
+    Friend Shared Sub WithZipProgram(work As Action)
         Dim programFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
         Dim added As New List(Of String)
         For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll"}
