@@ -357,6 +357,8 @@ Partial Class frm_CH_FormGenerator
         'frm_CH_FormGenerator
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        ' Laid out at its size as designed: scaled to another font (Mono's) in a form of the preset size, its buttons overlapped and Close lay hidden.
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(846, 492)
         Me.Controls.Add(Me.PanelDisclaim)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

@@ -201,6 +201,24 @@ Namespace Janus.Windows.UI.Tab
             End Set
         End Property
 
+        Private mAutoHeight As Boolean
+
+        ''' <summary>A width given with a height of 0 keeps the headers' height to their text, as Janus does (at a fixed height of 0 Mono draws no headers).</summary>
+        Public Shadows Property ItemSize As Size
+            Get
+                Return MyBase.ItemSize
+            End Get
+            Set(value As Size)
+                mAutoHeight = value.Width > 0 AndAlso value.Height = 0
+                MyBase.ItemSize = If(mAutoHeight, New Size(value.Width, FontHeight + 7), value)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnFontChanged(e As EventArgs)
+            MyBase.OnFontChanged(e)
+            If mAutoHeight Then ItemSize = New Size(MyBase.ItemSize.Width, 0)
+        End Sub
+
         Private mInitialising As Boolean
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -200,6 +200,8 @@ Public Class CompaniesHouseFilingTests
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
             Step_(Of frm_CH_FormGenerator)(Sub(f)
                                                seen.AddRange(f.FormActions.Select(Function(a) a.FormName))
+                                               ' Close lies clear of the e-File panel, where the user can press it.
+                                               Assert.False(f.bt_Close.Bounds.IntersectsWith(f.Panel2.Bounds))
                                                For i As Integer = 0 To f.dg_SelectFormsList.RowCount - 1
                                                    f.dg_SelectFormsList.CurrentCell = f.dg_SelectFormsList.Rows(i).Cells("FormName")
                                                    DirectCast(f.Controls.Find(button, True).Single(), Button).PerformClick()
@@ -232,8 +234,13 @@ Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {
-                                                              {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}))
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f)
+                                                                                  ' The address block's Registered Office tab, as the user picks it by its header.
+                                                                                  Assert.True(f.TABAddresses.GetTabRect(f.TABAddresses.TabPages.IndexOf(f.UiTabAddress3)).Height > 0)
+                                                                                  f.TABAddresses.SelectedTab = f.UiTabAddress3
+                                                                                  Return New Dictionary(Of TextBoxBase, String) From {
+                                                                                      {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}
+                                                                              End Function))
         Assert.Equal("AD01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
