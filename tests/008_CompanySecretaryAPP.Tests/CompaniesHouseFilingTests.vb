@@ -253,12 +253,19 @@ Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub OfficerAppointedBeforeIncorporationIsRejectedWithItsReason()
         AddCompany()
+        Dim logged As String = ""
         Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
             Step_(Of frm_CombRegister)(Sub(f)
                                            f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
                                            f.rbtn_Add.InvokeOnClick()
+                                           ' Then Logs > e-Log, as the user looks the filing up.
+                                           f.bt_eLogs.InvokeOnClick()
                                            f.bt_Close.InvokeOnClick()
                                        End Sub),
+            Step_(Of FrmLogHistory)(Sub(f)
+                                        logged = f.dg_LogHistory.Columns("Log").HeaderText & ": " & CStr(f.dg_LogHistory.Rows(0).Cells("Log").Value)
+                                        f.Close()
+                                    End Sub),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of FrmPersonMaintain)(Sub(f)
                                             f.MTitle.Value = "Ms"
@@ -279,6 +286,9 @@ Public Class CompaniesHouseFilingTests
                                         End Sub))
         Dim reason As String = "The appointment date is before the company was incorporated"
         Assert.Equal("AP01", seen(0))
+        Assert.StartsWith("History: ", logged)
+        Assert.Contains("REJECT", logged)
+        Assert.Contains(reason, logged)
         Assert.Contains(seen, Function(x) x.Contains(reason))
         Assert.Equal("REJECT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AP01'"))
         Assert.StartsWith(reason, CStr(FirstValue("SELECT Description FROM eLog_Rejections")))
