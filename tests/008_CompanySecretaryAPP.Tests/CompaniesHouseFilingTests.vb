@@ -314,20 +314,36 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
     End Sub
 
-    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
-    ' date); e-filed, the gateway accepts it and the company takes the name.
-    <Fact>
-    Public Sub ChangeOfNameIsFiledAndApplied()
+    ''' <summary>Saves the company under a new name, its resolution date given in the name change options, and files the NM01 offered with the button named.</summary>
+    Private Function FileNewName(button As String) As List(Of String)
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+        Return FileFromTheRegister(button,
             Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING UK LIMITED"}}),
             Step_(Of frm_NameChangeOptions)(Sub(f)
                                                 f.tb_ResolutionDate.Text = Date.Today.ToString("dd/MM/yyyy")
                                                 f.bt_Continue.PerformClick()
                                             End Sub))
+    End Function
+
+    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
+    ' date); e-filed, the gateway accepts it and the company takes the name.
+    <Fact>
+    Public Sub ChangeOfNameIsFiledAndApplied()
+        Dim seen As List(Of String) = FileNewName("bt_eFile")
         Assert.Equal("NM01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
+    End Sub
+
+    ' J2 by post: the new name's NM01 filed with File PDF by Post is kept as its paper form, with the new name, and
+    ' nothing goes to the gateway.
+    <Fact>
+    Public Sub ChangeOfNameFiledByPostIsKeptAsItsPaperForm()
+        Dim seen As List(Of String) = FileNewName("bt_ProduceForm")
+        Assert.Equal("NM01", seen(0))
+        Dim paper As String = Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "NM01*.pdf").Single()
+        Assert.Contains("EXAMPLE TRADING UK LIMITED", File.ReadAllText(paper))
+        Assert.Equal("EXAMPLE TRADING LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
 End Class
