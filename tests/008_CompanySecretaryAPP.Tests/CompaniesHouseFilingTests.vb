@@ -200,6 +200,8 @@ Public Class CompaniesHouseFilingTests
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
             Step_(Of frm_CH_FormGenerator)(Sub(f)
                                                seen.AddRange(f.FormActions.Select(Function(a) a.FormName))
+                                               ' Close lies clear of the e-File panel, where the user can press it.
+                                               Assert.False(f.bt_Close.Bounds.IntersectsWith(f.Panel2.Bounds))
                                                For i As Integer = 0 To f.dg_SelectFormsList.RowCount - 1
                                                    f.dg_SelectFormsList.CurrentCell = f.dg_SelectFormsList.Rows(i).Cells("FormName")
                                                    DirectCast(f.Controls.Find(button, True).Single(), Button).PerformClick()
@@ -232,8 +234,13 @@ Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {
-                                                              {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}))
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile", Editing(Function(f)
+                                                                                  ' The address block's Registered Office tab, as the user picks it by its header.
+                                                                                  Assert.True(f.TABAddresses.GetTabRect(f.TABAddresses.TabPages.IndexOf(f.UiTabAddress3)).Height > 0)
+                                                                                  f.TABAddresses.SelectedTab = f.UiTabAddress3
+                                                                                  Return New Dictionary(Of TextBoxBase, String) From {
+                                                                                      {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}
+                                                                              End Function))
         Assert.Equal("AD01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
@@ -246,12 +253,19 @@ Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub OfficerAppointedBeforeIncorporationIsRejectedWithItsReason()
         AddCompany()
+        Dim logged As String = ""
         Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
             Step_(Of frm_CombRegister)(Sub(f)
                                            f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
                                            f.rbtn_Add.InvokeOnClick()
+                                           ' Then Logs > e-Log, as the user looks the filing up.
+                                           f.bt_eLogs.InvokeOnClick()
                                            f.bt_Close.InvokeOnClick()
                                        End Sub),
+            Step_(Of FrmLogHistory)(Sub(f)
+                                        logged = f.dg_LogHistory.Columns("Log").HeaderText & ": " & CStr(f.dg_LogHistory.Rows(0).Cells("Log").Value)
+                                        f.Close()
+                                    End Sub),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of FrmPersonMaintain)(Sub(f)
                                             f.MTitle.Value = "Ms"
@@ -272,6 +286,9 @@ Public Class CompaniesHouseFilingTests
                                         End Sub))
         Dim reason As String = "The appointment date is before the company was incorporated"
         Assert.Equal("AP01", seen(0))
+        Assert.StartsWith("History: ", logged)
+        Assert.Contains("REJECT", logged)
+        Assert.Contains(reason, logged)
         Assert.Contains(seen, Function(x) x.Contains(reason))
         Assert.Equal("REJECT", FirstValue("SELECT CurrentStatus FROM eLog_Header WHERE FormName = 'AP01'"))
         Assert.StartsWith(reason, CStr(FirstValue("SELECT Description FROM eLog_Rejections")))
@@ -297,20 +314,36 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
     End Sub
 
-    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
-    ' date); e-filed, the gateway accepts it and the company takes the name.
-    <Fact>
-    Public Sub ChangeOfNameIsFiledAndApplied()
+    ''' <summary>Saves the company under a new name, its resolution date given in the name change options, and files the NM01 offered with the button named.</summary>
+    Private Function FileNewName(button As String) As List(Of String)
         AddCompany()
-        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+        Return FileFromTheRegister(button,
             Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING UK LIMITED"}}),
             Step_(Of frm_NameChangeOptions)(Sub(f)
                                                 f.tb_ResolutionDate.Text = Date.Today.ToString("dd/MM/yyyy")
                                                 f.bt_Continue.PerformClick()
                                             End Sub))
+    End Function
+
+    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
+    ' date); e-filed, the gateway accepts it and the company takes the name.
+    <Fact>
+    Public Sub ChangeOfNameIsFiledAndApplied()
+        Dim seen As List(Of String) = FileNewName("bt_eFile")
         Assert.Equal("NM01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
+    End Sub
+
+    ' J2 by post: the new name's NM01 filed with File PDF by Post is kept as its paper form, with the new name, and
+    ' nothing goes to the gateway.
+    <Fact>
+    Public Sub ChangeOfNameFiledByPostIsKeptAsItsPaperForm()
+        Dim seen As List(Of String) = FileNewName("bt_ProduceForm")
+        Assert.Equal("NM01", seen(0))
+        Dim paper As String = Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "NM01*.pdf").Single()
+        Assert.Contains("EXAMPLE TRADING UK LIMITED", File.ReadAllText(paper))
+        Assert.Equal("EXAMPLE TRADING LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
 End Class
