@@ -26,9 +26,12 @@ for d in LOCKS XML PDF XSL CHFiler ORGFILES DataMineOutputLayouts \
     mkdir -p "$DATA/$d"
 done
 
-# The register's minutes templates, which the program copies from the Tax product's DOCS folder where that is installed
-# (ClsUpgradefix.Copy_Initial_Template_Doc_Mark2): plain documents with the merge fields the minutes fill, kept where there.
-cp -n "$HERE"/Templates/*.docx "$DATA/minutesTemplates/"
+# The register's minutes and share certificate templates, which the program copies from the Tax product's DOCS folder
+# where that is installed (ClsUpgradefix.Copy_Initial_Template_Doc_Mark2): plain documents with the merge fields the
+# minutes and certificates fill, kept where there.
+for d in minutesTemplates ShareCertificateTemplates; do
+    cp -n "$HERE/Templates/$d"/*.docx "$DATA/$d/"
+done
 
 # Blank placeholders of the report files the program loads (the reports can't be had), where it looks for
 # them: the report path and the "Reports 2015" folder beside the program. Files already there are kept.

@@ -14,7 +14,7 @@ Public Class RegisterMinutesTests
 
     Private ReadOnly m_Register As New RegisterJobTests
     Private ReadOnly m_Data As String = GetSetting("CM+", "Controls", "DataPath")
-    Private ReadOnly m_OldPaths As String() = {System_InfoBLL.MinutesTemplatesPath, System_InfoBLL.MinutesDocumentsPath}
+    Private ReadOnly m_OldPaths As String() = {System_InfoBLL.MinutesTemplatesPath, System_InfoBLL.MinutesDocumentsPath, System_InfoBLL.ShareCertificateTemplatePath, System_InfoBLL.ShareCertificateDocumentsPath}
     Private ReadOnly m_OldCoordinator As CoSecCoordinator = fCompanySecretary
 
     Public Sub New()
@@ -22,15 +22,22 @@ Public Class RegisterMinutesTests
         fCompanySecretary = New CoSecCoordinator
         System_InfoBLL.MinutesTemplatesPath = Path.Combine(m_Data, "minutesTemplates")
         System_InfoBLL.MinutesDocumentsPath = Path.Combine(m_Data, "minutesDocuments")
-        Directory.CreateDirectory(System_InfoBLL.MinutesTemplatesPath)
-        For Each template As String In Directory.GetFiles(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Templates"))
-            File.Copy(template, Path.Combine(System_InfoBLL.MinutesTemplatesPath, Path.GetFileName(template)))
+        System_InfoBLL.ShareCertificateTemplatePath = Path.Combine(m_Data, "ShareCertificateTemplates")
+        System_InfoBLL.ShareCertificateDocumentsPath = Path.Combine(m_Data, "ShareCertificateDocuments")
+        Directory.CreateDirectory(System_InfoBLL.ShareCertificateDocumentsPath)
+        For Each folder As String In {"minutesTemplates", "ShareCertificateTemplates"}
+            Directory.CreateDirectory(Path.Combine(m_Data, folder))
+            For Each template As String In Directory.GetFiles(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Templates", folder))
+                File.Copy(template, Path.Combine(m_Data, folder, Path.GetFileName(template)))
+            Next
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         System_InfoBLL.MinutesTemplatesPath = m_OldPaths(0)
         System_InfoBLL.MinutesDocumentsPath = m_OldPaths(1)
+        System_InfoBLL.ShareCertificateTemplatePath = m_OldPaths(2)
+        System_InfoBLL.ShareCertificateDocumentsPath = m_OldPaths(3)
         fCompanySecretary = m_OldCoordinator
         m_Register.Dispose()
     End Sub
@@ -51,6 +58,34 @@ Public Class RegisterMinutesTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' Adds a company as RegisterJobTests does, whose register runs its first steps, then Add on a tab of the Documents
+    ''' ribbon tab, whose document the steps save with the password Secret123 (the zip program in the program's folder);
+    ''' waits for the register's worker that opens the document made, while the harness answers its message (no program
+    ''' opens a .docx here). Gives the rows of the tab's grid.
+    ''' </summary>
+    Private Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep)) As Integer
+        Dim listed As Integer
+        steps.Add(RegisterJobTests.InForm(Of frmPDFExport)(Sub(f)
+                                                                f.chk_Secure.Checked = True
+                                                                f.tb_NewPassword.Text = "Secret123"
+                                                                f.tb_ConfirmPassword.Text = "Secret123"
+                                                                f.OK_Button.PerformClick()
+                                                            End Sub))
+        TimesheetBillingReportTests.WithZipProgram(Sub() m_Register.AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                                                                               first(f)
+                                                                                                               f.rib_CombReg.SelectedTab = f.rtab_MainComms
+                                                                                                               RegisterJobTests.ShowTab(f, page(f))
+                                                                                                               f.rbtn_CAdd.InvokeOnClick()
+                                                                                                               Dim until As Date = Now.AddSeconds(20)
+                                                                                                               Do While f.BackgroundWorker1.IsBusy AndAlso Now < until
+                                                                                                                   Application.DoEvents()
+                                                                                                               Loop
+                                                                                                               listed = grid(f).RowCount
+                                                                                                           End Sub, steps.ToArray()))
+        Return listed
+    End Function
+
     ' Board minutes: on the register's Minutes tab, a director appointed today, present and in the chair, gives the
     ' events dialog its appointment, and the minutes made from the directors' template with a password are a zip of the
     ' merged document, listed on the tab.
@@ -58,7 +93,6 @@ Public Class RegisterMinutesTests
     Public Sub MinutesAreMadeFromTheTemplateWithThePresentChairman()
         Dim offered As String = Nothing
         Dim appointments As Boolean
-        Dim listed As Integer
         Dim steps As New List(Of RegisterJobTests.DialogStep)
         steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
         steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
@@ -75,27 +109,10 @@ Public Class RegisterMinutesTests
                                                               appointments = f.chkOfficerAppointment.Checked
                                                               f.OK_Button.PerformClick()
                                                           End Sub))
-        steps.Add(RegisterJobTests.InForm(Of frmPDFExport)(Sub(f)
-                                                                f.chk_Secure.Checked = True
-                                                                f.tb_NewPassword.Text = "Secret123"
-                                                                f.tb_ConfirmPassword.Text = "Secret123"
-                                                                f.OK_Button.PerformClick()
-                                                            End Sub))
-        TimesheetBillingReportTests.WithZipProgram(Sub()
-                                                       m_Register.AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
-                                                                                                            RegisterJobTests.ShowTab(f, f.tp_Officers)
-                                                                                                            f.rbtn_Add.InvokeOnClick()
-                                                                                                            f.rib_CombReg.SelectedTab = f.rtab_MainComms
-                                                                                                            RegisterJobTests.ShowTab(f, f.tp_Minutes)
-                                                                                                            f.rbtn_CAdd.InvokeOnClick()
-                                                                                                            ' The document opens on its own worker; its message (no program for .docx here) is answered.
-                                                                                                            Dim until As Date = Now.AddSeconds(20)
-                                                                                                            Do While f.BackgroundWorker1.IsBusy AndAlso Now < until
-                                                                                                                Application.DoEvents()
-                                                                                                            Loop
-                                                                                                            listed = f.grd_Minutes.RowCount
-                                                                                                        End Sub, steps.ToArray())
-                                                   End Sub)
+        Dim listed As Integer = AddOnDocumentsTab(Sub(f)
+                                                      RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                                      f.rbtn_Add.InvokeOnClick()
+                                                  End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps)
         Assert.Equal("Mr John Smith|2 Low Road, York", offered)
         Assert.True(appointments)
         Assert.Equal(1, listed)
@@ -104,6 +121,27 @@ Public Class RegisterMinutesTests
         Dim text As String = ZippedDocument(location, "Secret123")
         Assert.Contains("directors of EXAMPLE TRADING LIMITED", text)
         Assert.Contains("Signed Mr John Smith (Director), chairman", text)
+    End Sub
+
+    ' Share certificates: on the register's Share Certificates tab, a certificate of the ordinary shares allotted to a
+    ' holder, made from the certificate template with a password, is a zip of the merged certificate, recorded and listed
+    ' on the tab.
+    <Fact>
+    Public Sub ShareCertificateIsMadeForTheHolder()
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps.Add(RegisterJobTests.InForm(Of frmShareCertificateInfo)(Sub(f)
+                                                                           ' As the template button leaves it once the template is picked.
+                                                                           f.lbl_TemplatePath.Text = Path.Combine(System_InfoBLL.ShareCertificateTemplatePath, "LANVIRIA SHARE CERT.docx")
+                                                                           f.OK_Button.PerformClick()
+                                                                       End Sub))
+        Dim listed As Integer = AddOnDocumentsTab(AddressOf RegisterJobTests.AddShareholder, Function(f) f.tp_Share_Certs, Function(f) f.grdShareCertificates, steps)
+        Assert.Equal(1, listed)
+        Dim certificate As DataRow = Dac.ExecuteDataTable("SELECT cert_number, filepath, total_no_shares FROM ShareCertificate", Nothing).Rows(0)
+        Assert.Equal({"1", "60"}, {CStr(certificate("cert_number")), CStr(certificate("total_no_shares"))})
+        Dim text As String = ZippedDocument(CStr(certificate("filepath")), "Secret123")
+        Assert.Contains("Share certificate number 1", text)
+        Assert.Contains("This is to certify that Mr John Smith", text)
+        Assert.Contains("is the registered holder of 60 Ordinary shares", text)
     End Sub
 
 End Class
