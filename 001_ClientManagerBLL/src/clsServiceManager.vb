@@ -2771,8 +2771,8 @@ Public Class clsServiceManager
 
     ''' <summary>
     ''' Moves every matching instance of a service, with its job stages, headers and tasks, from one
-    ''' client to another. For a Lanviria service (other than company secretarial) the service GUID
-    ''' is moved first, in its own transaction.
+    ''' client to another. For a Lanviria service (other than company secretarial and VAT, which have
+    ''' no service GUID column) the service GUID is moved first, in its own transaction.
     ''' </summary>
     Public Shared Function MoveServiceTo(ByVal pFromClientRefNo As Long, ByVal pToClientRefNo As Long, ByVal ServiceRefNo As Long) As Boolean
         Dim mReturn As Boolean = False
@@ -2833,7 +2833,7 @@ Public Class clsServiceManager
         mService.ClientNo = pToClientRefNo
 
         If mService.Lanviria Then
-            If mService.Name.ToLower = "company secretarial" Then
+            If mService.Name.ToLower = "company secretarial" OrElse mService.Name.ToLower = "vat" Then
                 OktoContinue = True
             Else
                 'Move the service GUID from the old client to the new client.
@@ -2881,11 +2881,11 @@ Public Class clsServiceManager
             End With
 
             Dim ServInstances As List(Of clsService)
-            ' Lanviria services (other than company secretarial) are matched on the moved GUID and
-            ' name. Company secretarial and all non-Lanviria services move every instance with that
-            ' name.
+            ' Lanviria services (other than company secretarial and VAT) are matched on the moved GUID
+            ' and name. Company secretarial, VAT and all non-Lanviria services move every instance with
+            ' that name.
             If mService.Lanviria Then
-                If mService.Name.ToLower <> "company secretarial" Then
+                If mService.Name.ToLower <> "company secretarial" AndAlso mService.Name.ToLower <> "vat" Then
                     ServInstances = GetServiceInstancesByGUID(pFromClientRefNo, mGUIDSFieldName, mNewGUIDS, mService.Name)
                 Else
                     ServInstances = GetServiceInstancesByRefNo(pFromClientRefNo, mService.Name)
@@ -2977,7 +2977,7 @@ Public Class clsServiceManager
                 End Try
 
                 If pLanviRia Then
-                    If mService.Name.ToLower <> "company secretarial" Then
+                    If mService.Name.ToLower <> "company secretarial" AndAlso mService.Name.ToLower <> "vat" Then
                         Dim mClientToUpdate As ds_ClientManager.ClientStoreDataTable = mBLL.GetBy_RefNO(CInt(pToClientRefNo))
                         If Not (mClientToUpdate Is Nothing) AndAlso Not pFromClientEmpty Then
                             clsClientM.UpdateClient(mClientToUpdate(0), mNewerGUIDS, False, mGUID)

@@ -2,7 +2,7 @@
 ' this repository. The layout string is this stand-in's own XML (the designers' layout strings were not kept):
 '   <GridEXLayout><Table Key="" DataMember="">
 '     <Column Key="Refno" DataMember="Refno" Caption="Ref" ColumnType="Text" EditType="NoEdit" Visible="True"
-'             Width="60" ActAsSelector="False" FormatString="" ColumnSet="" />
+'             Width="60" ActAsSelector="False" FormatString="" ColumnSet="" ButtonStyle="NoButton" ButtonText="" />
 '     <ColumnSet Key="Tax" Caption="Tax" Visible="True" />
 '   </Table></GridEXLayout>
 ' A string in another form is kept and ignored: the grid's columns then come from the bound data.
@@ -37,7 +37,8 @@ Namespace Janus.Windows.GridEX
                     New XAttribute("Caption", c.Caption), New XAttribute("ColumnType", c.ColumnType.ToString()),
                     New XAttribute("EditType", c.EditType.ToString()), New XAttribute("Visible", c.Visible),
                     New XAttribute("Width", c.Width), New XAttribute("ActAsSelector", c.ActAsSelector),
-                    New XAttribute("FormatString", c.FormatString), New XAttribute("ColumnSet", c.ColumnSetKey)))
+                    New XAttribute("FormatString", c.FormatString), New XAttribute("ColumnSet", c.ColumnSetKey),
+                    New XAttribute("ButtonStyle", c.ButtonStyle.ToString()), New XAttribute("ButtonText", c.ButtonText)))
             Next
             For Each cs As GridEXColumnSet In table.ColumnSets
                 t.Add(New XElement("ColumnSet", New XAttribute("Key", cs.Key), New XAttribute("Caption", cs.Caption), New XAttribute("Visible", cs.Visible)))
@@ -73,6 +74,8 @@ Namespace Janus.Windows.GridEX
                 If x.Attribute("ActAsSelector") IsNot Nothing Then c.ActAsSelector = CBool(x.Attribute("ActAsSelector"))
                 If x.Attribute("FormatString") IsNot Nothing Then c.FormatString = CStr(x.Attribute("FormatString"))
                 If x.Attribute("ColumnSet") IsNot Nothing Then c.ColumnSetKey = CStr(x.Attribute("ColumnSet"))
+                If x.Attribute("ButtonStyle") IsNot Nothing Then c.ButtonStyle = DirectCast([Enum].Parse(GetType(ButtonStyle), CStr(x.Attribute("ButtonStyle"))), ButtonStyle)
+                If x.Attribute("ButtonText") IsNot Nothing Then c.ButtonText = CStr(x.Attribute("ButtonText"))
                 ' The string holds no value lists: a column the table already has keeps its list.
                 Dim old As GridEXColumn = table.Columns.Find(c.Key)
                 If old IsNot Nothing AndAlso old.HasValueList Then
