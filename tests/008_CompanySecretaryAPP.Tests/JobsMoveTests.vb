@@ -16,6 +16,7 @@ Public Class JobsMoveTests
     Private ReadOnly m_Duplicate As Long
 
     Public Sub New()
+        SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
         For Each code As String In {"C001", "C002"}
             Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, REPID, VATNo) VALUES ('" & code & "', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'GUID-" & code & "', '123456789')")
         Next
