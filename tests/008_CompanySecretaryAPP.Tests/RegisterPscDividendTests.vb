@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Windows.Forms
 Imports CompanySecretary_APP
 Imports DAC_DAL
 
@@ -41,6 +43,71 @@ Partial Public Class RegisterJobTests
         Assert.Equal("PSC Details Confirmed", CStr(status.Rows(0)(0)))
         Assert.DoesNotContain(asked, Function(a) a.Contains("save") OrElse a.Contains("could not"))
         Assert.Contains("Mr John Smith", logged)
+    End Sub
+
+    ' Dividends: a dividend saved for the class's holder pays him by his shares and prints his tax voucher (the report
+    ' from 6/4/2016 on) for the member selected on its Members tab; with his waiver ticked and saved, the same selection prints the waiver.
+    <Fact>
+    Public Sub DividendPrintsTheVoucherThenTheWaiver()
+        Dim printed As New List(Of String)
+        Dim paid As Decimal() = Nothing
+        Dim steps As List(Of DialogStep) = Shareholder(Nothing)
+        steps.Add(InForm(Of FrmDividends)(Sub(f)
+                                              f.txtDivDesc.Text = "Interim dividend"
+                                              f.txtTotalAmount.Value = 120
+                                              f.cbDate.Value = Date.Today
+                                              f.cbexDatePaid.Value = Date.Today
+                                              f.bt_Save.PerformClick()
+                                              f.UiTabDividends.SelectedTab = f.UiTabMembers
+                                              Application.DoEvents()
+                                              Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
+                                              GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("SELECTEDITEM").Index, {&H201, &H202})
+                                              f.BtnPrint.PerformClick()
+                                              paid = Dac.ExecuteDataTable("SELECT RatePerShare, DividendPaid FROM MemberAllocation", Nothing).Rows(0).ItemArray.Select(Function(x) CDec(x)).ToArray()
+                                              GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
+                                              f.bt_Save.PerformClick()
+                                              ' The save reloads the members, the selection with them.
+                                              GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("SELECTEDITEM").Index, {&H201, &H202})
+                                              f.BtnPrint.PerformClick()
+                                              f.bt_Close.PerformClick()
+                                          End Sub))
+        For i As Integer = 1 To 2
+            steps.Add(InForm(Of FrmViewer)(Sub(f)
+                                               Dim report As CrystalDecisions.CrystalReports.Engine.ReportDocument = f.crviewer.ReportSource
+                                               printed.Add(Path.GetFileName(report.FileName) & " " & report.RecordSelectionFormula)
+                                               f.Close()
+                                           End Sub))
+        Next
+        ' The report files beside the program (the start's blank placeholders), where the register looks for them.
+        Dim folder As String = Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "program")
+        Directory.CreateDirectory(Path.Combine(folder, "Reports 2015"))
+        For Each name As String In {"Dividends_New.rpt", "DividendWaiver.rpt"}
+            File.Copy(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports", name), Path.Combine(folder, "Reports 2015", name))
+        Next
+        Dim asked As List(Of String)
+        Using controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\COSEC\Controls")
+            Dim old As Object = controls.GetValue("exepath")
+            controls.SetValue("exepath", folder & "/")
+            Try
+                asked = AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                                  AddShareholder(f)
+                                                                  f.rib_CombReg.SelectedTab = f.rtab_MainComms
+                                                                  ShowTab(f, f.tp_Dividends)
+                                                                  f.rbtn_CAdd.InvokeOnClick()
+                                                              End Sub, steps.ToArray())
+            Finally
+                If old Is Nothing Then controls.DeleteValue("exepath") Else controls.SetValue("exepath", old)
+            End Try
+        End Using
+        Dim holder As Long = CLng(Dac.ExecuteDataTable("SELECT OfficerRefNo FROM CVOfficers", Nothing).Rows(0)(0))
+        Assert.Equal({2D, 120D}, paid)
+        Assert.Equal(2, printed.Count)
+        Assert.StartsWith("Dividends_New.rpt ", printed(0))
+        Assert.Contains("{MemberAllocation.Waiver} = False and (({MemberAllocation.OfficerID} = " & holder & " ", printed(0))
+        Assert.StartsWith("DividendWaiver.rpt ", printed(1))
+        Assert.Contains("{MemberAllocation.Waiver} = True", printed(1))
+        Assert.Contains("{CVOfficers.OfficerRefNo} = " & holder & ")", printed(1))
+        Assert.DoesNotContain(asked, Function(a) a.Contains("No member selected"))
     End Sub
 
 End Class
