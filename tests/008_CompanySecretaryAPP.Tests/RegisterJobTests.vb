@@ -287,37 +287,4 @@ Public Class RegisterJobTests
         Assert.Equal({"60 Ordinary"}, holding)
     End Sub
 
-    ' Dividends: a dividend declared on the register's Dividends tab is saved for the holders of its class, and a
-    ' waiver ticked on its Members tab is saved with it: the holder is paid nothing and the register lists it.
-    <Fact>
-    Public Sub DividendIsSavedWithAWaiver()
-        Dim listed As Integer
-        Dim steps As List(Of DialogStep) = Shareholder(Nothing)
-        steps.Add(InForm(Of FrmDividends)(Sub(f)
-                                              f.txtDivDesc.Text = "Interim dividend"
-                                              f.txtTotalAmount.Value = 120
-                                              f.cbDate.Value = Date.Today
-                                              f.cbexDatePaid.Value = Date.Today
-                                              ' Save as the mouse reaches it: the button at its place.
-                                              Dim atSave As New Drawing.Point(f.bt_Save.Left + f.bt_Save.Width \ 2, f.bt_Save.Top + f.bt_Save.Height \ 2)
-                                              DirectCast(f.bt_Save.Parent.GetChildAtPoint(atSave, GetChildAtPointSkip.Invisible), Button).PerformClick()
-                                              f.UiTabDividends.SelectedTab = f.UiTabMembers
-                                              Application.DoEvents()
-                                              Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
-                                              GridClicks.ClickCell(f.GrdMembers, 0, view.Columns("bwaiverset").Index, {&H201, &H202})
-                                              f.bt_Save.PerformClick()
-                                              f.bt_Close.PerformClick()
-                                          End Sub))
-        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
-                                                  AddShareholder(f)
-                                                  f.rib_CombReg.SelectedTab = f.rtab_MainComms
-                                                  ShowTab(f, f.tp_Dividends)
-                                                  f.rbtn_CAdd.InvokeOnClick()
-                                                  listed = f.GrdDividends.RowCount
-                                              End Sub, steps.ToArray())
-        Assert.Equal(1, listed)
-        Dim holder As DataRow = Dac.ExecuteDataTable("SELECT m.NumberofShares, m.Waiver, m.DividendPaid FROM MemberAllocation m INNER JOIN Dividends d ON m.DividendID = d.refno WHERE d.TotalRate = 120", Nothing).Rows(0)
-        Assert.Equal({60L, 1L, 0L}, {CLng(holder(0)), Math.Abs(CLng(holder(1))), CLng(holder(2))})
-    End Sub
-
 End Class

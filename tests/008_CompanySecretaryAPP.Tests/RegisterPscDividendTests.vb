@@ -45,19 +45,24 @@ Partial Public Class RegisterJobTests
         Assert.Contains("Mr John Smith", logged)
     End Sub
 
-    ' Dividends: a dividend saved for the class's holder pays him by his shares and prints his tax voucher (the report
-    ' from 6/4/2016 on) for the member selected on its Members tab; with his waiver ticked and saved, the same selection prints the waiver.
+    ' Dividends: a dividend declared on the register's Dividends tab is saved for the holders of its class, paying
+    ' each by his shares, and prints the tax voucher (the report from 6/4/2016 on) of the member selected on its Members
+    ' tab; a waiver ticked there is saved with it (the holder is paid nothing), and the same selection then prints the
+    ' waiver; the register lists the dividend.
     <Fact>
-    Public Sub DividendPrintsTheVoucherThenTheWaiver()
+    Public Sub DividendIsSavedAndPrintsItsVoucherAndWaiver()
         Dim printed As New List(Of String)
         Dim paid As Decimal() = Nothing
+        Dim listed As Integer
         Dim steps As List(Of DialogStep) = Shareholder(Nothing)
         steps.Add(InForm(Of FrmDividends)(Sub(f)
                                               f.txtDivDesc.Text = "Interim dividend"
                                               f.txtTotalAmount.Value = 120
                                               f.cbDate.Value = Date.Today
                                               f.cbexDatePaid.Value = Date.Today
-                                              f.bt_Save.PerformClick()
+                                              ' Save as the mouse reaches it: the button at its place.
+                                              Dim atSave As New Drawing.Point(f.bt_Save.Left + f.bt_Save.Width \ 2, f.bt_Save.Top + f.bt_Save.Height \ 2)
+                                              DirectCast(f.bt_Save.Parent.GetChildAtPoint(atSave, GetChildAtPointSkip.Invisible), Button).PerformClick()
                                               f.UiTabDividends.SelectedTab = f.UiTabMembers
                                               Application.DoEvents()
                                               Dim view As DataGridView = f.GrdMembers.Controls.OfType(Of DataGridView).First()
@@ -85,7 +90,8 @@ Partial Public Class RegisterJobTests
             File.Copy(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports", name), Path.Combine(folder, "Reports 2015", name))
         Next
         Dim asked As List(Of String)
-        Using controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\COSEC\Controls")
+        ' Under the spelling of the key's path that ModGlobal.GetRegString opens (Mono caches each spelling apart).
+        Using controls As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
             Dim old As Object = controls.GetValue("exepath")
             controls.SetValue("exepath", folder & "/")
             Try
@@ -94,13 +100,17 @@ Partial Public Class RegisterJobTests
                                                                   f.rib_CombReg.SelectedTab = f.rtab_MainComms
                                                                   ShowTab(f, f.tp_Dividends)
                                                                   f.rbtn_CAdd.InvokeOnClick()
+                                                                  listed = f.GrdDividends.RowCount
                                                               End Sub, steps.ToArray())
             Finally
                 If old Is Nothing Then controls.DeleteValue("exepath") Else controls.SetValue("exepath", old)
             End Try
         End Using
-        Dim holder As Long = CLng(Dac.ExecuteDataTable("SELECT OfficerRefNo FROM CVOfficers", Nothing).Rows(0)(0))
+        Assert.Equal(1, listed)
         Assert.Equal({2D, 120D}, paid)
+        Dim waived As DataRow = Dac.ExecuteDataTable("SELECT m.NumberofShares, m.Waiver, m.DividendPaid FROM MemberAllocation m INNER JOIN Dividends d ON m.DividendID = d.refno WHERE d.TotalRate = 120", Nothing).Rows(0)
+        Assert.Equal({60L, 1L, 0L}, {CLng(waived(0)), Math.Abs(CLng(waived(1))), CLng(waived(2))})
+        Dim holder As Long = CLng(Dac.ExecuteDataTable("SELECT OfficerRefNo FROM CVOfficers", Nothing).Rows(0)(0))
         Assert.Equal(2, printed.Count)
         Assert.StartsWith("Dividends_New.rpt ", printed(0))
         Assert.Contains("{MemberAllocation.Waiver} = False and (({MemberAllocation.OfficerID} = " & holder & " ", printed(0))
