@@ -13,7 +13,7 @@ Public Class RegisterJobTests
     Implements IDisposable
 
     Private ReadOnly m_Data As New StartAndDiaryTests
-    Private ReadOnly m_List As New frm_Client
+    Friend ReadOnly m_List As New frm_Client
     Private ReadOnly m_Licence As stuLicense = COSEC_License
 
     Public Sub New()
@@ -42,12 +42,12 @@ Public Class RegisterJobTests
 
 #Region "Driving the dialogs"
     ''' <summary>A step: what is done in the next form of its type that shows, once it has loaded.</summary>
-    Private Class DialogStep
+    Friend Class DialogStep
         Public FormType As Type
         Public Act As Action(Of Form)
     End Class
 
-    Private Shared Function InForm(Of T As Form)(act As Action(Of T)) As DialogStep
+    Friend Shared Function InForm(Of T As Form)(act As Action(Of T)) As DialogStep
         Return New DialogStep With {.FormType = GetType(T), .Act = Sub(f) act(DirectCast(f, T))}
     End Function
 
@@ -57,7 +57,7 @@ Public Class RegisterJobTests
     ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
     ''' first. A step that fails disposes of its form and fails the test.
     ''' </summary>
-    Private Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
+    Friend Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
         Dim asked As New List(Of String)
         Dim pending As New Queue(Of DialogStep)(steps)
         Dim done As New HashSet(Of Form)
@@ -114,7 +114,7 @@ Public Class RegisterJobTests
         Return asked
     End Function
 
-    Private Shared Function Replies(ParamArray pairs As String()) As Dictionary(Of String, String)
+    Friend Shared Function Replies(ParamArray pairs As String()) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For i As Integer = 0 To pairs.Length - 1 Step 2
             d(pairs(i)) = pairs(i + 1)
@@ -123,7 +123,7 @@ Public Class RegisterJobTests
     End Function
 
     ''' <summary>A register tab shown as the user picks it.</summary>
-    Private Shared Sub ShowTab(f As frm_CombRegister, page As Janus.Windows.UI.Tab.UITabPage)
+    Friend Shared Sub ShowTab(f As frm_CombRegister, page As Janus.Windows.UI.Tab.UITabPage)
         f.TAB_CombinedRegister.SelectedTab = page
         Application.DoEvents()
     End Sub
@@ -146,7 +146,7 @@ Public Class RegisterJobTests
     End Function
 
     ''' <summary>Steps that add a new person through FrmSelection's button and FrmPersonMaintain: the person, then the role's details, each saved.</summary>
-    Private Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
+    Friend Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
         Return {InForm(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
                 InForm(Of FrmPersonMaintain)(Sub(f)
                                                  f.MTitle.Value = "Mr"
@@ -166,7 +166,7 @@ Public Class RegisterJobTests
                                              End Sub)}
     End Function
 
-    Private Shared Sub Director(f As FrmPersonMaintain)
+    Friend Shared Sub Director(f As FrmPersonMaintain)
         f.rb_Is_Director.Checked = True
         f.cDateAppointed.Value = Date.Today
         f.cb_ConsentToAct.Checked = True
