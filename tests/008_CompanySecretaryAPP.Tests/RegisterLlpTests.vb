@@ -23,11 +23,14 @@ Public Class RegisterLlpTests
         m_Register.Dispose()
     End Sub
 
-    ''' <summary>Adds an LLP from the list's Add > LLP, with its Company Secretarial service, and hands its register to the step.</summary>
-    Private Function AddLlp(register As Action(Of frm_CombRegister), ParamArray more As RegisterJobTests.DialogStep()) As List(Of String)
+    ''' <summary>
+    ''' Adds a client through the list's Add command (an LLP, a company limited by shares) with its Company
+    ''' Secretarial service and hands its register to the step; message boxes get the replies given, else No.
+    ''' </summary>
+    Private Function AddClient(command As Janus.Windows.Ribbon.DropDownCommand, name As String, replies As String(), register As Action(Of frm_CombRegister), ParamArray more As RegisterJobTests.DialogStep()) As List(Of String)
         Dim steps As New List(Of RegisterJobTests.DialogStep) From {
             RegisterJobTests.InForm(Of frm_CombRegister)(Sub(f)
-                                                              f.tb_CompanyName.Text = "EXAMPLE PARTNERS LLP"
+                                                              f.tb_CompanyName.Text = name
                                                               f.tb_Premise.Text = "2 Low Road"
                                                               f.tb_PostTown.Text = "York"
                                                               f.rbtn_Save.InvokeOnClick()
@@ -36,7 +39,7 @@ Public Class RegisterLlpTests
                                                           End Sub),
             RegisterJobTests.InForm(Of frmCoSec)(Sub(f) f.btn_Save.PerformClick())}
         steps.AddRange(more)
-        Return RegisterJobTests.Driving(RegisterJobTests.Replies("Company Secretarial service", "Yes"), Sub() m_Register.m_List.dd_CreateLLP.InvokeOnClick(), steps.ToArray())
+        Return RegisterJobTests.Driving(RegisterJobTests.Replies({"Company Secretarial service", "Yes"}.Concat(replies).ToArray()), Sub() command.InvokeOnClick(), steps.ToArray())
     End Function
 
     ' LLP: a new LLP is saved with no error and stays in the client list; a member appointed today through its
@@ -60,7 +63,7 @@ Public Class RegisterLlpTests
                                                                     f.rbtn_Save.InvokeOnClick()
                                                                     f.btn_Close.InvokeOnClick()
                                                                 End Sub))
-        Dim asked As List(Of String) = AddLlp(Sub(f)
+        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateLLP, "EXAMPLE PARTNERS LLP", {}, Sub(f)
                                                   RegisterJobTests.ShowTab(f, f.tp_Officers)
                                                   f.rbtn_Add.InvokeOnClick()
                                                   listed.Add(String.Join(",", f.GrdOfficers.GetRows().Select(Function(r) CStr(r.Cells("PersonName").Value))))
@@ -77,6 +80,42 @@ Public Class RegisterLlpTests
         Dim member As DataRow = Dac.ExecuteDataTable("SELECT DateAppointed, DateResigned, LLP_DesignatedMember FROM CVOfficers", Nothing).Rows(0)
         Assert.Equal({Date.Today.ToString("d"), Date.Today.ToString("d"), "False"},
                      {CDate(member(0)).ToString("d"), CDate(member(1)).ToString("d"), CBool(member(2)).ToString()})
+    End Sub
+
+    Private Shared Function ClientField(name As String) As String
+        Return Convert.ToString(Dac.ExecuteDataTable("SELECT " & name & " FROM ClientStore", Nothing).Rows(0)(0))
+    End Function
+
+    ' Lock: the register's Lock makes the company private to the user it is assigned to, and the button shows it
+    ' locked; pressed again it makes the company public.
+    <Fact>
+    Public Sub CompanyIsLockedAndUnlockedFromItsRegister()
+        Dim seen As New List(Of String)
+        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"private?", "Yes", "public?", "Yes"}, Sub(f)
+                                                                                          RegisterJobTests.ShowTab(f, f.tp_Company)
+                                                                                          f.UITabDetails.SelectedTab = f.UiTabView
+                                                                                          Application.DoEvents()
+                                                                                          f.cmdLocked.PerformClick()
+                                                                                          seen.Add(f.cmdLocked.Text & " " & ClientField("LockedTo"))
+                                                                                          f.cmdLocked.PerformClick()
+                                                                                          seen.Add(f.cmdLocked.Text & " " & ClientField("LockedTo"))
+                                                                                      End Sub)
+        Assert.Equal({"Locked ADMINISTRATOR", "Lock "}, seen)
+        Assert.Contains("Do you want to make this client private?", asked)
+    End Sub
+
+    ' Archive: the register's Archive archives the company under an ARC code and Unarchive makes it active again.
+    <Fact>
+    Public Sub CompanyIsArchivedAndUnarchivedFromItsRegister()
+        Dim seen As New List(Of String)
+        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"Archive client", "Yes"}, Sub(f)
+                                                             f.BtArchive.InvokeOnClick()
+                                                             seen.Add(f.BtArchive.Text & " " & ClientField("STATUS") & " " & ClientField("CLIENTID"))
+                                                             f.BtArchive.InvokeOnClick()
+                                                             seen.Add(f.BtArchive.Text & " " & ClientField("STATUS") & " " & ClientField("CLIENTID"))
+                                                         End Sub)
+        Assert.Equal({"Unarchive Archived ARC", "Archive Active "}, seen.Select(Function(x) x.Substring(0, Math.Min(x.Length, 22))))
+        Assert.Contains(asked, Function(a) a.StartsWith("Warning, there are items outstanding"))
     End Sub
 
 End Class
