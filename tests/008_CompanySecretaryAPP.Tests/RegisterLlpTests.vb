@@ -118,4 +118,27 @@ Public Class RegisterLlpTests
         Assert.Contains(asked, Function(a) a.StartsWith("Warning, there are items outstanding"))
     End Sub
 
+    ' Activate: a company added without its Company Secretarial service, which is then added on its Jobs tab, offers
+    ' Activate on its register, which takes a licence for it from today.
+    <Fact>
+    Public Sub CompanyIsActivatedFromItsRegister()
+        Dim offered As Boolean
+        Dim steps As New List(Of RegisterJobTests.DialogStep) From {
+            RegisterJobTests.InForm(Of frm_CombRegister)(Sub(f)
+                                                              f.tb_CompanyName.Text = "EXAMPLE TRADING LIMITED"
+                                                              f.tb_Premise.Text = "2 Low Road"
+                                                              f.tb_PostTown.Text = "York"
+                                                              f.rbtn_Save.InvokeOnClick()
+                                                              RegisterJobTests.ShowTab(f, f.tp_Jobs)
+                                                              f.rbtn_DD_Add.Commands.Cast(Of Janus.Windows.Ribbon.DropDownCommand).First(Function(c) c.Text = "Company Secretarial").InvokeOnClick()
+                                                              offered = f.UiBtn_Activate.Visible
+                                                              f.UiBtn_Activate.InvokeOnClick()
+                                                              f.Close()
+                                                          End Sub),
+            RegisterJobTests.InForm(Of frmCoSec)(Sub(f) f.btn_Save.PerformClick())}
+        RegisterJobTests.Driving(RegisterJobTests.Replies(), Sub() m_Register.m_List.dd_CreateCoShares.InvokeOnClick(), steps.ToArray())
+        Assert.True(offered)
+        Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT RegDateFirstFiled FROM ClientCompanyFields", Nothing).Rows(0)(0)).Date)
+    End Sub
+
 End Class
