@@ -244,7 +244,7 @@ Public Class RegisterJobTests
     ''' Steps that add the Ordinary share class on the register's Share Types tab and a shareholder on its Shareholders
     ''' tab, allotted 60 shares today on his Shares tab; the holder's form is handed to the step before it closes.
     ''' </summary>
-    Private Shared Function Shareholder(onShares As Action(Of FrmPersonMaintain)) As List(Of DialogStep)
+    Friend Shared Function Shareholder(onShares As Action(Of FrmPersonMaintain)) As List(Of DialogStep)
         Dim steps As New List(Of DialogStep) From {
             InForm(Of Frm_ShareClassNew)(Sub(f)
                                              f.txtClass.Text = "Ordinary"
@@ -271,7 +271,7 @@ Public Class RegisterJobTests
     End Function
 
     ''' <summary>On the register: the share class, then the shareholder (the steps of Shareholder).</summary>
-    Private Shared Sub AddShareholder(f As frm_CombRegister)
+    Friend Shared Sub AddShareholder(f As frm_CombRegister)
         ShowTab(f, f.tp_Share_Types)
         f.rbtn_Add.InvokeOnClick()
         ShowTab(f, f.tp_ShareHolders)

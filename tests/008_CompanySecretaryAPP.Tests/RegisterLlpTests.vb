@@ -141,4 +141,31 @@ Public Class RegisterLlpTests
         Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT RegDateFirstFiled FROM ClientCompanyFields", Nothing).Rows(0)(0)).Date)
     End Sub
 
+    ' Transfers: 20 of the 60 shares allotted to one holder, transferred on his Shares tab to the other holder, show
+    ' on his Shares tab as a lot of -20 beside his 60, and are stored as the other holder's lot of 20 linked to his.
+    <Fact>
+    Public Sub TransferShowsOnBothHolders()
+        Dim holding As List(Of String) = Nothing
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Sub(f)
+                                                                                             f.rbtn_Add.InvokeOnClick()
+                                                                                             holding = f.GrdAllocated.GetRows().Select(Function(r) r.Cells("NumberofShares").Text).ToList()
+                                                                                         End Sub)
+        steps.InsertRange(1, RegisterJobTests.NewPerson("Anne", "Jones", Sub(f)
+                                                                         End Sub))
+        steps.Add(RegisterJobTests.InForm(Of FrmShareAllocation)(Sub(f)
+                                                                     f.UiType.SelectedIndex = 1
+                                                                     f.mShareholders.SelectedIndex = 0
+                                                                     f.cbDate.Value = Date.Today
+                                                                     f.txtNoofShares.Value = 20
+                                                                     f.bt_Save.PerformClick()
+                                                                 End Sub))
+        AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
+                                                                                          RegisterJobTests.AddShareholder(f)
+                                                                                          f.rbtn_Add.InvokeOnClick()
+                                                                                      End Sub, steps.ToArray())
+        Assert.Equal({"60", "-20"}, holding)
+        Dim lots As DataTable = Dac.ExecuteDataTable("SELECT s.NumberofShares, o.PersonName FROM CoShareAllotment s INNER JOIN CVOfficers o ON s.Officer_No = o.CVOfficerID WHERE s.NumberofShares = 20", Nothing)
+        Assert.Equal("Mr Anne Jones", lots.Rows(0)(1))
+    End Sub
+
 End Class
