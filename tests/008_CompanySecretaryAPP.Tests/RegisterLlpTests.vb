@@ -168,4 +168,33 @@ Public Class RegisterLlpTests
         Assert.Equal("Mr Anne Jones", lots.Rows(0)(1))
     End Sub
 
+    ' Joint holders: another shareholder picked with Add on a holder's Joint Shareholders dialog is saved as his
+    ' joint holder when the dialog closes, and the holder's form shows that he has joint names.
+    <Fact>
+    Public Sub JointHolderIsSavedForTheHolding()
+        Dim joint As Boolean
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Sub(f)
+                                                                                             f.rbtn_JointShares.InvokeOnClick()
+                                                                                             joint = f.cb_Add_JSHNames.Checked
+                                                                                         End Sub)
+        steps.InsertRange(1, RegisterJobTests.NewPerson("Anne", "Jones", Sub(f)
+                                                                         End Sub))
+        steps.Add(RegisterJobTests.InForm(Of FrmJointShare)(Sub(f)
+                                                                f.btn_JSHSelect.PerformClick()
+                                                                f.btn_Close.PerformClick()
+                                                            End Sub))
+        steps.Add(RegisterJobTests.InForm(Of FrmSelection)(Sub(f)
+                                                               Dim names As List(Of String) = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                                               GridClicks.ClickCell(f.GRDSelection, names.IndexOf("Jones"), 0, {&H201, &H202})
+                                                               f.bt_Select.PerformClick()
+                                                           End Sub))
+        AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
+                                                                                          RegisterJobTests.AddShareholder(f)
+                                                                                          f.rbtn_Add.InvokeOnClick()
+                                                                                      End Sub, steps.ToArray())
+        Dim saved As DataTable = Dac.ExecuteDataTable("SELECT j.Forename, j.Surname, o.PersonName FROM coJointShareHoldingNames j INNER JOIN CVOfficers o ON j.Member_No = o.CVOfficerID", Nothing)
+        Assert.Equal({"Anne", "Jones", "Mr John Smith"}, saved.Rows(0).ItemArray.Select(Function(v) CStr(v)))
+        Assert.True(joint)
+    End Sub
+
 End Class
