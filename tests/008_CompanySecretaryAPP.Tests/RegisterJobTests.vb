@@ -13,7 +13,7 @@ Public Class RegisterJobTests
     Implements IDisposable
 
     Private ReadOnly m_Data As New StartAndDiaryTests
-    Private ReadOnly m_List As New frm_Client
+    Friend ReadOnly m_List As New frm_Client
     Private ReadOnly m_Licence As stuLicense = COSEC_License
 
     Public Sub New()
@@ -57,7 +57,7 @@ Public Class RegisterJobTests
     ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
     ''' first. A step that fails disposes of its form and fails the test.
     ''' </summary>
-    Private Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
+    Friend Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
         Dim asked As New List(Of String)
         Dim pending As New Queue(Of DialogStep)(steps)
         Dim done As New HashSet(Of Form)
@@ -114,7 +114,7 @@ Public Class RegisterJobTests
         Return asked
     End Function
 
-    Private Shared Function Replies(ParamArray pairs As String()) As Dictionary(Of String, String)
+    Friend Shared Function Replies(ParamArray pairs As String()) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
         For i As Integer = 0 To pairs.Length - 1 Step 2
             d(pairs(i)) = pairs(i + 1)
