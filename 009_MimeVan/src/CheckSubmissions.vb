@@ -1041,6 +1041,8 @@ Public Class CheckSubmissions
 
             '     insert the HMRC response into the xmlDoc variable and save it as an XML file
             xmlDoc.LoadXml(HMRCReader.ReadToEnd)
+            ' Closed once read, so that its connection is given back (Mono keeps it until then: the third request to the gateway waited for one).
+            response.Close()
             'Save it  
             strfilename.Replace("Submit", "Response")
             ' Every "Submit" in the full path is replaced, folder names included.

@@ -346,4 +346,24 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("EXAMPLE TRADING LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
+    ' J2 twice over: a new name and a new registered office saved together are offered as NM01 and AD01, both e-filed to
+    ' the one gateway in turn (each reply given back, so that the later requests find a connection), and both applied.
+    <Fact>
+    Public Sub NameAndRegisteredOfficeChangedTogetherAreBothFiledAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
+            Editing(Function(f)
+                        f.TABAddresses.SelectedTab = f.UiTabAddress3
+                        Return New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING UK LIMITED"}, {f.tb_Premise, "2 Low Road"}, {f.tb_PostTown, "Leeds"}, {f.tb_PostCode, "LS1 1AA"}}
+                    End Function),
+            Step_(Of frm_NameChangeOptions)(Sub(f)
+                                                f.tb_ResolutionDate.Text = Date.Today.ToString("dd/MM/yyyy")
+                                                f.bt_Continue.PerformClick()
+                                            End Sub))
+        Assert.Equal({"NM01", "AD01"}, seen.Take(2).OrderByDescending(Function(x) x))
+        Assert.Equal(2, seen.Where(Function(x) x.Contains("Filed new submission")).Count())
+        Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
+        Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "RegisteredOfficeAddress").Element(Xmlgw + "PostTown").Value)
+    End Sub
+
 End Class

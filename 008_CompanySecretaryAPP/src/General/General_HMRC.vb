@@ -79,6 +79,8 @@ Public Class General_HMRC
 
                 ' Parse the Response
                 sXml.LoadXml(responseReader.ReadToEnd)
+                ' Closed once read, so that its connection is given back (Mono keeps it until then: the third request to the gateway waited for one).
+                response.Close()
 
 
                 ' response Filename
@@ -182,6 +184,8 @@ Public Class General_HMRC
 
                 ' Parse the Response
                 sXml.LoadXml(responseReader.ReadToEnd)
+                ' Closed once read, so that its connection is given back (Mono keeps it until then: the third request to the gateway waited for one).
+                response.Close()
 
 
                 ' response Filename
@@ -320,6 +324,8 @@ Public Class CompaniesHouse
 
                 ' Parse the Response
                 sXml.LoadXml(responseReader.ReadToEnd)
+                ' Closed once read, so that its connection is given back (Mono keeps it until then: the third request to the gateway waited for one).
+                response.Close()
 
                 ' response Filename
                 Dim sResponseFilename As String = BuildResponseFile(xmlFilePathIn, CustomerGlobal.CH_Postfix)
