@@ -544,55 +544,55 @@ Public Class Utility
         YearEnd
         CompanyStatement
         CompanyStatementAppliesFrom
-        ' Further fields the download comparisons of 008 name.
-        CoRegNum
-        AccountsNextDue
-        AccountsNextMadeUpTo
-        YearEndDate
-        DissolvedDate
-        RO
-        AccountingRef
-        LastAnnualReturnDate
-        AccountsLastMadeUpTo
-        NextAnnualReturnDue
-        NextAnnualReturnMadeUpTo
-        Incorporation
-        Statement
-        Place_Of_Reg
-        Company_Type
-        EntityType
-        SICCode1
-        SICCode2
-        SICCode3
-        SICCode4
-        AccountsStatus
-        AccountsStatusDateFrom
-        RegisteredNo
-        PostTown
-        AddressBlock
-        DateOfIncorporation
-        LastAccountsMadeUpTo
-        NextAccountsMadeUpTo
-        NextAccountsDue
-        RegOfficeAddr
-        PREG
-        LAST_ACCS_MADE_UP_TO
-        NEXT_ACCS_MADE_UP_TO
-        NEXT_ACCS_DUE
-        LAST_AR_MADE_UP_TO
-        NEXT_AR_DUE
-        NEXT_AR_MADE_UP_TO
-        MEM_LIST_DATE
-        INC_DATE
-        DIS_DATE
-        SIC_CODE_1
-        SIC_CODE_2
-        SIC_CODE_3
-        SIC_CODE_4
-        YE
-        REG_NO
-        PSCREGISTERSTATEMENT
-        PSCREGISTERLASTCHANGED
+        ' The names the download comparisons of 008 give the same fields (set under one, read under another).
+        CoRegNum = RegNo
+        AccountsNextDue = NextAccDue
+        AccountsNextMadeUpTo = NextAccMadeUpTo
+        YearEndDate = YearEnd
+        DissolvedDate = DateOfDis
+        RO = RegisteredOfficeAddress
+        AccountingRef = CompanyStatementAppliesFrom
+        LastAnnualReturnDate = LastARMadeUpTo
+        AccountsLastMadeUpTo = LastAccMadeUpTo
+        NextAnnualReturnDue = NextARDue
+        NextAnnualReturnMadeUpTo = NextARMadeUpTo
+        Incorporation = DateOfInc
+        Statement = CompanyStatement
+        Place_Of_Reg = PlaceOfReg
+        Company_Type = CompanyType
+        EntityType = CompanyType
+        SICCode1 = SIC1
+        SICCode2 = SIC2
+        SICCode3 = SIC3
+        SICCode4 = SIC4
+        AccountsStatus = CompanyStatement
+        AccountsStatusDateFrom = CompanyStatementAppliesFrom
+        RegisteredNo = RegNo
+        PostTown = Town
+        AddressBlock = RegisteredOfficeAddress
+        DateOfIncorporation = DateOfInc
+        LastAccountsMadeUpTo = LastAccMadeUpTo
+        NextAccountsMadeUpTo = NextAccMadeUpTo
+        NextAccountsDue = NextAccDue
+        RegOfficeAddr = RegisteredOfficeAddress
+        PREG = PlaceOfReg
+        LAST_ACCS_MADE_UP_TO = LastAccMadeUpTo
+        NEXT_ACCS_MADE_UP_TO = NextAccMadeUpTo
+        NEXT_ACCS_DUE = NextAccDue
+        LAST_AR_MADE_UP_TO = LastARMadeUpTo
+        NEXT_AR_DUE = NextARDue
+        NEXT_AR_MADE_UP_TO = NextARMadeUpTo
+        MEM_LIST_DATE = LastMembersList
+        INC_DATE = DateOfInc
+        DIS_DATE = DateOfDis
+        SIC_CODE_1 = SIC1
+        SIC_CODE_2 = SIC2
+        SIC_CODE_3 = SIC3
+        SIC_CODE_4 = SIC4
+        YE = YearEnd
+        REG_NO = RegNo
+        PSCREGISTERSTATEMENT = CompanyStatementAppliesFrom + 1
+        PSCREGISTERLASTCHANGED = CompanyStatementAppliesFrom + 2
     End Enum
 
     Public Enum ShareFields

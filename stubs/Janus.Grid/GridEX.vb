@@ -674,6 +674,8 @@ Namespace Janus.Windows.GridEX
             If Not Holds(row, column) Then Return Nothing
             If row.ParentRow IsNot Nothing AndAlso Not row.OwnValues.ContainsKey(column) Then Return ChildValue(row, column)
             Dim p As PropertyDescriptor = PropOf(column)
+            ' A list of a base class may hold items of several kinds: an item reads the field under its own type, or has none.
+            If p IsNot Nothing AndAlso row.Item IsNot Nothing AndAlso Not p.ComponentType.IsInstanceOfType(row.Item) AndAlso Not TypeOf row.Item Is ICustomTypeDescriptor Then p = TypeDescriptor.GetProperties(row.Item).Find(p.Name, False) : If p Is Nothing Then Return Nothing
             If p IsNot Nothing Then
                 Try
                     Return p.GetValue(row.Item)
@@ -1417,7 +1419,7 @@ Namespace Janus.Windows.GridEX
                         Case ColumnType.CheckBox
                             dc = New DataGridViewCheckBoxColumn()
                         Case ColumnType.Link
-                            dc = New DataGridViewLinkColumn() With {.TrackVisitedState = False}
+                            dc = New DataGridViewLinkColumn() With {.CellTemplate = New DataGridViewLinkCell() With {.TrackVisitedState = False}} ' (Mono's column sets it only in a grid)
                         Case ColumnType.Image
                             dc = New DataGridViewImageColumn() With {.ValuesAreIcons = False}
                             DirectCast(dc, DataGridViewImageColumn).DefaultCellStyle.NullValue = Nothing

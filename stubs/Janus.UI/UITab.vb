@@ -242,6 +242,9 @@ Namespace Janus.Windows.UI.Tab
                     MyBase.TabPages.Insert(i, wanted(i))
                 Next
                 If selected IsNot Nothing AndAlso MyBase.TabPages.Contains(selected) Then MyBase.SelectedTab = selected
+                ' Mono shows no page in place of a selected page removed: the one now selected is selected again, which shows it.
+                Dim shown As TabPage = MyBase.SelectedTab
+                If shown IsNot Nothing AndAlso Not shown.Visible Then MyBase.SelectedIndex = -1 : MyBase.SelectedTab = shown
             Finally
                 mSyncing = False
             End Try

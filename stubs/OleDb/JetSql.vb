@@ -824,6 +824,13 @@ Namespace Global.System.Data.OleDb
         ''' <summary>The ORDER BY of a UNION names the columns of its first SELECT (Q1.DateFrom as DateFrom): each
         ''' such name becomes the column's number, which SQLite takes.</summary>
         Private Shared Sub UnionOrderBy(ByVal nodes As List(Of JetNode))
+            ' An ORDER BY before a UNION, which Jet takes, goes: the UNION's last one sorts the rows.
+            Dim u As Integer = nodes.FindIndex(Function(x) x.IsWord("UNION"))
+            Do While u > 0
+                Dim o As Integer = nodes.FindLastIndex(u - 1, Function(x) x.IsWord("ORDER"))
+                If o > nodes.FindLastIndex(u - 1, Function(x) x.IsWord("SELECT")) Then nodes.RemoveRange(o, u - o) : u = o
+                u = nodes.FindIndex(u + 1, Function(x) x.IsWord("UNION"))
+            Loop
             Dim iUnion As Integer = nodes.FindLastIndex(Function(x) x.IsWord("UNION"))
             Dim iOrder As Integer = nodes.FindLastIndex(Function(x) x.IsWord("ORDER"))
             Dim iSelect As Integer = nodes.FindIndex(Function(x) x.IsWord("SELECT"))

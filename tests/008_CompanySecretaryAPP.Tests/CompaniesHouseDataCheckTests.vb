@@ -1,0 +1,46 @@
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+
+''' <summary>
+''' The register's Companies House data check (issue 24): download, compare and apply, against the gateway stand-in
+''' and on the database of CompaniesHouseFilingTests, whose set-up and dialog steps these tests share.
+''' </summary>
+Partial Public Class CompaniesHouseFilingTests
+
+    ''' <summary>Runs the work with the company secretarial coordinator the program's start makes, and gives back the one before.</summary>
+    Private Shared Sub WithCoordinator(work As Action)
+        Dim before As CoSecCoordinator = ModGlobal.fCompanySecretary
+        ModGlobal.fCompanySecretary = New CoSecCoordinator
+        Try
+            work()
+        Finally
+            ModGlobal.fCompanySecretary = before
+        End Try
+    End Sub
+
+    ' J5: Data Check downloads the company from the gateway, lists what differs from the register (the company's
+    ' fields, its officers and shareholders), and Update then Save write the company's differences into the register.
+    <Fact>
+    Public Sub DataCheckDownloadsComparesAndApplies()
+        AddCompany()
+        Dim differences As New List(Of String)
+        Dim officers As New List(Of String)
+        Dim holdings As Integer = -1
+        WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           differences.AddRange(f.grdCompanyDownloadDiffs.GetRows().Select(Function(r) CType(r.DataRow, DownloadDifference).DownloadValue))
+                                           officers.AddRange(f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) CStr(r.Cells("OfficerName").Value)))
+                                           holdings = f.grd_ShareHoldingsDiffs.RowCount
+                                           f.btn_UpdateCompanyChanges.PerformClick()
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Contains("02/04/2012", differences)
+        Assert.Equal({"John Smith", "Mary Jones"}, officers)
+        Assert.Equal(1, holdings)
+        Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
+    End Sub
+
+End Class
