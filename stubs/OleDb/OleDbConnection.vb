@@ -174,7 +174,8 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
-            Return New OleDbTransaction(Me, Inner.BeginTransaction())
+            ' Deferred: Jet locks only what a transaction writes, so another connection may write in the meantime.
+            Return New OleDbTransaction(Me, Inner.BeginTransaction(True))
         End Function
 
         Public Shadows Function CreateCommand() As OleDbCommand

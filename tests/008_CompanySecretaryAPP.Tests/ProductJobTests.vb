@@ -94,6 +94,25 @@ Public Class ProductJobTests
         Assert.Single(clsServiceManager.GetServicesForClient(m_Client))
     End Sub
 
+    ' CT600 (move): the job moved to a duplicate of the client belongs to it, with the client's CT GUID, which the
+    ' program swaps in a transaction of its own while the client's row is written through another connection.
+    <Fact>
+    Public Sub CorporationTaxJobMovedToADuplicateTakesItsReturnWithIt()
+        Licence(OtherProduct.CT)
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmCT600)(Sub(d) d.btn_Save.PerformClick(), Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("CT600", True)))
+        End Using
+        Dim guid As String = ClientGuid("GUIDCT")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, REPID) VALUES ('C002', 'Alpha Ltd', 'Company limited by shares', 'ADMINISTRATOR', 'Active', 0, 0, 'GUID-2')")
+        Dim duplicate As Long = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'C002'"))
+        Dim moved As Boolean
+        DiaryCommsJobsTests.Answering("OK", Sub() moved = modServices.MoveService(m_Client, "Alpha Ltd", duplicate, "Alpha Ltd", clsServiceManager.GetServicesForClient(m_Client).Single().RefNo, False))
+        Assert.True(moved)
+        Assert.Empty(clsServiceManager.GetServicesForClient(m_Client))
+        Assert.Single(clsServiceManager.GetServicesForClient(duplicate))
+        Assert.Equal(guid, Dac.ExecScalarString("SELECT GUIDCT FROM CLIENTSTORE WHERE Refno = " & duplicate))
+    End Sub
+
     ' Accounts Production: the job started writes the company and its accounts period into the Accounts Production
     ' database under the client's AP GUID, and the job's year is that period.
     <Fact>
