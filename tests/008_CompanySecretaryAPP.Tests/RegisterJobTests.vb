@@ -24,9 +24,6 @@ Public Class RegisterJobTests
         Dim reg As New ClsRegistration
         reg.GetRegistrationPeriod(23)
         COSEC_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
-        ' The PSC statuses under the PSC type and condition kind the register saves a status with
-        ' (FrmPersonMaintain.PopulateOfficer); the shipped rows hold 0 and 0 (issue 18's schema).
-        Dac.ExecNonQuery("UPDATE PSC_QuantificationStatements SET PSCType = 1, ConditionType = 6 WHERE ConditionOrdinal = 9")
         clsConditionManager.Refresh()
         PMDebugNationality = Utility.DoesNationalityTableExist
         fClientManager = New CMCoordinator(PMDebugVersion, PMDebugNationality)
