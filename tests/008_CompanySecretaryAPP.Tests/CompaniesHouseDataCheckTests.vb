@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports CompanySecretary_APP
 
@@ -7,14 +8,20 @@ Imports CompanySecretary_APP
 ''' </summary>
 Partial Public Class CompaniesHouseFilingTests
 
-    ''' <summary>Runs the work with the company secretarial coordinator the program's start makes, and gives back the one before.</summary>
+    ''' <summary>
+    ''' Runs the work with the company secretarial coordinator and the 64-8 gateway switch that the program's start
+    ''' sets (MDIMain), and gives back the ones before.
+    ''' </summary>
     Private Shared Sub WithCoordinator(work As Action)
         Dim before As CoSecCoordinator = ModGlobal.fCompanySecretary
+        Dim switch As Boolean = ModGlobal.PMR64_8Switch
         ModGlobal.fCompanySecretary = New CoSecCoordinator
+        ModGlobal.PMR64_8Switch = True
         Try
             work()
         Finally
             ModGlobal.fCompanySecretary = before
+            ModGlobal.PMR64_8Switch = switch
         End Try
     End Sub
 
@@ -41,6 +48,29 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal({"John Smith", "Mary Jones"}, officers)
         Assert.Equal(1, holdings)
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
+    End Sub
+
+    ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
+    <Fact>
+    Public Sub PrintFormKeepsTheDetailsAndShowsTheReport()
+        AddCompany()
+        Dim shown As Boolean
+        WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.ddc_PrintForm.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frm_PrintR64_8)(Sub(f)
+                                         f.tb_VATNo.Text = "GB123456789"
+                                         f.OK_Button.PerformClick()
+                                     End Sub),
+            Step_(Of FrmViewer)(Sub(f)
+                                    shown = True
+                                    f.Close()
+                                End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.True(shown)
+        Assert.Equal("GB123456789", FirstValue("SELECT R64_8VATRegNumber FROM CLIENTSTORE"))
     End Sub
 
 End Class
