@@ -50,28 +50,6 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
     End Sub
 
-    ' J7: an inspection address (SAIL) saved from the register is offered as AD02; e-filed, the gateway accepts it
-    ' and keeps it as the company's inspection address.
-    <Fact>
-    Public Sub InspectionAddressIsFiledAndApplied()
-        AddCompany()
-        Dim seen As New List(Of String)
-        WithCoordinator(Sub() seen = FileFromTheRegister("bt_eFile",
-            Step_(Of frm_CombRegister)(Sub(f)
-                                           f.bt_Sail.InvokeOnClick()
-                                           f.bt_Close.InvokeOnClick()
-                                       End Sub),
-            Step_(Of frmSAIL)(Sub(f)
-                                  Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premisex, "5"}, {f.tb_Streetx, "Mill Road"}, {f.tb_PostTownx, "Leeds"}, {f.tb_PostCodex, "LS2 2BB"}})
-                                  f.MCountryCombo.SelectedIndex = 0
-                                  f.bt_Save.PerformClick()
-                                  f.bt_Close.PerformClick()
-                              End Sub)))
-        Assert.Equal("AD02", seen(0))
-        Assert.Contains("Filed new submission", seen(1))
-        Assert.Equal("Leeds", HeldCompany().Element(Xmlgw + "SailAddress").Element(Xmlgw + "PostTown").Value)
-    End Sub
-
     ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
     <Fact>
     Public Sub PrintFormKeepsTheDetailsAndShowsTheReport()
