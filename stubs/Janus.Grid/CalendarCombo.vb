@@ -189,10 +189,10 @@ Namespace Janus.Windows.CalendarCombo
             End Set
         End Property
 
-        ''' <summary>The date shown (the last date when the box holds none).</summary>
+        ''' <summary>The date shown, without a time of day (the last date when the box holds none).</summary>
         Public Property Value As Date
             Get
-                Return mPicker.Value
+                Return mPicker.Value.Date
             End Get
             Set(value As Date)
                 Dim was As Boolean = mNull

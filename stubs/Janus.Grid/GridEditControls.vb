@@ -497,9 +497,56 @@ Namespace Janus.Windows.GridEX.EditControls
         End Sub
     End Class
 
-    ''' <summary>A combo whose list rows carry check boxes; the checked rows' values are its value.</summary>
+    ''' <summary>A combo whose list rows carry check boxes; the checked rows' values are its value. It shows the checked
+    ''' rows' DisplayMember texts; its drop button opens the list with a check box a row, which checks the row of
+    ''' DropDownList.</summary>
     Public Class CheckedComboBox
         Inherits MultiColumnCombo
+
+        Private ReadOnly mShown As New TextBox With {.ReadOnly = True, .Dock = DockStyle.Fill}
+        Private ReadOnly mDrop As New Button With {.Dock = DockStyle.Right, .Width = 20, .Text = "v", .TabStop = False}
+        Private ReadOnly mChecks As New CheckedListBox With {.CheckOnClick = True, .IntegralHeight = False}
+        Private ReadOnly mPopup As New ToolStripDropDown With {.Padding = Padding.Empty}
+        Private mListing As Boolean
+
+        Public Sub New()
+            ' The base combo's box gives way to the text of the checked rows and the drop button.
+            For Each c As Control In Controls
+                c.Visible = False
+            Next
+            Controls.Add(mDrop)
+            Controls.Add(mShown)
+            mShown.BringToFront()
+            mPopup.Items.Add(New ToolStripControlHost(mChecks) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty})
+            AddHandler mDrop.Click, Sub(s, e) ShowChecks()
+            AddHandler mShown.Click, Sub(s, e) ShowChecks()
+            AddHandler mChecks.ItemCheck, AddressOf ChecksItemCheck
+        End Sub
+
+        Private Function DisplayText(r As GridEXRow) As String
+            Dim col As GridEXColumn = If(DisplayMember = "", Nothing, DropDownList.RootTable.Columns(DisplayMember))
+            Return If(col Is Nothing, Convert.ToString(r.DataRow), col.FormatValue(r.GetValue(col)))
+        End Function
+
+        ''' <summary>Opens the list of the drop-down's rows, each checked as its row is.</summary>
+        Private Sub ShowChecks()
+            If [ReadOnly] OrElse Not Enabled Then Return
+            mListing = True
+            mChecks.Items.Clear()
+            For Each r As GridEXRow In DropDownList.GetRows()
+                mChecks.Items.Add(DisplayText(r), r.IsChecked)
+            Next
+            mListing = False
+            mPopup.Items(0).Size = New Size(Width, Math.Min(Math.Max(mChecks.Items.Count, 1), 10) * mChecks.ItemHeight + 6)
+            mPopup.Show(Me, New Point(0, Height))
+        End Sub
+
+        Private Sub ChecksItemCheck(sender As Object, e As ItemCheckEventArgs)
+            If mListing Then Return
+            Dim rows As GridEXRow() = DropDownList.GetRows()
+            If e.Index < rows.Length Then rows(e.Index).IsChecked = (e.NewValue = CheckState.Checked)
+            mShown.Text = String.Join(", ", DropDownList.GetCheckedRows().Select(Function(r) DisplayText(r)))
+        End Sub
 
         Public Property DropDownDataSource As Object
             Get

@@ -43,7 +43,7 @@ Public Class RegisterMinutesTests
     End Sub
 
     ''' <summary>The text of the one document a zip holds, protected by the key the program makes of the password.</summary>
-    Private Shared Function ZippedDocument(zipFile As String, password As String) As String
+    Friend Shared Function ZippedDocument(zipFile As String, password As String) As String
         Dim key As String = Nothing
         Assert.True(clsEncryptor.EncryptRijndael(password, key))
         Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(zipFile) With {.Password = key}
@@ -64,7 +64,7 @@ Public Class RegisterMinutesTests
     ''' waits for the register's worker that opens the document made, while the harness answers its message (no program
     ''' opens a .docx here). Gives the rows of the tab's grid.
     ''' </summary>
-    Private Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep)) As Integer
+    Friend Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep)) As Integer
         Dim listed As Integer
         steps.Add(RegisterJobTests.InForm(Of frmPDFExport)(Sub(f)
                                                                 f.chk_Secure.Checked = True

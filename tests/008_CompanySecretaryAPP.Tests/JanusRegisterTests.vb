@@ -1,0 +1,79 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' The register's minutes and share certificates with the dates and ticks a user gives through the Janus controls
+''' stand-in (issue 23 items 6 and 7): a date picked from a calendar combo's calendar, which keeps the time of day of
+''' the picker, and the officers present ticked in the minutes dialog's checked combo. Driven as RegisterMinutesTests.
+''' </summary>
+Public Class JanusRegisterTests
+    Implements IDisposable
+
+    Private ReadOnly m_Minutes As New RegisterMinutesTests
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Minutes.Dispose()
+    End Sub
+
+    ' Board minutes: a director appointed on a day picked today, ticked as present in the officers' checked combo, is
+    ' in the minutes' appointments and signs them.
+    <Fact>
+    Public Sub MinutesListTodaysAppointmentAndTheTickedOfficer()
+        Dim shown As String = Nothing
+        Dim meeting As Meeting = Nothing
+        Dim steps As New List(Of RegisterJobTests.DialogStep)
+        steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", Sub(f)
+                                                                       f.rb_Is_Director.Checked = True
+                                                                       f.cDateAppointed.Value = Now
+                                                                       f.cb_ConsentToAct.Checked = True
+                                                                   End Sub))
+        steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
+                                                                       f.txtSubject.Text = "Board meeting"
+                                                                       ' The drop button opens the officers' list, where the user ticks the row.
+                                                                       f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
+                                                                       Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
+                                                                       checks.SetItemChecked(0, True)
+                                                                       DirectCast(checks.Parent, ToolStripDropDown).Close()
+                                                                       shown = f.cboOfficers.Controls.OfType(Of TextBox)().Single().Text
+                                                                       f.cboChairman.SelectedIndex = 0
+                                                                       f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
+                                                                       f.lblTemplate.Text = f.TemplateFilePath
+                                                                       f.btnContinue.PerformClick()
+                                                                       meeting = f.MeetingDetails
+                                                                   End Sub))
+        steps.Add(RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick()))
+        m_Minutes.AddOnDocumentsTab(Sub(f)
+                                        RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                        f.rbtn_Add.InvokeOnClick()
+                                    End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps)
+        Assert.Equal("Mr John Smith", shown)
+        Assert.Equal({"Mr John Smith"}, meeting.OfficersPresent.Select(Function(o) o.OfficerName))
+        Assert.Equal({"Mr John Smith"}, meeting.AppointedOfficers.Select(Function(o) o.OfficerName))
+    End Sub
+
+    ' Share certificates: shares allotted on a day picked today are on the holder's certificate.
+    <Fact>
+    Public Sub CertificateHoldsTheSharesAllottedToday()
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps(steps.Count - 1) = RegisterJobTests.InForm(Of FrmShareAllocation)(Sub(f)
+                                                                                    f.cbDate.Value = Now
+                                                                                    f.txtNoofShares.Value = 60
+                                                                                    f.txtAmountPayable.Value = 1
+                                                                                    f.cbDatePaid.Value = Now
+                                                                                    f.TxtTotalPaid.Value = 60
+                                                                                    f.bt_Save.PerformClick()
+                                                                                End Sub)
+        steps.Add(RegisterJobTests.InForm(Of frmShareCertificateInfo)(Sub(f)
+                                                                           f.lbl_TemplatePath.Text = Path.Combine(System_InfoBLL.ShareCertificateTemplatePath, "LANVIRIA SHARE CERT.docx")
+                                                                           f.OK_Button.PerformClick()
+                                                                       End Sub))
+        m_Minutes.AddOnDocumentsTab(AddressOf RegisterJobTests.AddShareholder, Function(f) f.tp_Share_Certs, Function(f) f.grdShareCertificates, steps)
+        Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT filepath FROM ShareCertificate", Nothing).Rows(0)(0)), "Secret123")
+        Assert.Contains("is the registered holder of 60 Ordinary shares", text)
+    End Sub
+
+End Class
