@@ -128,6 +128,14 @@ Public Class RegisterJobTests
 
     ''' <summary>Steps that add a company limited by shares from the list, with its Company Secretarial job started, and leave its register open for the next steps.</summary>
     Friend Function AddCompany(name As String, register As Action(Of frm_CombRegister), ParamArray more As DialogStep()) As List(Of String)
+        Return AddClient(m_List.dd_CreateCoShares, name, {}, register, more)
+    End Function
+
+    ''' <summary>
+    ''' Adds a client through the list's Add command (an LLP, a company limited by shares) with its Company
+    ''' Secretarial service and hands its register to the step; message boxes get the replies given, else No.
+    ''' </summary>
+    Friend Function AddClient(command As Janus.Windows.Ribbon.DropDownCommand, name As String, replies As String(), register As Action(Of frm_CombRegister), ParamArray more As DialogStep()) As List(Of String)
         Dim steps As New List(Of DialogStep) From {
             InForm(Of frm_CombRegister)(Sub(f)
                                             f.tb_CompanyName.Text = name
@@ -139,7 +147,7 @@ Public Class RegisterJobTests
                                         End Sub),
             InForm(Of frmCoSec)(Sub(f) f.btn_Save.PerformClick())}
         steps.AddRange(more)
-        Return Driving(Replies("Company Secretarial service", "Yes"), Sub() m_List.dd_CreateCoShares.InvokeOnClick(), steps.ToArray())
+        Return Driving(RegisterJobTests.Replies({"Company Secretarial service", "Yes"}.Concat(replies).ToArray()), Sub() command.InvokeOnClick(), steps.ToArray())
     End Function
 
     ''' <summary>Steps that add a new person through FrmSelection's button and FrmPersonMaintain: the person, then the role's details, each saved.</summary>

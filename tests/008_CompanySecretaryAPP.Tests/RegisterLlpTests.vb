@@ -23,25 +23,6 @@ Public Class RegisterLlpTests
         m_Register.Dispose()
     End Sub
 
-    ''' <summary>
-    ''' Adds a client through the list's Add command (an LLP, a company limited by shares) with its Company
-    ''' Secretarial service and hands its register to the step; message boxes get the replies given, else No.
-    ''' </summary>
-    Private Function AddClient(command As Janus.Windows.Ribbon.DropDownCommand, name As String, replies As String(), register As Action(Of frm_CombRegister), ParamArray more As RegisterJobTests.DialogStep()) As List(Of String)
-        Dim steps As New List(Of RegisterJobTests.DialogStep) From {
-            RegisterJobTests.InForm(Of frm_CombRegister)(Sub(f)
-                                                              f.tb_CompanyName.Text = name
-                                                              f.tb_Premise.Text = "2 Low Road"
-                                                              f.tb_PostTown.Text = "York"
-                                                              f.rbtn_Save.InvokeOnClick()
-                                                              register(f)
-                                                              f.Close()
-                                                          End Sub),
-            RegisterJobTests.InForm(Of frmCoSec)(Sub(f) f.btn_Save.PerformClick())}
-        steps.AddRange(more)
-        Return RegisterJobTests.Driving(RegisterJobTests.Replies({"Company Secretarial service", "Yes"}.Concat(replies).ToArray()), Sub() command.InvokeOnClick(), steps.ToArray())
-    End Function
-
     ' LLP: a new LLP is saved with no error and stays in the client list; a member appointed today through its
     ' Members tab is listed, is edited (no longer designated), then resigned today.
     <Fact>
@@ -63,7 +44,7 @@ Public Class RegisterLlpTests
                                                                     f.rbtn_Save.InvokeOnClick()
                                                                     f.btn_Close.InvokeOnClick()
                                                                 End Sub))
-        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateLLP, "EXAMPLE PARTNERS LLP", {}, Sub(f)
+        Dim asked As List(Of String) = m_Register.AddClient(m_Register.m_List.dd_CreateLLP, "EXAMPLE PARTNERS LLP", {}, Sub(f)
                                                   RegisterJobTests.ShowTab(f, f.tp_Officers)
                                                   f.rbtn_Add.InvokeOnClick()
                                                   listed.Add(String.Join(",", f.GrdOfficers.GetRows().Select(Function(r) CStr(r.Cells("PersonName").Value))))
@@ -91,7 +72,7 @@ Public Class RegisterLlpTests
     <Fact>
     Public Sub CompanyIsLockedAndUnlockedFromItsRegister()
         Dim seen As New List(Of String)
-        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"private?", "Yes", "public?", "Yes"}, Sub(f)
+        Dim asked As List(Of String) = m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"private?", "Yes", "public?", "Yes"}, Sub(f)
                                                                                           RegisterJobTests.ShowTab(f, f.tp_Company)
                                                                                           f.UITabDetails.SelectedTab = f.UiTabView
                                                                                           Application.DoEvents()
@@ -108,7 +89,7 @@ Public Class RegisterLlpTests
     <Fact>
     Public Sub CompanyIsArchivedAndUnarchivedFromItsRegister()
         Dim seen As New List(Of String)
-        Dim asked As List(Of String) = AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"Archive client", "Yes"}, Sub(f)
+        Dim asked As List(Of String) = m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"Archive client", "Yes"}, Sub(f)
                                                              f.BtArchive.InvokeOnClick()
                                                              seen.Add(f.BtArchive.Text & " " & ClientField("STATUS") & " " & ClientField("CLIENTID"))
                                                              f.BtArchive.InvokeOnClick()
@@ -159,7 +140,7 @@ Public Class RegisterLlpTests
                                                                      f.txtNoofShares.Value = 20
                                                                      f.bt_Save.PerformClick()
                                                                  End Sub))
-        AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
+        m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
                                                                                           RegisterJobTests.AddShareholder(f)
                                                                                           f.rbtn_Add.InvokeOnClick()
                                                                                       End Sub, steps.ToArray())
@@ -188,7 +169,7 @@ Public Class RegisterLlpTests
                                                                GridClicks.ClickCell(f.GRDSelection, names.IndexOf("Jones"), 0, {&H201, &H202})
                                                                f.bt_Select.PerformClick()
                                                            End Sub))
-        AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
+        m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
                                                                                           RegisterJobTests.AddShareholder(f)
                                                                                           f.rbtn_Add.InvokeOnClick()
                                                                                       End Sub, steps.ToArray())
