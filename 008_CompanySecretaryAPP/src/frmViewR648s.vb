@@ -49,18 +49,25 @@ Public Class frmViewR648s
         End Try
     End Sub
 
+    ''' <summary>The message's stage and qualifier, with the details read into its dictionary again.</summary>
+    Private Sub Stage(ByVal eStage As Utility.SubmissionStage, ByVal sQualifier As String)
+        oR64_8Details.SubmissionStage = eStage
+        oR64_8Details.Qualifier = sQualifier
+        oR64_8Details.SetDictionary()
+    End Sub
+
     Private Sub Submit()
         Dim sQualifier As String
         Dim iPolls As Integer = 0
 
         pbarR648.Maximum = MaxPolls + 3
         If Not oR64_8Details.Validate() Then
-            Status("The details of the 64-8 are not complete; nothing was sent.")
+            Status("The details of the 64-8 are not complete; nothing was sent. " & oR64_8Details.Message)
             Exit Sub
         End If
         oR64_8Details.DeleteExistingXMLFiles()
+        Stage(Utility.SubmissionStage.Submit, "request")
         Status(oR64_8Details.GenerateRequest())
-        oR64_8Details.SubmissionStage = Utility.SubmissionStage.Submit
         Status(oR64_8Details.SendXMLToHMRC(Utility.SubmissionStage.Submit))
         sQualifier = oR64_8Details.ReadHMRCResponse()
         pbarR648.Value = 1
@@ -73,8 +80,9 @@ Public Class frmViewR648s
             Do While sw.ElapsedMilliseconds < PollInterval * 1000
                 Application.DoEvents()
             Loop
+            ' The poll asks for the answer under the correlation ID of the acknowledgement.
+            Stage(Utility.SubmissionStage.Poll, "poll")
             oR64_8Details.GeneratePoll()
-            oR64_8Details.SubmissionStage = Utility.SubmissionStage.Poll
             oR64_8Details.SendXMLToHMRC(Utility.SubmissionStage.Poll)
             sQualifier = oR64_8Details.ReadHMRCResponse()
             pbarR648.Value = 1 + iPolls
@@ -105,8 +113,8 @@ Public Class frmViewR648s
         End Select
 
         ' The answer has been read: it is removed from the gateway.
+        Stage(Utility.SubmissionStage.Delete, "request")
         oR64_8Details.GenerateDelete()
-        oR64_8Details.SubmissionStage = Utility.SubmissionStage.Delete
         oR64_8Details.SendXMLToHMRC(Utility.SubmissionStage.Delete)
         oR64_8Details.ReadHMRCResponse()
     End Sub

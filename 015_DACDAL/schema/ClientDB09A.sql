@@ -82,6 +82,7 @@ CREATE TABLE ClientsR64_8 (
   AuthorisationCode TEXT(255) COLLATE NOCASE,
   AuthorisationID TEXT(255) COLLATE NOCASE,
   clientrefno LONG,
+  CorrelationID TEXT(255) COLLATE NOCASE,
   DateActivated DATETIME,
   DateDeActivated DATETIME,
   DateSubmitted DATETIME,

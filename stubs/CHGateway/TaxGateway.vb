@@ -32,7 +32,8 @@ Public Module TaxGateway
             Return Reply(messageClass, "error", "submit", "", Nothing, GovTalkError("1046", "fatal", "Authentication Failure. The supplied user credentials failed validation for the requested service.", "IDAuthentication"))
         End If
         If CStr(details.Element(Envelope + "Function")) = "delete" Then
-            authorisations.Elements("AgentAuthorisation").Where(Function(a) CStr(a.Attribute("CorrelationID")) = correlationID).Remove()
+            ' The answer is removed; the authorisation stays, for its activation.
+            authorisations.Elements("AgentAuthorisation").Attributes("CorrelationID").Where(Function(a) a.Value = correlationID).Remove()
             Companies.Save()
             Return Reply(messageClass, "response", "delete", correlationID, Nothing)
         End If
