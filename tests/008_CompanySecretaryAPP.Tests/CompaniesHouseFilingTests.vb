@@ -20,6 +20,7 @@ Public Class CompaniesHouseFilingTests
     Private ReadOnly m_Gateway As Process
     Private ReadOnly m_Licensed As Boolean
     Private ReadOnly m_ExePath As Object
+    Private ReadOnly m_Startup As Object
     Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
 
     Public Sub New()
@@ -47,6 +48,10 @@ Public Class CompaniesHouseFilingTests
         Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
             m_ExePath = cosec.GetValue("exepath")
             cosec.SetValue("exepath", data & "/")
+        End Using
+        ' The Run key the start makes (Windows has it), where the poller's "run at start-up" keeps the filing checker.
+        Using run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            m_Startup = run.GetValue("KTRAYPOLLAPP")
         End Using
 
         ' The stand-in on a free port of this machine, and the settings that point the program at it.
@@ -95,6 +100,9 @@ Public Class CompaniesHouseFilingTests
         WebRequest.DefaultWebProxy = Nothing
         Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
             If m_ExePath Is Nothing Then cosec.DeleteValue("exepath", False) Else cosec.SetValue("exepath", m_ExePath)
+        End Using
+        Using run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            If m_Startup Is Nothing Then run.DeleteValue("KTRAYPOLLAPP", False) Else run.SetValue("KTRAYPOLLAPP", m_Startup)
         End Using
         COSEC_License.Active = m_Licensed
         m_Data.Dispose()
