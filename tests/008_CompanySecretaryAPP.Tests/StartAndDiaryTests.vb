@@ -6,6 +6,16 @@ Imports Mono.Data.Sqlite
 
 ' The tests of this project point the registry's DataPath at their own data folders: one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' ...and in one order, by class name, as xunit would otherwise draw a new order each run.
+<Assembly: TestCollectionOrderer("CompanySecretaryAPP.Tests.ByClassName", "008_CompanySecretaryAPP.Tests")>
+
+Public Class ByClassName
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(collections As IEnumerable(Of Abstractions.ITestCollection)) As IEnumerable(Of Abstractions.ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) c.DisplayName, StringComparer.Ordinal)
+    End Function
+End Class
 
 ''' <summary>
 ''' The start's data steps as the program runs them once ADMINISTRATOR has logged in, on a database made
