@@ -118,7 +118,19 @@ Public Class DiaryCommsJobsTests
         Using diary As New frmTasks
             diary.Show()
             Dim task As Janus.Windows.Schedule.ScheduleAppointment = diary.shd_Tasks.Appointments.Single()
-            Assert.Single(Answering("Yes", Sub() diary.shd_Tasks.Appointments.Remove(task)))
+            ' The delete asks the main form to synchronise: its worker reports back on this thread, as in the program,
+            ' before the main form goes with the test.
+            Dim context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+            Try
+                Assert.Single(Answering("Yes", Sub() diary.shd_Tasks.Appointments.Remove(task)))
+                Dim until As Date = Now.AddSeconds(30)
+                Do While CompanySecretary_APP.My.MyProject.Forms.MDIMain.SyncWorker.IsBusy AndAlso Now < until
+                    Application.DoEvents()
+                Loop
+            Finally
+                Threading.SynchronizationContext.SetSynchronizationContext(context)
+            End Try
             diary.MergeData(clsTaskManager.GetTasksForUser())
             Assert.Empty(diary.shd_Tasks.Appointments)
         End Using
