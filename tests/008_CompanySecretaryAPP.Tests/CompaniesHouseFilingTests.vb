@@ -16,7 +16,7 @@ Public Class CompaniesHouseFilingTests
     Implements IDisposable
 
     Private ReadOnly m_Data As New StartAndDiaryTests
-    Private ReadOnly m_List As New frm_Client
+    Friend ReadOnly m_List As New frm_Client
     Private ReadOnly m_Gateway As Process
     Private ReadOnly m_Licensed As Boolean
     Private ReadOnly m_ExePath As Object
@@ -105,7 +105,7 @@ Public Class CompaniesHouseFilingTests
     ''' answers message boxes with the reply and starts the company secretarial job the register offers; gives the
     ''' message boxes' texts. A failed step closes its form and fails the test.
     ''' </summary>
-    Private Shared Function Running(reply As String, work As Action, ParamArray steps() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+    Friend Shared Function Running(reply As String, work As Action, ParamArray steps() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
         Dim asked As New List(Of String)
         Dim failed As Exception = Nothing
         Dim timers As New List(Of Timer)
@@ -151,19 +151,19 @@ Public Class CompaniesHouseFilingTests
     End Function
 
     ''' <summary>A step for the forms of type T.</summary>
-    Private Shared Function Step_(Of T As Form)(act As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+    Friend Shared Function Step_(Of T As Form)(act As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
         Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T)))
     End Function
 
     ''' <summary>Types each text into its box, as the user fills a form.</summary>
-    Private Shared Sub Typing(ByVal typed As Dictionary(Of TextBoxBase, String))
+    Friend Shared Sub Typing(ByVal typed As Dictionary(Of TextBoxBase, String))
         For Each box As KeyValuePair(Of TextBoxBase, String) In typed
             box.Key.Text = box.Value
         Next
     End Sub
 
     ''' <summary>The register's step: each box given its text as the user types it and moves on, then Save and Close.</summary>
-    Private Shared Function Editing(boxes As Func(Of frm_CombRegister, Dictionary(Of TextBoxBase, String))) As KeyValuePair(Of Type, Action(Of Form))
+    Friend Shared Function Editing(boxes As Func(Of frm_CombRegister, Dictionary(Of TextBoxBase, String))) As KeyValuePair(Of Type, Action(Of Form))
         Return Step_(Of frm_CombRegister)(Sub(f)
                                               For Each box As KeyValuePair(Of TextBoxBase, String) In boxes(f)
                                                   f.ActiveControl = box.Key
@@ -176,7 +176,7 @@ Public Class CompaniesHouseFilingTests
     End Function
 
     ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
-    Private Sub AddCompany()
+    Friend Sub AddCompany()
         Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
                 Step_(Of frm_CombRegister)(Sub(f)
                                                Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
@@ -194,7 +194,7 @@ Public Class CompaniesHouseFilingTests
     ''' the filing, files each form the filing screen shows with the button named, keeps its PDF, and closes the screen
     ''' and the poller's offer; gives the forms offered and the filing screen's statuses and error messages.
     ''' </summary>
-    Private Function FileFromTheRegister(button As String, ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+    Friend Function FileFromTheRegister(button As String, ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
         Dim seen As New List(Of String)
         seen.AddRange(Running("Yes", AddressOf m_List.OpenTheClient, work.Concat({
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnYes.PerformClick()),
@@ -219,13 +219,13 @@ Public Class CompaniesHouseFilingTests
     End Function
 
     ''' <summary>The company as the stand-in holds it now.</summary>
-    Private Function HeldCompany() As XElement
+    Friend Function HeldCompany() As XElement
         Return XDocument.Load(m_Companies).Root.Elements("Company").Single(Function(c) c.Descendants(Xmlgw + "CompanyNumber").First().Value = "01234567").Element(Xmlgw + "CompanyData")
     End Function
 
-    Private Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
+    Friend Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
 
-    Private Shared Function FirstValue(sql As String) As Object
+    Friend Shared Function FirstValue(sql As String) As Object
         Return Dac.ExecuteDataTable(sql, Nothing).Rows(0)(0)
     End Function
 

@@ -1,0 +1,102 @@
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+
+''' <summary>
+''' The officer filings of issue 24 (a director's details changed, a director terminated) as ADMINISTRATOR files them
+''' from the company's register, on the database, licence and gateway stand-in that CompaniesHouseFilingTests sets up.
+''' </summary>
+Public Class CompaniesHouseOfficerFilingTests
+    Implements IDisposable
+
+    Private ReadOnly m_Filing As New CompaniesHouseFilingTests
+    Private ReadOnly m_Coordinator As CoSecCoordinator = ModGlobal.fCompanySecretary
+
+    Public Sub New()
+        ' As MDIMain makes it at the start: the register hands an edited officer on to it.
+        ModGlobal.fCompanySecretary = New CoSecCoordinator
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ModGlobal.fCompanySecretary = m_Coordinator
+        m_Filing.Dispose()
+    End Sub
+
+    ''' <summary>Adds the company, and a director appointed from its Officers tab, whose AP01 the gateway accepts.</summary>
+    Private Sub AddCompanyWithDirector()
+        m_Filing.AddCompany()
+        Dim seen As List(Of String) = m_Filing.FileFromTheRegister("bt_eFile",
+            CompaniesHouseFilingTests.Step_(Of frm_CombRegister)(Sub(f)
+                                                                     f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                                                     f.rbtn_Add.InvokeOnClick()
+                                                                     f.bt_Close.InvokeOnClick()
+                                                                 End Sub),
+            CompaniesHouseFilingTests.Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            CompaniesHouseFilingTests.Step_(Of FrmPersonMaintain)(Sub(f)
+                                                                      f.MTitle.Value = "Ms"
+                                                                      CompaniesHouseFilingTests.Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
+                                                                          {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
+                                                                      f.cboGender.Text = "Female"
+                                                                      f.cbo_Nationality.Text = "British"
+                                                                      f.MCountryCombo.SelectedIndex = 0
+                                                                      f.rbtn_Save.InvokeOnClick()
+                                                                      f.rb_Is_Director.Checked = True
+                                                                      f.ActiveControl = f.cDateAppointed
+                                                                      f.cDateAppointed.Value = New Date(2013, 1, 4)
+                                                                      f.ActiveControl = f.cb_ConsentToAct
+                                                                      f.cb_ConsentToAct.Checked = True
+                                                                      f.rbtn_Save.InvokeOnClick()
+                                                                      f.btn_Close.InvokeOnClick()
+                                                                  End Sub))
+        Assert.Equal("AP01", seen(0))
+        Assert.Contains("Black", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
+    End Sub
+
+    ''' <summary>Opens the director from the register's Officers tab, lets the step change her, and files what the register offers.</summary>
+    Private Function FileDirectorChange(change As Action(Of FrmPersonMaintain)) As List(Of String)
+        Return m_Filing.FileFromTheRegister("bt_eFile",
+            CompaniesHouseFilingTests.Step_(Of frm_CombRegister)(Sub(f)
+                                                                     f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                                                     f.GrdOfficers.Row = 0
+                                                                     f.rbtn_Edit.InvokeOnClick()
+                                                                     f.bt_Close.InvokeOnClick()
+                                                                 End Sub),
+            CompaniesHouseFilingTests.Step_(Of FrmPersonMaintain)(Sub(f)
+                                                                      change(f)
+                                                                      f.rbtn_Save.InvokeOnClick()
+                                                                      f.btn_Close.InvokeOnClick()
+                                                                  End Sub))
+    End Function
+
+    ' J4: the director's residential town changed in the register is offered as CH01; e-filed, the gateway accepts it
+    ' and the officer it holds has the new address.
+    <Fact>
+    Public Sub DirectorsChangedDetailsAreFiledAndApplied()
+        AddCompanyWithDirector()
+        Dim seen As List(Of String) = FileDirectorChange(Sub(f)
+                                                             f.ActiveControl = f.tb_Town
+                                                             f.tb_Town.Text = "Beverley"
+                                                             f.ActiveControl = f.tb_County
+                                                         End Sub)
+        Assert.Equal("CH01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Contains("Beverley", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
+    End Sub
+
+    ' J4: the director's leaving date entered in the register is offered as TM01; e-filed, the gateway accepts it and
+    ' she is no longer among the officers it holds.
+    <Fact>
+    Public Sub DirectorTerminatedIsFiledAndRemoved()
+        AddCompanyWithDirector()
+        Dim seen As List(Of String) = FileDirectorChange(Sub(f)
+                                                             f.UiLinks.SelectedTab = f.UiTabOfficer
+                                                             f.ActiveControl = f.cdateLeft
+                                                             f.cdateLeft.Value = New Date(2020, 6, 30)
+                                                             f.ActiveControl = f.cb_ConsentToAct
+                                                         End Sub)
+        Assert.Equal("TM01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.DoesNotContain("Black", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
+    End Sub
+
+End Class
