@@ -19,6 +19,9 @@ Public Class CompaniesHouseOfficerFilingTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         ModGlobal.fCompanySecretary = m_Coordinator
+        ' The SAIL screen and the filing screen it opens are default instances: none is left for a later test.
+        CompanySecretary_APP.My.MyProject.Forms.frmSAIL = Nothing
+        CompanySecretary_APP.My.MyProject.Forms.frm_CH_FormGenerator = Nothing
         m_Filing.Dispose()
     End Sub
 
@@ -97,6 +100,29 @@ Public Class CompaniesHouseOfficerFilingTests
         Assert.Equal("TM01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.DoesNotContain("Black", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
+    End Sub
+
+    ' J3: an inspection address (SAIL) entered from the register's SAIL Address and saved with its AD02 ticked is
+    ' offered as AD02; e-filed, the gateway accepts it and holds the company's new inspection address.
+    <Fact>
+    Public Sub SailAddressIsFiledAndApplied()
+        m_Filing.AddCompany()
+        Dim seen As List(Of String) = m_Filing.FileFromTheRegister("bt_eFile",
+            CompaniesHouseFilingTests.Step_(Of frm_CombRegister)(Sub(f)
+                                                                     f.bt_Sail.InvokeOnClick()
+                                                                     f.bt_Close.InvokeOnClick()
+                                                                 End Sub),
+            CompaniesHouseFilingTests.Step_(Of frmSAIL)(Sub(f)
+                                                            CompaniesHouseFilingTests.Typing(New Dictionary(Of TextBoxBase, String) From {
+                                                                {f.tb_Premisex, "5 Dock Street"}, {f.tb_PostTownx, "Hull"}, {f.tb_PostCodex, "HU1 3AA"}})
+                                                            f.MCountryCombo.SelectedIndex = 0
+                                                            f.cb_FileAD02.Checked = True
+                                                            f.bt_Save.PerformClick()
+                                                            f.bt_Close.PerformClick()
+                                                        End Sub))
+        Assert.Equal("AD02", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal("Hull", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "SailAddress").Element(CompaniesHouseFilingTests.Xmlgw + "PostTown").Value)
     End Sub
 
 End Class
