@@ -375,8 +375,11 @@ Public Class frm_CH_FormGenerator
 
                         Case Else
                             is_Sole_Corp_Present = True
-                            person_with_sig_auth_present = Not (FormChangesDic("ARChanges"))
-                            other_corp_reason = FormChangesDic("ARTo")
+                            ' Only the confirmation statement's dictionary holds these; a PSC form's report takes none of them.
+                            If FormChangesDic.ContainsKey("ARChanges") Then
+                                person_with_sig_auth_present = Not (FormChangesDic("ARChanges"))
+                                other_corp_reason = FormChangesDic("ARTo")
+                            End If
 
                     End Select
 
