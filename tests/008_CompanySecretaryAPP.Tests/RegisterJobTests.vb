@@ -212,6 +212,10 @@ Public Class RegisterJobTests
     <Fact>
     Public Sub CorporatePSCIsSavedWithItsConditions()
         Dim shown As String = Nothing
+        ' Under the PSC rules MDIMain's start sets; the notification form is not generated now (the question answered No).
+        Dim rules As Boolean = PMDebugPSC062017
+        PMDebugPSC062017 = True
+        Try
         AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
                                                   ShowTab(f, f.tp_PSCs)
                                                   f.rbtn_Add.InvokeOnClick()
@@ -236,11 +240,13 @@ Public Class RegisterJobTests
                                                     f.rbtn_Save.InvokeOnClick()
                                                     f.btn_Close.InvokeOnClick()
                                                 End Sub),
-                   InForm(Of frmDialogWithDate)(Sub(f) f.btnRemind.PerformClick()),
                    InForm(Of FrmPersonMaintain)(Sub(f)
                                                     shown = f.cbo_PSCStatus.Text & "|" & f.cbo_Condition1.Text & "|" & f.cb_Condition3.Checked.ToString()
                                                     f.btn_Close.InvokeOnClick()
                                                 End Sub))
+        Finally
+            PMDebugPSC062017 = rules
+        End Try
         Assert.Equal("PSC Details Confirmed|50 to 75 Percent|True", shown)
         Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT DateAppointed FROM CVOfficers WHERE OfficerTypeID = 9", Nothing).Rows(0)(0)).Date)
     End Sub

@@ -1,0 +1,77 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+' The PSC notification and the confirmation statement (issue 24 item 7), filed from the register as the other
+' Companies House filing jobs are, against the gateway stand-in.
+Partial Public Class CompaniesHouseFilingTests
+
+    ''' <summary>Files from the register as FileFromTheRegister does, with PSC changes notified to Companies House, as MDIMain's start sets it.</summary>
+    Private Function FileUnderPscRules(ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim rules As Boolean = PMDebugPSC062017
+        PMDebugPSC062017 = True
+        Try
+            Return FileFromTheRegister("bt_eFile", work)
+        Finally
+            PMDebugPSC062017 = rules
+        End Try
+    End Function
+
+    ' An individual whose details are confirmed, added on the register's PSCs tab, is offered as PSC01 for the date
+    ' of change given; e-filed in the version 2.0 envelope, the gateway accepts it and holds him among the company's
+    ' PSCs, and the form's PDF is kept.
+    <Fact>
+    Public Sub PscNotificationIsFiledAndApplied()
+        AddCompany()
+        Dim seen As List(Of String) = FileUnderPscRules(
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
+                                           Application.DoEvents()
+                                           f.rbtn_Add.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of frmDialogWithDateAndLegend)(Sub(f) f.btnOK.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.MTitle.Value = "Mr"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Peter"}, {f.tb_Surname, "Grey"}, {f.tb_DefaultOfficerForename, "Peter"},
+                                                {f.tb_DefaultOfficerSurname, "Grey"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Builder"}, {f.tb_Dob, "01/02/1970"}})
+                                            f.cboGender.Text = "Male"
+                                            f.cbo_Nationality.Text = "British"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.cc_PSCFrom.Value = Date.Today
+                                            f.cbo_PSCStatus.SelectedIndex = 0
+                                            f.cbo_Condition1.SelectedIndex = 3
+                                            f.cc_ConditionsFrom.Value = Date.Today
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub))
+        Assert.Equal("PSC01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.DoesNotContain(seen, Function(x) x.Contains("ERROR"))
+        Assert.Contains("Grey", HeldCompany().Element(Xmlgw + "PSCs").Value)
+        Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "PSC01*.pdf"))
+    End Sub
+
+    ' The register's Confirmation Statement, after its check against Companies House, is offered as CS01 for the date
+    ' of its set-up; e-filed, the gateway accepts it and takes the made-up date, and the register the next one.
+    <Fact>
+    Public Sub ConfirmationStatementIsFiledAndApplied()
+        AddCompany()
+        ' As Companies House holds it, so that the check before the statement finds the accounts date the same.
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #04/30/2025#")
+        Dim seen As List(Of String) = FileUnderPscRules(
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.UiAnnualReturn.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmConfirmationStatementSetup)(Sub(f) f.btn_OK.PerformClick()))
+        Assert.Equal("CS01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany().Element(Xmlgw + "MadeUpDate").Value)
+        Assert.Equal(Date.Today.AddYears(1), CDate(FirstValue("SELECT Next_AR_MadeUpTo FROM CLIENTSTORE")))
+    End Sub
+
+End Class
