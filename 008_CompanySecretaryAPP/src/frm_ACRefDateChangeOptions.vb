@@ -131,8 +131,12 @@ Public Class frm_ACRefDateChangeOptions
     Private Sub bt_Cancel_Click(sender As System.Object, e As System.EventArgs) Handles bt_Cancel.Click
         Response = True
         DoContinue = False
-        ' Cancel leaves the fields as they are: unvalidated (Mono validates them on Close, and an empty date kept it open).
+        ' Cancel leaves the fields as they are: unvalidated (Mono's Close validates every child that causes validation,
+        ' whatever AutoValidate says, and an empty or unchanged date kept it open).
         Me.AutoValidate = Windows.Forms.AutoValidate.Disable
+        For Each box As Control In {tb_OldDate, tb_NewDate, tb_ExtReasonCode}
+            box.CausesValidation = False
+        Next
         Me.Close()
     End Sub
     ''' <summary>
