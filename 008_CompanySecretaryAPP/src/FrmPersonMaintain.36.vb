@@ -437,11 +437,10 @@ Partial Public Class FrmPersonMaintain
                 .Add("Private Unlimited Company with Share Capital")
                 .Add("Charity Incorporated")
 
-                ' In PSC mode the entity combo offers LLP instead of the unincorporated, trust,
-                ' partnership and other types. dd_CompanyType always gets the full list.
-                If MyMode = Modes.PSC Then
-                    .Add("LLP")
-                Else
+                ' Every mode offers LLP (an LLP client can be a shareholder or officer); PSC mode leaves
+                ' out the unincorporated, trust, partnership and other types. dd_CompanyType always gets the full list.
+                .Add("LLP")
+                If MyMode <> Modes.PSC Then
                     .Add("Charity Unincorporated")
                     .Add("Charitable trust")
                     .Add("Trust")
