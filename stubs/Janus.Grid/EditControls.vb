@@ -244,10 +244,26 @@ Namespace Janus.Windows.EditControls
             Next
         End Sub
 
+        ''' <summary>True while the items are made from a DataSource's rows, which the Windows Forms list already shows.</summary>
+        Private mBound As Boolean
+
+        ''' <summary>A bound box's items are its DataSource's rows, each showing its DisplayMember and standing for its ValueMember.</summary>
+        Friend Sub ShowRows(rows As IEnumerable(Of UIComboBoxItem))
+            mBound = True
+            Try
+                Clear()
+                For Each it As UIComboBoxItem In rows
+                    Add(it)
+                Next
+            Finally
+                mBound = False
+            End Try
+        End Sub
+
         Protected Overrides Sub InsertItem(index As Integer, item As UIComboBoxItem)
             item.Owner = mOwner
             MyBase.InsertItem(index, item)
-            mOwner.BaseItems.Insert(index, item)
+            If Not mBound Then mOwner.BaseItems.Insert(index, item)
         End Sub
 
         Protected Overrides Sub RemoveItem(index As Integer)
@@ -257,7 +273,7 @@ Namespace Janus.Windows.EditControls
 
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
-            mOwner.BaseItems.Clear()
+            If Not mBound Then mOwner.BaseItems.Clear()
         End Sub
 
         Protected Overrides Sub SetItem(index As Integer, item As UIComboBoxItem)
@@ -340,10 +356,42 @@ Namespace Janus.Windows.EditControls
             End Set
         End Property
 
+        ''' <summary>The selected item (of a bound box, the item of its selected row).</summary>
+        Public Shadows Property SelectedItem As Object
+            Get
+                If DataSource IsNot Nothing AndAlso SelectedIndex >= 0 AndAlso SelectedIndex < Items.Count Then Return Items(SelectedIndex)
+                Return MyBase.SelectedItem
+            End Get
+            Set(value As Object)
+                If DataSource IsNot Nothing AndAlso TypeOf value Is UIComboBoxItem Then SelectedIndex = Items.IndexOf(DirectCast(value, UIComboBoxItem)) Else MyBase.SelectedItem = value
+            End Set
+        End Property
+
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             RaiseEvent SelectedItemChanged(Me, e)
             If DataSource Is Nothing Then OnSelectedValueChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            ShowBoundRows()
+        End Sub
+
+        Protected Overrides Sub OnDisplayMemberChanged(e As EventArgs)
+            MyBase.OnDisplayMemberChanged(e)
+            ShowBoundRows()
+        End Sub
+
+        Protected Overrides Sub OnValueMemberChanged(e As EventArgs)
+            MyBase.OnValueMemberChanged(e)
+            ShowBoundRows()
+        End Sub
+
+        ''' <summary>Items of a bound box: its rows, as the Windows Forms list holds them.</summary>
+        Private Sub ShowBoundRows()
+            If Items Is Nothing OrElse DataSource Is Nothing Then Return
+            Items.ShowRows(MyBase.Items.Cast(Of Object).Select(Function(o) New UIComboBoxItem(GetItemText(o), FilterItemOnProperty(o, ValueMember))).ToList())
         End Sub
     End Class
 

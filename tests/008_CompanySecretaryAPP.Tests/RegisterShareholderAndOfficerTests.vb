@@ -46,3 +46,38 @@ Public Class RegisterShareholderAndOfficerTests
     End Sub
 
 End Class
+
+Partial Public Class CompaniesHouseFilingTests
+
+    ' Add Officer: after the data check, the differences grid's Add Officer link on the director Companies House holds
+    ' and the register lacks opens a new officer with his details; saved, he is the company's officer, and Close closes
+    ' his form.
+    <Fact>
+    Public Sub DataCheckAddsTheOfficerCompaniesHouseHolds()
+        AddCompany()
+        Dim link As String = Nothing
+        Dim asked As List(Of String) = Nothing
+        WithCoordinator(Sub() asked = Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                           Dim view As DataGridView = f.grdOfficerDownloadDiffs.Controls.OfType(Of DataGridView).First()
+                                           Dim column As Integer = view.Columns.OfType(Of DataGridViewLinkColumn).First().Index
+                                           link = CStr(view.Rows(0).Cells(column).FormattedValue)
+                                           GridClicks.ClickCell(f.grdOfficerDownloadDiffs, 0, column, {&H201, &H202})
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Equal({"Do you want to save your changes?"}, asked)
+        Assert.Equal("Add Officer", link)
+        Dim officer As DataRow = Dac.ExecuteDataTable("SELECT PersonName, DateAppointed, Nationality FROM CVOfficers", Nothing).Rows(0)
+        Assert.Equal({"Mr John Smith", "02/04/2012", "British"}, {CStr(officer(0)), CDate(officer(1)).ToString("d"), CStr(officer(2))})
+    End Sub
+
+End Class
