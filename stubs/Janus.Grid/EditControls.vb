@@ -388,10 +388,10 @@ Namespace Janus.Windows.EditControls
             ShowBoundRows()
         End Sub
 
-        ''' <summary>Items of a bound box: its rows, as the Windows Forms list holds them.</summary>
+        ''' <summary>Items as the Windows Forms list holds them: a bound box's rows (none once it is unbound), else its own items.</summary>
         Private Sub ShowBoundRows()
-            If Items Is Nothing OrElse DataSource Is Nothing Then Return
-            Items.ShowRows(MyBase.Items.Cast(Of Object).Select(Function(o) New UIComboBoxItem(GetItemText(o), FilterItemOnProperty(o, ValueMember))).ToList())
+            If Items Is Nothing Then Return
+            Items.ShowRows(MyBase.Items.Cast(Of Object).Select(Function(o) If(TryCast(o, UIComboBoxItem), New UIComboBoxItem(GetItemText(o), FilterItemOnProperty(o, ValueMember)))).ToList())
         End Sub
     End Class
 
