@@ -1,0 +1,83 @@
+Imports System.Windows.Forms
+Imports ClientManager_BLL
+Imports CompanySecretary_APP
+Imports DAC_DAL
+
+''' <summary>
+''' A client of the practice taken on as a company's shareholder (issue 23), driven as RegisterJobTests drives the
+''' register, on its database and licence row.
+''' </summary>
+Public Class RegisterShareholderAndOfficerTests
+    Implements IDisposable
+
+    Private ReadOnly m_Register As New RegisterJobTests
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Register.Dispose()
+    End Sub
+
+    ' Corporate shareholder: an LLP of the client list, picked on a company's Shareholders tab, opens as an LLP and
+    ' is saved as the company's shareholder, listed on the tab, and stays an LLP.
+    <Fact>
+    Public Sub LlpClientIsTakenOnAsAShareholder()
+        m_Register.AddClient(m_Register.m_List.dd_CreateLLP, "EXAMPLE PARTNERS LLP", {}, Sub(f)
+                                                                                        End Sub)
+        Dim shown As String = Nothing
+        Dim listed As List(Of String) = Nothing
+        Dim asked As List(Of String) = m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {}, Sub(f)
+                                                                                                   RegisterJobTests.ShowTab(f, f.tp_ShareHolders)
+                                                                                                   f.rbtn_Add.InvokeOnClick()
+                                                                                                   listed = f.GrdShareHolders.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                                                                               End Sub,
+            RegisterJobTests.InForm(Of FrmSelection)(Sub(f)
+                                                         Dim names As List(Of String) = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                                         GridClicks.ClickCell(f.GRDSelection, names.IndexOf("EXAMPLE PARTNERS LLP"), 0, {&H201, &H202})
+                                                         f.bt_Select.PerformClick()
+                                                     End Sub),
+            RegisterJobTests.InForm(Of FrmPersonMaintain)(Sub(f)
+                                                              shown = f.cboEntityType.Text
+                                                              f.rbtn_Save.InvokeOnClick()
+                                                              f.btn_Close.InvokeOnClick()
+                                                          End Sub))
+        Assert.True(Not asked.Any(Function(a) a.Contains("ERROR") OrElse a.Contains("Error")), String.Join(vbLf, asked))
+        Assert.Equal("LLP", shown)
+        Assert.Equal({"EXAMPLE PARTNERS LLP"}, listed)
+        Assert.Equal("LLP", Dac.ExecuteDataTable("SELECT CosecType FROM ClientStore WHERE NAME = 'EXAMPLE PARTNERS LLP'", Nothing).Rows(0)(0))
+    End Sub
+
+End Class
+
+Partial Public Class CompaniesHouseFilingTests
+
+    ' Add Officer: after the data check, the differences grid's Add Officer link on the director Companies House holds
+    ' and the register lacks opens a new officer with his details; saved, he is the company's officer, and Close closes
+    ' his form.
+    <Fact>
+    Public Sub DataCheckAddsTheOfficerCompaniesHouseHolds()
+        AddCompany()
+        Dim link As String = Nothing
+        Dim asked As List(Of String) = Nothing
+        WithCoordinator(Sub() asked = Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                           Dim view As DataGridView = f.grdOfficerDownloadDiffs.Controls.OfType(Of DataGridView).First()
+                                           Dim column As Integer = view.Columns.OfType(Of DataGridViewLinkColumn).First().Index
+                                           link = CStr(view.Rows(0).Cells(column).FormattedValue)
+                                           GridClicks.ClickCell(f.grdOfficerDownloadDiffs, 0, column, {&H201, &H202})
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Equal({"Do you want to save your changes?"}, asked)
+        Assert.Equal("Add Officer", link)
+        Dim officer As DataRow = Dac.ExecuteDataTable("SELECT PersonName, DateAppointed, Nationality FROM CVOfficers", Nothing).Rows(0)
+        Assert.Equal({"Mr John Smith", "02/04/2012", "British"}, {CStr(officer(0)), CDate(officer(1)).ToString("d"), CStr(officer(2))})
+    End Sub
+
+End Class
