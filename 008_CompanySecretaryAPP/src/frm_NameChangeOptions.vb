@@ -112,8 +112,10 @@ Public Class frm_NameChangeOptions
     Private Sub bt_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Cancel.Click
         Response = True
         DoContinue = False
-        ' Cancel leaves the fields as they are: unvalidated (Mono validates them on Close, and an empty date kept it open).
+        ' Cancel leaves the fields as they are: unvalidated (Mono's Close validates every child that causes validation,
+        ' whatever AutoValidate says, and an empty date kept it open).
         Me.AutoValidate = Windows.Forms.AutoValidate.Disable
+        tb_ResolutionDate.CausesValidation = False
         Me.Close()
     End Sub
     Private Sub cb_NM04_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_NM04.CheckedChanged
