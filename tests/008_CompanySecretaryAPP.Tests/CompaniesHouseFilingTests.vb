@@ -183,12 +183,33 @@ Public Class CompaniesHouseFilingTests
                                           End Sub)
     End Function
 
-    ''' <summary>Adds the company of the stand-in's companies.xml as Clients > Add > Company limited by shares does, with its job.</summary>
-    Friend Sub AddCompany()
+    ''' <summary>The step of the officer's form: Ms Clare Black, a director appointed on the date given with her consent, saved and closed.</summary>
+    Friend Shared Function AppointingDirector(appointed As Date) As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of FrmPersonMaintain)(Sub(f)
+                                               f.MTitle.Value = "Ms"
+                                               Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
+                                                   {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
+                                               f.cboGender.Text = "Female"
+                                               f.cbo_Nationality.Text = "British"
+                                               f.MCountryCombo.SelectedIndex = 0
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.rb_Is_Director.Checked = True
+                                               ' As the user enters the date and moves on.
+                                               f.ActiveControl = f.cDateAppointed
+                                               f.cDateAppointed.Value = appointed
+                                               f.ActiveControl = f.cb_ConsentToAct
+                                               f.cb_ConsentToAct.Checked = True
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.btn_Close.InvokeOnClick()
+                                           End Sub)
+    End Function
+
+    ''' <summary>Adds a company of the stand-in's companies.xml (by default 01234567) as Clients > Add > Company limited by shares does, with its job.</summary>
+    Friend Sub AddCompany(Optional name As String = "EXAMPLE TRADING LIMITED", Optional number As String = "01234567", Optional code As String = "A1B2C3")
         Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
                 Step_(Of frm_CombRegister)(Sub(f)
-                                               Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, "EXAMPLE TRADING LIMITED"}, {f.tb_Premise, "1 High Street"},
-                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, "01234567"}, {f.tb_CAC, "A1B2C3"}})
+                                               Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, name}, {f.tb_Premise, "1 High Street"},
+                                                   {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, number}, {f.tb_CAC, code}})
                                                f.MCountryCombo.SelectedIndex = 0
                                                f.rbtn_Save.InvokeOnClick()
                                                f.Close()
@@ -227,8 +248,8 @@ Public Class CompaniesHouseFilingTests
     End Function
 
     ''' <summary>The company as the stand-in holds it now.</summary>
-    Friend Function HeldCompany() As XElement
-        Return XDocument.Load(m_Companies).Root.Elements("Company").Single(Function(c) c.Descendants(Xmlgw + "CompanyNumber").First().Value = "01234567").Element(Xmlgw + "CompanyData")
+    Friend Function HeldCompany(Optional number As String = "01234567") As XElement
+        Return XDocument.Load(m_Companies).Root.Elements("Company").Single(Function(c) c.Descendants(Xmlgw + "CompanyNumber").First().Value = number).Element(Xmlgw + "CompanyData")
     End Function
 
     Friend Shared ReadOnly Xmlgw As XNamespace = "http://xmlgw.companieshouse.gov.uk"
@@ -275,23 +296,7 @@ Public Class CompaniesHouseFilingTests
                                         f.Close()
                                     End Sub),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
-            Step_(Of FrmPersonMaintain)(Sub(f)
-                                            f.MTitle.Value = "Ms"
-                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
-                                                {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
-                                            f.cboGender.Text = "Female"
-                                            f.cbo_Nationality.Text = "British"
-                                            f.MCountryCombo.SelectedIndex = 0
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.rb_Is_Director.Checked = True
-                                            ' As the user enters the date and moves on.
-                                            f.ActiveControl = f.cDateAppointed
-                                            f.cDateAppointed.Value = New Date(2010, 1, 4)
-                                            f.ActiveControl = f.cb_ConsentToAct
-                                            f.cb_ConsentToAct.Checked = True
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.btn_Close.InvokeOnClick()
-                                        End Sub))
+            AppointingDirector(New Date(2010, 1, 4)))
         Dim reason As String = "The appointment date is before the company was incorporated"
         Assert.Equal("AP01", seen(0))
         Assert.StartsWith("History: ", logged)

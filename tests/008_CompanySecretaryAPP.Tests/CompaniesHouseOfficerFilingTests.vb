@@ -35,22 +35,7 @@ Public Class CompaniesHouseOfficerFilingTests
                                                                      f.bt_Close.InvokeOnClick()
                                                                  End Sub),
             CompaniesHouseFilingTests.Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
-            CompaniesHouseFilingTests.Step_(Of FrmPersonMaintain)(Sub(f)
-                                                                      f.MTitle.Value = "Ms"
-                                                                      CompaniesHouseFilingTests.Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
-                                                                          {f.tb_DefaultOfficerSurname, "Black"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Engineer"}, {f.tb_Dob, "03/04/1980"}})
-                                                                      f.cboGender.Text = "Female"
-                                                                      f.cbo_Nationality.Text = "British"
-                                                                      f.MCountryCombo.SelectedIndex = 0
-                                                                      f.rbtn_Save.InvokeOnClick()
-                                                                      f.rb_Is_Director.Checked = True
-                                                                      f.ActiveControl = f.cDateAppointed
-                                                                      f.cDateAppointed.Value = New Date(2013, 1, 4)
-                                                                      f.ActiveControl = f.cb_ConsentToAct
-                                                                      f.cb_ConsentToAct.Checked = True
-                                                                      f.rbtn_Save.InvokeOnClick()
-                                                                      f.btn_Close.InvokeOnClick()
-                                                                  End Sub))
+            CompaniesHouseFilingTests.AppointingDirector(New Date(2013, 1, 4)))
         Assert.Equal("AP01", seen(0))
         Assert.Contains("Black", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
     End Sub
