@@ -52,10 +52,6 @@ Public Class StartAndDiaryTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The test host once ended in Mono's drawing library, deleting a font on one thread while the forms' thread
-        ' made others: the fonts a test leaves go here, with nothing else running.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else UseDataFolder(m_OldPath)
         Directory.Delete(m_Folder, True)
     End Sub
