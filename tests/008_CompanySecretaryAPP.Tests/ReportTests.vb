@@ -39,6 +39,8 @@ Public Class ReportTests
         Type.GetType("System.Data.OleDb.OleDbFactory, CompanySecretaryAPP", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         ' The database passwords, as the program's start sets them (MDIMain).
         ClientManager_BLL.Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
+        ' The system information's adapter is made once a run, on the data folder of its time: this folder, as a new start, makes it again.
+        GetType(ClientManager_BLL.System_InfoBLL).GetField("_ClientStoreTableAdapter", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         Dim oldPdfFolder As String = UsePdfFolder(folder & "/")
         Try
             ' LLAD02 is fed the UKAddressLLP table of a ds_Crystal set (frmSAIL).

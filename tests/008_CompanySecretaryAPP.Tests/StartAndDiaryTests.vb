@@ -49,8 +49,6 @@ Public Class StartAndDiaryTests
         Dac.RefereshConnection()
         Dim settings As Reflection.PropertyInfo = Type.GetType("ClientManager_DAL.My.MySettings, ClientManagerDAL", True).GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
         DirectCast(settings.GetValue(Nothing), Configuration.ApplicationSettingsBase)("ClientDB09AConnectionString1") = ConnectionClass.GetconnectionOLEString()
-        ' The system information's adapter is made once a run, on the data folder of its time: a new folder, as a new start, makes it again.
-        GetType(System_InfoBLL).GetField("_ClientStoreTableAdapter", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Nothing)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
