@@ -133,7 +133,6 @@ Public Class frm_ACRefDateChangeOptions
         DoContinue = False
         ' Cancel leaves the fields as they are: unvalidated (Mono's Close validates every child that causes validation,
         ' whatever AutoValidate says, and an empty or unchanged date kept it open).
-        Me.AutoValidate = Windows.Forms.AutoValidate.Disable
         For Each box As Control In {tb_OldDate, tb_NewDate, tb_ExtReasonCode}
             box.CausesValidation = False
         Next

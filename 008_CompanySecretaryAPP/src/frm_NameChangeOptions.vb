@@ -114,7 +114,6 @@ Public Class frm_NameChangeOptions
         DoContinue = False
         ' Cancel leaves the fields as they are: unvalidated (Mono's Close validates every child that causes validation,
         ' whatever AutoValidate says, and an empty date kept it open).
-        Me.AutoValidate = Windows.Forms.AutoValidate.Disable
         tb_ResolutionDate.CausesValidation = False
         Me.Close()
     End Sub
