@@ -9,13 +9,7 @@ Partial Public Class CompaniesHouseFilingTests
 
     ''' <summary>Files from the register as FileFromTheRegister does, with PSC changes notified to Companies House, as MDIMain's start sets it.</summary>
     Private Function FileUnderPscRules(ParamArray work() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
-        Dim rules As Boolean = PMDebugPSC062017
-        PMDebugPSC062017 = True
-        Try
-            Return FileFromTheRegister("bt_eFile", work)
-        Finally
-            PMDebugPSC062017 = rules
-        End Try
+        Return RegisterJobTests.UnderPscRules(Function() FileFromTheRegister("bt_eFile", work))
     End Function
 
     ' An individual whose details are confirmed, added on the register's PSCs tab, is offered as PSC01 for the date

@@ -150,6 +150,17 @@ Public Class RegisterJobTests
         Return Driving(RegisterJobTests.Replies({"Company Secretarial service", "Yes"}.Concat(replies).ToArray()), Sub() command.InvokeOnClick(), steps.ToArray())
     End Function
 
+    ''' <summary>Runs the work under the PSC rules that MDIMain's start sets (PMDebugPSC062017), and gives the setting back.</summary>
+    Friend Shared Function UnderPscRules(Of T)(work As Func(Of T)) As T
+        Dim rules As Boolean = PMDebugPSC062017
+        PMDebugPSC062017 = True
+        Try
+            Return work()
+        Finally
+            PMDebugPSC062017 = rules
+        End Try
+    End Function
+
     ''' <summary>Steps that add a new person through FrmSelection's button and FrmPersonMaintain: the person, then the role's details, each saved.</summary>
     Friend Shared Function NewPerson(forename As String, surname As String, role As Action(Of FrmPersonMaintain)) As DialogStep()
         Return {InForm(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
@@ -212,11 +223,8 @@ Public Class RegisterJobTests
     <Fact>
     Public Sub CorporatePSCIsSavedWithItsConditions()
         Dim shown As String = Nothing
-        ' Under the PSC rules MDIMain's start sets; the notification form is not generated now (the question answered No).
-        Dim rules As Boolean = PMDebugPSC062017
-        PMDebugPSC062017 = True
-        Try
-        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+        ' The notification form is not generated now (the question answered No).
+        UnderPscRules(Function() AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
                                                   ShowTab(f, f.tp_PSCs)
                                                   f.rbtn_Add.InvokeOnClick()
                                                   f.grd_PSCs.Row = 0
@@ -243,10 +251,7 @@ Public Class RegisterJobTests
                    InForm(Of FrmPersonMaintain)(Sub(f)
                                                     shown = f.cbo_PSCStatus.Text & "|" & f.cbo_Condition1.Text & "|" & f.cb_Condition3.Checked.ToString()
                                                     f.btn_Close.InvokeOnClick()
-                                                End Sub))
-        Finally
-            PMDebugPSC062017 = rules
-        End Try
+                                                End Sub)))
         Assert.Equal("PSC Details Confirmed|50 to 75 Percent|True", shown)
         Assert.Equal(Date.Today, CDate(Dac.ExecuteDataTable("SELECT DateAppointed FROM CVOfficers WHERE OfficerTypeID = 9", Nothing).Rows(0)(0)).Date)
     End Sub

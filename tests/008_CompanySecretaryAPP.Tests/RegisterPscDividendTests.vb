@@ -29,21 +29,14 @@ Partial Public Class RegisterJobTests
                                                    logged = f.grd_PSCLog.GetRows().Select(Function(r) CStr(r.Cells("OfficerName").Value)).ToList()
                                                    f.Close()
                                                End Sub))
-        ' Under the PSC rules MDIMain's start sets; the notification form is not generated now (the question answered No).
-        Dim rules As Boolean = PMDebugPSC062017
-        PMDebugPSC062017 = True
-        Dim asked As List(Of String)
-        Try
-            asked = AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
-                                                              ShowTab(f, f.tp_PSCs)
-                                                              f.rbtn_Add.InvokeOnClick()
-                                                              f.grd_PSCs.Row = 0
-                                                              f.rbtn_Edit.InvokeOnClick()
-                                                              f.rbtn_PSCLogs.InvokeOnClick()
-                                                          End Sub, steps.ToArray())
-        Finally
-            PMDebugPSC062017 = rules
-        End Try
+        ' The notification form is not generated now (the question answered No).
+        Dim asked As List(Of String) = UnderPscRules(Function() AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                                                                           ShowTab(f, f.tp_PSCs)
+                                                                                                           f.rbtn_Add.InvokeOnClick()
+                                                                                                           f.grd_PSCs.Row = 0
+                                                                                                           f.rbtn_Edit.InvokeOnClick()
+                                                                                                           f.rbtn_PSCLogs.InvokeOnClick()
+                                                                                                       End Sub, steps.ToArray()))
         Assert.Equal("PSC Details Confirmed", shown)
         Dim status As DataTable = Dac.ExecuteDataTable("SELECT q.ShortStatement FROM CVOfficers c INNER JOIN PSC_QuantificationStatements q ON c.PSCStatus = q.RefNo WHERE c.OfficerTypeID = 9", Nothing)
         Assert.Equal("PSC Details Confirmed", CStr(status.Rows(0)(0)))
