@@ -105,7 +105,7 @@ Public Class frmTemplates
     Try
       Dim lParentDir As String = m_SelectedNode.Tag
       If lParentDir.EndsWith(".docx") Then
-        lParentDir = lParentDir.Substring(0, InStrRev(lParentDir, "\") - 1)
+        lParentDir = IO.Path.GetDirectoryName(lParentDir)
       End If
 
       If Not lParentDir.EndsWith("\") Then lParentDir &= "\"
@@ -335,9 +335,9 @@ Public Class frmTemplates
 
         ElseIf m_SelectedNode IsNot Nothing AndAlso Not String.IsNullOrEmpty(e.Label) Then
           Dim lIsValid As Boolean = True
-          ' Keeps the trailing "\" (no -1), e.g. "C:\T\Cat\a.docx" gives "C:\T\Cat\". For a
+          ' The folder with a trailing separator, e.g. "C:\T\Cat\a.docx" gives "C:\T\Cat\". For a
           ' folder, its Tag has no trailing "\", so this yields its parent folder.
-          Dim lParentDir As String = m_SelectedNode.Tag.ToString.Substring(0, InStrRev(m_SelectedNode.Tag.ToString, "\"))
+          Dim lParentDir As String = IO.Path.GetDirectoryName(m_SelectedNode.Tag.ToString) & IO.Path.DirectorySeparatorChar
 
           ' ImageIndex 0 is the only test this form uses to tell a folder from a file, so
           ' ImageFromFile must never return 0 for any file.
@@ -458,7 +458,7 @@ Public Class frmTemplates
       lParentDir = m_SelectedNode.Tag
 
       If lParentDir.Contains(".") Then
-        lParentDir = lParentDir.Substring(0, InStrRev(lParentDir, "\"))
+        lParentDir = IO.Path.GetDirectoryName(lParentDir)
       End If
 
       If Not lParentDir.EndsWith("\") Then lParentDir &= "\"
@@ -531,7 +531,7 @@ Public Class frmTemplates
         lParentDir = m_SelectedNode.Tag.ToString
 
         If lParentDir.Contains(".") Then
-          lParentDir = lParentDir.Substring(0, InStrRev(lParentDir, "\"))
+          lParentDir = IO.Path.GetDirectoryName(lParentDir)
         End If
 
         If Not String.IsNullOrEmpty(lParentDir) Then    'A Category.
