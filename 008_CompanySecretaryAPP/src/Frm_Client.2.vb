@@ -205,7 +205,7 @@ Partial Public Class frm_Client
             Dim WordShowButton As Boolean
             ' The add-in buttons appear only while the stored install value is below the threshold
             ' and the installer file exists.
-            If (CInt(GetSetting("CMWORD", "controls", "Installed", "0")) < 5) AndAlso (File.Exists(GetMSIexepath("CMWordSetUp.Msi"))) Then
+            If (CInt(GetSetting("CMWORD", "controls", "Installed", "0")) < 5) AndAlso (File.Exists(GetMSIexepath("CMWordSetup.msi"))) Then
                 rbtn_Word.Visible = True
                 WordShowButton = True
 
