@@ -14,11 +14,6 @@ Public Class ClsPDF
     Private _PMDebug As Boolean
     Private _iMGlist As ImageList
 
-    Private Declare Auto Function ExtractAssociatedIcon Lib "shell32" (ByVal hInst As IntPtr, _
-                                        ByRef path As String, _
-                                        ByRef index As Integer) As IntPtr
-
-    Private Declare Auto Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
 #End Region
 
 #Region "Public Properties"
@@ -197,22 +192,10 @@ Public Class ClsPDF
     End Function
 
     ''' <summary>
-    ''' Throws Win32Exception when no icon handle comes back. The clone is returned so the Icon
-    ''' outlives the disposed temporary wrapper.
+    ''' The icon of the program the file's type is associated with (throws when the file is missing).
     ''' </summary>
     Public Function GetIconFromFilepath(ByVal pFilePath As String, Optional pIndex As Integer = 0) As Icon
-        Dim hIcon As IntPtr
-        hIcon = ExtractAssociatedIcon(IntPtr.Zero, pFilePath, pIndex)
-        If hIcon = IntPtr.Zero Then
-            Throw New Win32Exception(Marshal.GetLastWin32Error())
-        End If
-
-        Dim oIcon As Icon = Nothing
-        Using tmp As Icon = Icon.FromHandle(hIcon)
-            oIcon = CType(tmp.Clone(), Icon)
-        End Using
-
-        Return oIcon
+        Return Icon.ExtractAssociatedIcon(pFilePath)
     End Function
 
 
