@@ -88,12 +88,17 @@ AP="$(cd "$AP" && pwd)"; TAX="$(cd "$TAX" && pwd)"; CT="$(cd "$CT" && pwd)"
 make_db "$HERE/../026_XeroApiExampleTokenStores/schema/KeyAccounts.sql" "$AP/KeyAccounts.mdb"
 # 001 looks for it as keyaccounts.mdb, 026 as KeyAccounts.mdb: one file under both names (Windows ignores the case).
 [ -e "$AP/keyaccounts.mdb" ] || ln -s KeyAccounts.mdb "$AP/keyaccounts.mdb"
+# The Tax product's organisation folder (Tax 2019\Paths\OrgFile) with the default mappings that File > Support Tools
+# reads to import clients from a Lanviria or Cloud Tax CSV file; files already there are kept.
+mkdir -p "$TAX/ORGFILES"
+cp -n "$HERE"/ImportMappings/*.txt "$TAX/ORGFILES/"
 make_db "$SCHEMA/pstax2019.sql" "$TAX/pstax2019.mdb"
 make_db "$SCHEMA/pscorporation.sql" "$CT/pscorporation.mdb"
 make_db "$SCHEMA/pscorporationV3.sql" "$CT/pscorporationV3.mdb"
 {
     printf '%s\t%s\t%s\n' "$VB\\AP 2010\\Controls" DataPath "$AP/"
     printf '%s\t%s\t%s\n' "$VB\\Tax 2019\\Paths" taxData "$TAX/"
+    printf '%s\t%s\t%s\n' "$VB\\Tax 2019\\Paths" OrgFile "$TAX/ORGFILES/"
     printf '%s\t%s\t%s\n' "$VB\\CT\\Paths" taxData "$CT/"
 } | csharp -e 'string l; while ((l = Console.ReadLine()) != null) { var p = l.Split(new[] { "\t" }, 3, StringSplitOptions.None); var k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(p[0]); k.SetValue(p[1], p[2]); k.Close(); }'
 
