@@ -52,7 +52,10 @@ Namespace Janus.Windows.GridEX.Export
                     w.WriteStartElement("Row", ss)
                     For Each c As GridEXColumn In cols
                         Dim v As Object = r.GetValue(c)
-                        If c.ValueList.Count = 0 AndAlso String.IsNullOrEmpty(c.FormatString) AndAlso IsNumeric(v) AndAlso Not TypeOf v Is String Then
+                        If TypeOf v Is Boolean Then
+                            ' A Yes/No column, which the grid shows as a check box: an Excel Boolean cell (1 or 0).
+                            WriteCell(w, ss, If(CBool(v), "1", "0"), "Boolean")
+                        ElseIf c.ValueList.Count = 0 AndAlso String.IsNullOrEmpty(c.FormatString) AndAlso IsNumeric(v) AndAlso Not TypeOf v Is String Then
                             WriteCell(w, ss, Convert.ToString(v, Globalization.CultureInfo.InvariantCulture), "Number")
                         Else
                             WriteCell(w, ss, c.FormatValue(v))
