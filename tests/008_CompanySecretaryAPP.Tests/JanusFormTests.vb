@@ -40,7 +40,7 @@ Public Class JanusFormTests
     ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
     ''' (0x200), the button up (0x202).
     ''' </summary>
-    Private Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
+    Friend Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
         Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
         For Each s In steps
             wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
