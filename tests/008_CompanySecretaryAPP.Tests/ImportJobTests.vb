@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports CompanySecretary_APP
 Imports DAC_DAL
@@ -15,7 +16,7 @@ Public Class ImportJobTests
 
     Private ReadOnly m_Clients As New ClientJobTests
     Private ReadOnly m_Products As String = Path.Combine(Path.GetTempPath(), "cmproducts-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_Settings As String()() = {New String() {"AP 2010", "Controls", "DataPath"}, New String() {"CT", "Paths", "taxData"}, New String() {"Tax 2019", "Paths", "taxData"}}
+    Private ReadOnly m_Settings As String()() = {New String() {"AP 2010", "Controls", "DataPath"}, New String() {"CT", "Paths", "taxData"}, New String() {"Tax 2019", "Paths", "taxData"}, New String() {"Tax 2019", "Paths", "OrgFile"}}
     Private ReadOnly m_OldValues As String() = m_Settings.Select(Function(s) GetSetting(s(0), s(1), s(2), Nothing)).ToArray()
 
     Public Sub New()
@@ -59,6 +60,44 @@ Public Class ImportJobTests
         Dim client As DataRow = Dac.ExecuteDataTable("SELECT CS.Refno, CS.NINO, C.[1Address1] FROM CLIENTSTORE CS INNER JOIN Contact C ON C.Clientno = CS.Refno WHERE CS.CLIENTID = 'ANN01'", Nothing).Rows(0)
         Assert.Equal("AB123456C 1 High Street", client("NINO") & " " & client("1Address1"))
         Assert.Equal("SA100", clsServiceManager.GetServiceItemListUsedByClient(CLng(client("Refno"))).Single().ServiceName)
+    End Sub
+
+    ' Issue 29 item 7: File > Support Tools, CSV formats, Lanviria and Cloud Tax each import a file of two clients with
+    ' the default mapping the start puts in the Tax product's organisation folder (Tax 2019\Paths\OrgFile).
+    <Fact>
+    Public Sub LanviriaAndCloudTaxFilesImportWithTheirDefaultMappings()
+        For Each name As String In {"LanviriaDefaultImportMapping.txt", "BRAROZODefaultImportMapping.txt"}
+            File.Copy(Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "ImportMappings", name), Path.Combine(m_Products, name))
+        Next
+        File.WriteAllLines(Path.Combine(m_Products, "lanviria.csv"), {
+            "Client ID,Client Type,Business Type,Name,Title,Forename,Surname,Address Line 1,Postcode,UTR,NI Number,Company Number",
+            "LAN01,person,person,,Mrs,Ann,Smith,1 High Street,LS1 1AA,1234567890,AB123456C,",
+            "LAN02,business,ltd co.,Widget Makers Ltd,,,,2 Mill Lane,YO1 2BB,2345678901,,01234567"})
+        File.WriteAllLines(Path.Combine(m_Products, "cloudtax.csv"), {
+            "Reference,Client Type,Entity Type,Client Name,Title,First Name,Middle Name,Last Name,Address 1,Post Code,Unique Taxpayer Reference,National Insurance Number,Company Registration Number",
+            "CT01,person,person,,Mr,Bob,Peter,Jones,3 Church Road,BS1 3CC,3456789012,CD234567D,",
+            "CT02,business,ltd co.,Green Gardens Ltd,,,,,4 Park Avenue,BA1 4DD,4567890123,,07654321"})
+        Dim main As MDIMain = JanusFormTests.ShowMain()
+        ' The Cloud Tax import ends the trial of the program it runs in.
+        Dim license As stuLicense = CM_License
+        Try
+            For Each import As String() In {New String() {"btn_ImportCSV_Click", "lanviria.csv"}, New String() {"btn_ImportCSVBrarozo_Click", "cloudtax.csv"}}
+                ' The backstage button's handler, as a click runs it; Open File in the mapping form, the file chosen in the file dialog.
+                Dim chooseFile As Action(Of Form) = Sub(d)
+                                                        d.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.Combine(m_Products, import(1))
+                                                        d.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                                    End Sub
+                ClientJobTests.Answering("OK", Sub() JanusFormTests.CloseDialogs(Of Form)(Sub() ClientJobTests.WithDialog(Of frmImportMapping)(Sub(f) f.btn_PrintText.PerformClick(),
+                    Sub() GetType(MDIMain).GetMethod(import(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})), "DialogForm", chooseFile))
+            Next
+        Finally
+            CM_License = license
+            main.Dispose()
+            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        End Try
+        Dim clients As IEnumerable(Of String) = Dac.ExecuteDataTable("SELECT CS.CLIENTID, CS.[Name], C.[1Address1], C.[1Postcode], CS.UTR, CS.NINO, CS.RegisteredNo FROM CLIENTSTORE CS INNER JOIN Contact C ON C.Clientno = CS.Refno ORDER BY CS.Refno", Nothing).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
+        Assert.Equal({"LAN01|Mrs Ann Smith|1 High Street|LS1 1AA|1234567890|AB123456C|", "LAN02|Widget Makers Ltd|2 Mill Lane|YO1 2BB|2345678901||01234567",
+                      "CT01|Mr Bob Jones|3 Church Road|BS1 3CC|3456789012|CD234567D|", "CT02|Green Gardens Ltd|4 Park Avenue|BA1 4DD|4567890123||07654321"}, clients)
     End Sub
 
 End Class
