@@ -71,6 +71,23 @@ Public Class DataLayerJobTests
         Assert.Equal("CT600", clsServiceManager.GetServiceItemListUsedByClient(1802).Single().ServiceName)
     End Sub
 
+    ' Issue 29 item 6: a client's linked document is listed with its file's icon, and the Documents tab has no warning to
+    ' give.
+    <Fact>
+    Public Sub LinkedDocumentIsListedWithItsIcon()
+        Dim document As String = IO.Path.GetTempFileName()
+        Try
+            Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (1804, 'DOC18', 'Docs Ltd')")
+            Dac.ExecNonQuery("INSERT INTO PDFLINK (ClientNo, Description, [path]) VALUES (1804, 'Engagement letter', '" & document & "')")
+            Dim errored As Boolean
+            Dim links As List(Of ClsPDFItems) = New ClsPDF().GetPDFLinks(1804, errored)
+            Assert.False(errored)
+            Assert.NotNull(links.Single().iIcon)
+        Finally
+            IO.File.Delete(document)
+        End Try
+    End Sub
+
     ' A client's details read in one pass name a sole trader by its business (the type's alias is used again).
     <Fact>
     Public Sub SoleTradersDetailsTakeItsBusinessName()
