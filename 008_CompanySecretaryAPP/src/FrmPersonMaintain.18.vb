@@ -215,7 +215,7 @@ Partial Public Class FrmPersonMaintain
         If bedit = True Then
             PlaceofRegchanges()
             bedit = False
-        ElseIf IsBritishRegistered() AndAlso tb_PlaceOfRegistration.Text.Length > 8 Then
+        ElseIf IsBritishRegistered() AndAlso tb_RegistrationNo.Text.Length > 8 Then
             ErrorProvider1.SetError(tb_PlaceOfRegistration, "Invalid registration number for " & tb_PlaceOfRegistration.Text)
             e.Cancel = True
         End If

@@ -45,6 +45,41 @@ Public Class RegisterShareholderAndOfficerTests
         Assert.Equal("LLP", Dac.ExecuteDataTable("SELECT CosecType FROM ClientStore WHERE NAME = 'EXAMPLE PARTNERS LLP'", Nothing).Rows(0)(0))
     End Sub
 
+    ' Corporate PSC registered in England and Wales: with its eight-figure number, the PSC added on the register's
+    ' PSCs tab is saved and its form closes with Close (the place was taken for the number).
+    <Fact>
+    Public Sub CorporatePSCRegisteredInEnglandAndWalesCloses()
+        Dim closed, shut As Boolean
+        RegisterJobTests.UnderPscRules(Function() m_Register.AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                                                                     RegisterJobTests.ShowTab(f, f.tp_PSCs)
+                                                                                                     f.rbtn_Add.InvokeOnClick()
+                                                                                                 End Sub,
+            RegisterJobTests.InForm(Of FrmSelection)(Sub(f) f.bt_AddCorporatePerson.PerformClick()),
+            RegisterJobTests.InForm(Of FrmPersonMaintain)(Sub(f)
+                                                              f.tb_Surname.Text = "HOLDING CO LIMITED"
+                                                              f.tb_Premise.Text = "3 Mill Lane"
+                                                              f.tb_Town.Text = "Hull"
+                                                              f.MCountryCombo.SelectedIndex = 0
+                                                              f.tb_RegistrationNo.Text = "07654321"
+                                                              f.tb_PlaceOfRegistration.Focus()
+                                                              f.tb_PlaceOfRegistration.Text = "England and Wales"
+                                                              f.tb_DefaultOfficerForename.Text = "Holding"
+                                                              f.tb_DefaultOfficerSurname.Text = "Co"
+                                                              AddHandler f.FormClosed, Sub() closed = True
+                                                              f.rbtn_Save.InvokeOnClick()
+                                                              f.btn_Close.InvokeOnClick()
+                                                              Application.DoEvents()
+                                                              shut = closed
+                                                              ' A form left open goes with no place, so that the run goes on to its failure.
+                                                              If Not shut Then
+                                                                  f.tb_PlaceOfRegistration.Text = ""
+                                                                  f.btn_Close.InvokeOnClick()
+                                                              End If
+                                                          End Sub)))
+        Assert.True(shut)
+        Assert.Equal("England and Wales", Dac.ExecuteDataTable("SELECT PlaceOfReg FROM CLIENTSTORE WHERE [Name] = 'HOLDING CO LIMITED'", Nothing).Rows(0)(0))
+    End Sub
+
 End Class
 
 Partial Public Class CompaniesHouseFilingTests
