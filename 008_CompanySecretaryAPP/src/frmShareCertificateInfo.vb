@@ -71,7 +71,7 @@ Public Class frmShareCertificateInfo
             Exit Sub
         End If
 
-        Dim iStyle As Short = If(rbn_CommaSeparate.Checked, 1S, 0S)
+        Dim iStyle As Short = If(rbn_CommaSeparate.Checked, 2S, 1S)
         If rbn_AmountPaid.Checked Then
             m_lstCertificates = fCompany.GenerateShareCertificateAmountPaid(dtp_AllottedFrom.Value.Date, dtp_AllottedTo.Value.Date, CInt(tb_CertificateNo.Text), CDate(tb_CertificateDate.Text),
                                                                          SignedBy, CInt(cboShareType.SelectedValue), chk_CommonSealOfCompany.Checked, iStyle, tb_AmountPaid.Text.Trim)

@@ -125,7 +125,7 @@ Public Class RegisterMinutesTests
 
     ' Share certificates: on the register's Share Certificates tab, a certificate of the ordinary shares allotted to a
     ' holder, made from the certificate template with a password, is a zip of the merged certificate, recorded and listed
-    ' on the tab.
+    ' on the tab, with the holder's address in lines separated by spaces.
     <Fact>
     Public Sub ShareCertificateIsMadeForTheHolder()
         Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
@@ -142,6 +142,7 @@ Public Class RegisterMinutesTests
         Assert.Contains("Share certificate number 1", text)
         Assert.Contains("This is to certify that Mr John Smith", text)
         Assert.Contains("is the registered holder of 60 Ordinary shares", text)
+        Assert.Contains("1 High Street Leeds England", System.Text.RegularExpressions.Regex.Replace(text, "\s+", " "))
     End Sub
 
 End Class
