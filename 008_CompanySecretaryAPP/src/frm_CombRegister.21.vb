@@ -582,9 +582,12 @@ Partial Public Class frm_CombRegister
                     End Try
 
                 Else
-                    ' This message is shown in silent mode too. The download flags set above stay
-                    ' set.
+                    ' This message is shown in silent mode too. The form goes back to its idle
+                    ' state, as after a failed load.
                     MessageBox.Show("Practice manager could not connect to the internet.", "Internet Connection Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.Is_Download = False
+                    Me.bt_Check.Text = "Data Check"
+                    Me.oCHDownload = Nothing
                 End If
 
             Else

@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports CompanySecretary_APP
+Imports DAC_DAL
 
 ''' <summary>
 ''' The register's Companies House data check (issue 24): download, compare and apply, against the gateway stand-in
@@ -48,6 +49,29 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal({"John Smith", "Mary Jones"}, officers)
         Assert.Equal(1, holdings)
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
+    End Sub
+
+    ' J5 with no internet: a data check that can't reach the internet says so and leaves download mode, so a job added
+    ' next on the Jobs tab (VAT, with its licence in this test's database) and started is listed.
+    <Fact>
+    Public Sub JobIsAddedAfterADataCheckWithNoInternet()
+        AddCompany()
+        Dim jobs As List(Of String) = Nothing
+        Dim asked As List(Of String) = Nothing
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], [Number], [Product]) VALUES (-1, 5, 19)")
+        ' Nothing listens on this port, so the internet can't be reached.
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        WithCoordinator(Sub() asked = Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           RegisterJobTests.ShowTab(f, f.tp_Jobs)
+                                           f.rbtn_DD_Add.Commands.Cast(Of Janus.Windows.Ribbon.DropDownCommand).First(Function(c) c.Text = "VAT").InvokeOnClick()
+                                           jobs = f.grd_JobsAndServices.GetRows().Select(Function(r) CStr(r.Cells("ServiceName").Value)).ToList()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmVAT)(Sub(f) f.btn_Save.PerformClick())))
+        Assert.Contains("Practice manager could not connect to the internet.", asked)
+        Assert.Contains("VAT", jobs)
     End Sub
 
     ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
