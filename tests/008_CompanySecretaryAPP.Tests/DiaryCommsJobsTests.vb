@@ -279,6 +279,26 @@ Public Class DiaryCommsJobsTests
         Assert.Equal(2, clsServiceManager.GetServiceJobStagesForClient(job).Count)
     End Sub
 
+    ' Jobs (issue 30): a stage added to the client's VAT job in the job's workflow takes the name typed in the stage grid
+    ' and is saved under it.
+    <Fact>
+    Public Sub StageAddedToAJobIsRenamedInItsWorkflow()
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], [Number], [Product]) VALUES (-1, 5, 19)")
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmVAT)(Sub(d) d.btn_Save.PerformClick(),
+                                                 Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("VAT", True)))
+        End Using
+        Dim job As clsService = clsServiceManager.GetServicesForClient(m_Client).Single()
+        Using f As New frmServiceWorkflow With {.Service = job, .ClientID = "C001"}
+            f.Show()
+            f.btn_Add.PerformClick()
+            JanusFormTests.TypeInCell(f.grd_Stages, 0, "Deadline", "Accounts received")
+            JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
+            Answering("OK", AddressOf f.btn_Save.PerformClick)
+        End Using
+        Assert.Equal("Accounts received", clsServiceManager.GetServiceJobStagesForClient(job).Single().Deadline)
+    End Sub
+
     ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
     ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
     <Fact>
