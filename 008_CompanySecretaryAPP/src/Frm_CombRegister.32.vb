@@ -192,7 +192,8 @@ Partial Public Class frm_CombRegister
                 Exit Sub
 
             End If
-            If e.Column.Key = "viewdiffs" Then
+            ' Add Existing PSC (action2) takes the PSC from the existing clients of its name, as Add PSC does from the list.
+            If e.Column.Key = "viewdiffs" OrElse (e.Column.Key = "action2" AndAlso Me.grdPSCDownloadDiffs.CurrentRow.Cells("action2").Text = "Add Existing PSC") Then
 
 
                 ' Corporate-sole PSC rows only show a message; no record is created.
@@ -244,7 +245,11 @@ Partial Public Class frm_CombRegister
                         Dim npOfficerKey As Long
                         Dim npPersonKey As Long
                         Try
-                            Call Launch_Selection(oNewPSC, oDB, oPSCDownload, npOfficerKey, npPersonKey)
+                            If e.Column.Key = "action2" Then
+                                Call Launch_Selection(oNewPSC, oDB, npOfficerKey, npPersonKey)
+                            Else
+                                Call Launch_Selection(oNewPSC, oDB, oPSCDownload, npOfficerKey, npPersonKey)
+                            End If
                             ' Both keys start at 0, and nothing is stored or logged unless
                             ' Launch_Selection leaves both non-zero.
                             If npOfficerKey <> 0 AndAlso npPersonKey <> 0 Then

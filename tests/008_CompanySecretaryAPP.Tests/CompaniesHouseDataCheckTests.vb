@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports CompanySecretary_APP
+Imports DAC_DAL
 
 ''' <summary>
 ''' The register's Companies House data check (issue 24): download, compare and apply, against the gateway stand-in
@@ -25,6 +26,24 @@ Partial Public Class CompaniesHouseFilingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The register's step: Data Check, then on the page given a click on the link (the first or second link column) of
+    ''' the first row of the differences grid, as the user does, whose text goes to clicked; then Save and Close.
+    ''' </summary>
+    Friend Shared Function ClickingDifference(page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX),
+                                              link As Integer, clicked As Action(Of String)) As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of frm_CombRegister)(Sub(f)
+                                              f.bt_Check.InvokeOnClick()
+                                              RegisterJobTests.ShowTab(f, page(f))
+                                              Dim view As DataGridView = grid(f).Controls.OfType(Of DataGridView).First()
+                                              Dim column As Integer = view.Columns.OfType(Of DataGridViewLinkColumn).ElementAt(link).Index
+                                              clicked(CStr(view.Rows(0).Cells(column).FormattedValue))
+                                              GridClicks.ClickCell(grid(f), 0, column, {&H201, &H202})
+                                              f.rbtn_Save.InvokeOnClick()
+                                              f.bt_Close.InvokeOnClick()
+                                          End Sub)
+    End Function
+
     ' J5: Data Check downloads the company from the gateway, lists what differs from the register (the company's
     ' fields, its officers and shareholders), and Update then Save write the company's differences into the register.
     <Fact>
@@ -48,6 +67,39 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal({"John Smith", "Mary Jones"}, officers)
         Assert.Equal(1, holdings)
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
+    End Sub
+
+    ' Add Existing PSC: after the data check, the PSC differences grid's second link on the PSC Companies House holds
+    ' and the register lacks lists the existing clients of his name; the one picked, saved as PSC, is the company's PSC.
+    <Fact>
+    Public Sub DataCheckAddsAnExistingClientAsThePsc()
+        AddCompany()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('SMI01', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'")
+        Dim link As String = Nothing
+        Dim listed As List(Of String) = Nothing
+        WithCoordinator(Sub() RegisterJobTests.UnderPscRules(Function() Running("OK", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_PSCs, Function(f) f.grdPSCDownloadDiffs, 1, Sub(text) link = text),
+            Step_(Of FrmSelection)(Sub(f)
+                                       listed = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                       f.GRDSelection.Row = 0
+                                       f.bt_Select.PerformClick()
+                                   End Sub),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.MTitle.Value = "Mr"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_DefaultOfficerForename, "John"}, {f.tb_DefaultOfficerSurname, "Smith"},
+                                                {f.tb_Premise, "5 Park Road"}, {f.tb_Town, "Leeds"}, {f.tb_DefaultOccupation, "Director"}, {f.tb_Dob, "01/05/1970"}})
+                                            f.cboGender.Text = "Male"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            ' The person complete, the PSC's details as Companies House holds them are saved.
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))))
+        Assert.Equal("Add Existing PSC", link)
+        Assert.Equal({"Smith"}, listed)
+        Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE c.OfficerTypeID = 9 AND p.CLIENTID = 'SMI01'")))
     End Sub
 
     ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.

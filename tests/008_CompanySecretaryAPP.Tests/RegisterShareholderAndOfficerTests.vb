@@ -58,16 +58,7 @@ Partial Public Class CompaniesHouseFilingTests
         Dim link As String = Nothing
         Dim asked As List(Of String) = Nothing
         WithCoordinator(Sub() asked = Running("OK", AddressOf m_List.OpenTheClient,
-            Step_(Of frm_CombRegister)(Sub(f)
-                                           f.bt_Check.InvokeOnClick()
-                                           RegisterJobTests.ShowTab(f, f.tp_Officers)
-                                           Dim view As DataGridView = f.grdOfficerDownloadDiffs.Controls.OfType(Of DataGridView).First()
-                                           Dim column As Integer = view.Columns.OfType(Of DataGridViewLinkColumn).First().Index
-                                           link = CStr(view.Rows(0).Cells(column).FormattedValue)
-                                           GridClicks.ClickCell(f.grdOfficerDownloadDiffs, 0, column, {&H201, &H202})
-                                           f.rbtn_Save.InvokeOnClick()
-                                           f.bt_Close.InvokeOnClick()
-                                       End Sub),
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text) link = text),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of FrmPersonMaintain)(Sub(f)
                                             f.rbtn_Save.InvokeOnClick()
