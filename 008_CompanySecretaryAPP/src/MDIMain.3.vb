@@ -184,7 +184,7 @@ Partial Public Class MDIMain
             Application.DoEvents()
             Application.DoEvents()
 
-            UpdateCheck.RunWorkerAsync()
+            If System_InfoBLL.PromptUpdate <> 2 Then UpdateCheck.RunWorkerAsync()
             Delay(2000)
             ShowAgreement()
             ' m_Quit is tested again because ShowAgreement runs after the earlier test.
