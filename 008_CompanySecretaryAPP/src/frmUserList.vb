@@ -3,7 +3,7 @@ Imports ClientManager_BLL
 ''' <summary>
 ''' The staff (system users). A new user gets a code and a name that no other user has, and the
 ''' "default" security group; the password is set at the user's first log-in. Edit renames a user and
-''' sets their grade. A user with open timesheets cannot be deleted.
+''' sets their grade and security group. A user with open timesheets cannot be deleted.
 ''' </summary>
 Public Class frmUserList
     Inherits frmListMaintenance
@@ -47,7 +47,7 @@ Public Class frmUserList
 
     ''' <summary>
     ''' Renames the staff member and sets their grade, chosen with Select in the grades list (Options > Jobs and
-    ''' Workflow needs the user's grade; Close keeps the grade they have).
+    ''' Workflow needs the user's grade; Close keeps the grade they have), then their security group, chosen the same way.
     ''' </summary>
     Protected Overrides Function EditItem(ByVal pItem As Object) As Boolean
         Dim oUser As New clsSystemUser
@@ -58,6 +58,9 @@ Public Class frmUserList
         Using frmGrades As New frmGradesAndRates
             frmGrades.btn_Select.Visible = True
             If frmGrades.ShowDialog() = DialogResult.OK Then oUser.GradeID = CType(frmGrades.SelectedItem, clsGrade).Grade_ID
+        End Using
+        Using frmGroups As New frmGroupList
+            If frmGroups.ShowDialog() = DialogResult.OK Then oUser.GroupRefNo = CType(frmGroups.SelectedItem, clsGroupItem).RefNo
         End Using
         Return oUser.Dirty AndAlso oUser.Save()
     End Function
@@ -92,5 +95,34 @@ Public Class frmUserList
         If MsgBox("Delete " & oUser.Name & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) <> MsgBoxResult.Yes Then Return False
         Return clsOptionsManager.DeleteUser(oUser)
     End Function
+
+    ''' <summary>
+    ''' The security groups, for Edit to pick the staff member's group with Select (the groups are kept under Options >
+    ''' Security Groups).
+    ''' </summary>
+    Private Class frmGroupList
+        Inherits frmListMaintenance
+
+        Public Sub New()
+            MyBase.New()
+            Me.Text = "Security Groups"
+            Me.LabelCaption = "Security Groups"
+            Me.btn_Add.Visible = False
+            Me.btn_Edit.Visible = False
+            Me.btn_Delete.Visible = False
+            Me.btn_Select.Visible = True
+        End Sub
+
+        Protected Overrides Function GetItems() As IList
+            Return clsOptionsManager.GetSimpleGroupsList
+        End Function
+
+        Protected Overrides ReadOnly Property DisplayMember() As String
+            Get
+                Return "Name"
+            End Get
+        End Property
+
+    End Class
 
 End Class
