@@ -230,6 +230,10 @@ Public Class DiaryCommsJobsTests
                                             d.tb_Value.Text = entries.Dequeue()
                                             d.btn_OK.PerformClick()
                                         Next
+                                        ' The security groups list that Edit shows after the grades is closed: the user keeps his group.
+                                        For Each g As frmListMaintenance In Application.OpenForms.OfType(Of frmListMaintenance).Where(Function(x) x.Visible AndAlso x.Text = "Security Groups").ToList()
+                                            g.btn_Close.PerformClick()
+                                        Next
                                     End Sub
             options.Show()
             options.pnlServices.Visible = True
