@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports CompanySecretary_APP
@@ -64,12 +64,12 @@ Public Class TimesheetBillingReportTests
         Assert.True(CBool(saved("confirm")))
     End Sub
 
-    ' A final bill for a client's passed time, confirmed from its WIP tab, is listed in the session's bills, which have
-    ' the room of the Bill Details tab below the bill's fields.
+    ' A final bill for a client's passed time (an entry made with Add, as the timesheet grid makes it), confirmed from its
+    ' WIP tab, is listed in the session's bills, which have the room of the Bill Details tab below the bill's fields.
     <Fact>
     Public Sub ConfirmedFinalBillIsListedInTheSessionBills()
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [Status]) VALUES (9, 'C009', 'Acme Ltd', 'Active')")
-        Dac.ExecNonQuery("INSERT INTO TimesheetBuildup (ClientNo, charge, confirm, billeref, datesheet, totalamount) VALUES (9, -1, -1, '0', #2024-05-01#, 150)")
+        ModGlobal.fClientManager.AddTimesheet(New ClientManager_BLL.Timesheet With {.ClientNo = 9, .ClientID = "C009", .Type = "C"c, .DateSheet = #5/1/2024#, .TotalAmount = 150, .Passed = True})
         Using f As New frmBillingView
             f.Show()
             f.tb_Client.Text = "C009"
