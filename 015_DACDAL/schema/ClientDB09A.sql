@@ -1588,6 +1588,24 @@ INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [
 INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (8, 'Company Secretarial', -1, 2, 0, NULL, 0, 0, 0, 14);
 INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (9, 'Accounts Plus', -1, 2, 0, NULL, 0, 0, 0, 14);
 INSERT INTO ServiceItems (Refno, ServiceName, Lanviria, [Type], ServiceHeader, [Year], PeriodYearEnd, FixedCost, FixedAmount, WarnDays) VALUES (10, 'VAT', -1, 2, 0, NULL, 0, 0, 0, 14);
+-- The product jobs' fixed deadlines (clsServiceManager.GetTheDate's DateKey: 1 the day and month of DeadlineDate in the
+-- tax year, 2/8 the period's end, 3 end + 9 months, 5 the made-up-to date, 6 made-up-to + 14 days, 9 end + 12 months,
+-- 10 end + 9 months + 1 day; DeadlineDate is read for every key); ColPos is the client list's Deadlines view column
+-- (SA_1, AC_2, CO_1 ...).
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA100', 'Paper Return Deadline', 1, '2000-10-31 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA100', 'Online Return Deadline', 1, '2000-01-31 00:00:00', 2);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA800', 'Paper Return Deadline', 1, '2000-10-31 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA800', 'Online Return Deadline', 1, '2000-01-31 00:00:00', 2);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA900', 'Paper Return Deadline', 1, '2000-10-31 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('SA900', 'Online Return Deadline', 1, '2000-01-31 00:00:00', 2);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('AP', 'End of Accounting Period', 2, '2000-01-01 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('AP', 'Filing Deadline', 3, '2000-01-01 00:00:00', 2);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('P11D', 'P11D Filing Deadline', 1, '2000-07-06 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('CT600', 'End of Accounting Period', 8, '2000-01-01 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('CT600', 'Payment Deadline', 10, '2000-01-01 00:00:00', 2);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('CT600', 'Filing Deadline', 9, '2000-01-01 00:00:00', 3);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('Company Secretarial', 'Annual Return Made up to', 5, '2000-01-01 00:00:00', 1);
+INSERT INTO FixedDeadlines (Service, Deadline, DateKey, DeadlineDate, ColPos) VALUES ('Company Secretarial', 'Annual Return Filing Deadline', 6, '2000-01-01 00:00:00', 2);
 -- Relationships between clients that frmLink offers (Type 0), from the link names the code writes.
 INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('Director', 'Company', 0);
 INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('Partner', 'Partnership', 0);
