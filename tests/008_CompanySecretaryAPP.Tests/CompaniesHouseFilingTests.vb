@@ -110,8 +110,8 @@ Public Class CompaniesHouseFilingTests
 
     ''' <summary>
     ''' Runs the work while a timer hands each form that shows (once it has loaded) to the step given for its type,
-    ''' answers message boxes with the reply and starts the company secretarial job the register offers; gives the
-    ''' message boxes' texts. A failed step closes its form and fails the test.
+    ''' answers message boxes with the reply, closes the reminder of the job's deadlines due today and starts the company
+    ''' secretarial job the register offers; gives the message boxes' texts. A failed step closes its form and fails the test.
     ''' </summary>
     Friend Shared Function Running(reply As String, work As Action, ParamArray steps() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
         Dim asked As New List(Of String)
@@ -131,6 +131,9 @@ Public Class CompaniesHouseFilingTests
                                                LoginJobTests.AnswerMessageBoxes(reply)
                                                For Each job As frmCoSec In Application.OpenForms.OfType(Of frmCoSec).Where(Function(x) x.Visible).ToList()
                                                    job.btn_Save.PerformClick()
+                                               Next
+                                               For Each reminder As ReminderForm In Application.OpenForms.OfType(Of ReminderForm).Where(Function(x) x.Visible).ToList()
+                                                   reminder.btn_Close.PerformClick()
                                                Next
                                                Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()))
                                                If f Is Nothing Then Return
