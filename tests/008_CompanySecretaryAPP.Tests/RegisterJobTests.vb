@@ -50,7 +50,8 @@ Public Class RegisterJobTests
 
     ''' <summary>
     ''' Runs the work while a timer hands each form, as it shows and has loaded, to the next step and answers each
-    ''' message box with the reply given for a part of its text (else No); gives the message boxes' texts. Mono's
+    ''' message box with the reply given for a part of its text (else No), closing the reminder of the Company
+    ''' Secretarial job's deadlines due today as the user does; gives the message boxes' texts. Mono's
     ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
     ''' first. A step that fails disposes of its form and fails the test.
     ''' </summary>
@@ -75,6 +76,9 @@ Public Class RegisterJobTests
                        Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
                        asked.Add(text)
                        LoginJobTests.AnswerMessageBoxes(If(replies.Where(Function(r) text.Contains(r.Key)).Select(Function(r) r.Value).FirstOrDefault(), "No"))
+                   Next
+                   For Each reminder As ReminderForm In Application.OpenForms.OfType(Of ReminderForm).Where(Function(x) x.Visible).ToList()
+                       reminder.btn_Close.PerformClick()
                    Next
                    If pending.Count = 0 Then Return
                    Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x))
