@@ -65,6 +65,9 @@ Public Class frm_ResetSubmissionNo
     End Sub
 
     Private Sub bt_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Close.Click
+        ' Mono's Close validates every child that causes validation, so an emptied prefix kept the dialog open.
+        tb_Prefix.CausesValidation = False
+        tb_SubmissionNo.CausesValidation = False
         Me.Close()
     End Sub
 
