@@ -978,6 +978,8 @@ SkipOver:
 
     Private Sub dg_SelectFormsList_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dg_SelectFormsList.SelectionChanged
 
+        ' Mono's grid raises this while the screen is disposed, when its rows have no values or no row is current.
+        If Disposing OrElse dg_SelectFormsList.CurrentRow Is Nothing Then Exit Sub
         SetUpBySelection()
 
     End Sub

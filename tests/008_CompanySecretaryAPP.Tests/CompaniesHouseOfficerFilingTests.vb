@@ -88,7 +88,8 @@ Public Class CompaniesHouseOfficerFilingTests
     End Sub
 
     ' J3: an inspection address (SAIL) entered from the register's SAIL Address and saved with its AD02 ticked is
-    ' offered as AD02; e-filed, the gateway accepts it and holds the company's new inspection address.
+    ' offered as AD02; e-filed, the gateway accepts it and holds the company's new inspection address, and the SAIL
+    ' screen closes the filing screen with no error.
     <Fact>
     Public Sub SailAddressIsFiledAndApplied()
         m_Filing.AddCompany()
@@ -107,6 +108,7 @@ Public Class CompaniesHouseOfficerFilingTests
                                                         End Sub))
         Assert.Equal("AD02", seen(0))
         Assert.Contains("Filed new submission", seen(1))
+        Assert.DoesNotContain(seen, Function(x) x.StartsWith("Error"))
         Assert.Equal("Hull", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "SailAddress").Element(CompaniesHouseFilingTests.Xmlgw + "PostTown").Value)
     End Sub
 
