@@ -476,7 +476,12 @@ Public Class clsViewReport
 
             ' Process.Start returns Nothing when no new process is started, for example when
             ' an already running program takes the file. AndWait then has no effect.
-            Dim aProcess As Process = System.Diagnostics.Process.Start(pSaveAsFilename)
+            Dim aProcess As Process = Nothing
+            ' A PDF that no program here opens (Mono: "Access denied") is still written and kept.
+            Try
+                aProcess = System.Diagnostics.Process.Start(pSaveAsFilename)
+            Catch exOpen As System.ComponentModel.Win32Exception
+            End Try
 
             If Not aProcess Is Nothing Then
                 If AndWait Then

@@ -49,8 +49,9 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "PSC01*.pdf"))
     End Sub
 
-    ' The register's Confirmation Statement, after its check against Companies House, is offered as CS01 for the date
-    ' of its set-up; e-filed, the gateway accepts it and takes the made-up date, and the register the next one.
+    ' The register's Confirmation Statement, after its check against Companies House and the set-up's check and
+    ' confirm report as PDF, as the user makes it, is offered as CS01 for the date of its set-up; e-filed, the gateway
+    ' accepts it and takes the made-up date, and the register the next one.
     <Fact>
     Public Sub ConfirmationStatementIsFiledAndApplied()
         AddCompany()
@@ -61,7 +62,10 @@ Partial Public Class CompaniesHouseFilingTests
                                            f.UiAnnualReturn.InvokeOnClick()
                                            f.bt_Close.InvokeOnClick()
                                        End Sub),
-            Step_(Of frmConfirmationStatementSetup)(Sub(f) f.btn_OK.PerformClick()))
+            Step_(Of frmConfirmationStatementSetup)(Sub(f)
+                                                        f.btn_PDFCNC.PerformClick()
+                                                        f.btn_OK.PerformClick()
+                                                    End Sub))
         Assert.Equal("CS01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany().Element(Xmlgw + "MadeUpDate").Value)
