@@ -130,29 +130,20 @@ Partial Public Class CompaniesHouseFilingTests
     Public Sub PrintFormKeepsTheDetailsAndShowsTheReport()
         AddCompany()
         Dim shown As Boolean
-        ' The report path, as the start sets it, where clsViewReport loads the form's report.
-        Dim paths As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths")
-        Dim reportPath As Object = paths.GetValue("ReportPath")
-        paths.SetValue("ReportPath", IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "Reports 2015") & "/")
-        Try
-            WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
-                Step_(Of frm_CombRegister)(Sub(f)
-                                               f.ddc_PrintForm.InvokeOnClick()
-                                               f.bt_Close.InvokeOnClick()
-                                           End Sub),
-                Step_(Of frm_PrintR64_8)(Sub(f)
-                                             f.tb_VATNo.Text = "GB123456789"
-                                             f.OK_Button.PerformClick()
-                                         End Sub),
-                Step_(Of FrmViewer)(Sub(f)
-                                        shown = True
-                                        f.Close()
-                                    End Sub),
-                Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
-        Finally
-            If reportPath Is Nothing Then paths.DeleteValue("ReportPath", False) Else paths.SetValue("ReportPath", reportPath)
-            paths.Dispose()
-        End Try
+        WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.ddc_PrintForm.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frm_PrintR64_8)(Sub(f)
+                                         f.tb_VATNo.Text = "GB123456789"
+                                         f.OK_Button.PerformClick()
+                                     End Sub),
+            Step_(Of FrmViewer)(Sub(f)
+                                    shown = True
+                                    f.Close()
+                                End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
         Assert.True(shown)
         Assert.Equal("GB123456789", FirstValue("SELECT R64_8VATRegNumber FROM CLIENTSTORE"))
     End Sub

@@ -20,6 +20,7 @@ Public Class CompaniesHouseFilingTests
     Private ReadOnly m_Gateway As Process
     Private ReadOnly m_Licensed As Boolean
     Private ReadOnly m_ExePath As Object
+    Private ReadOnly m_ReportPath As Object
     Private ReadOnly m_Startup As Object
     Private ReadOnly m_Companies As String = Path.Combine(Path.GetTempPath(), "chgw-" & Guid.NewGuid().ToString("N") & ".xml")
 
@@ -48,6 +49,11 @@ Public Class CompaniesHouseFilingTests
         Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
             m_ExePath = cosec.GetValue("exepath")
             cosec.SetValue("exepath", data & "/")
+        End Using
+        ' The report path the start sets, where the confirmation statement's check and confirm report is loaded from.
+        Using paths As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths")
+            m_ReportPath = paths.GetValue("ReportPath")
+            paths.SetValue("ReportPath", reports & "/")
         End Using
         ' The Run key the start makes (Windows has it), where the poller's "run at start-up" keeps the filing checker.
         Using run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
@@ -100,6 +106,9 @@ Public Class CompaniesHouseFilingTests
         WebRequest.DefaultWebProxy = Nothing
         Using cosec As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\COSEC\\Controls")
             If m_ExePath Is Nothing Then cosec.DeleteValue("exepath", False) Else cosec.SetValue("exepath", m_ExePath)
+        End Using
+        Using paths As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths")
+            If m_ReportPath Is Nothing Then paths.DeleteValue("ReportPath", False) Else paths.SetValue("ReportPath", m_ReportPath)
         End Using
         Using run As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
             If m_Startup Is Nothing Then run.DeleteValue("KTRAYPOLLAPP", False) Else run.SetValue("KTRAYPOLLAPP", m_Startup)
