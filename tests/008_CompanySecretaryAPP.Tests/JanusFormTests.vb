@@ -396,17 +396,23 @@ Public Class JanusFormTests
     End Sub
 
     ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
-    ' client, not every field of the tasks' view.
+    ' client, not every field of the tasks' view; issue 37 item 1: so does Approaching Deadlines, a deadline's date,
+    ' client ID, client and text.
     <Fact>
-    Public Sub UnscheduledJobsPanelShowsTheJobAndItsClient()
+    Public Sub UnscheduledJobsAndDeadlinesPanelsShowTheJobAndItsClient()
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (10, 'C010', 'Beta Ltd')")
         Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, [Type], Staff, Complete, Dismissed, ClientNo) VALUES ('Prepare the accounts', 'task', 'Administrator', 0, 0, 10)")
+        Dim due As Date = Date.Today.AddDays(10)
+        Dac.ExecNonQuery("INSERT INTO Deadlines (Deadline, [Type], Staff, Complete, Dismissed, ClientNo, DeadlineDate) VALUES ('File the accounts', 'deadline', 'Administrator', 0, 0, 10, '" & due.ToString("yyyy-MM-dd") & " 00:00:00')")
         Dim main As MDIMain = ShowMain()
         Try
             main.RefreshSidePanels()
             Dim view As DataGridView = main.grd_Unassigned.Controls.OfType(Of DataGridView).First()
             Assert.Equal({"Job", "Client"}, view.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
             Assert.Equal({"Prepare the accounts", "Beta Ltd"}, {view.Rows(0).Cells(0).FormattedValue, view.Rows(0).Cells(1).FormattedValue})
+            view = main.grd_Deadlines.Controls.OfType(Of DataGridView).First()
+            Assert.Equal({"Date", "Client ID", "Client", "Deadline"}, view.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+            Assert.Equal({due.ToString("dd/MM/yyyy"), "C010", "Beta Ltd", "File the accounts"}, view.Rows(0).Cells.Cast(Of DataGridViewCell).Where(Function(c) c.Visible).Select(Function(c) CStr(c.FormattedValue)))
         Finally
             main.Dispose()
             CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing

@@ -65,16 +65,24 @@ Public Class JobsMoveTests
         Assert.Equal("Quarter return", clsServiceManager.GetServiceJobStagesForClient(movedJob).Single().Deadline)
     End Sub
 
-    ' Move (the Jobs grid): with a duplicate of the client, the job row's Move button, the duplicate chosen and the
-    ' questions answered, moves the job to the duplicate.
+    ' Move (the Jobs grid): with a duplicate of the client, the job row's Move button, the duplicate chosen (the list
+    ' shows each duplicate's ID, name, type, reg. no. and UTR: issue 37 item 3) and the questions answered, moves the
+    ' job to the duplicate.
     <Fact>
     Public Sub JobsGridMoveButtonMovesTheJobToTheDuplicate()
         Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria) VALUES ('Bookkeeping', 0)")
         clsServiceManager.AddNonLanviriaService(m_Client, "GUID-C001", "2026", clsServiceManager.GetServiceItem("Bookkeeping", False))
+        Dim shown As String() = Nothing
+        Dim pick = Sub(d As frmSimpleSelection)
+                       Dim view As DataGridView = d.grdRecord.Controls.OfType(Of DataGridView).First()
+                       shown = view.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).Concat({CStr(view.Rows(0).Cells(0).FormattedValue)}).ToArray()
+                       d.btn_Select.PerformClick()
+                   End Sub
         Using f As FrmPersonMaintain = JobsTab()
             Assert.True(f.grd_JobsAndServices.RootTable.Columns("Move").Visible)
-            JanusFormTests.CloseDialogs(Of frmSimpleSelection)(Sub() DiaryCommsJobsTests.Answering("OK", Sub() ClickButton(f, "Move")), "", Sub(d) d.btn_Select.PerformClick())
+            JanusFormTests.CloseDialogs(Of frmSimpleSelection)(Sub() DiaryCommsJobsTests.Answering("OK", Sub() ClickButton(f, "Move")), "", pick)
         End Using
+        Assert.Equal({"Client ID", "Name", "Type", "Reg. No.", "UTR", "C002"}, shown)
         Assert.Empty(clsServiceManager.GetServicesForClient(m_Client))
         Assert.Equal("Bookkeeping", clsServiceManager.GetServicesForClient(m_Duplicate).Single().Name)
     End Sub
