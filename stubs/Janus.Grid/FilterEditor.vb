@@ -109,8 +109,8 @@ Namespace Janus.Windows.FilterEditor
         End Sub
 
         Private Sub Changed()
-            RaiseEvent FilterConditionChanged(Me, EventArgs.Empty)
             If AutoApply Then ApplyFilter()
+            RaiseEvent FilterConditionChanged(Me, EventArgs.Empty)
         End Sub
     End Class
 

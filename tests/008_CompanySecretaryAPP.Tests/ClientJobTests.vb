@@ -67,8 +67,8 @@ Public Class ClientJobTests
         End Using
     End Sub
 
-    Private Function AddClient(code As String, name As String) As Long
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('" & code & "', '" & name & "', 'Other', 'ADMINISTRATOR', 'Active', 0, 0)")
+    Private Function AddClient(code As String, name As String, Optional type As String = "Other") As Long
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('" & code & "', '" & name & "', '" & type & "', 'ADMINISTRATOR', 'Active', 0, 0)")
         Dim refno As Long = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = '" & code & "'"))
         Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (" & refno & ")")
         Return refno
@@ -154,6 +154,30 @@ Public Class ClientJobTests
         End Try
         Assert.Equal({"Beta Ltd"}, Dac.ExecuteDataTable("SELECT [Name] FROM CLIENTSTORE WHERE Refno > 0", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         Assert.Equal({"Beta Ltd"}, ClientNames())
+    End Sub
+
+    ' Issue 37 item 2: Advanced in the client selection offers the filter table's fields; a filter on the client's type
+    ' and its job's name, each line added as the user adds it, leaves only the clients that match both.
+    <Fact>
+    Public Sub AdvancedFilterSelectsTheClientsOfTheTypeAndJob()
+        For Each c In {("C001", "Alpha Ltd", "Company limited by shares", "Bookkeeping"), ("C002", "Beta Ltd", "Company limited by shares", "Payroll"), ("C003", "John Smith", "Individual", "Bookkeeping")}
+            Dac.ExecNonQuery("INSERT INTO Services (ClientNo, ServiceName) VALUES (" & AddClient(c.Item1, c.Item2, c.Item3) & ", '" & c.Item4 & "')")
+        Next
+        Dim shown As List(Of String) = Nothing
+        WithDialog(Of FrmSelection)(Sub(f)
+                                        f.btn_AdvancedFilter.PerformClick()
+                                        Dim bar As FlowLayoutPanel = f.FilterEditor1.Controls.OfType(Of FlowLayoutPanel).Single()
+                                        Dim field As ComboBox = bar.Controls.OfType(Of ComboBox).First()
+                                        For Each line In {("Type", "Company limited by shares"), ("Job", "Bookkeeping")}
+                                            field.SelectedItem = field.Items.Cast(Of Janus.Windows.GridEX.GridEXColumn).Single(Function(c) c.Caption = line.Item1)
+                                            bar.Controls.OfType(Of TextBox).Single().Text = line.Item2
+                                            bar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Add").PerformClick()
+                                        Next
+                                        shown = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                        f.bt_Close.PerformClick()
+                                    End Sub,
+                                    Sub() m_List.ddc_BulkDelete.InvokeOnClick())
+        Assert.Equal({"Alpha Ltd"}, shown)
     End Sub
 
     ' J16: a client opened from the list is the first in File > History, and its button there opens it again.
