@@ -10,7 +10,7 @@ Namespace Janus.Windows.FilterEditor
     Public Class FilterEditor
         Inherits UserControl
 
-        Private ReadOnly mColumn As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 120}
+        Private ReadOnly mColumn As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 120, .DisplayMember = "Caption"}
         Private ReadOnly mOperator As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 110}
         Private ReadOnly mValue As New TextBox With {.Width = 120}
         Private ReadOnly mAdd As New Button With {.Text = "Add", .Width = 50}
