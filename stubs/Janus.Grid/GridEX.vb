@@ -566,10 +566,12 @@ Namespace Janus.Windows.GridEX
             mSuspendView += 1
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
+                ' The current row keeps its current cell's column (the view, given rows, makes their first cell current).
+                Dim column As Integer = If(View.CurrentCell Is Nothing, -1, View.CurrentCell.ColumnIndex)
                 View.RowCount = 0
                 If View.ColumnCount > 0 Then View.RowCount = ShownCount
                 If current IsNot Nothing AndAlso ShownRow(current.ViewIndex) Is current Then
-                    MoveToIndex(current.ViewIndex)
+                    MoveToIndex(current.ViewIndex, column)
                 End If
             Finally
                 mSuspendView -= 1
@@ -956,14 +958,14 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
-        Private Sub MoveToIndex(index As Integer)
+        Private Sub MoveToIndex(index As Integer, Optional column As Integer = -1)
             EnsureView()
             mOnFilterRow = False
             If index < 0 OrElse index >= ShownCount Then
                 If index < 0 Then View.CurrentCell = Nothing
                 Return
             End If
-            Dim col As Integer = If(View.CurrentCell IsNot Nothing, View.CurrentCell.ColumnIndex, -1)
+            Dim col As Integer = If(column >= 0, column, If(View.CurrentCell IsNot Nothing, View.CurrentCell.ColumnIndex, -1))
             If col < 0 OrElse col >= View.ColumnCount OrElse Not View.Columns(col).Visible Then
                 col = -1
                 For i As Integer = 0 To View.ColumnCount - 1

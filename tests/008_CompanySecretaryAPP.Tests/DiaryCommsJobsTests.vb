@@ -303,6 +303,42 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("Accounts received", clsServiceManager.GetServiceJobStagesForClient(job).Single().Deadline)
     End Sub
 
+    ''' <summary>The client's VAT job (a VAT licence in this test's database) with its default stage 'Quarter return' and
+    ''' the stage's diary task, as the register's menu adds it; its workflow form shown.</summary>
+    Private Function VatJobWorkflow() As frmServiceWorkflow
+        Dim vat As clsServiceItem = clsServiceManager.GetServiceItem("VAT", True)
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], [Number], [Product]) VALUES (-1, 5, 19)")
+        Dac.ExecNonQuery("INSERT INTO DefaultDeadline (Deadline, Service, Days, [Type], Staff, DateKey) VALUES ('Quarter return', " & vat.RefNo & ", 0, 'Job Stage', 'Administrator', 0)")
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmVAT)(Sub(d) d.btn_Save.PerformClick(), Sub() modServices.AddService(register, Nothing, vat))
+        End Using
+        Dim f As New frmServiceWorkflow With {.Service = clsServiceManager.GetServicesForClient(m_Client).Single(), .ClientID = "C001"}
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>A click on a stage's cell in the job's workflow.</summary>
+    Private Shared Sub ClickStageCell(f As frmServiceWorkflow, column As String)
+        Dim view As DataGridView = f.grd_Stages.Controls.OfType(Of DataGridView).First()
+        GridClicks.ClickCell(f.grd_Stages, 0, view.Columns(column).Index, {&H201, &H202})
+    End Sub
+
+    ' Jobs (issue 34 item 1): a click on a stage's Staff cell (as on its Days or Date cell) makes it the current cell, and
+    ' the staff member typed there is saved with the stage and its diary task.
+    <Fact>
+    Public Sub StagesStaffCellReachedByAClickIsSaved()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            ClickStageCell(f, "Staff")
+            Assert.Equal("Staff", f.grd_Stages.CurrentColumn.Key)
+            JanusFormTests.TypeInCell(f.grd_Stages, 0, "Staff", "Partner")
+            JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
+            Answering("OK", AddressOf f.btn_Save.PerformClick)
+            Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
+            Assert.Equal("Partner", stage.Staff)
+            Assert.Equal("Partner", clsServiceManager.GetMatchingTaskForJobStage(stage).Staff)
+        End Using
+    End Sub
+
     ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
     ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
     <Fact>
