@@ -207,6 +207,7 @@ Namespace Janus.Windows.GridEX
                 ' Edits not committed belong to the rows of the list that goes.
                 mNewRow = Nothing
                 mEditRow = Nothing
+                mPendingColumn = Nothing
                 Rebind()
             End Set
         End Property
@@ -703,6 +704,19 @@ Namespace Janus.Windows.GridEX
                 ShowFilterValue(column)
                 Return
             End If
+            ' What the code writes to a cell whose edit is not yet committed takes the place of the edit.
+            If Not byUser AndAlso row Is mPendingRow AndAlso column Is mPendingColumn Then mPendingColumn = Nothing
+            If byUser AndAlso Not column.ActAsSelector AndAlso Not mCommittingCell Then
+                ' CellValueChanged comes while the edit is not yet committed: the cell still holds its value from
+                ' before, GetValue gives the new one, and UpdateData (or the end of the event) commits it.
+                CommitPendingCell()
+                mPendingRow = row
+                mPendingColumn = column
+                mPendingValue = value
+                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
+                CommitPendingCell()
+                Return
+            End If
             If byUser Then
                 Dim u As New UpdatingCellEventArgs(column, GetItemValue(row, column), value)
                 RaiseEvent UpdatingCell(Me, u)
@@ -747,8 +761,29 @@ Namespace Janus.Windows.GridEX
             RefreshRow(row)
             If byUser Then
                 RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(column))
-                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
+                ' The selector's box is the row's check state, changed at once.
+                If column.ActAsSelector Then RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
             End If
+        End Sub
+
+        ''' <summary>The user's edit of a cell that CellValueChanged has told of and that is not yet committed: its row,
+        ''' column (Nothing: none) and value.</summary>
+        Private mPendingRow As GridEXRow
+        Private mPendingColumn As GridEXColumn
+        Private mPendingValue As Object
+        Private mCommittingCell As Boolean
+
+        ''' <summary>Commits the cell edit not yet committed: UpdatingCell, the value written, CellUpdated.</summary>
+        Private Sub CommitPendingCell()
+            If mPendingColumn Is Nothing Then Return
+            Dim column As GridEXColumn = mPendingColumn
+            mPendingColumn = Nothing
+            mCommittingCell = True
+            Try
+                SetItemValue(mPendingRow, column, mPendingValue, True)
+            Finally
+                mCommittingCell = False
+            End Try
         End Sub
 
         ''' <summary>Takes a write to a cell as part of its row's edit, keeping a record's value from before the edit.</summary>
@@ -1048,6 +1083,7 @@ Namespace Janus.Windows.GridEX
 
         Public Function GetValue(column As GridEXColumn) As Object
             Dim typed As Object = Nothing
+            If column IsNot Nothing AndAlso column Is mPendingColumn AndAlso mPendingRow Is CurrentRow Then Return mPendingValue
             If Typing(column, typed) Then Return typed
             Return GetItemValue(CurrentRow, column)
         End Function
@@ -1193,6 +1229,7 @@ Namespace Janus.Windows.GridEX
         ''' could not be committed.</summary>
         Public Function UpdateData() As Boolean
             If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
+            CommitPendingCell()
             If Not CommitRow() Then Return False
             ApplyView()
             RaiseEvent FilterApplied(Me, EventArgs.Empty)

@@ -339,6 +339,20 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
+    ' Jobs (issue 34 item 2): a stage ticked complete in the job's workflow is saved complete today, and its diary task with it.
+    <Fact>
+    Public Sub StageTickedCompleteIsSavedWithTodaysDate()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            ClickStageCell(f, "Complete")
+            ' The code asks whether the job is complete too: it stays open.
+            Assert.Single(Answering("No", AddressOf f.btn_Save.PerformClick))
+            Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
+            Assert.True(stage.Complete)
+            Assert.Equal(Date.Today, stage.DateComplete.Value)
+            Assert.True(clsServiceManager.GetMatchingTaskForJobStage(stage).Complete)
+        End Using
+    End Sub
+
     ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
     ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
     <Fact>
