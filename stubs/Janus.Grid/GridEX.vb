@@ -1502,13 +1502,21 @@ Namespace Janus.Windows.GridEX
             If cur IsNot Nothing AndAlso ShownRow(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
         End Sub
 
-        ''' <summary>Gives a combo column the texts of its value list (and the text shown, so that it is valid).</summary>
+        ''' <summary>Gives a combo column the texts of its value list or drop-down (and the text shown, so that it is valid).</summary>
         Private Sub SyncComboItems(index As Integer, Optional text As String = Nothing)
             Dim cc As DataGridViewComboBoxColumn = TryCast(View.Columns(index), DataGridViewComboBoxColumn)
             If cc Is Nothing Then Return
             For Each it As GridEXValueListItem In mShown(index).ValueList
                 If Not cc.Items.Contains(it.Text) Then cc.Items.Add(it.Text)
             Next
+            Dim d As GridEXDropDown = mShown(index).DropDown
+            If d IsNot Nothing AndAlso d.Columns.Count > 0 Then
+                Dim shown As String = If(d.DisplayMember <> "", d.DisplayMember, d.Columns(0).Key)
+                For Each r As GridEXRow In d.GetRows()
+                    Dim t As String = Convert.ToString(r.GetValue(shown))
+                    If Not cc.Items.Contains(t) Then cc.Items.Add(t)
+                Next
+            End If
             If text IsNot Nothing AndAlso Not cc.Items.Contains(text) Then cc.Items.Add(text)
         End Sub
 

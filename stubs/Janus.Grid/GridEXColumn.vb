@@ -156,6 +156,8 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
         Private mEditType As EditType = EditType.Default
+        ''' <summary>The grid's drop-down whose rows the column's combo offers (EditType Combo or DropDownList).</summary>
+        Public Property DropDown As GridEXDropDown
         Public Property FormatString As String = ""
         Public Property TextAlignment As TextAlignment = TextAlignment.Empty
         Public Property HeaderAlignment As TextAlignment = TextAlignment.Empty

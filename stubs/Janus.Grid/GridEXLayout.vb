@@ -4,7 +4,10 @@
 '     <Column Key="Refno" DataMember="Refno" Caption="Ref" ColumnType="Text" EditType="NoEdit" Visible="True"
 '             Width="60" ActAsSelector="False" FormatString="" ColumnSet="" ButtonStyle="NoButton" ButtonText="" />
 '     <ColumnSet Key="Tax" Caption="Tax" Visible="True" />
-'   </Table></GridEXLayout>
+'   </Table>
+'   <DropDown Key="cbo_Staff" DisplayMember="Staff" ValueMember="Staff"><Table ...><Column ... /></Table></DropDown>
+' </GridEXLayout>
+' A column's DropDown="cbo_Staff" offers in its combo the rows of the grid's drop-down of that key.
 ' A string in another form is kept and ignored: the grid's columns then come from the bound data.
 
 Imports System.Xml.Linq
@@ -38,7 +41,8 @@ Namespace Janus.Windows.GridEX
                     New XAttribute("EditType", c.EditType.ToString()), New XAttribute("Visible", c.Visible),
                     New XAttribute("Width", c.Width), New XAttribute("ActAsSelector", c.ActAsSelector),
                     New XAttribute("FormatString", c.FormatString), New XAttribute("ColumnSet", c.ColumnSetKey),
-                    New XAttribute("ButtonStyle", c.ButtonStyle.ToString()), New XAttribute("ButtonText", c.ButtonText)))
+                    New XAttribute("ButtonStyle", c.ButtonStyle.ToString()), New XAttribute("ButtonText", c.ButtonText),
+                    If(c.DropDown Is Nothing, Nothing, New XAttribute("DropDown", c.DropDown.Key))))
             Next
             For Each cs As GridEXColumnSet In table.ColumnSets
                 t.Add(New XElement("ColumnSet", New XAttribute("Key", cs.Key), New XAttribute("Caption", cs.Caption), New XAttribute("Visible", cs.Visible)))
@@ -62,6 +66,15 @@ Namespace Janus.Windows.GridEX
             If root.Name.LocalName <> "GridEXLayout" OrElse t Is Nothing Then Return False
             table.Key = CStr(t.Attribute("Key"))
             table.DataMember = CStr(t.Attribute("DataMember"))
+            Dim grid As GridEX = table.GridEX
+            If grid IsNot Nothing Then
+                For Each x As XElement In root.Elements("DropDown")
+                    Dim d As GridEXDropDown = grid.DropDowns(CStr(x.Attribute("Key")))
+                    d.DisplayMember = If(CStr(x.Attribute("DisplayMember")), "")
+                    d.ValueMember = If(CStr(x.Attribute("ValueMember")), "")
+                    d.DesignTimeLayout = New GridEXLayout With {.LayoutString = New XElement("GridEXLayout", x.Element("Table")).ToString()}
+                Next
+            End If
             Dim cols As New List(Of GridEXColumn)
             For Each x As XElement In t.Elements("Column")
                 Dim c As New GridEXColumn(CStr(x.Attribute("Key")))
@@ -76,6 +89,7 @@ Namespace Janus.Windows.GridEX
                 If x.Attribute("ColumnSet") IsNot Nothing Then c.ColumnSetKey = CStr(x.Attribute("ColumnSet"))
                 If x.Attribute("ButtonStyle") IsNot Nothing Then c.ButtonStyle = DirectCast([Enum].Parse(GetType(ButtonStyle), CStr(x.Attribute("ButtonStyle"))), ButtonStyle)
                 If x.Attribute("ButtonText") IsNot Nothing Then c.ButtonText = CStr(x.Attribute("ButtonText"))
+                If x.Attribute("DropDown") IsNot Nothing AndAlso grid IsNot Nothing Then c.DropDown = grid.DropDowns(CStr(x.Attribute("DropDown")))
                 ' The string holds no value lists: a column the table already has keeps its list.
                 Dim old As GridEXColumn = table.Columns.Find(c.Key)
                 If old IsNot Nothing AndAlso old.HasValueList Then

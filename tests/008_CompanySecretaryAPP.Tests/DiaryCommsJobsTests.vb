@@ -259,10 +259,13 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("Partner", users.Single(Function(u) u.Refno = ClsUser.SystemUser.RefNo).Grade.GradeName)
     End Sub
 
-    ' Jobs (item 13 and the practice's own jobs of item 12): a job added in Options > Jobs and Workflow gets its default
-    ' workflow in frmWorkflow; given to the client from the register's menu and started now, the job has those stages.
+    ' Jobs (item 13 and the practice's own jobs of item 12; issue 34 item 3): a job added in Options > Jobs and Workflow
+    ' gets its default workflow in frmWorkflow, two stages named, typed, timed and staffed in its grid; given to the client
+    ' from the register's menu and started now, the job has those stages.
     <Fact>
     Public Sub PracticeJobStartsWithTheStagesOfItsDefaultWorkflow()
+        Dac.ExecNonQuery("INSERT INTO SYS_USER ([CODE], [Name]) VALUES ('JS', 'Jane Smith')")
+        AssignedToItems.Refresh()
         Using jobs As New frmServices
             jobs.Show()
             ClientJobTests.WithDialog(Of frmNewService)(Sub(d)
@@ -272,6 +275,14 @@ Public Class DiaryCommsJobsTests
             ClientJobTests.WithDialog(Of frmWorkflow)(Sub(d)
                                                           d.btn_Add.PerformClick()
                                                           d.btn_Add.PerformClick()
+                                                          ' The type and the staff are picked from their cells' lists.
+                                                          For Each typed In {(0, "DeadLine", "Books received"), (0, "Days", "2"), (1, "DeadLine", "Accounts sent"),
+                                                                             (1, "Type", "Meeting"), (1, "Days", "5"), (1, "Staff", "Jane Smith")}
+                                                              JanusFormTests.TypeInCell(d.grd_Stages, typed.Item1, typed.Item2, typed.Item3)
+                                                              Dim list As ComboBox = TryCast(d.grd_Stages.Controls.OfType(Of DataGridView).First().EditingControl, ComboBox)
+                                                              If typed.Item2 = "Type" OrElse typed.Item2 = "Staff" Then list.SelectedItem = typed.Item3
+                                                              JanusFormTests.PressKey(d.grd_Stages, Keys.Enter)
+                                                          Next
                                                           d.btn_Save.PerformClick()
                                                       End Sub, Sub() jobs.btn_Edit.PerformClick())
         End Using
@@ -280,7 +291,9 @@ Public Class DiaryCommsJobsTests
                                                          Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("Bookkeeping", False)))
         End Using
         Dim job As clsService = clsServiceManager.GetServicesForClient(m_Client).Single()
-        Assert.Equal(2, clsServiceManager.GetServiceJobStagesForClient(job).Count)
+        Dim stages As List(Of clsJobStage) = clsServiceManager.GetServiceJobStagesForClient(job)
+        Assert.Equal({"Books received|Job Stage", "Accounts sent|Meeting|Jane Smith"}, stages.Select(Function(x) x.Deadline & "|" & x.Type & If(x.Staff = "Jane Smith", "|Jane Smith", "")))
+        Assert.Equal({2L, 5L}, clsServiceManager.GetDefaultJobStages(job.ServiceRefNo).Select(Function(x) x.Days))
     End Sub
 
     ' Jobs (issue 30): a stage added to the client's VAT job in the job's workflow takes the name typed in the stage grid
