@@ -207,6 +207,7 @@ Namespace Janus.Windows.GridEX
                 ' Edits not committed belong to the rows of the list that goes.
                 mNewRow = Nothing
                 mEditRow = Nothing
+                mPendingColumn = Nothing
                 Rebind()
             End Set
         End Property
@@ -566,10 +567,12 @@ Namespace Janus.Windows.GridEX
             mSuspendView += 1
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
+                ' The current row keeps its current cell's column (the view, given rows, makes their first cell current).
+                Dim column As Integer = If(View.CurrentCell Is Nothing, -1, View.CurrentCell.ColumnIndex)
                 View.RowCount = 0
                 If View.ColumnCount > 0 Then View.RowCount = ShownCount
                 If current IsNot Nothing AndAlso ShownRow(current.ViewIndex) Is current Then
-                    MoveToIndex(current.ViewIndex)
+                    MoveToIndex(current.ViewIndex, column)
                 End If
             Finally
                 mSuspendView -= 1
@@ -701,6 +704,19 @@ Namespace Janus.Windows.GridEX
                 ShowFilterValue(column)
                 Return
             End If
+            ' What the code writes to a cell whose edit is not yet committed takes the place of the edit.
+            If Not byUser AndAlso row Is mPendingRow AndAlso column Is mPendingColumn Then mPendingColumn = Nothing
+            If byUser AndAlso Not column.ActAsSelector AndAlso Not mCommittingCell Then
+                ' CellValueChanged comes while the edit is not yet committed: the cell still holds its value from
+                ' before, GetValue gives the new one, and UpdateData (or the end of the event) commits it.
+                CommitPendingCell()
+                mPendingRow = row
+                mPendingColumn = column
+                mPendingValue = value
+                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
+                CommitPendingCell()
+                Return
+            End If
             If byUser Then
                 Dim u As New UpdatingCellEventArgs(column, GetItemValue(row, column), value)
                 RaiseEvent UpdatingCell(Me, u)
@@ -745,8 +761,29 @@ Namespace Janus.Windows.GridEX
             RefreshRow(row)
             If byUser Then
                 RaiseEvent CellUpdated(Me, New ColumnActionEventArgs(column))
-                RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
+                ' The selector's box is the row's check state, changed at once.
+                If column.ActAsSelector Then RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(column))
             End If
+        End Sub
+
+        ''' <summary>The user's edit of a cell that CellValueChanged has told of and that is not yet committed: its row,
+        ''' column (Nothing: none) and value.</summary>
+        Private mPendingRow As GridEXRow
+        Private mPendingColumn As GridEXColumn
+        Private mPendingValue As Object
+        Private mCommittingCell As Boolean
+
+        ''' <summary>Commits the cell edit not yet committed: UpdatingCell, the value written, CellUpdated.</summary>
+        Private Sub CommitPendingCell()
+            If mPendingColumn Is Nothing Then Return
+            Dim column As GridEXColumn = mPendingColumn
+            mPendingColumn = Nothing
+            mCommittingCell = True
+            Try
+                SetItemValue(mPendingRow, column, mPendingValue, True)
+            Finally
+                mCommittingCell = False
+            End Try
         End Sub
 
         ''' <summary>Takes a write to a cell as part of its row's edit, keeping a record's value from before the edit.</summary>
@@ -956,14 +993,14 @@ Namespace Janus.Windows.GridEX
             End Set
         End Property
 
-        Private Sub MoveToIndex(index As Integer)
+        Private Sub MoveToIndex(index As Integer, Optional column As Integer = -1)
             EnsureView()
             mOnFilterRow = False
             If index < 0 OrElse index >= ShownCount Then
                 If index < 0 Then View.CurrentCell = Nothing
                 Return
             End If
-            Dim col As Integer = If(View.CurrentCell IsNot Nothing, View.CurrentCell.ColumnIndex, -1)
+            Dim col As Integer = If(column >= 0, column, If(View.CurrentCell IsNot Nothing, View.CurrentCell.ColumnIndex, -1))
             If col < 0 OrElse col >= View.ColumnCount OrElse Not View.Columns(col).Visible Then
                 col = -1
                 For i As Integer = 0 To View.ColumnCount - 1
@@ -1046,6 +1083,7 @@ Namespace Janus.Windows.GridEX
 
         Public Function GetValue(column As GridEXColumn) As Object
             Dim typed As Object = Nothing
+            If column IsNot Nothing AndAlso column Is mPendingColumn AndAlso mPendingRow Is CurrentRow Then Return mPendingValue
             If Typing(column, typed) Then Return typed
             Return GetItemValue(CurrentRow, column)
         End Function
@@ -1191,6 +1229,7 @@ Namespace Janus.Windows.GridEX
         ''' could not be committed.</summary>
         Public Function UpdateData() As Boolean
             If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
+            CommitPendingCell()
             If Not CommitRow() Then Return False
             ApplyView()
             RaiseEvent FilterApplied(Me, EventArgs.Empty)
@@ -1463,13 +1502,21 @@ Namespace Janus.Windows.GridEX
             If cur IsNot Nothing AndAlso ShownRow(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
         End Sub
 
-        ''' <summary>Gives a combo column the texts of its value list (and the text shown, so that it is valid).</summary>
+        ''' <summary>Gives a combo column the texts of its value list or drop-down (and the text shown, so that it is valid).</summary>
         Private Sub SyncComboItems(index As Integer, Optional text As String = Nothing)
             Dim cc As DataGridViewComboBoxColumn = TryCast(View.Columns(index), DataGridViewComboBoxColumn)
             If cc Is Nothing Then Return
             For Each it As GridEXValueListItem In mShown(index).ValueList
                 If Not cc.Items.Contains(it.Text) Then cc.Items.Add(it.Text)
             Next
+            Dim d As GridEXDropDown = mShown(index).DropDown
+            If d IsNot Nothing AndAlso d.Columns.Count > 0 Then
+                Dim shown As String = If(d.DisplayMember <> "", d.DisplayMember, d.Columns(0).Key)
+                For Each r As GridEXRow In d.GetRows()
+                    Dim t As String = Convert.ToString(r.GetValue(shown))
+                    If Not cc.Items.Contains(t) Then cc.Items.Add(t)
+                Next
+            End If
             If text IsNot Nothing AndAlso Not cc.Items.Contains(text) Then cc.Items.Add(text)
         End Sub
 

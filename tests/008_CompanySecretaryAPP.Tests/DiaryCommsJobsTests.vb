@@ -259,10 +259,13 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("Partner", users.Single(Function(u) u.Refno = ClsUser.SystemUser.RefNo).Grade.GradeName)
     End Sub
 
-    ' Jobs (item 13 and the practice's own jobs of item 12): a job added in Options > Jobs and Workflow gets its default
-    ' workflow in frmWorkflow; given to the client from the register's menu and started now, the job has those stages.
+    ' Jobs (item 13 and the practice's own jobs of item 12; issue 34 item 3): a job added in Options > Jobs and Workflow
+    ' gets its default workflow in frmWorkflow, two stages named, typed, timed and staffed in its grid; given to the client
+    ' from the register's menu and started now, the job has those stages.
     <Fact>
     Public Sub PracticeJobStartsWithTheStagesOfItsDefaultWorkflow()
+        Dac.ExecNonQuery("INSERT INTO SYS_USER ([CODE], [Name]) VALUES ('JS', 'Jane Smith')")
+        AssignedToItems.Refresh()
         Using jobs As New frmServices
             jobs.Show()
             ClientJobTests.WithDialog(Of frmNewService)(Sub(d)
@@ -272,6 +275,14 @@ Public Class DiaryCommsJobsTests
             ClientJobTests.WithDialog(Of frmWorkflow)(Sub(d)
                                                           d.btn_Add.PerformClick()
                                                           d.btn_Add.PerformClick()
+                                                          ' The type and the staff are picked from their cells' lists.
+                                                          For Each typed In {(0, "DeadLine", "Books received"), (0, "Days", "2"), (1, "DeadLine", "Accounts sent"),
+                                                                             (1, "Type", "Meeting"), (1, "Days", "5"), (1, "Staff", "Jane Smith")}
+                                                              JanusFormTests.TypeInCell(d.grd_Stages, typed.Item1, typed.Item2, typed.Item3)
+                                                              Dim list As ComboBox = TryCast(d.grd_Stages.Controls.OfType(Of DataGridView).First().EditingControl, ComboBox)
+                                                              If typed.Item2 = "Type" OrElse typed.Item2 = "Staff" Then list.SelectedItem = typed.Item3
+                                                              JanusFormTests.PressKey(d.grd_Stages, Keys.Enter)
+                                                          Next
                                                           d.btn_Save.PerformClick()
                                                       End Sub, Sub() jobs.btn_Edit.PerformClick())
         End Using
@@ -280,7 +291,9 @@ Public Class DiaryCommsJobsTests
                                                          Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("Bookkeeping", False)))
         End Using
         Dim job As clsService = clsServiceManager.GetServicesForClient(m_Client).Single()
-        Assert.Equal(2, clsServiceManager.GetServiceJobStagesForClient(job).Count)
+        Dim stages As List(Of clsJobStage) = clsServiceManager.GetServiceJobStagesForClient(job)
+        Assert.Equal({"Books received|Job Stage", "Accounts sent|Meeting|Jane Smith"}, stages.Select(Function(x) x.Deadline & "|" & x.Type & If(x.Staff = "Jane Smith", "|Jane Smith", "")))
+        Assert.Equal({2L, 5L}, clsServiceManager.GetDefaultJobStages(job.ServiceRefNo).Select(Function(x) x.Days))
     End Sub
 
     ' Jobs (issue 30): a stage added to the client's VAT job in the job's workflow takes the name typed in the stage grid
@@ -301,6 +314,56 @@ Public Class DiaryCommsJobsTests
             Answering("OK", AddressOf f.btn_Save.PerformClick)
         End Using
         Assert.Equal("Accounts received", clsServiceManager.GetServiceJobStagesForClient(job).Single().Deadline)
+    End Sub
+
+    ''' <summary>The client's VAT job (a VAT licence in this test's database) with its default stage 'Quarter return' and
+    ''' the stage's diary task, as the register's menu adds it; its workflow form shown.</summary>
+    Private Function VatJobWorkflow() As frmServiceWorkflow
+        Dim vat As clsServiceItem = clsServiceManager.GetServiceItem("VAT", True)
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], [Number], [Product]) VALUES (-1, 5, 19)")
+        Dac.ExecNonQuery("INSERT INTO DefaultDeadline (Deadline, Service, Days, [Type], Staff, DateKey) VALUES ('Quarter return', " & vat.RefNo & ", 0, 'Job Stage', 'Administrator', 0)")
+        Using register As New frm_CombRegister
+            ClientJobTests.WithDialog(Of frmVAT)(Sub(d) d.btn_Save.PerformClick(), Sub() modServices.AddService(register, Nothing, vat))
+        End Using
+        Dim f As New frmServiceWorkflow With {.Service = clsServiceManager.GetServicesForClient(m_Client).Single(), .ClientID = "C001"}
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>A click on a stage's cell in the job's workflow.</summary>
+    Private Shared Sub ClickStageCell(f As frmServiceWorkflow, column As String)
+        Dim view As DataGridView = f.grd_Stages.Controls.OfType(Of DataGridView).First()
+        GridClicks.ClickCell(f.grd_Stages, 0, view.Columns(column).Index, {&H201, &H202})
+    End Sub
+
+    ' Jobs (issue 34 item 1): a click on a stage's Staff cell (as on its Days or Date cell) makes it the current cell, and
+    ' the staff member typed there is saved with the stage and its diary task.
+    <Fact>
+    Public Sub StagesStaffCellReachedByAClickIsSaved()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            ClickStageCell(f, "Staff")
+            Assert.Equal("Staff", f.grd_Stages.CurrentColumn.Key)
+            JanusFormTests.TypeInCell(f.grd_Stages, 0, "Staff", "Partner")
+            JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
+            Answering("OK", AddressOf f.btn_Save.PerformClick)
+            Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
+            Assert.Equal("Partner", stage.Staff)
+            Assert.Equal("Partner", clsServiceManager.GetMatchingTaskForJobStage(stage).Staff)
+        End Using
+    End Sub
+
+    ' Jobs (issue 34 item 2): a stage ticked complete in the job's workflow is saved complete today, and its diary task with it.
+    <Fact>
+    Public Sub StageTickedCompleteIsSavedWithTodaysDate()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            ClickStageCell(f, "Complete")
+            ' The code asks whether the job is complete too: it stays open.
+            Assert.Single(Answering("No", AddressOf f.btn_Save.PerformClick))
+            Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
+            Assert.True(stage.Complete)
+            Assert.Equal(Date.Today, stage.DateComplete.Value)
+            Assert.True(clsServiceManager.GetMatchingTaskForJobStage(stage).Complete)
+        End Using
     End Sub
 
     ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
