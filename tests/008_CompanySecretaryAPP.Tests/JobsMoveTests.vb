@@ -108,4 +108,19 @@ Public Class JobsMoveTests
         End Try
     End Sub
 
+    ' Move with time (issue 37, item 7): a job of a client with a timesheet entry, moved from the Jobs grid to the
+    ' duplicate, takes the entry and its log with it.
+    <Fact>
+    Public Sub JobMovedWithItsTimeTakesTheTimesheetEntryAndItsLog()
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria) VALUES ('Bookkeeping', 0)")
+        clsServiceManager.AddNonLanviriaService(m_Client, "GUID-C001", "2026", clsServiceManager.GetServiceItem("Bookkeeping", False))
+        Dac.ExecNonQuery("INSERT INTO timesheetbuildup (ClientNo, clientid, staff, jobcode, totaltime) VALUES (" & m_Client & ", 'C001', 'ADMINISTRATOR', 'Bookkeeping', '01:00')")
+        Dac.ExecNonQuery("INSERT INTO timesheetbuilduplog (client_no, client_id, staff, job_code, total_time, timesheet_id) SELECT ClientNo, clientid, staff, jobcode, totaltime, refno FROM timesheetbuildup")
+        Using f As FrmPersonMaintain = JobsTab()
+            JanusFormTests.CloseDialogs(Of frmSimpleSelection)(Sub() DiaryCommsJobsTests.Answering("OK", Sub() ClickButton(f, "Move")), "", Sub(d) d.btn_Select.PerformClick())
+        End Using
+        Assert.Equal("Bookkeeping", clsServiceManager.GetServicesForClient(m_Duplicate).Single().Name)
+        Assert.Equal({m_Duplicate, m_Duplicate}, {CLng(Dac.ExecScalar("SELECT ClientNo FROM timesheetbuildup")), CLng(Dac.ExecScalar("SELECT client_no FROM timesheetbuilduplog"))})
+    End Sub
+
 End Class
