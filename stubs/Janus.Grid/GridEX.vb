@@ -337,7 +337,9 @@ Namespace Janus.Windows.GridEX
                     mBindingList.Add(b)
                 End If
                 Dim anyBound As Boolean = mRoot.Columns.Any(Function(c) Not c.MadeOnRequest AndAlso FindProp(c) IsNot Nothing)
-                If mAutoColumns OrElse Not anyBound Then
+                ' Columns of the bound fields that the code set are kept as they are, with no others.
+                Dim anySet As Boolean = mRoot.Columns.Any(Function(c) Not c.MadeOnRequest AndAlso Not c.MadeFromData AndAlso FindProp(c) IsNot Nothing)
+                If Not anySet AndAlso (mAutoColumns OrElse Not anyBound) Then
                     RetrieveStructureCore()
                     mAutoColumns = True
                 End If
@@ -433,7 +435,7 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>A column for a field of the bound rows (a check box for a Boolean field).</summary>
         Private Shared Function ColumnFor(p As PropertyDescriptor, dt As DataTable) As GridEXColumn
-            Dim c As New GridEXColumn(p.Name) With {.DataMember = p.Name, .DataType = p.PropertyType}
+            Dim c As New GridEXColumn(p.Name) With {.DataMember = p.Name, .DataType = p.PropertyType, .MadeFromData = True}
             Dim t As Type = If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)
             If t Is GetType(Boolean) Then
                 c.ColumnType = ColumnType.CheckBox

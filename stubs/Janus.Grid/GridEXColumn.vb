@@ -217,6 +217,8 @@ Namespace Janus.Windows.GridEX
 
         ''' <summary>True when the column was made because the code asked for a key the layout did not hold.</summary>
         Friend Property MadeOnRequest As Boolean
+        ''' <summary>True when the grid made the column from a field of the bound rows, not the code or a layout.</summary>
+        Friend Property MadeFromData As Boolean
         Friend Property Table As GridEXTable
         ''' <summary>The key of the column set the layout puts the column in (empty for none).</summary>
         Friend Property ColumnSetKey As String = ""

@@ -186,4 +186,22 @@ Public Class ClientJobTests
         End Try
     End Sub
 
+    ''' <summary>The shown columns' header texts of a grid, as the user sees them.</summary>
+    Private Shared Function ShownHeaders(grid As Janus.Windows.GridEX.GridEX) As String()
+        Return grid.Controls.OfType(Of DataGridView).First().Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).ToArray()
+    End Function
+
+    ' Data mining (issue 37, item 5): a new query's output shows the columns of its default fields only, not every
+    ' field of its table.
+    <Fact>
+    Public Sub DataMiningOutputShowsOnlyTheQuerysFields()
+        AddClient("C001", "Alpha Ltd")
+        Dim shown As String() = Nothing
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       shown = ShownHeaders(d.grd_Output)
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal({"Client ID", "Client Name", "Client Type"}, shown)
+    End Sub
+
 End Class
