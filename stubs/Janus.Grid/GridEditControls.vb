@@ -1,7 +1,7 @@
 ' Stand-in for the Janus Windows Forms grid edit controls (Janus.Windows.GridEX.EditControls), written from the
 ' callers in this repository: a text box, a numeric box, up-down boxes, and combos whose list is a GridEXDropDown
-' (a grid of rows, bound or filled with AddItem); the combo shows the DisplayMember text of each row and its Value is
-' the ValueMember value of the selected row.
+' (a grid of rows, bound or filled with AddItem); the combo's box shows the DisplayMember text of the selected row, its
+' open list each row's shown columns, and its Value is the ValueMember value of the selected row.
 
 Namespace Janus.Windows.GridEX.EditControls
 
@@ -206,7 +206,8 @@ Namespace Janus.Windows.GridEX.EditControls
     End Class
 
     ''' <summary>A combo whose list is a grid (DropDownList). It is bound through DataSource/DataMember, or its list is
-    ''' filled with DropDownList.AddItem; it shows each row's DisplayMember text.</summary>
+    ''' filled with DropDownList.AddItem; its box shows the selected row's DisplayMember text, its open list the rows'
+    ''' shown columns.</summary>
     <DefaultEvent("ValueChanged")>
     Public Class MultiColumnCombo
         Inherits UserControl
@@ -229,6 +230,8 @@ Namespace Janus.Windows.GridEX.EditControls
             AddHandler mBox.SelectedIndexChanged, AddressOf BoxSelectedIndexChanged
             AddHandler mBox.TextChanged, Sub(s, e) OnTextChanged(e)
             AddHandler mBox.DropDown, AddressOf BoxDropDown
+            mBox.DrawMode = DrawMode.OwnerDrawFixed
+            AddHandler mBox.DrawItem, AddressOf BoxDrawItem
             AddHandler mBox.Click, Sub(s, e) OnClick(e)
             AddHandler mBox.DoubleClick, Sub(s, e) OnDoubleClick(e)
             AddHandler mBox.GotFocus, Sub(s, e) OnGotFocus(e)
@@ -466,7 +469,31 @@ Namespace Janus.Windows.GridEX.EditControls
 
         Private Sub BoxDropDown(sender As Object, e As EventArgs)
             Fill()
+            mBox.DropDownWidth = Math.Max(mBox.Width, Math.Min(ShownColumns().Sum(Function(c) c.Width) + 4, Screen.FromControl(Me).WorkingArea.Width))
             RaiseEvent DropDown(Me, EventArgs.Empty)
+        End Sub
+
+        Private Function ShownColumns() As List(Of GridEXColumn)
+            Return mList.RootTable.Columns.Where(Function(c) c.Shown).ToList()
+        End Function
+
+        ''' <summary>The box shows the row's DisplayMember text; a row of the open list shows the list's shown columns,
+        ''' each at its width.</summary>
+        Private Sub BoxDrawItem(sender As Object, e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index < 0 OrElse e.Index >= mBox.Items.Count Then Return
+            Dim cols As List(Of GridEXColumn) = ShownColumns()
+            Dim r As GridEXRow = mList.GetRow(e.Index)
+            If (e.State And DrawItemState.ComboBoxEdit) <> 0 OrElse cols.Count = 0 OrElse r Is Nothing Then
+                TextRenderer.DrawText(e.Graphics, CStr(mBox.Items(e.Index)), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis)
+                Return
+            End If
+            Dim x As Integer = e.Bounds.Left
+            For Each c As GridEXColumn In cols
+                Dim cell As New Rectangle(x, e.Bounds.Top, c.Width, e.Bounds.Height)
+                TextRenderer.DrawText(e.Graphics, c.FormatValue(r.GetValue(c)), e.Font, cell, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis)
+                x += c.Width
+            Next
         End Sub
 
         Private Sub BoxSelectedIndexChanged(sender As Object, e As EventArgs)

@@ -204,4 +204,23 @@ Public Class ClientJobTests
         Assert.Equal({"Client ID", "Client Name", "Client Type"}, shown)
     End Sub
 
+    ' E-mail to several clients (issue 37, item 6): the data-mining output e-mailed opens the communicator with a
+    ' client list whose rows show each client's ID and name.
+    <Fact>
+    Public Sub EmailToTheMinedClientsListsEachClientsIdAndName()
+        AddClient("C001", "Alpha Ltd")
+        AddClient("C002", "Beta Ltd")
+        Dim rows As String() = Nothing
+        Dim listRows = Sub(c As frmCommunicationsCommunicator)
+                           Dim cols = c.cbo_ClientIDs.DropDownList.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Where(Function(x) x.Visible).ToList()
+                           rows = c.cbo_ClientIDs.DropDownList.GetRows().Select(Function(r) String.Join(" ", cols.Select(Function(x) r.GetValue(x)))).ToArray()
+                           c.Close()
+                       End Sub
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       WithDialog(listRows, Sub() d.ddcEmail.InvokeOnClick())
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal({"C001 Alpha Ltd", "C002 Beta Ltd"}, rows)
+    End Sub
+
 End Class
