@@ -210,4 +210,41 @@ Public Class ClientJobTests
         End Try
     End Sub
 
+    ''' <summary>The shown columns' header texts of a grid, as the user sees them.</summary>
+    Private Shared Function ShownHeaders(grid As Janus.Windows.GridEX.GridEX) As String()
+        Return grid.Controls.OfType(Of DataGridView).First().Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).ToArray()
+    End Function
+
+    ' Data mining (issue 37, item 5): a new query's output shows the columns of its default fields only, not every
+    ' field of its table.
+    <Fact>
+    Public Sub DataMiningOutputShowsOnlyTheQuerysFields()
+        AddClient("C001", "Alpha Ltd")
+        Dim shown As String() = Nothing
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       shown = ShownHeaders(d.grd_Output)
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal({"Client ID", "Client Name", "Client Type"}, shown)
+    End Sub
+
+    ' E-mail to several clients (issue 37, item 6): the data-mining output e-mailed opens the communicator with a
+    ' client list whose rows show each client's ID and name.
+    <Fact>
+    Public Sub EmailToTheMinedClientsListsEachClientsIdAndName()
+        AddClient("C001", "Alpha Ltd")
+        AddClient("C002", "Beta Ltd")
+        Dim rows As String() = Nothing
+        Dim listRows = Sub(c As frmCommunicationsCommunicator)
+                           Dim cols = c.cbo_ClientIDs.DropDownList.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Where(Function(x) x.Visible).ToList()
+                           rows = c.cbo_ClientIDs.DropDownList.GetRows().Select(Function(r) String.Join(" ", cols.Select(Function(x) r.GetValue(x)))).ToArray()
+                           c.Close()
+                       End Sub
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       WithDialog(listRows, Sub() d.ddcEmail.InvokeOnClick())
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal({"C001 Alpha Ltd", "C002 Beta Ltd"}, rows)
+    End Sub
+
 End Class
