@@ -688,9 +688,11 @@ Namespace Janus.Windows.GridEX
             Return column.DefaultValue
         End Function
 
-        ''' <summary>False for a child table's column in a parent row: it is no field of that row.</summary>
+        ''' <summary>False for a child table's column in a parent row: it is no field of that row; nor, in a child row of a
+        ''' table read from a layout, for a root column whose key that table lacks.</summary>
         Private Function Holds(row As GridEXRow, column As GridEXColumn) As Boolean
-            Return row.ParentRow IsNot Nothing OrElse column.Table Is mRoot OrElse column.Table Is Nothing
+            If row.ParentRow IsNot Nothing Then Return column.Table IsNot mRoot OrElse Not mRoot.ChildTables(0).FromLayout OrElse mRoot.ChildTables(0).Columns.Find(column.Key) IsNot Nothing
+            Return column.Table Is mRoot OrElse column.Table Is Nothing
         End Function
 
         ''' <summary>Writes a value to a row: to the bound field of its item, or to the unbound column.</summary>

@@ -5,6 +5,7 @@
 '             Width="60" ActAsSelector="False" FormatString="" ColumnSet="" ButtonStyle="NoButton" ButtonText="" />
 '     <ColumnSet Key="Tax" Caption="Tax" Visible="True" />
 '   </Table></GridEXLayout>
+' A Table element may hold the Table elements of its child tables (Key and DataMember name the relation).
 ' A string in another form is kept and ignored: the grid's columns then come from the bound data.
 
 Imports System.Xml.Linq
@@ -60,6 +61,12 @@ Namespace Janus.Windows.GridEX
             End Try
             Dim t As XElement = root.Element("Table")
             If root.Name.LocalName <> "GridEXLayout" OrElse t Is Nothing Then Return False
+            ReadTable(t, table)
+            Return True
+        End Function
+
+        ''' <summary>Fills a table, and the child tables that its element holds, from a Table element.</summary>
+        Private Shared Sub ReadTable(t As XElement, table As GridEXTable)
             table.Key = CStr(t.Attribute("Key"))
             table.DataMember = CStr(t.Attribute("DataMember"))
             Dim cols As New List(Of GridEXColumn)
@@ -95,8 +102,15 @@ Namespace Janus.Windows.GridEX
                 Dim c As GridEXColumn = table.Columns.Find(CStr(x.Attribute("Column")))
                 If c IsNot Nothing Then table.SortKeys.Add(c, DirectCast([Enum].Parse(GetType(SortOrder), CStr(x.Attribute("SortOrder"))), SortOrder))
             Next
-            Return True
-        End Function
+            If t.Elements("Table").Any() Then
+                table.ChildTables.Clear()
+                For Each x As XElement In t.Elements("Table")
+                    Dim child As New GridEXTable With {.FromLayout = True}
+                    table.ChildTables.Add(child)
+                    ReadTable(x, child)
+                Next
+            End If
+        End Sub
     End Class
 
     Public Class GridEXLayoutCollection

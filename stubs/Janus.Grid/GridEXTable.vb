@@ -32,6 +32,8 @@ Namespace Janus.Windows.GridEX
         Friend Property ParentTable As GridEXTable
         ''' <summary>True for a child table made from the bound data's relations.</summary>
         Friend Property MadeFromData As Boolean
+        ''' <summary>True for a child table read from a layout: its rows hold only the columns it names.</summary>
+        Friend Property FromLayout As Boolean
         Friend Property Owner As GridEX
 
         Public ReadOnly Property GridEX As GridEX

@@ -298,6 +298,37 @@ Public Class RegisterJobTests
         f.rbtn_Add.InvokeOnClick()
     End Sub
 
+    ' Distribution groups (issue 36 item 3): on the register's Distribution Groups tab a group and a sub-group of
+    ' another group, opened under it, are ticked by name; saved, the client is in both, and ticked there again.
+    <Fact>
+    Public Sub GroupAndSubGroupTickedOnTheRegisterAreSaved()
+        Dac.ExecNonQuery("INSERT INTO TemplateLetter (GroupName) VALUES ('Christmas Card List')")
+        Dac.ExecNonQuery("INSERT INTO TemplateLetter (GroupName) VALUES ('Newsletter')")
+        Dac.ExecNonQuery("INSERT INTO TemplateLetter (GroupName, sub_group_refno) SELECT 'Quarterly Newsletter', Refno FROM TemplateLetter WHERE GroupName = 'Newsletter'")
+        Dim shown As List(Of String) = Nothing
+        Dim ticked As Func(Of Janus.Windows.GridEX.GridEX, List(Of String)) = Function(g) g.GetRows().Concat(g.GetRows().SelectMany(Function(r) r.GetChildRows())).Where(Function(r) CBool(r.Cells("checkedsubgroup").Value)).Select(Function(r) CStr(r.Cells("GroupName").Value)).ToList()
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                                  f.UITabDetails.SelectedTab = f.UiTabPage3
+                                                  Application.DoEvents()
+                                                  Dim grid As Janus.Windows.GridEX.GridEX = f.grdGroupsAndSubGroups
+                                                  Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
+                                                  Dim tick As Integer = view.Columns("checkedsubgroup").Index
+                                                  GridClicks.ClickCell(grid, 0, tick, {&H201, &H202})
+                                                  GridClicks.ClickCell(grid, 1, -1, {&H201, &H202})
+                                                  GridClicks.ClickCell(grid, 2, tick, {&H201, &H202})
+                                                  f.rbtn_Save.InvokeOnClick()
+                                                  f.Close()
+                                              End Sub)
+        Dim steps As New List(Of DialogStep) From {InForm(Of frm_CombRegister)(Sub(f)
+                                                                                   shown = ticked(f.grdGroupsAndSubGroups)
+                                                                                   f.Close()
+                                                                               End Sub)}
+        m_List.RefreshData(False, False)
+        Driving(Replies(), Sub() GridClicks.ClickCell(m_List.dg_Clients, 0, 0, {&H201, &H202, &H203, &H202}), steps.ToArray())
+        Assert.Equal({"Christmas Card List", "Quarterly Newsletter"}, Dac.ExecuteDataTable("SELECT t.GroupName FROM Groups g INNER JOIN TemplateLetter t ON g.GroupRefno = t.Refno ORDER BY t.GroupName", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Equal({"Christmas Card List", "Newsletter", "Quarterly Newsletter"}, shown)
+    End Sub
+
     ' Shares: ordinary shares allotted to a shareholder added through the register show on the holder's Shares tab.
     <Fact>
     Public Sub AllotmentShowsOnTheHolder()
