@@ -45,6 +45,32 @@ Public Class RegisterShareholderAndOfficerTests
         Assert.Equal("LLP", Dac.ExecuteDataTable("SELECT CosecType FROM ClientStore WHERE NAME = 'EXAMPLE PARTNERS LLP'", Nothing).Rows(0)(0))
     End Sub
 
+    ' A person's roles (issue 36 item 2): a director of one company, taken on as the shareholder of another, opened
+    ' from the client list shows each role by its name with its company.
+    <Fact>
+    Public Sub PersonsRolesShowByNameWithTheirCompanies()
+        Dim roles As List(Of String) = Nothing
+        m_Register.AddCompany("ALPHA TRADING LIMITED", Sub(f)
+                                                           RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                                           f.rbtn_Add.InvokeOnClick()
+                                                       End Sub, RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps(1) = RegisterJobTests.InForm(Of FrmSelection)(Sub(f)
+                                                                 Dim holder As Integer = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value).ToUpper()).ToList().FindIndex(Function(n) n.Contains("SMITH"))
+                                                                 GridClicks.ClickCell(f.GRDSelection, holder, 0, {&H201, &H202})
+                                                                 f.bt_Select.PerformClick()
+                                                             End Sub)
+        m_Register.AddCompany("BETA HOLDINGS LIMITED", AddressOf RegisterJobTests.AddShareholder, steps.ToArray())
+        m_Register.m_List.RefreshData(False, False)
+        Dim person As Integer = m_Register.m_List.dg_Clients.GetRows().ToList().FindIndex(Function(r) CStr(r.Cells("Name").Value).ToUpper().Contains("SMITH"))
+        RegisterJobTests.Driving(RegisterJobTests.Replies(), Sub() GridClicks.ClickCell(m_Register.m_List.dg_Clients, person, 0, {&H201, &H202, &H203, &H202}),
+            RegisterJobTests.InForm(Of FrmPersonMaintain)(Sub(f)
+                                                              roles = f.GrdAllRoles.GetRows().Select(Function(r) r.Cells("Client").Text & ": " & r.Cells("OfficerType").Text).ToList()
+                                                              f.btn_Close.InvokeOnClick()
+                                                          End Sub))
+        Assert.Equal({"ALPHA TRADING LIMITED: Director", "BETA HOLDINGS LIMITED: Shareholder"}, roles.OrderBy(Function(r) r))
+    End Sub
+
     ' Corporate PSC registered in England and Wales: with its eight-figure number, the PSC added on the register's
     ' PSCs tab is saved and its form closes with Close (the place was taken for the number).
     <Fact>
