@@ -55,6 +55,32 @@ Public Class JanusRegisterTests
         Assert.Equal({"Mr John Smith"}, meeting.AppointedOfficers.Select(Function(o) o.OfficerName))
     End Sub
 
+    ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
+    ' double-click on it cancels it with a note, which the list then shows.
+    <Fact>
+    Public Sub CertificateIsCancelledFromTheList()
+        Dim shown As String() = Nothing
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps.Add(RegisterJobTests.InForm(Of frmShareCertificateInfo)(Sub(f)
+                                                                           f.lbl_TemplatePath.Text = Path.Combine(System_InfoBLL.ShareCertificateTemplatePath, "LANVIRIA SHARE CERT.docx")
+                                                                           f.OK_Button.PerformClick()
+                                                                       End Sub))
+        m_Minutes.AddOnDocumentsTab(AddressOf RegisterJobTests.AddShareholder, Function(f) f.tp_Share_Certs, Function(f) f.grdShareCertificates, steps,
+                                    Sub(f)
+                                        GridClicks.ClickCell(f.grdShareCertificates, 0, 0, {&H201, &H202, &H203, &H202})
+                                        Dim row As Janus.Windows.GridEX.GridEXRow = f.grdShareCertificates.GetRow(0)
+                                        Dim view As DataGridView = f.grdShareCertificates.Controls.OfType(Of DataGridView).First()
+                                        shown = {String.Join("|", view.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText)),
+                                                 String.Join("|", {"certificateno", "membername", "noofshares", "sharedetail", "notes"}.Select(Function(k) row.Cells(k).Text)), CStr(row.Cells("cancelled").Value)}
+                                    End Sub,
+                                    {RegisterJobTests.InForm(Of frmShareCertificateAmend)(Sub(f)
+                                                                                              f.ckb_Cancelled.Checked = True
+                                                                                              f.rtb_Notes.Text = "Lost in the post"
+                                                                                              f.OK_Button.PerformClick()
+                                                                                          End Sub)})
+        Assert.Equal({"No.|Date|Member|Shares|Share class|Cancelled|Notes|Document", "1|Mr John Smith|60|Ordinary|Lost in the post", "True"}, shown)
+    End Sub
+
     ' Share certificates: shares allotted on a day picked today are on the holder's certificate.
     <Fact>
     Public Sub CertificateHoldsTheSharesAllottedToday()

@@ -62,9 +62,10 @@ Public Class RegisterMinutesTests
     ''' Adds a company as RegisterJobTests does, whose register runs its first steps, then Add on a tab of the Documents
     ''' ribbon tab, whose document the steps save with the password Secret123 (the zip program in the program's folder);
     ''' waits for the register's worker that opens the document made, while the harness answers its message (no program
-    ''' opens a .docx here). Gives the rows of the tab's grid.
+    ''' opens a .docx here). Gives the rows of the tab's grid; then the register runs the last step given (with the
+    ''' dialog steps that follow the document's).
     ''' </summary>
-    Friend Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep)) As Integer
+    Friend Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep), Optional last As Action(Of frm_CombRegister) = Nothing, Optional lastSteps As RegisterJobTests.DialogStep() = Nothing) As Integer
         Dim listed As Integer
         steps.Add(RegisterJobTests.InForm(Of frmPDFExport)(Sub(f)
                                                                 f.chk_Secure.Checked = True
@@ -72,6 +73,7 @@ Public Class RegisterMinutesTests
                                                                 f.tb_ConfirmPassword.Text = "Secret123"
                                                                 f.OK_Button.PerformClick()
                                                             End Sub))
+        If lastSteps IsNot Nothing Then steps.AddRange(lastSteps)
         TimesheetBillingReportTests.WithZipProgram(Sub() m_Register.AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
                                                                                                                first(f)
                                                                                                                f.rib_CombReg.SelectedTab = f.rtab_MainComms
@@ -82,6 +84,7 @@ Public Class RegisterMinutesTests
                                                                                                                    Application.DoEvents()
                                                                                                                Loop
                                                                                                                listed = grid(f).RowCount
+                                                                                                               If last IsNot Nothing Then last(f)
                                                                                                            End Sub, steps.ToArray()))
         Return listed
     End Function
