@@ -537,8 +537,12 @@ Namespace Janus.Windows.GridEX.EditControls
                 mChecks.Items.Add(DisplayText(r), r.IsChecked)
             Next
             mListing = False
+            ' The list keeps the combo's font, so its rows have the height it is sized by (Mono gave it the drop-down's larger font).
+            mChecks.Font = Font
             mPopup.Items(0).Size = New Size(Width, Math.Min(Math.Max(mChecks.Items.Count, 1), 10) * mChecks.ItemHeight + 6)
             mPopup.Show(Me, New Point(0, Height))
+            ' Mono lays the list below its place in the drop-down, which then showed blank: the list is put in its place.
+            mChecks.Bounds = mPopup.Items(0).Bounds
         End Sub
 
         Private Sub ChecksItemCheck(sender As Object, e As ItemCheckEventArgs)

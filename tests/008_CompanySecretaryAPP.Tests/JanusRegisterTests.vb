@@ -55,6 +55,40 @@ Public Class JanusRegisterTests
         Assert.Equal({"Mr John Smith"}, meeting.AppointedOfficers.Select(Function(o) o.OfficerName))
     End Sub
 
+    ' Board minutes (issue 36 item 4): two directors ticked in the officers' checked combo, whose list opens in its
+    ' drop-down with both rows in view, are both present in the minutes written.
+    <Fact>
+    Public Sub MinutesListBothTickedOfficersAsPresent()
+        Dim inView As Boolean
+        Dim steps As New List(Of RegisterJobTests.DialogStep)
+        steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
+        steps.AddRange(RegisterJobTests.NewPerson("Jane", "Doe", AddressOf RegisterJobTests.Director))
+        steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
+                                                                       f.txtSubject.Text = "Board meeting"
+                                                                       f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
+                                                                       Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
+                                                                       Dim second As Drawing.Rectangle = checks.GetItemRectangle(1)
+                                                                       second.Offset(checks.Location)
+                                                                       inView = second.Top >= 0 AndAlso second.Bottom <= checks.Parent.ClientSize.Height
+                                                                       checks.SetItemChecked(0, True)
+                                                                       checks.SetItemChecked(1, True)
+                                                                       DirectCast(checks.Parent, ToolStripDropDown).Close()
+                                                                       f.cboChairman.SelectedIndex = 0
+                                                                       f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
+                                                                       f.lblTemplate.Text = f.TemplateFilePath
+                                                                       f.btnContinue.PerformClick()
+                                                                   End Sub))
+        steps.Add(RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick()))
+        m_Minutes.AddOnDocumentsTab(Sub(f)
+                                        RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                        f.rbtn_Add.InvokeOnClick()
+                                        f.rbtn_Add.InvokeOnClick()
+                                    End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps)
+        Assert.True(inView)
+        Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT location_of_document FROM Minutes_log", Nothing).Rows(0)(0)), "Secret123")
+        Assert.Contains("Present:Mr John Smith (Director)Mr Jane Doe (Director)", text)
+    End Sub
+
     ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
     ' double-click on it cancels it with a note, which the list then shows.
     <Fact>
