@@ -8,6 +8,7 @@
 '   <DropDown Key="cbo_Staff" DisplayMember="Staff" ValueMember="Staff"><Table ...><Column ... /></Table></DropDown>
 ' </GridEXLayout>
 ' A column's DropDown="cbo_Staff" offers in its combo the rows of the grid's drop-down of that key.
+' A Table element may hold the Table elements of its child tables (Key and DataMember name the relation).
 ' A string in another form is kept and ignored: the grid's columns then come from the bound data.
 
 Imports System.Xml.Linq
@@ -64,8 +65,6 @@ Namespace Janus.Windows.GridEX
             End Try
             Dim t As XElement = root.Element("Table")
             If root.Name.LocalName <> "GridEXLayout" OrElse t Is Nothing Then Return False
-            table.Key = CStr(t.Attribute("Key"))
-            table.DataMember = CStr(t.Attribute("DataMember"))
             Dim grid As GridEX = table.GridEX
             If grid IsNot Nothing Then
                 For Each x As XElement In root.Elements("DropDown")
@@ -75,6 +74,15 @@ Namespace Janus.Windows.GridEX
                     d.DesignTimeLayout = New GridEXLayout With {.LayoutString = New XElement("GridEXLayout", x.Element("Table")).ToString()}
                 Next
             End If
+            ReadTable(t, table)
+            Return True
+        End Function
+
+        ''' <summary>Fills a table, and the child tables that its element holds, from a Table element.</summary>
+        Private Shared Sub ReadTable(t As XElement, table As GridEXTable)
+            table.Key = CStr(t.Attribute("Key"))
+            table.DataMember = CStr(t.Attribute("DataMember"))
+            Dim grid As GridEX = table.GridEX
             Dim cols As New List(Of GridEXColumn)
             For Each x As XElement In t.Elements("Column")
                 Dim c As New GridEXColumn(CStr(x.Attribute("Key")))
@@ -109,8 +117,15 @@ Namespace Janus.Windows.GridEX
                 Dim c As GridEXColumn = table.Columns.Find(CStr(x.Attribute("Column")))
                 If c IsNot Nothing Then table.SortKeys.Add(c, DirectCast([Enum].Parse(GetType(SortOrder), CStr(x.Attribute("SortOrder"))), SortOrder))
             Next
-            Return True
-        End Function
+            If t.Elements("Table").Any() Then
+                table.ChildTables.Clear()
+                For Each x As XElement In t.Elements("Table")
+                    Dim child As New GridEXTable With {.FromLayout = True}
+                    table.ChildTables.Add(child)
+                    ReadTable(x, child)
+                Next
+            End If
+        End Sub
     End Class
 
     Public Class GridEXLayoutCollection

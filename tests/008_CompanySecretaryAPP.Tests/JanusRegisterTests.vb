@@ -55,6 +55,66 @@ Public Class JanusRegisterTests
         Assert.Equal({"Mr John Smith"}, meeting.AppointedOfficers.Select(Function(o) o.OfficerName))
     End Sub
 
+    ' Board minutes (issue 36 item 4): two directors ticked in the officers' checked combo, whose list opens in its
+    ' drop-down with both rows in view, are both present in the minutes written.
+    <Fact>
+    Public Sub MinutesListBothTickedOfficersAsPresent()
+        Dim inView As Boolean
+        Dim steps As New List(Of RegisterJobTests.DialogStep)
+        steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
+        steps.AddRange(RegisterJobTests.NewPerson("Jane", "Doe", AddressOf RegisterJobTests.Director))
+        steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
+                                                                       f.txtSubject.Text = "Board meeting"
+                                                                       f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
+                                                                       Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
+                                                                       Dim second As Drawing.Rectangle = checks.GetItemRectangle(1)
+                                                                       second.Offset(checks.Location)
+                                                                       inView = second.Top >= 0 AndAlso second.Bottom <= checks.Parent.ClientSize.Height
+                                                                       checks.SetItemChecked(0, True)
+                                                                       checks.SetItemChecked(1, True)
+                                                                       DirectCast(checks.Parent, ToolStripDropDown).Close()
+                                                                       f.cboChairman.SelectedIndex = 0
+                                                                       f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
+                                                                       f.lblTemplate.Text = f.TemplateFilePath
+                                                                       f.btnContinue.PerformClick()
+                                                                   End Sub))
+        steps.Add(RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick()))
+        m_Minutes.AddOnDocumentsTab(Sub(f)
+                                        RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                        f.rbtn_Add.InvokeOnClick()
+                                        f.rbtn_Add.InvokeOnClick()
+                                    End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps)
+        Assert.True(inView)
+        Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT location_of_document FROM Minutes_log", Nothing).Rows(0)(0)), "Secret123")
+        Assert.Contains("Present:Mr John Smith (Director)Mr Jane Doe (Director)", text)
+    End Sub
+
+    ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
+    ' double-click on it cancels it with a note, which the list then shows.
+    <Fact>
+    Public Sub CertificateIsCancelledFromTheList()
+        Dim shown As String() = Nothing
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps.Add(RegisterJobTests.InForm(Of frmShareCertificateInfo)(Sub(f)
+                                                                           f.lbl_TemplatePath.Text = Path.Combine(System_InfoBLL.ShareCertificateTemplatePath, "LANVIRIA SHARE CERT.docx")
+                                                                           f.OK_Button.PerformClick()
+                                                                       End Sub))
+        m_Minutes.AddOnDocumentsTab(AddressOf RegisterJobTests.AddShareholder, Function(f) f.tp_Share_Certs, Function(f) f.grdShareCertificates, steps,
+                                    Sub(f)
+                                        GridClicks.ClickCell(f.grdShareCertificates, 0, 0, {&H201, &H202, &H203, &H202})
+                                        Dim row As Janus.Windows.GridEX.GridEXRow = f.grdShareCertificates.GetRow(0)
+                                        Dim view As DataGridView = f.grdShareCertificates.Controls.OfType(Of DataGridView).First()
+                                        shown = {String.Join("|", view.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText)),
+                                                 String.Join("|", {"certificateno", "membername", "noofshares", "sharedetail", "notes"}.Select(Function(k) row.Cells(k).Text)), CStr(row.Cells("cancelled").Value)}
+                                    End Sub,
+                                    {RegisterJobTests.InForm(Of frmShareCertificateAmend)(Sub(f)
+                                                                                              f.ckb_Cancelled.Checked = True
+                                                                                              f.rtb_Notes.Text = "Lost in the post"
+                                                                                              f.OK_Button.PerformClick()
+                                                                                          End Sub)})
+        Assert.Equal({"No.|Date|Member|Shares|Share class|Cancelled|Notes|Document", "1|Mr John Smith|60|Ordinary|Lost in the post", "True"}, shown)
+    End Sub
+
     ' Share certificates: shares allotted on a day picked today are on the holder's certificate.
     <Fact>
     Public Sub CertificateHoldsTheSharesAllottedToday()
