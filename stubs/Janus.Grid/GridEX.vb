@@ -1614,13 +1614,15 @@ Namespace Janus.Windows.GridEX
                             e.Value = Nothing
                         End Try
                     Else
-                        e.Value = Nothing
+                        e.Value = NoImage ' (Mono's image cell draws a cross for Nothing; the control shows no image)
                     End If
                 Case Else
                     e.Value = If(cell IsNot Nothing AndAlso cell.ShownText IsNot Nothing, cell.ShownText, c.FormatValue(v))
                     If TypeOf View.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then SyncComboItems(e.ColumnIndex, CStr(e.Value))
             End Select
         End Sub
+
+        Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Friend Sub ViewCellValuePushed(e As DataGridViewCellValueEventArgs)
             Dim r As GridEXRow = ShownRow(e.RowIndex)

@@ -212,7 +212,10 @@ Public Class JanusFormTests
             ' A click on the job's row header opens its Subs rows; then its Complete box is ticked, the stages
             ' completed (Yes) and no period end taken.
             GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
-            Dim complete As Integer = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First().Columns("sComplete").Index
+            Dim view As DataGridView = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First()
+            Assert.Equal({"ICON", "ServiceName", "Year", "periodend", "Launch", "sStartDate", "sComplete", "sDateComplete"},
+                         view.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Select(Function(c) c.Name))
+            Dim complete As Integer = view.Columns("sComplete").Index
             Dim tick = Sub() Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grd_JobsAndServices, 1, complete, {&H201, &H202}), "MessageBox"))
             Assert.Equal(1, CloseDialogs(Of frmCoSecFilingDialog)(tick, "", Sub(d) d.btnYes.PerformClick()))
             Dim job As DataRow = DirectCast(f.grd_JobsAndServices.DataSource, DataSet).Tables("Subs").Rows.Find(3)
