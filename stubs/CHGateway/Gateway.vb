@@ -113,7 +113,7 @@ Public Module Gateway
                 If company Is Nothing Then Return Reply(messageClass, "error", transactionID, Nothing, GovTalkError("9999", "business", "Company not found", "CompanyNumber"))
                 Return Reply(messageClass, "response", transactionID, Companies.CompanyDetails(company))
             Case "CompanyDataRequest"
-                Dim company As XElement = Companies.Find(CStr(payload.Element(Xmlgw + "CompanyNumber")))
+                Dim company As XElement = Companies.Find(Register.Sent(CStr(payload.Element(Xmlgw + "CompanyNumber")), CStr(payload.Element(Xmlgw + "CompanyType"))))
                 If company Is Nothing OrElse Not Companies.AuthenticationCodeFits(company, CStr(payload.Element(Xmlgw + "CompanyAuthenticationCode"))) Then
                     Return Reply(messageClass, "error", transactionID, Nothing, GovTalkError("9999", "business", "Company number or authentication code not recognised", "CompanyAuthenticationCode"))
                 End If

@@ -35,6 +35,15 @@ Public Class Register
         Return If(number.All(AddressOf Char.IsDigit), number.PadLeft(8, "0"c), number)
     End Function
 
+    ''' <summary>
+    ''' A company number as the program sends it: the number, after the prefix its CompanyType gives (the digits padded
+    ''' to eight characters with it); EW, or no type, is the number alone.
+    ''' </summary>
+    Public Shared Function Sent(ByVal number As String, ByVal companyType As String) As String
+        If String.IsNullOrEmpty(companyType) OrElse companyType = "EW" Then Return number
+        Return companyType & If(number, "").Trim().PadLeft(8 - companyType.Length, "0"c)
+    End Function
+
     Public Function Find(ByVal number As String) As XElement
         Return m_Doc.Root.Elements("Company").FirstOrDefault(Function(c) Key(Data(c).Element(Xmlgw + "CompanyNumber").Value) = Key(number))
     End Function
@@ -149,7 +158,7 @@ Public Class Register
         If Submissions(presenter).Any(Function(s) CStr(s.Attribute("Number")) = number) Then Return "Submission number " & number & " has already been used"
 
         Dim form As XElement = submission.Element(Header + "Form").Elements().First()
-        Dim companyNumber As String = CStr(formHeader.Element(Header + "CompanyNumber"))
+        Dim companyNumber As String = Sent(CStr(formHeader.Element(Header + "CompanyNumber")), CStr(formHeader.Element(Header + "CompanyType")))
         Dim record As New XElement("Submission",
             New XAttribute("Number", number), New XAttribute("Presenter", presenter), New XAttribute("Company", Key(companyNumber)),
             New XAttribute("Form", form.Name.LocalName), New XAttribute("Received", Now.ToString("s")),

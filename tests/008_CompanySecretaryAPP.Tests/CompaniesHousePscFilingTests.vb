@@ -57,7 +57,16 @@ Partial Public Class CompaniesHouseFilingTests
         AddCompany()
         ' As Companies House holds it, so that the check before the statement finds the accounts date the same.
         Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #04/30/2025#")
-        Dim seen As List(Of String) = FileUnderPscRules(
+        Dim seen As List(Of String) = FileConfirmationStatement()
+        Assert.Equal("CS01", seen(0))
+        Assert.Contains("Filed new submission", seen(1))
+        Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany().Element(Xmlgw + "MadeUpDate").Value)
+        Assert.Equal(Date.Today.AddYears(1), CDate(FirstValue("SELECT Next_AR_MadeUpTo FROM CLIENTSTORE")))
+    End Sub
+
+    ''' <summary>Files the register's Confirmation Statement as the user sets it up, with its check and confirm report as PDF.</summary>
+    Private Function FileConfirmationStatement() As List(Of String)
+        Return FileUnderPscRules(
             Step_(Of frm_CombRegister)(Sub(f)
                                            f.UiAnnualReturn.InvokeOnClick()
                                            f.bt_Close.InvokeOnClick()
@@ -66,10 +75,17 @@ Partial Public Class CompaniesHouseFilingTests
                                                         f.btn_PDFCNC.PerformClick()
                                                         f.btn_OK.PerformClick()
                                                     End Sub))
+    End Function
+
+    ' Issue 35: an LLP's confirmation statement, its number sent as its digits with the prefix as the company's type,
+    ' is accepted by the gateway, which takes the made-up date.
+    <Fact>
+    Public Sub LlpConfirmationStatementIsFiledAndApplied()
+        AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #03/31/2025#")
+        Dim seen As List(Of String) = FileConfirmationStatement()
         Assert.Equal("CS01", seen(0))
-        Assert.Contains("Filed new submission", seen(1))
-        Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany().Element(Xmlgw + "MadeUpDate").Value)
-        Assert.Equal(Date.Today.AddYears(1), CDate(FirstValue("SELECT Next_AR_MadeUpTo FROM CLIENTSTORE")))
+        Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany("OC300001").Element(Xmlgw + "MadeUpDate").Value)
     End Sub
 
 End Class
