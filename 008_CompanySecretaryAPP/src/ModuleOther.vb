@@ -362,38 +362,38 @@ Public Class General_ReportFactory
         Dim sDX As String = String.Empty
         Dim sTelno As String = String.Empty
 
+        Dim oSI As New ClientStoreBLL
+        Dim oCS As New ClientStoreDataTable
+        Try
+            oCS = oSI.GetBy_RefNO(RefNoIn)
+        Catch ex As Exception
+            ' A reference of 0 means no client was selected, so that case is reported with a
+            ' clearer message. Any other failure is rethrown unchanged.
+            If RefNoIn = 0 Then
+                Throw New Exception("The Client Number for this Form is missing, please investigate")
+            Else
+                Throw
+            End If
+        End Try
+        ' Client number and name stay empty when no client row is found for RefNoIn.
+        If Not oCS Is Nothing Then
+            If oCS.Rows.Count > 0 Then
+                If Not oCS(0).IsRegisteredNoNull Then
+                    sRegNo = oCS(0).RegisteredNo
+                End If
+                If Not oCS(0).IsNAMENull Then
+                    sClientName = oCS(0).NAME
+                End If
+            End If
+        End If
+
         ' When presenter info is off, every presenter parameter is still set, but to an empty
         ' string.
         If ShowPresenterInfo_In = True Then
-            Dim oSI As New ClientStoreBLL
-            Dim oCS As New ClientStoreDataTable
             Dim osi_table As New SYSTEM_INFODataTable
-            Try
-                oCS = oSI.GetBy_RefNO(RefNoIn)
-            Catch ex As Exception
-                ' A reference of 0 means no client was selected, so that case is reported with a
-                ' clearer message. Any other failure is rethrown unchanged.
-                If RefNoIn = 0 Then
-                    Throw New Exception("The Client Number for this Form is missing, please investigate")
-                Else
-                    Throw
-                End If
-            End Try
             Try
                 'InfoCoBs
                 osi_table = System_InfoBLL.Get_All
-                ' Client number and name stay empty when no client row is found for RefNoIn.
-                If Not oCS Is Nothing Then
-                    If oCS.Rows.Count > 0 Then
-                        If Not oCS(0).IsRegisteredNoNull Then
-                            sRegNo = oCS(0).RegisteredNo
-                        End If
-                        If Not oCS(0).IsNAMENull Then
-                            sClientName = oCS(0).NAME
-                        End If
-                    End If
-                End If
-
                 ' This assumes SYSTEM_INFO returns at least one row. An empty table throws here.
                 If Not osi_table(0).IsSigningNameNull Then
                     sContact = osi_table(0).SigningName
