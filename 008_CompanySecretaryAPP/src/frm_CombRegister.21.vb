@@ -767,6 +767,10 @@ Partial Public Class frm_CombRegister
 
             With frmSAIL
                 .Is_LLP = Is_LLP
+                ' The size it was designed with, where its Save and Close show.
+                .bForm_ScreenSize = frm_Master_Parent.ScreenSize.FIXED
+                .bForm_Fixed_Height = .Height
+                .bForm_Fixed_Width = .Width
 
                 .ShowDialog()
                 ' Disposing the default instance means the next use of frmSAIL creates a fresh

@@ -103,7 +103,9 @@ Public Class CompaniesHouseOfficerFilingTests
                                                                 {f.tb_Premisex, "5 Dock Street"}, {f.tb_PostTownx, "Hull"}, {f.tb_PostCodex, "HU1 3AA"}})
                                                             f.MCountryCombo.SelectedIndex = 0
                                                             f.cb_FileAD02.Checked = True
-                                                            f.bt_Save.PerformClick()
+                                                            ' Save and Close lie inside the window, where the mouse reaches them.
+                                                            Assert.True(f.ClientRectangle.Contains(f.Panel1.Bounds))
+                                                            JanusFormTests.SendMouse(f.bt_Save, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
                                                             f.bt_Close.PerformClick()
                                                         End Sub))
         Assert.Equal("AD02", seen(0))
