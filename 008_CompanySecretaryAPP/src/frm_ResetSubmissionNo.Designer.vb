@@ -102,6 +102,7 @@ Partial Class frm_ResetSubmissionNo
         Me.bt_Close.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.bt_Close.AutoSize = True
+        Me.bt_Close.CausesValidation = False
         Me.bt_Close.Location = New System.Drawing.Point(309, 190)
         Me.bt_Close.Name = "bt_Close"
         Me.bt_Close.Size = New System.Drawing.Size(90, 28)
