@@ -138,8 +138,9 @@ Partial Public Class frm_CombRegister
         Add_ClientCompanyFields(ErrList_InOut)
         Add_Contact(ErrList_InOut)
 
-        ' The type is lowercased so the comparison with the lowercase names below ignores case.
-        Dim clType As String = General_SelectedClient.Type.ToLower
+        ' The register's own type, in its names below (lowercased, so the comparison ignores case): the selected client's
+        ' type takes the client list's name ("Company limited by shares") once the type box is validated, as in a download.
+        Dim clType As String = CStr(MCompanyType.Value).ToLower
         Dim hasLicence As Boolean
         If COSEC_License.Active = True Then
             If clType = "private company limited by shares" Or _

@@ -69,6 +69,22 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
     End Sub
 
+    ' Issue 35: a new company limited by shares, downloaded by Data Check and saved for the first time, is offered
+    ' the Company Secretarial job.
+    <Fact>
+    Public Sub DownloadedCompanyIsOfferedTheJobOnItsFirstSave()
+        Dim asked As List(Of String) = Nothing
+        WithCoordinator(Sub() asked = Running("No", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_RegisteredNo, "07000001"}, {f.tb_CAC, "H4J5K6"}})
+                                           f.bt_Check.InvokeOnClick()
+                                           f.btn_UpdateCompanyChanges.PerformClick()
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.Close()
+                                       End Sub)))
+        Assert.Contains("Do you want to add a Company Secretarial service to this client record?", asked)
+    End Sub
+
     ' J5 with no internet: a data check that can't reach the internet says so and leaves download mode, so a job added
     ' next on the Jobs tab (VAT, with its licence in this test's database) and started is listed.
     <Fact>

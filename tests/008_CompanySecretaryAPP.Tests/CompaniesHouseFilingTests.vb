@@ -216,9 +216,9 @@ Public Class CompaniesHouseFilingTests
                                            End Sub)
     End Function
 
-    ''' <summary>Adds a company of the stand-in's companies.xml (by default 01234567) as Clients > Add > Company limited by shares does, with its job.</summary>
-    Friend Sub AddCompany(Optional name As String = "EXAMPLE TRADING LIMITED", Optional number As String = "01234567", Optional code As String = "A1B2C3")
-        Running("Yes", Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
+    ''' <summary>Adds a company of the stand-in's companies.xml (by default 01234567) as Clients > Add > Company limited by shares (or the command given) does, with its job.</summary>
+    Friend Sub AddCompany(Optional name As String = "EXAMPLE TRADING LIMITED", Optional number As String = "01234567", Optional code As String = "A1B2C3", Optional add As Janus.Windows.Ribbon.DropDownCommand = Nothing)
+        Running("Yes", Sub() Call If(add, m_List.dd_CreateCoShares).InvokeOnClick(),
                 Step_(Of frm_CombRegister)(Sub(f)
                                                Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_CompanyName, name}, {f.tb_Premise, "1 High Street"},
                                                    {f.tb_PostTown, "York"}, {f.tb_PostCode, "YO1 7HH"}, {f.tb_RegisteredNo, number}, {f.tb_CAC, code}})
@@ -339,6 +339,17 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
     End Sub
 
+    ' Options > Reset Submission Number: with the prefix emptied, Close clicked closes the dialog.
+    <Fact>
+    Public Sub ResetSubmissionNumberClosesFromAnEmptiedPrefix()
+        Dim f As New frm_ResetSubmissionNo
+        f.Show()
+        f.tb_Prefix.Focus()
+        f.tb_Prefix.Text = ""
+        JanusFormTests.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+        Assert.True(f.IsDisposed)
+    End Sub
+
     ''' <summary>Saves the company under a new name, its resolution date given in the name change options, and files the NM01 offered with the button named.</summary>
     Private Function FileNewName(button As String) As List(Of String)
         AddCompany()
@@ -368,6 +379,8 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("NM01", seen(0))
         Dim paper As String = Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "NM01*.pdf").Single()
         Assert.Contains("EXAMPLE TRADING UK LIMITED", File.ReadAllText(paper))
+        ' The company's number on its form, with the presenter box off.
+        Assert.Contains("01234567", File.ReadAllText(paper))
         Assert.Equal("EXAMPLE TRADING LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
