@@ -307,4 +307,65 @@ Public Class RegisterJobTests
         Assert.Equal({"60 Ordinary"}, holding)
     End Sub
 
+    ''' <summary>Opens the company EXAMPLE TRADING LIMITED from the client list, as the user does, with the steps given.</summary>
+    Private Function OpeningCompany(ParamArray steps As DialogStep()) As List(Of String)
+        m_List.RefreshData(False, False)
+        m_List.dg_Clients.Row = m_List.dg_Clients.GetRows().ToList().FindIndex(Function(r) CStr(r.Cells("Name").Value) = "EXAMPLE TRADING LIMITED")
+        Return Driving(Replies(), AddressOf m_List.OpenTheClient, steps)
+    End Function
+
+    ' Documents: a password zip linked to the company with its password stored opens from the Documents tab's Path
+    ' link: the PDF it holds is extracted with that password where the program opens documents.
+    <Fact>
+    Public Sub LinkedZipOpensFromTheDocumentsTab()
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                              End Sub)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "docs-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim zip As String = Path.Combine(folder, "Minutes.zip")
+        Using z As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(zip)) With {.Password = "Secret1"}
+            z.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Minutes.pdf"))
+            Dim pdf As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4 board minutes")
+            z.Write(pdf, 0, pdf.Length)
+        End Using
+        Dim key As String = Nothing
+        clsEncryptor.EncryptRijndael("Secret1", key)
+        Dac.ExecNonQuery("INSERT INTO PDFLINK (ClientNo, Description, [Path], docfile_password, Misc) SELECT Refno, 'Board minutes', '" & zip & "', '" & key & "', 0 FROM CLIENTSTORE")
+        Environment.SetEnvironmentVariable("LOCALAPPDATA", folder)
+        Try
+            TimesheetBillingReportTests.WithZipProgram(Sub() OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
+                                                                                                              ShowTab(f, f.tp_Documents)
+                                                                                                              Dim view As DataGridView = f.GrdDocuments.Controls.OfType(Of DataGridView).First()
+                                                                                                              GridClicks.ClickCell(f.GrdDocuments, 0, view.Columns("Path").Index, {&H201, &H202})
+                                                                                                              f.bt_Close.InvokeOnClick()
+                                                                                                          End Sub)))
+            Assert.Equal("%PDF-1.4 board minutes", File.ReadAllText(Path.Combine(folder, "KTTmp", "Minutes.pdf")))
+        Finally
+            Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' Links: the button of a link on the company's Links tab closes the register and opens the linked client.
+    <Fact>
+    Public Sub LinkButtonOpensTheLinkedClient()
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                              End Sub)
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Anne Jones', 'Anne', 'Jones', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
+        Dac.ExecNonQuery("INSERT INTO LinkManagement (ClientNo, ClientID, AssosiateClientID, DescriptionOfAss) SELECT c.Refno, c.CLIENTID, p.Refno, 'Accountant' FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.CLIENTID <> 'JON01' AND p.CLIENTID = 'JON01'")
+        Dim opened As String = Nothing
+        OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
+                                                       ShowTab(f, f.tp_Links)
+                                                       Dim column As Integer = f.grd_Links.Controls.OfType(Of DataGridView).First().Columns("Open").Index
+                                                       GridClicks.ClickCell(f.grd_Links, 0, column, {&H201, &H202})
+                                                       GridClicks.ClickCell(f.grd_Links, 0, column, {&H201, &H202}, 8)
+                                                   End Sub),
+                       InForm(Of FrmPersonMaintain)(Sub(f)
+                                                        opened = f.tb_Forenames.Text & " " & f.tb_Surname.Text
+                                                        f.btn_Close.InvokeOnClick()
+                                                    End Sub))
+        Assert.Equal("Anne Jones", opened)
+    End Sub
+
 End Class
