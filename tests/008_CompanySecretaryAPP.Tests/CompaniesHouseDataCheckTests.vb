@@ -148,4 +148,53 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("GB123456789", FirstValue("SELECT R64_8VATRegNumber FROM CLIENTSTORE"))
     End Sub
 
+    ' The PSC's own differences: after Add Existing PSC, the PSC's form lists what Companies House holds and the register
+    ' lacks (field, register, Companies House), each ticked; with the date of birth unticked, Update applies the title
+    ' alone, and the date of birth stays listed.
+    <Fact>
+    Public Sub PscFormUpdateAppliesTheTickedDifferences()
+        AddCompany()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('SMI01', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'")
+        Dim listed, left As List(Of String)
+        Dim title, dob As String
+        Dim failed As Exception = Nothing
+        WithCoordinator(Sub() RegisterJobTests.UnderPscRules(Function() Running("OK", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_PSCs, Function(f) f.grdPSCDownloadDiffs, 1, Sub(text)
+                                                                                           End Sub),
+            Step_(Of FrmSelection)(Sub(f)
+                                       f.GRDSelection.Row = 0
+                                       f.bt_Select.PerformClick()
+                                   End Sub),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            Dim rows = Function() f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
+                                            ' A failure here is given once the form is saved and closed, so that the run goes on to it.
+                                            Try
+                                                listed = rows()
+                                                Dim view As DataGridView = f.grdOfficerDownloadDiffs.Controls.OfType(Of DataGridView).First()
+                                                GridClicks.ClickCell(f.grdOfficerDownloadDiffs, listed.FindIndex(Function(r) r.StartsWith("DOB")), view.Columns("Select").Index, {&H201, &H202})
+                                                f.btn_Update.PerformClick()
+                                                left = rows()
+                                                title = CStr(f.MTitle.Value)
+                                                dob = f.tb_Dob.Text
+                                            Catch ex As Exception
+                                                failed = ex
+                                            End Try
+                                            f.MTitle.Value = "Mr"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_DefaultOfficerForename, "John"}, {f.tb_DefaultOfficerSurname, "Smith"},
+                                                {f.tb_Premise, "5 Park Road"}, {f.tb_Town, "Leeds"}, {f.tb_DefaultOccupation, "Director"}, {f.tb_Dob, "01/05/1970"}})
+                                            f.cboGender.Text = "Male"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))))
+        Assert.Null(failed)
+        Assert.Equal({"Title:  > Mr", "DOB: /  / > 01/05/1970"}, listed)
+        Assert.Equal({"DOB: /  / > 01/05/1970"}, left)
+        Assert.Equal("Mr", title)
+        Assert.DoesNotContain("1970", dob)
+    End Sub
+
 End Class
