@@ -382,7 +382,12 @@ Partial Class FrmPersonMaintain
                             MessageBox.Show(ex.Message)
                         End Try
                     Else
-                        Process.Start(sender.getvalue(e.Column.Key))
+                        ' A document no program here opens (Mono's shell: "Access denied") is told, as for an extracted zip.
+                        Try
+                            Process.Start(sender.getvalue(e.Column.Key))
+                        Catch ex As System.ComponentModel.Win32Exception
+                            MessageBox.Show(ex.Message)
+                        End Try
                     End If
                 End If
             Case "openspace"

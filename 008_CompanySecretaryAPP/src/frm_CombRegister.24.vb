@@ -64,7 +64,12 @@ Partial Public Class frm_CombRegister
 
                     Else
 
-                        Process.Start(sender.GetValue(e.Column.Key))
+                        ' A document no program here opens (Mono's shell: "Access denied") is told, as for an extracted zip.
+                        Try
+                            Process.Start(sender.GetValue(e.Column.Key))
+                        Catch ex As System.ComponentModel.Win32Exception
+                            MessageBox.Show(ex.Message)
+                        End Try
 
                     End If
 
