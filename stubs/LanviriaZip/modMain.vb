@@ -1,8 +1,9 @@
 ' Stand-in for "Lanviria Zip.exe", another program of the suite that can't be had here, written from its callers
-' (008's secured PDF and Word documents, General.Helpers). The zip work is SharpZipLib's; the password is the -p
-' value exactly as the caller gives it (the callers pass their own encoded key, which nothing here decodes).
-'   -a <zip> <folder> <file> -p:<password>   writes <zip> holding <folder>\<file>, protected by the password
-'   -x <zip> <folder> -p:<password>          extracts the files of <zip> into <folder>
+' (008's secured PDF and Word documents, General.Helpers). The zip work is SharpZipLib's. The callers that make a zip
+' pass the password as the program encrypts it (clsEncryptor.EncryptRijndael(password, key)), those that extract one pass it as the
+' user knows it: the zip's key is the encrypted password, which -x makes with the program's own encryptor.
+'   -a <zip> <folder> <file> -p:<key>   writes <zip> holding <folder>\<file>, protected by the key
+'   -x <zip> <folder> -p:<password>     extracts the files of <zip> into <folder>
 Imports ICSharpCode.SharpZipLib.Zip
 
 Module modMain
@@ -28,7 +29,9 @@ Module modMain
                         End Using
                     End Using
                 Case "-x"
-                    Call New FastZip() With {.Password = password}.ExtractZip(paths(0), paths(1), Nothing)
+                    Dim key As String = Nothing
+                    If password IsNot Nothing Then ClientManager_BLL.clsEncryptor.EncryptRijndael(password, key)
+                    Call New FastZip() With {.Password = key}.ExtractZip(paths(0), paths(1), Nothing)
                 Case Else
                     Console.Error.WriteLine("Usage: ""Lanviria Zip.exe"" -a <zip> <folder> <file> -p:<password> | -x <zip> <folder> -p:<password>")
                     Return 2

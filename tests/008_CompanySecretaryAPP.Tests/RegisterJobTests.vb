@@ -354,13 +354,14 @@ Public Class RegisterJobTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), "docs-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim zip As String = Path.Combine(folder, "Minutes.zip")
-        Using z As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(zip)) With {.Password = "Secret1"}
+        Dim key As String = Nothing
+        clsEncryptor.EncryptRijndael("Secret1", key)
+        ' Zipped as the program zips a secured document: with the encrypted password, which is stored with the link.
+        Using z As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(zip)) With {.Password = key}
             z.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Minutes.pdf"))
             Dim pdf As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4 board minutes")
             z.Write(pdf, 0, pdf.Length)
         End Using
-        Dim key As String = Nothing
-        clsEncryptor.EncryptRijndael("Secret1", key)
         Dac.ExecNonQuery("INSERT INTO PDFLINK (ClientNo, Description, [Path], docfile_password, Misc) SELECT Refno, 'Board minutes', '" & zip & "', '" & key & "', 0 FROM CLIENTSTORE")
         Environment.SetEnvironmentVariable("LOCALAPPDATA", folder)
         Try

@@ -98,7 +98,7 @@ Public Class TimesheetBillingReportTests
     Friend Shared Sub WithZipProgram(work As Action)
         Dim programFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
         Dim added As New List(Of String)
-        For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll"}
+        For Each name As String In {"Lanviria Zip.exe", "ICSharpCode.SharpZipLib.dll", "ClientManagerBLL.dll"}
             If Not File.Exists(Path.Combine(programFolder, name)) Then
                 File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(programFolder, name))
                 added.Add(Path.Combine(programFolder, name))
@@ -189,7 +189,7 @@ Public Class TimesheetBillingReportTests
                                Assert.False(New General_ReportFactory().ProduceReport(errors, New DataTable("AD01"), "AD01", report, "", False, New ClientManager_BLL.ClsRegistration(),
                                                                                       New ClientManager_BLL.clsDocumentSecure("AD01.pdf", folder, True, "Secret1")))
                                Assert.Empty(Directory.GetFiles(folder, "*.pdf"))
-                               opened = General.Helpers.ExtractZipFile(key, Path.Combine(folder, "AD01.zip"), FileTypes.PDF)
+                               opened = General.Helpers.ExtractZipFile("Secret1", Path.Combine(folder, "AD01.zip"), FileTypes.PDF)
                            End Sub)
         Finally
             Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
