@@ -158,4 +158,8 @@ if [ "$INSTALL_ONLY" = 1 ]; then exit 0; fi
 # The program reads and writes dates as UK text (dd/MM/yyyy, e.g. Convert.ToDateTime("31/12/" & year)). LOCALAPPDATA,
 # which Windows sets, is where a secured document is opened (KTTmp).
 export LOCALAPPDATA="${LOCALAPPDATA:-$HOME/.local/share}"
+# TEMP, which Windows sets too (%LOCALAPPDATA%\Temp), holds the OpenSpace batch file and QuasaZa's return file; without it
+# they go to the data folder, where Mono's MONO_IOMAP may write a new file into a folder differing only in case (such as
+# the one the program's upper-cased data path makes) and the program then finds no batch file to send.
+export TEMP="${TEMP:-$LOCALAPPDATA/Temp}"; mkdir -p "$TEMP"
 LANG=en_GB.UTF-8 MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"

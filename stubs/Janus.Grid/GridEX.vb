@@ -1657,6 +1657,10 @@ Namespace Janus.Windows.GridEX
             If c Is Nothing OrElse r Is Nothing Then Return
             Select Case True
                 Case TypeOf View.Columns(e.ColumnIndex) Is DataGridViewLinkColumn
+                    ' The click comes inside the mouse-up, before Mono lets go of the pointer it holds (an X grab that
+                    ' also takes every other program's clicks), so a link that waits for another program (OpenSpace's
+                    ' QuasaZa) would leave that program unclickable; Janus's capture holds no other program.
+                    View.Capture = False
                     RaiseEvent LinkClicked(Me, New ColumnActionEventArgs(c))
             End Select
         End Sub
