@@ -113,8 +113,7 @@ Partial Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub DataCheckAddsAnExistingClientAsThePsc()
         AddCompany()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('SMI01', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
-        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'")
+        AddExistingSmith()
         Dim link As String = Nothing
         Dim listed As List(Of String) = Nothing
         WithCoordinator(Sub() RegisterJobTests.UnderPscRules(Function() Running("OK", AddressOf m_List.OpenTheClient,
@@ -124,17 +123,7 @@ Partial Public Class CompaniesHouseFilingTests
                                        f.GRDSelection.Row = 0
                                        f.bt_Select.PerformClick()
                                    End Sub),
-            Step_(Of FrmPersonMaintain)(Sub(f)
-                                            f.MTitle.Value = "Mr"
-                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_DefaultOfficerForename, "John"}, {f.tb_DefaultOfficerSurname, "Smith"},
-                                                {f.tb_Premise, "5 Park Road"}, {f.tb_Town, "Leeds"}, {f.tb_DefaultOccupation, "Director"}, {f.tb_Dob, "01/05/1970"}})
-                                            f.cboGender.Text = "Male"
-                                            f.MCountryCombo.SelectedIndex = 0
-                                            f.rbtn_Save.InvokeOnClick()
-                                            ' The person complete, the PSC's details as Companies House holds them are saved.
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.btn_Close.InvokeOnClick()
-                                        End Sub),
+            Step_(Of FrmPersonMaintain)(AddressOf CompletePscPerson),
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))))
         Assert.Equal("Add Existing PSC", link)
         Assert.Equal({"Smith"}, listed)
@@ -164,14 +153,32 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("GB123456789", FirstValue("SELECT R64_8VATRegNumber FROM CLIENTSTORE"))
     End Sub
 
+    ''' <summary>John Smith, an existing individual client (SMI01), whom Add Existing PSC offers.</summary>
+    Private Shared Sub AddExistingSmith()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('SMI01', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'")
+    End Sub
+
+    ''' <summary>Completes the picked PSC's person form as the user does, saves it and closes it.</summary>
+    Private Shared Sub CompletePscPerson(f As FrmPersonMaintain)
+        f.MTitle.Value = "Mr"
+        Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_DefaultOfficerForename, "John"}, {f.tb_DefaultOfficerSurname, "Smith"},
+            {f.tb_Premise, "5 Park Road"}, {f.tb_Town, "Leeds"}, {f.tb_DefaultOccupation, "Director"}, {f.tb_Dob, "01/05/1970"}})
+        f.cboGender.Text = "Male"
+        f.MCountryCombo.SelectedIndex = 0
+        f.rbtn_Save.InvokeOnClick()
+        ' The person complete, the PSC's details as Companies House holds them are saved.
+        f.rbtn_Save.InvokeOnClick()
+        f.btn_Close.InvokeOnClick()
+    End Sub
+
     ' The PSC's own differences: after Add Existing PSC, the PSC's form lists what Companies House holds and the register
     ' lacks (field, register, Companies House), each ticked; with the date of birth unticked, Update applies the title
     ' alone, and the date of birth stays listed.
     <Fact>
     Public Sub PscFormUpdateAppliesTheTickedDifferences()
         AddCompany()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('SMI01', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
-        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'SMI01'")
+        AddExistingSmith()
         Dim listed, left As List(Of String)
         Dim title, dob As String
         Dim failed As Exception = Nothing
@@ -196,14 +203,7 @@ Partial Public Class CompaniesHouseFilingTests
                                             Catch ex As Exception
                                                 failed = ex
                                             End Try
-                                            f.MTitle.Value = "Mr"
-                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_DefaultOfficerForename, "John"}, {f.tb_DefaultOfficerSurname, "Smith"},
-                                                {f.tb_Premise, "5 Park Road"}, {f.tb_Town, "Leeds"}, {f.tb_DefaultOccupation, "Director"}, {f.tb_Dob, "01/05/1970"}})
-                                            f.cboGender.Text = "Male"
-                                            f.MCountryCombo.SelectedIndex = 0
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.btn_Close.InvokeOnClick()
+                                            CompletePscPerson(f)
                                         End Sub),
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))))
         Assert.Null(failed)

@@ -373,24 +373,15 @@ Public Class JanusFormTests
 
 #Region "MDIMain"
 
-    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
-    ' was hidden while the tab was shown.
-    <Fact>
-    Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
+    ''' <summary>Runs work on MDIMain's Reports tab, its frmReports shown, with the report path the start sets.</summary>
+    Private Shared Sub InReportsTab(work As Action(Of MDIMain, frmReports))
         Dim reportPath As String = "Software\\VB and VBA Program Settings\\CM+\\Paths"
         Dim old As Object = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).GetValue("ReportPath")
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", IO.Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
         Dim main As MDIMain = ShowMain()
         Try
             RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
-            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
-            ' A click on Client Summary under Client.
-            reports.tvReports.Nodes(0).Expand()
-            Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
-            Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
-            SendMouse(reports.tvReports, (&H201, at), (&H202, at))
-            reports.btn_ShowReport.PerformClick()
-            Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
+            work(main, main.MdiChildren.OfType(Of frmReports).Single())
         Finally
             main.Dispose()
             CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
@@ -398,36 +389,41 @@ Public Class JanusFormTests
         End Try
     End Sub
 
+    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
+    ' was hidden while the tab was shown.
+    <Fact>
+    Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
+        InReportsTab(Sub(main, reports)
+                         ' A click on Client Summary under Client.
+                         reports.tvReports.Nodes(0).Expand()
+                         Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
+                         Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
+                         SendMouse(reports.tvReports, (&H201, at), (&H202, at))
+                         reports.btn_ShowReport.PerformClick()
+                         Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
+                     End Sub)
+    End Sub
+
     ' Issue 37 item 4: Reports > Tasks lists the task types; a Tasks per Staff report with two of them left ticked
     ' selects those types.
     <Fact>
     Public Sub TasksReportSelectsTheTickedTaskTypes()
-        Dim reportPath As String = "Software\\VB and VBA Program Settings\\CM+\\Paths"
-        Dim old As Object = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).GetValue("ReportPath")
-        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", IO.Path.Combine(SchemaDatabase.RepositoryRoot(), "008_CompanySecretaryAPP", "Reports") & "/")
-        Dim main As MDIMain = ShowMain()
-        Try
-            RibbonItems(main, "RibbonTabStrip").Single(Function(i) i.Name = "ribTab_Reports").PerformClick()
-            Dim reports As frmReports = main.MdiChildren.OfType(Of frmReports).Single()
-            Dim both As TreeNode = reports.tvReports.Nodes.Find("ndTaskStaffBoth", True).Single()
-            GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(reports.tvReports, {New TreeNodeMouseClickEventArgs(both, MouseButtons.Left, 1, 0, 0)})
-            reports.tvReports.SelectedNode = both
-            Dim tasks As String() = reports.grdTasks.GetRows().Select(Function(r) CStr(r.Cells("task").Value)).ToArray()
-            Assert.Equal({"Event", "Meeting", "Task", "64-8"}, tasks)
-            Dim view As DataGridView = reports.grdTasks.Controls.OfType(Of DataGridView).First()
-            ' Every type starts ticked; Meeting and 64-8 are unticked.
-            For Each type As String In {"Meeting", "64-8"}
-                view.FirstDisplayedScrollingRowIndex = Array.IndexOf(tasks, type)
-                GridClicks.ClickCell(reports.grdTasks, Array.IndexOf(tasks, type), view.Columns("selcol").Index, {&H201, &H202})
-            Next
-            reports.btn_ShowReport.PerformClick()
-            Dim viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer = reports.Controls.Find("cryRptViewer", True).OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer).Single()
-            Assert.Contains("({Deadlines.Type} = 'Event' or {Deadlines.Type} = 'Task')", DirectCast(viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).RecordSelectionFormula)
-        Finally
-            main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
-            If old Is Nothing Then Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).DeleteValue("ReportPath") Else Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", old)
-        End Try
+        InReportsTab(Sub(main, reports)
+                         Dim both As TreeNode = reports.tvReports.Nodes.Find("ndTaskStaffBoth", True).Single()
+                         GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(reports.tvReports, {New TreeNodeMouseClickEventArgs(both, MouseButtons.Left, 1, 0, 0)})
+                         reports.tvReports.SelectedNode = both
+                         Dim tasks As String() = reports.grdTasks.GetRows().Select(Function(r) CStr(r.Cells("task").Value)).ToArray()
+                         Assert.Equal({"Event", "Meeting", "Task", "64-8"}, tasks)
+                         Dim view As DataGridView = reports.grdTasks.Controls.OfType(Of DataGridView).First()
+                         ' Every type starts ticked; Meeting and 64-8 are unticked.
+                         For Each type As String In {"Meeting", "64-8"}
+                             view.FirstDisplayedScrollingRowIndex = Array.IndexOf(tasks, type)
+                             GridClicks.ClickCell(reports.grdTasks, Array.IndexOf(tasks, type), view.Columns("selcol").Index, {&H201, &H202})
+                         Next
+                         reports.btn_ShowReport.PerformClick()
+                         Dim viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer = reports.Controls.Find("cryRptViewer", True).OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer).Single()
+                         Assert.Contains("({Deadlines.Type} = 'Event' or {Deadlines.Type} = 'Task')", DirectCast(viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).RecordSelectionFormula)
+                     End Sub)
     End Sub
 
     ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
