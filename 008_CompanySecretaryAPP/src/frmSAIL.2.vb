@@ -244,9 +244,17 @@ Partial Public Class frmSAIL
     End Sub
 
     Private Sub bt_Close_Click(sender As Object, e As EventArgs) Handles bt_Close.Click
+        ' Mono's Close validates every box that causes validation, so an empty or half-typed address kept the
+        ' window open; FormClosing has them validate again, for a Save from its prompt or after its Cancel.
+        For Each tb As TextBox In {tb_Premisex, tb_Streetx, tb_PostTownx, tb_Countyx, tb_PostCodex}
+            tb.CausesValidation = False
+        Next
         Me.Close()
     End Sub
     Private Sub frm_SAIL_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        For Each tb As TextBox In {tb_Premisex, tb_Streetx, tb_PostTownx, tb_Countyx, tb_PostCodex}
+            tb.CausesValidation = True
+        Next
 
         LoadUserInput_Table(tbl_SAIL)
         tbl_SAIL.GetChanges()

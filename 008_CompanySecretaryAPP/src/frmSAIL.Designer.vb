@@ -1017,6 +1017,7 @@ Partial Class frmSAIL
         '
         'bt_Close
         '
+        Me.bt_Close.CausesValidation = False
         Me.bt_Close.Location = New System.Drawing.Point(495, 18)
         Me.bt_Close.Name = "bt_Close"
         Me.bt_Close.Size = New System.Drawing.Size(75, 23)
@@ -1031,6 +1032,7 @@ Partial Class frmSAIL
         'Panel1
         '
         Me.Panel1.BackColor = System.Drawing.Color.FromArgb(CType(CType(182, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.Panel1.CausesValidation = False
         Me.Panel1.Controls.Add(Me.bt_Close)
         Me.Panel1.Controls.Add(Me.bt_Save)
         Me.Panel1.Location = New System.Drawing.Point(8, 616)

@@ -572,10 +572,9 @@ SkipOver:
 
                     ' ErrReport is already False on this path. Only the paper button sets
                     ' ByPostOnly, and then the first PSC with data is written to the change log
-                    ' with today's date.
-                    If ErrReport = False And ByPostOnly = True Then
-                        Dim PSCpostChanges As New CHFiler.PSCData
-                        PSCpostChanges = GetPSCData(FormChangesDic)
+                    ' with today's date; a form whose changes hold no PSC (NM01, AD01) has none.
+                    Dim PSCpostChanges As CHFiler.PSCData = If(ByPostOnly, GetPSCData(FormChangesDic), Nothing)
+                    If ErrReport = False And PSCpostChanges IsNot Nothing Then
                         Dim ChangeRef As Integer = CHFiler.CHFiler_PSC.WriteChangeLog(PSCpostChanges, "", Date.Today)
                         If PSCpostChanges.DataType = CHFiler.PSCDataType.StatementWithdrawal Then
                             ' A statement withdrawal also links the new change log entry to the QS

@@ -372,11 +372,13 @@ Public Class CompaniesHouseFilingTests
     End Sub
 
     ' J2 by post: the new name's NM01 filed with File PDF by Post is kept as its paper form, with the new name, and
-    ' nothing goes to the gateway.
+    ' nothing goes to the gateway; with no error box, it is marked filed, as the register keeps the name change filed.
     <Fact>
     Public Sub ChangeOfNameFiledByPostIsKeptAsItsPaperForm()
         Dim seen As List(Of String) = FileNewName("bt_ProduceForm")
         Assert.Equal("NM01", seen(0))
+        Assert.DoesNotContain(seen, Function(x) x.Contains("SYSTEM ERROR"))
+        Assert.True(CBool(FirstValue("SELECT coname_filed FROM ClientCompanyFields")))
         Dim paper As String = Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "NM01*.pdf").Single()
         Assert.Contains("EXAMPLE TRADING UK LIMITED", File.ReadAllText(paper))
         ' The company's number on its form, with the presenter box off.

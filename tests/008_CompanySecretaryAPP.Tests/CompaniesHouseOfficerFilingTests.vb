@@ -114,4 +114,24 @@ Public Class CompaniesHouseOfficerFilingTests
         Assert.Equal("Hull", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "SailAddress").Element(CompaniesHouseFilingTests.Xmlgw + "PostTown").Value)
     End Sub
 
+    ' J3: the SAIL screen of a company with no SAIL, opened from the register, closes with Close clicked from its empty address.
+    <Fact>
+    Public Sub SailScreenClosesFromAnEmptyAddress()
+        m_Filing.AddCompany()
+        Dim closed As Boolean = False
+        CompaniesHouseFilingTests.Running("Yes", AddressOf m_Filing.m_List.OpenTheClient,
+            CompaniesHouseFilingTests.Step_(Of frm_CombRegister)(Sub(f)
+                                                                     f.bt_Sail.InvokeOnClick()
+                                                                     f.bt_Close.InvokeOnClick()
+                                                                 End Sub),
+            CompaniesHouseFilingTests.Step_(Of frmSAIL)(Sub(f)
+                                                            f.ActiveControl = f.tb_Premisex
+                                                            JanusFormTests.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+                                                            closed = Not f.Visible
+                                                            ' Left open, it is ended as a dialog is, with no validation, so that the test goes on.
+                                                            If Not closed Then f.DialogResult = DialogResult.Cancel
+                                                        End Sub))
+        Assert.True(closed)
+    End Sub
+
 End Class
