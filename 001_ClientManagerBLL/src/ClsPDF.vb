@@ -129,7 +129,7 @@ Public Class ClsPDF
                         lThisPDF.DateAdded = NzString(lrow("DateAdded"), "")
                         lThisPDF.Misc = NzBoolean(lrow("Misc"), False)
                         lThisPDF.ServiceRefno = NzLong(lrow("ServiceRefno"), 0)
-                        lThisPDF.DocFilePassword = NzString(lrow("docfile_password"), "")
+                        lThisPDF.DocFilePassword = NzString(lrow("docfile_password"), Nothing)
                         lThisPDF.TransactionID = NzString(lrow("transaction_id"), "")
                         ' ServiceName falls back to "Other" when the client has no services or
                         ' none matches ServiceRefno, including a null ServiceRefno read as 0.

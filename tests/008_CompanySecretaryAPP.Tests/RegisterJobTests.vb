@@ -349,6 +349,29 @@ Public Class RegisterJobTests
     ' link: the PDF it holds is extracted with that password where the program opens documents.
     <Fact>
     Public Sub LinkedZipOpensFromTheDocumentsTab()
+        Dim key As String = Nothing
+        clsEncryptor.EncryptRijndael("Secret1", key)
+        Assert.Equal("%PDF-1.4 board minutes", OpeningLinkedZip("'" & key & "'"))
+    End Sub
+
+    ' Documents: a password zip linked with Documents > Add, so with no password stored, asks for its password when its
+    ' Path link is clicked and opens with the one typed.
+    <Fact>
+    Public Sub LinkedZipWithNoStoredPasswordAsksForIt()
+        Assert.Equal("%PDF-1.4 board minutes", OpeningLinkedZip("NULL", InForm(Of frmFilePassword)(Sub(f)
+                                                                                                         f.ActiveControl = f.tb_Password
+                                                                                                         f.tb_Password.Text = "Secret1"
+                                                                                                         f.OK_Button.PerformClick()
+                                                                                                     End Sub)))
+    End Sub
+
+    ''' <summary>
+    ''' A zip of one PDF, zipped as the program zips a secured document (with the key it makes of the password Secret1)
+    ''' and linked to the company with the stored password given (as SQL), opened from the Documents tab's Path link,
+    ''' with the steps given for the dialogs the click opens; gives the text of the PDF extracted where the program
+    ''' opens documents, or Nothing.
+    ''' </summary>
+    Private Function OpeningLinkedZip(stored As String, ParamArray asked As DialogStep()) As String
         AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
                                               End Sub)
         Dim folder As String = Path.Combine(Path.GetTempPath(), "docs-" & Guid.NewGuid().ToString("N"))
@@ -356,27 +379,27 @@ Public Class RegisterJobTests
         Dim zip As String = Path.Combine(folder, "Minutes.zip")
         Dim key As String = Nothing
         clsEncryptor.EncryptRijndael("Secret1", key)
-        ' Zipped as the program zips a secured document: with the encrypted password, which is stored with the link.
         Using z As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(zip)) With {.Password = key}
             z.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry("Minutes.pdf"))
             Dim pdf As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4 board minutes")
             z.Write(pdf, 0, pdf.Length)
         End Using
-        Dac.ExecNonQuery("INSERT INTO PDFLINK (ClientNo, Description, [Path], docfile_password, Misc) SELECT Refno, 'Board minutes', '" & zip & "', '" & key & "', 0 FROM CLIENTSTORE")
+        Dac.ExecNonQuery("INSERT INTO PDFLINK (ClientNo, Description, [Path], docfile_password, Misc) SELECT Refno, 'Board minutes', '" & zip & "', " & stored & ", 0 FROM CLIENTSTORE")
         Environment.SetEnvironmentVariable("LOCALAPPDATA", folder)
         Try
-            TimesheetBillingReportTests.WithZipProgram(Sub() OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
-                                                                                                              ShowTab(f, f.tp_Documents)
-                                                                                                              Dim view As DataGridView = f.GrdDocuments.Controls.OfType(Of DataGridView).First()
-                                                                                                              GridClicks.ClickCell(f.GrdDocuments, 0, view.Columns("Path").Index, {&H201, &H202})
-                                                                                                              f.bt_Close.InvokeOnClick()
-                                                                                                          End Sub)))
-            Assert.Equal("%PDF-1.4 board minutes", File.ReadAllText(Path.Combine(folder, "KTTmp", "Minutes.pdf")))
+            TimesheetBillingReportTests.WithZipProgram(Sub() OpeningCompany({InForm(Of frm_CombRegister)(Sub(f)
+                                                                                                               ShowTab(f, f.tp_Documents)
+                                                                                                               Dim view As DataGridView = f.GrdDocuments.Controls.OfType(Of DataGridView).First()
+                                                                                                               GridClicks.ClickCell(f.GrdDocuments, 0, view.Columns("Path").Index, {&H201, &H202})
+                                                                                                               f.bt_Close.InvokeOnClick()
+                                                                                                           End Sub)}.Concat(asked).ToArray()))
+            Dim extracted As String = Path.Combine(folder, "KTTmp", "Minutes.pdf")
+            Return If(File.Exists(extracted), File.ReadAllText(extracted), Nothing)
         Finally
             Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
             Directory.Delete(folder, True)
         End Try
-    End Sub
+    End Function
 
     ' Links: the button of a link on the company's Links tab closes the register and opens the linked client.
     <Fact>
