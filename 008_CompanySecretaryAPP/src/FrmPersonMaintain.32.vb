@@ -248,7 +248,8 @@ Partial Public Class FrmPersonMaintain
                 Case Utility.PersonFields.ResLine1.ToString,
                     Utility.OfficerFields.OfficeLine1.ToString,
                     Utility.PersonFields.SecLine1.ToString,
-                    Utility.OfficerFields.OfficerResidentialAddress.ToString
+                    Utility.OfficerFields.OfficerResidentialAddress.ToString,
+                    Utility.OfficerFields.ResidentialAddress.ToString
                     SetResAddressBlockView()
                     dd.Dirty = True
                     AddressChanges(AddressCheck.HomeService)
