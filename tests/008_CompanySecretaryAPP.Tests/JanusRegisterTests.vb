@@ -19,6 +19,23 @@ Public Class JanusRegisterTests
         m_Minutes.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Steps of the minutes dialog for a board meeting: the officers ticked as the step given ticks them, the first officer
+    ''' in the chair, the directors' template (as the template button leaves it), Continue; then OK on the events dialog with
+    ''' the events it ticks.
+    ''' </summary>
+    Private Shared Function BoardMinutes(tick As Action(Of frmOfficerSelection)) As RegisterJobTests.DialogStep()
+        Return {RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
+                                                                    f.txtSubject.Text = "Board meeting"
+                                                                    tick(f)
+                                                                    f.cboChairman.SelectedIndex = 0
+                                                                    f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
+                                                                    f.lblTemplate.Text = f.TemplateFilePath
+                                                                    f.btnContinue.PerformClick()
+                                                                End Sub),
+                RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick())}
+    End Function
+
     ' Board minutes: a director appointed on a day picked today, ticked as present in the officers' checked combo, is
     ' in the minutes' appointments and signs them.
     <Fact>
@@ -31,21 +48,15 @@ Public Class JanusRegisterTests
                                                                        f.cDateAppointed.Value = Now
                                                                        f.cb_ConsentToAct.Checked = True
                                                                    End Sub))
-        steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
-                                                                       f.txtSubject.Text = "Board meeting"
-                                                                       ' The drop button opens the officers' list, where the user ticks the row.
-                                                                       f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
-                                                                       Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
-                                                                       checks.SetItemChecked(0, True)
-                                                                       DirectCast(checks.Parent, ToolStripDropDown).Close()
-                                                                       shown = f.cboOfficers.Controls.OfType(Of TextBox)().Single().Text
-                                                                       f.cboChairman.SelectedIndex = 0
-                                                                       f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
-                                                                       f.lblTemplate.Text = f.TemplateFilePath
-                                                                       f.btnContinue.PerformClick()
-                                                                       meeting = f.MeetingDetails
-                                                                   End Sub))
-        steps.Add(RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick()))
+        steps.AddRange(BoardMinutes(Sub(f)
+                                        ' The drop button opens the officers' list, where the user ticks the row.
+                                        f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
+                                        Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
+                                        checks.SetItemChecked(0, True)
+                                        DirectCast(checks.Parent, ToolStripDropDown).Close()
+                                        shown = f.cboOfficers.Controls.OfType(Of TextBox)().Single().Text
+                                        meeting = f.MeetingDetails
+                                    End Sub))
         m_Minutes.AddOnDocumentsTab(Sub(f)
                                         RegisterJobTests.ShowTab(f, f.tp_Officers)
                                         f.rbtn_Add.InvokeOnClick()
@@ -63,22 +74,16 @@ Public Class JanusRegisterTests
         Dim steps As New List(Of RegisterJobTests.DialogStep)
         steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
         steps.AddRange(RegisterJobTests.NewPerson("Jane", "Doe", AddressOf RegisterJobTests.Director))
-        steps.Add(RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
-                                                                       f.txtSubject.Text = "Board meeting"
-                                                                       f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
-                                                                       Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
-                                                                       Dim second As Drawing.Rectangle = checks.GetItemRectangle(1)
-                                                                       second.Offset(checks.Location)
-                                                                       inView = second.Top >= 0 AndAlso second.Bottom <= checks.Parent.ClientSize.Height
-                                                                       checks.SetItemChecked(0, True)
-                                                                       checks.SetItemChecked(1, True)
-                                                                       DirectCast(checks.Parent, ToolStripDropDown).Close()
-                                                                       f.cboChairman.SelectedIndex = 0
-                                                                       f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
-                                                                       f.lblTemplate.Text = f.TemplateFilePath
-                                                                       f.btnContinue.PerformClick()
-                                                                   End Sub))
-        steps.Add(RegisterJobTests.InForm(Of frm_Events)(Sub(f) f.OK_Button.PerformClick()))
+        steps.AddRange(BoardMinutes(Sub(f)
+                                        f.cboOfficers.Controls.OfType(Of Button)().Single().PerformClick()
+                                        Dim checks As CheckedListBox = DirectCast(GetType(Janus.Windows.GridEX.EditControls.CheckedComboBox).GetField("mChecks", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f.cboOfficers), CheckedListBox)
+                                        Dim second As Drawing.Rectangle = checks.GetItemRectangle(1)
+                                        second.Offset(checks.Location)
+                                        inView = second.Top >= 0 AndAlso second.Bottom <= checks.Parent.ClientSize.Height
+                                        checks.SetItemChecked(0, True)
+                                        checks.SetItemChecked(1, True)
+                                        DirectCast(checks.Parent, ToolStripDropDown).Close()
+                                    End Sub))
         m_Minutes.AddOnDocumentsTab(Sub(f)
                                         RegisterJobTests.ShowTab(f, f.tp_Officers)
                                         f.rbtn_Add.InvokeOnClick()
@@ -87,6 +92,43 @@ Public Class JanusRegisterTests
         Assert.True(inView)
         Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT location_of_document FROM Minutes_log", Nothing).Rows(0)(0)), "Secret123")
         Assert.Contains("Present:Mr John Smith (Director)Mr Jane Doe (Director)", text)
+    End Sub
+
+    ' Board minutes (issue 41 item 3): the events ticked for the meeting, two directors appointed today (one also
+    ' resigned today), a dividend paid today and shares allotted today, are each listed in the minutes written.
+    <Fact>
+    Public Sub MinutesListTheTickedEvents()
+        Dim today As String = Date.Today.ToString("d")
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Nothing)
+        steps.AddRange(RegisterJobTests.NewPerson("Jane", "Doe", AddressOf RegisterJobTests.Director))
+        steps.AddRange(RegisterJobTests.NewPerson("Ann", "Lee", Sub(f)
+                                                                    RegisterJobTests.Director(f)
+                                                                    f.cdateLeft.Value = Date.Today
+                                                                End Sub))
+        steps.Add(RegisterJobTests.InForm(Of FrmDividends)(Sub(f)
+                                                                f.txtDivDesc.Text = "Interim dividend"
+                                                                f.txtTotalAmount.Value = 120
+                                                                f.cbDate.Value = Date.Today
+                                                                f.cbexDatePaid.Value = Date.Today
+                                                                f.bt_Save.PerformClick()
+                                                                f.bt_Close.PerformClick()
+                                                            End Sub))
+        steps.AddRange(BoardMinutes(Sub(f) f.cboOfficers.DropDownList.GetRows()(0).IsChecked = True))
+        m_Minutes.AddOnDocumentsTab(Sub(f)
+                                        RegisterJobTests.AddShareholder(f)
+                                        RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                        f.rbtn_Add.InvokeOnClick()
+                                        f.rbtn_Add.InvokeOnClick()
+                                        f.rib_CombReg.SelectedTab = f.rtab_MainComms
+                                        RegisterJobTests.ShowTab(f, f.tp_Dividends)
+                                        f.rbtn_CAdd.InvokeOnClick()
+                                    End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps)
+        Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT location_of_document FROM Minutes_log", Nothing).Rows(0)(0)), "Secret123")
+        Assert.Contains("Appointments:Mr Jane Doe was appointed Director on " & today & ".Mr Ann Lee was appointed Director on " & today & ".", text)
+        Assert.Contains("Resignations:Mr Ann Lee resigned as Director on " & today & ".", text)
+        Assert.Contains("Dividends:Interim dividend: a dividend of 2.00 per Ordinary share", text)
+        Assert.Contains("Shares allotted:60 Ordinary shares (Ordinary, nominal value £1.00) allotted to Mr John Smith on " & today, text)
+        Assert.DoesNotContain("«", text)
     End Sub
 
     ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
