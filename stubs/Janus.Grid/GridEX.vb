@@ -1445,6 +1445,8 @@ Namespace Janus.Windows.GridEX
                 Return
             End If
             Dim cur As GridEXRow = CurrentRecord()
+            ' The current row keeps its current cell's column (a Refetch rebuilds the columns too).
+            Dim curColumn As GridEXColumn = If(View.CurrentCell Is Nothing, Nothing, ShownColumn(View.CurrentCell.ColumnIndex))
             mSuspendView += 1
             Try
                 If View.IsCurrentCellInEditMode Then View.CancelEdit()
@@ -1503,7 +1505,7 @@ Namespace Janus.Windows.GridEX
                 mSuspendView -= 1
             End Try
             ApplyView()
-            If cur IsNot Nothing AndAlso ShownRow(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex)
+            If cur IsNot Nothing AndAlso ShownRow(cur.ViewIndex) Is cur Then MoveToIndex(cur.ViewIndex, mShown.IndexOf(curColumn))
         End Sub
 
         ''' <summary>Gives a combo column the texts of its value list or drop-down (and the text shown, so that it is valid).</summary>
@@ -1973,6 +1975,9 @@ Namespace Janus.Windows.GridEX
                 mMoveRefused = True
                 Return False
             End If
+            ' The edit ends before the view takes the cell it moves to: the code may rebuild the rows from the edit's
+            ' events (a Refetch in UpdatingCell), and the move then lands on that cell of the rebuilt rows.
+            If IsCurrentCellInEditMode AndAlso (columnIndex <> CurrentCell.ColumnIndex OrElse rowIndex <> CurrentCell.RowIndex) AndAlso Not EndEdit() Then Return False
             Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
         End Function
         Private mMoveRefused As Boolean

@@ -366,6 +366,26 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
+    ' Jobs (issue 40 item 1): Days typed into a stage of the job's workflow and left with Tab move on to the stage's next
+    ' cell, the form still open; the code recalculates the later dates from the edited stage, so days typed into the last
+    ' stage, then into the one before, put the last stage that many days after it, and it is saved so.
+    <Fact>
+    Public Sub StagesDaysLeftWithTabRecalculatesTheDates()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            f.btn_Add.PerformClick()
+            f.btn_Add.PerformClick()
+            For Each typed In {(2, "3"), (1, "5")}
+                JanusFormTests.TypeInCell(f.grd_Stages, typed.Item1, "Days", typed.Item2)
+                JanusFormTests.PressKey(f.grd_Stages, Keys.Tab)
+                Assert.Equal((typed.Item1, "Staff"), (f.grd_Stages.Row, f.grd_Stages.CurrentColumn.Key))
+            Next
+            Assert.True(f.Visible)
+            Answering("OK", AddressOf f.btn_Save.PerformClick)
+            Dim stages As List(Of clsJobStage) = clsServiceManager.GetServiceJobStagesForClient(f.Service)
+            Assert.Equal(stages(1).DeadlineDate.AddDays(3), stages(2).DeadlineDate)
+        End Using
+    End Sub
+
     ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
     ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
     <Fact>
