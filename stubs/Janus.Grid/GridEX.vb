@@ -1524,15 +1524,23 @@ Namespace Janus.Windows.GridEX
             If text IsNot Nothing AndAlso Not cc.Items.Contains(text) Then cc.Items.Add(text)
         End Sub
 
-        ''' <summary>The bounds, in the view, of the button a column with an ellipsis or text button shows in its
-        ''' current cell; empty for any other cell.</summary>
+        ''' <summary>The button of a cell: the cell's own where its row's formatting set one, else its column's.</summary>
+        Private Function CellButtonStyle(rowIndex As Integer, c As GridEXColumn) As ButtonStyle
+            Dim r As GridEXRow = ShownRow(rowIndex)
+            Dim cell As GridEXCell = If(r Is Nothing, Nothing, r.FindCell(c))
+            Return If(cell Is Nothing, c.ButtonStyle, cell.ButtonStyle)
+        End Function
+
+        ''' <summary>The bounds, in the view, of the button a cell with an ellipsis or text button (a three-state one is
+        ''' shown as a text button) shows when it is the current cell; empty for any other cell.</summary>
         Friend Function CellButtonBounds(rowIndex As Integer, columnIndex As Integer) As Rectangle
             Dim c As GridEXColumn = ShownColumn(columnIndex)
             Dim cur As DataGridViewCell = View.CurrentCell
             If c Is Nothing OrElse cur Is Nothing OrElse cur.RowIndex <> rowIndex OrElse cur.ColumnIndex <> columnIndex Then Return Rectangle.Empty
-            If c.ButtonStyle <> ButtonStyle.EllipsisButton AndAlso c.ButtonStyle <> ButtonStyle.TextButton Then Return Rectangle.Empty
+            Dim style As ButtonStyle = CellButtonStyle(rowIndex, c)
+            If style <> ButtonStyle.EllipsisButton AndAlso style <> ButtonStyle.TextButton AndAlso style <> ButtonStyle.ThreeState Then Return Rectangle.Empty
             Dim cell As Rectangle = View.GetCellDisplayRectangle(columnIndex, rowIndex, False)
-            Dim w As Integer = If(c.ButtonStyle = ButtonStyle.TextButton AndAlso c.ButtonText <> "", TextRenderer.MeasureText(c.ButtonText, View.Font).Width + 6, 18)
+            Dim w As Integer = If(style <> ButtonStyle.EllipsisButton AndAlso c.ButtonText <> "", TextRenderer.MeasureText(c.ButtonText, View.Font).Width + 6, 18)
             w = Math.Min(w, cell.Width)
             Return New Rectangle(cell.Right - w - 1, cell.Y + 1, w, cell.Height - 3)
         End Function
@@ -1546,7 +1554,7 @@ Namespace Janus.Windows.GridEX
                 Dim shown As Rectangle = View.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
                 button.Offset(e.CellBounds.X - shown.X, e.CellBounds.Y - shown.Y)
                 ControlPaint.DrawButton(e.Graphics, button, ButtonState.Normal)
-                TextRenderer.DrawText(e.Graphics, If(c.ButtonStyle = ButtonStyle.TextButton AndAlso c.ButtonText <> "", c.ButtonText, "..."), View.Font, button, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                TextRenderer.DrawText(e.Graphics, If(CellButtonStyle(e.RowIndex, c) <> ButtonStyle.EllipsisButton AndAlso c.ButtonText <> "", c.ButtonText, "..."), View.Font, button, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
                 e.Handled = True
                 Return
             End If
@@ -1965,6 +1973,9 @@ Namespace Janus.Windows.GridEX
             BackgroundColor = SystemColors.Window
             DoubleBuffered = True
             ShowCellToolTips = True
+            ' Its own from the start: Mono's combo cell asks for the view's (its Items), and one first made then rebuilds
+            ' the rows, which left a cell being edited or painted in no row.
+            BindingContext = New BindingContext()
         End Sub
 
         ''' <summary>Moving the current cell to another row commits the edit of the row it leaves.</summary>

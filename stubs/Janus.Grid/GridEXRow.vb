@@ -240,7 +240,16 @@ Namespace Janus.Windows.GridEX
         Public Property FormatStyle As GridEXFormatStyle
         Public Property ImageIndex As Integer = -1
         Public Property Image As Image
-        Public Property ButtonStyle As ButtonStyle = ButtonStyle.NoButton
+        ''' <summary>The cell's button: its own where set (as FormattingRow does), else its column's.</summary>
+        Public Property ButtonStyle As ButtonStyle
+            Get
+                Return If(mButtonStyle, Column.ButtonStyle)
+            End Get
+            Set(value As ButtonStyle)
+                mButtonStyle = value
+            End Set
+        End Property
+        Private mButtonStyle As ButtonStyle?
         Public Property ButtonEnabled As Boolean = True
         Public Property CellDisplayType As CellDisplayType = CellDisplayType.Default
         Public Property ToolTipText As String = ""

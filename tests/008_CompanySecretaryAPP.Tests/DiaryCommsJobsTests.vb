@@ -336,19 +336,49 @@ Public Class DiaryCommsJobsTests
         GridClicks.ClickCell(f.grd_Stages, 0, view.Columns(column).Index, {&H201, &H202})
     End Sub
 
+    ''' <summary>Jane Smith (JS), a user who may view ADMINISTRATOR's clients, so the stages' staff list offers her.</summary>
+    Private Shared Sub JaneSmithSeesTheClient()
+        Dac.ExecNonQuery("INSERT INTO SYS_USER ([CODE], [Name]) VALUES ('JS', 'Jane Smith')")
+        Dac.ExecNonQuery("INSERT INTO AllowedUser (AllowedName, AllowedUsers, [CODE]) VALUES ('Jane Smith', 'JS', 'ADMINISTRATOR')")
+    End Sub
+
+    ''' <summary>An item picked from the list of the stage's cell in the column, and Return.</summary>
+    Private Shared Sub PickInStageCell(f As frmServiceWorkflow, column As String, item As String)
+        JanusFormTests.TypeInCell(f.grd_Stages, 0, column, item)
+        DirectCast(f.grd_Stages.Controls.OfType(Of DataGridView).First().EditingControl, ComboBox).SelectedItem = item
+        JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
+    End Sub
+
     ' Jobs (issue 34 item 1): a click on a stage's Staff cell (as on its Days or Date cell) makes it the current cell, and
-    ' the staff member typed there is saved with the stage and its diary task.
+    ' the staff member picked there is saved with the stage and its diary task.
     <Fact>
     Public Sub StagesStaffCellReachedByAClickIsSaved()
+        JaneSmithSeesTheClient()
         Using f As frmServiceWorkflow = VatJobWorkflow()
             ClickStageCell(f, "Staff")
             Assert.Equal("Staff", f.grd_Stages.CurrentColumn.Key)
-            JanusFormTests.TypeInCell(f.grd_Stages, 0, "Staff", "Partner")
-            JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
+            PickInStageCell(f, "Staff", "Jane Smith")
             Answering("OK", AddressOf f.btn_Save.PerformClick)
             Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
-            Assert.Equal("Partner", stage.Staff)
-            Assert.Equal("Partner", clsServiceManager.GetMatchingTaskForJobStage(stage).Staff)
+            Assert.Equal("Jane Smith", stage.Staff)
+            Assert.Equal("Jane Smith", clsServiceManager.GetMatchingTaskForJobStage(stage).Staff)
+        End Using
+    End Sub
+
+    ' Jobs (issue 40 item 3): a stage's Staff is picked from the users who can view the client and its Status from In
+    ' Progress and Complete; Complete saves the stage complete today, with the staff picked.
+    <Fact>
+    Public Sub StagesStaffAndStatusPickedFromTheirListsAreSaved()
+        JaneSmithSeesTheClient()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            PickInStageCell(f, "Staff", "Jane Smith")
+            PickInStageCell(f, "Status", "Complete")
+            ' The code asks whether the job is complete too: it stays open.
+            Assert.Single(Answering("No", AddressOf f.btn_Save.PerformClick))
+            Dim stage As clsJobStage = clsServiceManager.GetServiceJobStagesForClient(f.Service).Single()
+            Assert.Equal({"Jane Smith", "Complete"}, {stage.Staff, stage.Status})
+            Assert.True(stage.Complete)
+            Assert.Equal(Date.Today, stage.DateComplete.Value)
         End Using
     End Sub
 

@@ -378,6 +378,50 @@ Public Class RegisterJobTests
         End Try
     End Sub
 
+    ' Jobs (issue 40 item 2): a deferred job's year row on the Jobs tab shows Not Started with a button, which opens the
+    ' job's workflow; the job started and saved there shows its start date on the tab.
+    <Fact>
+    Public Sub DeferredJobsNotStartedButtonOpensItsWorkflowToStartIt()
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                              End Sub)
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria) VALUES ('Bookkeeping', 0)")
+        Dim item As clsServiceItem = clsServiceManager.GetServiceItem("Bookkeeping", False)
+        Dac.ExecNonQuery("INSERT INTO DefaultDeadline (Deadline, Service, Days, [Type], Staff, DateKey) VALUES ('Books received', " & item.RefNo & ", 0, 'Job Stage', 'Administrator', 0)")
+        Dim company As DataRow = Dac.ExecuteFirstDataRow("SELECT Refno, REPID FROM CLIENTSTORE WHERE [Name] = 'EXAMPLE TRADING LIMITED'", Nothing)
+        clsServiceManager.AddNonLanviriaService(CLng(company("Refno")), CStr(company("REPID")), "2026", item)
+        ' The jobs' start and completion show under a Practice Manager licence (product 7), as the start takes it.
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], ExpDate, [Number], [Product], regdate, [Serial]) VALUES (-1, '" & Date.Today.AddYears(1).ToString("yyyy-MM-dd") & " 00:00:00', 50, 7, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'TEST-7')")
+        Dim reg As New ClsRegistration
+        reg.GetRegistrationPeriod(7)
+        Dim licence As stuLicense = CM_License
+        CM_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
+        Dim shown As String = Nothing, started As Object = Nothing
+        Try
+            OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
+                                                           ShowTab(f, f.tp_Jobs)
+                                                           Dim view As DataGridView = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First()
+                                                           Dim job As Integer = Array.FindIndex(f.grd_JobsAndServices.GetRows(), Function(r) CStr(r.Cells("ServiceName").Value) = "Bookkeeping")
+                                                           ' The job's row header opens its year row.
+                                                           GridClicks.ClickCell(f.grd_JobsAndServices, job, -1, {&H201, &H202})
+                                                           Dim column As Integer = view.Columns("sStartDate").Index
+                                                           shown = CStr(view.Rows(job + 1).Cells(column).FormattedValue)
+                                                           GridClicks.ClickCell(f.grd_JobsAndServices, job + 1, column, {&H201, &H202})
+                                                           GridClicks.ClickCell(f.grd_JobsAndServices, job + 1, column, {&H201, &H202}, 8)
+                                                           started = DirectCast(f.grd_JobsAndServices.DataSource, DataSet).Tables("Subs").Select("ServiceName = 'Bookkeeping'").Single()("sStartDate")
+                                                           f.bt_Close.InvokeOnClick()
+                                                       End Sub),
+                           InForm(Of frmServiceWorkflow)(Sub(d)
+                                                             d.btn_StartService.PerformClick()
+                                                             d.btn_Save.PerformClick()
+                                                             d.Close()
+                                                         End Sub))
+        Finally
+            CM_License = licence
+        End Try
+        Assert.Equal("Not Started", shown)
+        Assert.Equal(Date.Today, CDate(started))
+    End Sub
+
     ' Links: the button of a link on the company's Links tab closes the register and opens the linked client.
     <Fact>
     Public Sub LinkButtonOpensTheLinkedClient()
