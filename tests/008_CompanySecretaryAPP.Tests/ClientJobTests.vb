@@ -235,10 +235,19 @@ Public Class ClientJobTests
         AddClient("C001", "Alpha Ltd")
         AddClient("C002", "Beta Ltd")
         Dim rows As String() = Nothing
+        ' The communicator's Load pumps messages (its fonts) before it fills the list, so the rows are read once it is filled.
         Dim listRows = Sub(c As frmCommunicationsCommunicator)
-                           Dim cols = c.cbo_ClientIDs.DropDownList.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Where(Function(x) x.Visible).ToList()
-                           rows = c.cbo_ClientIDs.DropDownList.GetRows().Select(Function(r) String.Join(" ", cols.Select(Function(x) r.GetValue(x)))).ToArray()
-                           c.Close()
+                           Dim waited As Integer
+                           Dim poll As New Timer With {.Interval = 200}
+                           AddHandler poll.Tick, Sub()
+                                                     waited += 1
+                                                     If c.cbo_ClientIDs.DataSource Is Nothing AndAlso waited < 50 Then Return
+                                                     poll.Dispose()
+                                                     Dim cols = c.cbo_ClientIDs.DropDownList.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Where(Function(x) x.Visible).ToList()
+                                                     rows = c.cbo_ClientIDs.DropDownList.GetRows().Select(Function(r) String.Join(" ", cols.Select(Function(x) r.GetValue(x)))).ToArray()
+                                                     c.Close()
+                                                 End Sub
+                           poll.Start()
                        End Sub
         WithDialog(Of frmDataMine)(Sub(d)
                                        WithDialog(listRows, Sub() d.ddcEmail.InvokeOnClick())
