@@ -246,15 +246,16 @@ Partial Public Class frmSAIL
     Private Sub bt_Close_Click(sender As Object, e As EventArgs) Handles bt_Close.Click
         ' Mono's Close validates every box that causes validation, so an empty or half-typed address kept the
         ' window open; FormClosing has them validate again, for a Save from its prompt or after its Cancel.
-        For Each tb As TextBox In {tb_Premisex, tb_Streetx, tb_PostTownx, tb_Countyx, tb_PostCodex}
-            tb.CausesValidation = False
-        Next
+        AddressCausesValidation(False)
         Me.Close()
     End Sub
-    Private Sub frm_SAIL_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AddressCausesValidation(value As Boolean)
         For Each tb As TextBox In {tb_Premisex, tb_Streetx, tb_PostTownx, tb_Countyx, tb_PostCodex}
-            tb.CausesValidation = True
+            tb.CausesValidation = value
         Next
+    End Sub
+    Private Sub frm_SAIL_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        AddressCausesValidation(True)
 
         LoadUserInput_Table(tbl_SAIL)
         tbl_SAIL.GetChanges()
