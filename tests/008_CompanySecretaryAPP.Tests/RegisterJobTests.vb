@@ -18,18 +18,25 @@ Public Class RegisterJobTests
 
     Public Sub New()
         SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
-        ' The test's own Company Secretarial licence row, as ClsRegistration.GetRegistrationPeriod reads it, and
-        ' the licence as MDIMain.checkregistrationdetails takes it at the start.
-        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], ExpDate, [Number], [Product], regdate, [Serial]) VALUES (-1, '" & Date.Today.AddYears(1).ToString("yyyy-MM-dd") & " 00:00:00', 50, 23, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'TEST-23')")
-        Dim reg As New ClsRegistration
-        reg.GetRegistrationPeriod(23)
-        COSEC_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
+        ' The test's own Company Secretarial licence.
+        COSEC_License = TestLicence(23)
         clsConditionManager.Refresh()
         PMDebugNationality = Utility.DoesNationalityTableExist
         fClientManager = New CMCoordinator(PMDebugVersion, PMDebugNationality)
         m_List.Show()
         m_List.SetFormForLoggedInUser()
     End Sub
+
+    ''' <summary>
+    ''' The test's own licence row for the product, as ClsRegistration.GetRegistrationPeriod reads it; gives the licence
+    ''' as MDIMain.checkregistrationdetails takes it at the start.
+    ''' </summary>
+    Private Shared Function TestLicence(product As Integer) As stuLicense
+        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], ExpDate, [Number], [Product], regdate, [Serial]) VALUES (-1, '" & Date.Today.AddYears(1).ToString("yyyy-MM-dd") & " 00:00:00', 50, " & product & ", '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'TEST-" & product & "')")
+        Dim reg As New ClsRegistration
+        reg.GetRegistrationPeriod(product)
+        Return New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_List.Dispose()
@@ -420,11 +427,8 @@ Public Class RegisterJobTests
         Dim company As DataRow = Dac.ExecuteFirstDataRow("SELECT Refno, REPID FROM CLIENTSTORE WHERE [Name] = 'EXAMPLE TRADING LIMITED'", Nothing)
         clsServiceManager.AddNonLanviriaService(CLng(company("Refno")), CStr(company("REPID")), "2026", item)
         ' The jobs' start and completion show under a Practice Manager licence (product 7), as the start takes it.
-        Dac.ExecNonQuery("INSERT INTO RegDetails ([Active], ExpDate, [Number], [Product], regdate, [Serial]) VALUES (-1, '" & Date.Today.AddYears(1).ToString("yyyy-MM-dd") & " 00:00:00', 50, 7, '" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00', 'TEST-7')")
-        Dim reg As New ClsRegistration
-        reg.GetRegistrationPeriod(7)
         Dim licence As stuLicense = CM_License
-        CM_License = New stuLicense With {.Active = reg.Active, .Trial = reg.bTrial, .Max = reg.MaxNumber}
+        CM_License = TestLicence(7)
         Dim shown As String = Nothing, started As Object = Nothing
         Try
             OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
