@@ -671,18 +671,16 @@ SkipChecks:
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message)
     End Sub
 
     ''' <summary>
     ''' Opening the document on the worker thread keeps the form responsive while the associated
-    ''' program starts.
+    ''' program starts. A failure is told on the form's thread, in RunWorkerCompleted: a message box
+    ''' drawn on the worker thread corrupts Mono's drawing state.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Try
-            Call Process.Start(e.Argument)
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Call Process.Start(e.Argument)
 
     End Sub
 

@@ -78,24 +78,17 @@ Public Class RegisterJobTests
                             End Sub
         tick = Sub(sender, e)
                    If sender IsNot timers.Last() Then Return
-                   Dim f As Form
-                   ' A worker thread's message box (the register's document opener) may change the open forms while they are read;
-                   ' the next tick looks again.
-                   Try
-                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
-                           ' Mono's message box draws its text, which it keeps in a field.
-                           Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
-                           asked.Add(text)
-                           LoginJobTests.AnswerMessageBoxes(If(replies.Where(Function(r) text.Contains(r.Key)).Select(Function(r) r.Value).FirstOrDefault(), "No"))
-                       Next
-                       For Each reminder As ReminderForm In Application.OpenForms.OfType(Of ReminderForm).Where(Function(x) x.Visible).ToList()
-                           reminder.btn_Close.PerformClick()
-                       Next
-                       If pending.Count = 0 Then Return
-                       f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x))
-                   Catch ex As InvalidOperationException
-                       Return
-                   End Try
+                   For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
+                       ' Mono's message box draws its text, which it keeps in a field.
+                       Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                       asked.Add(text)
+                       LoginJobTests.AnswerMessageBoxes(If(replies.Where(Function(r) text.Contains(r.Key)).Select(Function(r) r.Value).FirstOrDefault(), "No"))
+                   Next
+                   For Each reminder As ReminderForm In Application.OpenForms.OfType(Of ReminderForm).Where(Function(x) x.Visible).ToList()
+                       reminder.btn_Close.PerformClick()
+                   Next
+                   If pending.Count = 0 Then Return
+                   Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x))
                    If f Is Nothing Then Return
                    seen(f) = If(seen.ContainsKey(f), seen(f), 0) + 1
                    If seen(f) < 4 Then Return

@@ -78,9 +78,6 @@ Public Class RegisterMinutesTests
                                                                                                                first(f)
                                                                                                                f.rib_CombReg.SelectedTab = f.rtab_MainComms
                                                                                                                RegisterJobTests.ShowTab(f, page(f))
-                                                                                                               ' The document opened after the add fails here and its worker thread shows a message box; the pointer
-                                                                                                               ' is kept off it, as Mono's hover timer, started by a window of the worker's under the pointer, races the test's.
-                                                                                                               Cursor.Position = New Drawing.Point(Screen.PrimaryScreen.Bounds.Right - 1, Screen.PrimaryScreen.Bounds.Bottom - 1)
                                                                                                                f.rbtn_CAdd.InvokeOnClick()
                                                                                                                Dim until As Date = Now.AddSeconds(20)
                                                                                                                Do While f.BackgroundWorker1.IsBusy AndAlso Now < until
