@@ -131,6 +131,45 @@ Public Class JanusRegisterTests
         Assert.DoesNotContain("«", text)
     End Sub
 
+    ' Board minutes: the minutes made with a password, double-clicked in the Minutes tab's list, are unpacked with their
+    ' stored password and opened from the document their zip holds (no program opens it here: "Access denied"), not
+    ' from a name in capitals that is not there ("Cannot find the specified file"); the register deletes the unpacked
+    ' copy when it closes.
+    <Fact>
+    Public Sub SecuredMinutesOpenFromTheList()
+        Dim failure As Exception = Nothing, completed As Boolean, unpacked As Integer
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "docs-" & Guid.NewGuid().ToString("N"))
+        Dim steps As New List(Of RegisterJobTests.DialogStep)
+        steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
+        steps.AddRange(BoardMinutes(Sub(f) f.cboOfficers.DropDownList.GetRows()(0).IsChecked = True))
+        Environment.SetEnvironmentVariable("LOCALAPPDATA", folder)
+        Try
+            m_Minutes.AddOnDocumentsTab(Sub(f)
+                                            RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                            f.rbtn_Add.InvokeOnClick()
+                                        End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps,
+                                        Sub(f)
+                                            AddHandler f.BackgroundWorker1.RunWorkerCompleted, Sub(s, e)
+                                                                                                   failure = e.Error
+                                                                                                   completed = True
+                                                                                               End Sub
+                                            GridClicks.ClickCell(f.grd_Minutes, 0, 0, {&H201, &H202, &H203, &H202})
+                                            Dim until As Date = Now.AddSeconds(20)
+                                            Do Until completed OrElse Now > until
+                                                Application.DoEvents()
+                                            Loop
+                                            unpacked = Directory.GetFiles(Path.Combine(folder, "KTTmp"), "*.docx").Length
+                                        End Sub)
+            Assert.True(completed)
+            Assert.Equal(1, unpacked)
+            Assert.NotEqual(Of Integer?)(2, TryCast(failure, System.ComponentModel.Win32Exception)?.NativeErrorCode)
+            Assert.Empty(Directory.GetFiles(Path.Combine(folder, "KTTmp")))
+        Finally
+            Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
     ' double-click on it cancels it with a note, which the list then shows.
     <Fact>

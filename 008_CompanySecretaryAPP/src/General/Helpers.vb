@@ -1612,11 +1612,12 @@ Public Class Helpers
         file = IO.Path.GetFileName(sFilePath)
 
         ' For PDF only ".zip" is replaced, for example "Report.zip" becomes "Report.pdf". Other
-        ' types replace every "zip" in the name with the enum name.
+        ' types replace every "zip" in the name with the enum name in lower case, as the zipped
+        ' document is named ("Minutes.zip" holds "Minutes.docx").
         If eFileType = FileTypes.PDF Then
             OrigFileName = Replace(file, ".zip", ".pdf")
         Else
-            OrigFileName = Replace(file, "zip", eFileType.ToString())
+            OrigFileName = Replace(file, "zip", eFileType.ToString().ToLower())
         End If
 
 
