@@ -139,6 +139,7 @@ Public Class JanusRegisterTests
     Public Sub SecuredMinutesOpenFromTheList()
         Dim failure As Exception = Nothing, completed As Boolean, unpacked As Integer
         Dim folder As String = Path.Combine(Path.GetTempPath(), "docs-" & Guid.NewGuid().ToString("N"))
+        Dim localAppData As String = Environment.GetEnvironmentVariable("LOCALAPPDATA")
         Dim steps As New List(Of RegisterJobTests.DialogStep)
         steps.AddRange(RegisterJobTests.NewPerson("John", "Smith", AddressOf RegisterJobTests.Director))
         steps.AddRange(BoardMinutes(Sub(f) f.cboOfficers.DropDownList.GetRows()(0).IsChecked = True))
@@ -165,7 +166,7 @@ Public Class JanusRegisterTests
             Assert.NotEqual(Of Integer?)(2, TryCast(failure, System.ComponentModel.Win32Exception)?.NativeErrorCode)
             Assert.Empty(Directory.GetFiles(Path.Combine(folder, "KTTmp")))
         Finally
-            Environment.SetEnvironmentVariable("LOCALAPPDATA", Nothing)
+            Environment.SetEnvironmentVariable("LOCALAPPDATA", localAppData)
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
         End Try
     End Sub
