@@ -292,12 +292,16 @@ Partial Class FrmPersonMaintain
 
     End Sub
 
+    ''' <summary>
+    ''' The services menu is built in RunWorkerCompleted, on the form's thread: its items measure their text as they are
+    ''' made, which on the worker's thread shares Mono's drawing state with the form's painting and corrupts it.
+    ''' </summary>
     Private Sub bw_SetGrids_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bw_SetGrids.DoWork
-        CreateServicesContextMenuAndSetToGrid()
     End Sub
 
 
     Private Sub bw_SetGrids_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw_SetGrids.RunWorkerCompleted
+        CreateServicesContextMenuAndSetToGrid()
         m_AllLoaded = True
     End Sub
 
