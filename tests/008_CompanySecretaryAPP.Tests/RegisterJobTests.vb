@@ -60,7 +60,7 @@ Public Class RegisterJobTests
     ''' message box with the reply given for a part of its text (else No), closing the reminder of the Company
     ''' Secretarial job's deadlines due today as the user does; gives the message boxes' texts. Mono's
     ''' timer does not tick again inside its own handler, so a step, which may open a dialog, starts another timer
-    ''' first. A step that fails disposes of its form and fails the test.
+    ''' first. A step that fails disposes of its form, then of the dialogs the work still holds open, and fails the test.
     ''' </summary>
     Friend Shared Function Driving(replies As Dictionary(Of String, String), work As Action, ParamArray steps As DialogStep()) As List(Of String)
         Dim asked As New List(Of String)
@@ -78,6 +78,11 @@ Public Class RegisterJobTests
                             End Sub
         tick = Sub(sender, e)
                    If sender IsNot timers.Last() Then Return
+                   ' After a failed step the work's dialogs go, the top one a tick.
+                   If failed IsNot Nothing Then
+                       Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)?.Dispose()
+                       Return
+                   End If
                    For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox")).ToList()
                        ' Mono's message box draws its text, which it keeps in a field.
                        Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
