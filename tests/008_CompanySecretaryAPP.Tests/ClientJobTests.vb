@@ -205,7 +205,7 @@ Public Class ClientJobTests
             Assert.Equal({"Alpha Ltd", "Alpha Ltd"}, opened)
         Finally
             main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            StartAndDiaryTests.DropMain()
             If history Is Nothing Then DeleteSetting("Cosec", "History") Else SaveSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", history)
         End Try
     End Sub

@@ -26,7 +26,7 @@ Public Class DiaryCommsJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         ' The diary and the job forms tell the main form to synchronise: the instance they made goes with the test.
-        CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        StartAndDiaryTests.DropMain()
         m_Data.Dispose()
     End Sub
 

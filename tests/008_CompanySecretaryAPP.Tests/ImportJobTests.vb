@@ -93,7 +93,7 @@ Public Class ImportJobTests
         Finally
             CM_License = license
             main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            StartAndDiaryTests.DropMain()
         End Try
         Dim clients As IEnumerable(Of String) = Dac.ExecuteDataTable("SELECT CS.CLIENTID, CS.[Name], C.[1Address1], C.[1Postcode], CS.UTR, CS.NINO, CS.RegisteredNo FROM CLIENTSTORE CS INNER JOIN Contact C ON C.Clientno = CS.Refno ORDER BY CS.Refno", Nothing).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
         Assert.Equal({"LAN01|Mrs Ann Smith|1 High Street|LS1 1AA|1234567890|AB123456C|", "LAN02|Widget Makers Ltd|2 Mill Lane|YO1 2BB|2345678901||01234567",

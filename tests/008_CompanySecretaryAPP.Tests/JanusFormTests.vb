@@ -114,7 +114,7 @@ Public Class JanusFormTests
             Assert.DoesNotContain(RibbonItems(main, "RibbonGroupStrip"), Function(i) i.Tag Is reports.btn_Reports)
         Finally
             main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            StartAndDiaryTests.DropMain()
         End Try
     End Sub
 
@@ -384,7 +384,7 @@ Public Class JanusFormTests
             work(main, main.MdiChildren.OfType(Of frmReports).Single())
         Finally
             main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            StartAndDiaryTests.DropMain()
             If old Is Nothing Then Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).DeleteValue("ReportPath") Else Microsoft.Win32.Registry.CurrentUser.CreateSubKey(reportPath).SetValue("ReportPath", old)
         End Try
     End Sub
@@ -446,7 +446,7 @@ Public Class JanusFormTests
             Assert.Equal({due.ToString("dd/MM/yyyy"), "C010", "Beta Ltd", "File the accounts"}, view.Rows(0).Cells.Cast(Of DataGridViewCell).Where(Function(c) c.Visible).Select(Function(c) CStr(c.FormattedValue)))
         Finally
             main.Dispose()
-            CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+            StartAndDiaryTests.DropMain()
         End Try
     End Sub
 

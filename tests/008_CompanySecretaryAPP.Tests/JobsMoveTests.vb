@@ -27,7 +27,7 @@ Public Class JobsMoveTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+        StartAndDiaryTests.DropMain()
         m_Data.Dispose()
     End Sub
 

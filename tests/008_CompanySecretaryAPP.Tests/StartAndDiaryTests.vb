@@ -51,7 +51,26 @@ Public Class StartAndDiaryTests
         DirectCast(settings.GetValue(Nothing), Configuration.ApplicationSettingsBase)("ClientDB09AConnectionString1") = ConnectionClass.GetconnectionOLEString()
     End Sub
 
+    ''' <summary>
+    ''' The main form (the My.Forms instance the program's code makes) goes, its sync ended and its timers stopped: its
+    ''' Dispose leaves the timers of its components running, and a sync that ends later starts the sync timer again; a
+    ''' main form so left synced every two minutes in later tests, on their data, and could open a dialog in one.
+    ''' </summary>
+    Friend Shared Sub DropMain()
+        Dim main As MDIMain = CompanySecretary_APP.My.MyProject.Forms.m_MDIMain
+        If main IsNot Nothing Then
+            Dim until As Date = Date.Now.AddSeconds(30)
+            Do While main.SyncWorker.IsBusy AndAlso Date.Now < until
+                Windows.Forms.Application.DoEvents()
+            Loop
+            main.SyncTimer.Enabled = False
+            main.ReminderTimer.Enabled = False
+        End If
+        CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        DropMain()
         If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else UseDataFolder(m_OldPath)
         Directory.Delete(m_Folder, True)
     End Sub

@@ -160,7 +160,7 @@ Public Class TimesheetBillingReportTests
                 Assert.Equal(1, saved)
             Finally
                 main.Dispose()
-                CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
+                StartAndDiaryTests.DropMain()
             End Try
             Assert.Empty(Directory.GetFiles(folder, "*.pdf"))
             Assert.Contains("clientsummary_practicemanager_allclients", ZippedPdf(Directory.GetFiles(folder, "ClientSummary*.zip").Single(), "Secret1"))

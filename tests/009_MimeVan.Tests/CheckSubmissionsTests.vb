@@ -15,7 +15,11 @@ Public Class CheckSubmissionsTests
     Public Sub CheckresponseClassifiesTheReply(sDetails As String, iExpected As Integer)
         Dim sFile = Path.GetTempFileName()
         File.WriteAllText(sFile, "<GovTalkMessage><Header><MessageDetails>" & sDetails & "</MessageDetails></Header></GovTalkMessage>")
-        Assert.Equal(iExpected, New CheckSubmissions().Checkresponse(sFile))
+        Dim oChecker As New CheckSubmissions()
+        Assert.Equal(iExpected, oChecker.Checkresponse(sFile))
         File.Delete(sFile)
+        ' The checker's timer runs its first check at the next message: it goes with the test, so that a later test's
+        ' messages don't run a check here and open its summary.
+        DirectCast(GetType(CheckSubmissions).GetProperty("tCheck", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oChecker), Windows.Forms.Timer).Dispose()
     End Sub
 End Class
