@@ -52,19 +52,18 @@ Public Class StartAndDiaryTests
     End Sub
 
     ''' <summary>
-    ''' The main form (the My.Forms instance the program's code makes) goes, its sync ended and its timers stopped: its
-    ''' Dispose leaves the timers of its components running, and a sync that ends later starts the sync timer again; a
-    ''' main form so left synced every two minutes in later tests, on their data, and could open a dialog in one.
+    ''' The main form (the My.Forms instance the program's code makes) goes with its timers stopped and a sync it has
+    ''' started cut off from it: its Dispose leaves the timers of its components running, and a sync's end starts the
+    ''' sync timer again and shows the reminders due in the data it read, which nothing in a later test closes. A main
+    ''' form so left synced every two minutes in later tests, on their data.
     ''' </summary>
     Friend Shared Sub DropMain()
         Dim main As MDIMain = CompanySecretary_APP.My.MyProject.Forms.m_MDIMain
         If main IsNot Nothing Then
-            Dim until As Date = Date.Now.AddSeconds(30)
-            Do While main.SyncWorker.IsBusy AndAlso Date.Now < until
-                Windows.Forms.Application.DoEvents()
-            Loop
             main.SyncTimer.Enabled = False
             main.ReminderTimer.Enabled = False
+            ' A new worker takes the form's handlers from the one it has, whose sync then ends unheard.
+            main.SyncWorker = New ComponentModel.BackgroundWorker
         End If
         CompanySecretary_APP.My.MyProject.Forms.MDIMain = Nothing
     End Sub
