@@ -25,8 +25,6 @@ Public Class DiaryCommsJobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The diary and the job forms tell the main form to synchronise: the instance they made goes with the test.
-        StartAndDiaryTests.DropMain()
         m_Data.Dispose()
     End Sub
 

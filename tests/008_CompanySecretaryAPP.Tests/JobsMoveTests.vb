@@ -27,7 +27,6 @@ Public Class JobsMoveTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        StartAndDiaryTests.DropMain()
         m_Data.Dispose()
     End Sub
 

@@ -16,8 +16,6 @@ Public Class LoginJobTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Answer.Dispose()
-        ' The log-in waits on the main form's update signal: the My.Forms instance it made goes with the test.
-        StartAndDiaryTests.DropMain()
         m_Data.Dispose()
     End Sub
 

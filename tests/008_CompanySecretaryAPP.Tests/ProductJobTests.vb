@@ -42,7 +42,6 @@ Public Class ProductJobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        StartAndDiaryTests.DropMain()
         For Each s As String() In m_Settings
             If s(3) Is Nothing Then DeleteSetting(s(0), s(1), s(2)) Else SaveSetting(s(0), s(1), s(2), s(3))
         Next
