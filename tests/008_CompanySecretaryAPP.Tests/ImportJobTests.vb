@@ -82,10 +82,15 @@ Public Class ImportJobTests
         Dim license As stuLicense = CM_License
         Try
             For Each import As String() In {New String() {"btn_ImportCSV_Click", "lanviria.csv"}, New String() {"btn_ImportCSVBrarozo_Click", "cloudtax.csv"}}
-                ' The backstage button's handler, as a click runs it; Open File in the mapping form, the file chosen in the file dialog.
+                ' The backstage button's handler, as a click runs it; Open File in the mapping form, the file chosen in the file dialog:
+                ' its folder typed first, as Mono's dialog refuses a file while the folder it shows is missing (it shows the
+                ' Desktop folder when the folder it last used is gone, and a test's folder is gone after it).
                 Dim chooseFile As Action(Of Form) = Sub(d)
-                                                        d.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.Combine(m_Products, import(1))
-                                                        d.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                                        Dim fileName As ComboBox = d.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                        For Each typed As String In {m_Products, Path.Combine(m_Products, import(1))}
+                                                            fileName.Text = typed
+                                                            d.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                                        Next
                                                     End Sub
                 ClientJobTests.Answering("OK", Sub() JanusFormTests.CloseDialogs(Of Form)(Sub() ClientJobTests.WithDialog(Of frmImportMapping)(Sub(f) f.btn_PrintText.PerformClick(),
                     Sub() GetType(MDIMain).GetMethod(import(0), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})), "DialogForm", chooseFile))
