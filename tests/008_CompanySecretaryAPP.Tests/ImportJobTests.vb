@@ -87,9 +87,10 @@ Public Class ImportJobTests
                 ' Desktop folder when the folder it last used is gone, and a test's folder is gone after it).
                 Dim chooseFile As Action(Of Form) = Sub(d)
                                                         Dim fileName As ComboBox = d.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                        Dim open As Button = d.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open")
                                                         For Each typed As String In {m_Products, Path.Combine(m_Products, import(1))}
                                                             fileName.Text = typed
-                                                            d.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                                            open.PerformClick()
                                                         Next
                                                     End Sub
                 ClientJobTests.Answering("OK", Sub() JanusFormTests.CloseDialogs(Of Form)(Sub() ClientJobTests.WithDialog(Of frmImportMapping)(Sub(f) f.btn_PrintText.PerformClick(),
