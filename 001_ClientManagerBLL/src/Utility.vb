@@ -437,7 +437,7 @@ Public Class DownloadDifference
                 _Description = "Service Town"
             Case Utility.OfficerFields.DateResigned
                 _Description = "Resigned Date"
-            Case Utility.OfficerFields.DateAppointed
+            Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom
                 _Description = "Appointed Date"
             Case Utility.OfficerFields.RegNo
                 _Description = "Registered Number"

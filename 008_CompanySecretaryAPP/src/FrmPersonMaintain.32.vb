@@ -193,7 +193,10 @@ Partial Public Class FrmPersonMaintain
                     dd.Dirty = True
                     SurnameChanges()
 
-                Case Utility.OfficerFields.AppointedOn.ToString
+                Case Utility.OfficerFields.AppointedOn.ToString,
+                    Utility.OfficerFields.Appointed_Date.ToString,
+                    Utility.OfficerFields.OfficerAppointed.ToString,
+                    Utility.OfficerFields.PSCFrom.ToString
                     If _MyMode = Modes.PSC Then
                         DownloadView.Set_CHView(cc_PSCFrom, ToolTip1)
                         dd.Dirty = True

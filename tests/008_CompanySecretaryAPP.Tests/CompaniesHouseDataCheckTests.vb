@@ -250,4 +250,40 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("12 Park Lane", FirstValue("SELECT n.[1Address1] FROM Contact n INNER JOIN CLIENTSTORE p ON n.Clientno = p.Refno WHERE p.Surname = 'Smith'"))
     End Sub
 
+    ' Issue 46: a new officer from Add Officer, saved, lists Companies House's appointment date under its label, ticked;
+    ' Update applies it to the Officer tab's date and removes the row, and Save keeps it.
+    <Fact>
+    Public Sub OfficerFormUpdateAppliesTheTickedAppointmentDate()
+        AddCompany()
+        Dim listed, left As List(Of String)
+        Dim appointed As String = Nothing
+        Dim failed As Exception = Nothing
+        WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text)
+                                                                                                     End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            Dim rows = Function() f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
+                                            ' A failure here is given once the form is closed, so that the run goes on to it.
+                                            Try
+                                                f.rbtn_Save.InvokeOnClick()
+                                                listed = rows()
+                                                f.btn_Update.PerformClick()
+                                                left = rows()
+                                                f.UiLinks.SelectedTab = f.UiTabOfficer
+                                                appointed = f.cDateAppointed.Text
+                                                f.rbtn_Save.InvokeOnClick()
+                                            Catch ex As Exception
+                                                failed = ex
+                                            End Try
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Null(failed)
+        Assert.Contains("Appointed Date:  > 02/04/2012", listed)
+        Assert.DoesNotContain(left, Function(r) r.EndsWith("02/04/2012"))
+        Assert.Equal("02/04/2012", appointed)
+        Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
+    End Sub
+
 End Class
