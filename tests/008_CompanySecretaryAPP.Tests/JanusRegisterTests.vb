@@ -21,15 +21,15 @@ Public Class JanusRegisterTests
 
     ''' <summary>
     ''' Steps of the minutes dialog for a board meeting: the officers ticked as the step given ticks them, the first officer
-    ''' in the chair, the directors' template (as the template button leaves it), Continue; then OK on the events dialog with
-    ''' the events it ticks.
+    ''' in the chair, the directors' template or the one named (as the template button leaves it), Continue; then OK on the
+    ''' events dialog with the events it ticks.
     ''' </summary>
-    Private Shared Function BoardMinutes(tick As Action(Of frmOfficerSelection)) As RegisterJobTests.DialogStep()
+    Private Shared Function BoardMinutes(tick As Action(Of frmOfficerSelection), Optional template As String = "Minutes of a Meeting of the Directors.docx") As RegisterJobTests.DialogStep()
         Return {RegisterJobTests.InForm(Of frmOfficerSelection)(Sub(f)
                                                                     f.txtSubject.Text = "Board meeting"
                                                                     tick(f)
                                                                     f.cboChairman.SelectedIndex = 0
-                                                                    f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, "Minutes of a Meeting of the Directors.docx")
+                                                                    f.TemplateFilePath = Path.Combine(System_InfoBLL.MinutesTemplatesPath, template)
                                                                     f.lblTemplate.Text = f.TemplateFilePath
                                                                     f.btnContinue.PerformClick()
                                                                 End Sub),
@@ -128,6 +128,28 @@ Public Class JanusRegisterTests
         Assert.Contains("Resignations:Mr Ann Lee resigned as Director on " & today & ".", text)
         Assert.Contains("Dividends:Interim dividend: a dividend of 2.00 per Ordinary share", text)
         Assert.Contains("Shares allotted:60 Ordinary shares (Ordinary, nominal value £1.00) allotted to Mr John Smith on " & today, text)
+        Assert.DoesNotContain("«", text)
+    End Sub
+
+    ' LLP minutes (issue 46 item 2): two members appointed today, both ticked present, are both listed as present in the
+    ' minutes written from the members' template, which lists their appointments too.
+    <Fact>
+    Public Sub LlpMinutesListBothTickedMembersAsPresent()
+        Dim steps As New List(Of RegisterJobTests.DialogStep)
+        For Each name As String In {"Smith", "Doe"}
+            steps.AddRange(RegisterJobTests.NewPerson("John", name, Sub(f) f.cDateAppointed.Value = Date.Today))
+        Next
+        steps.AddRange(BoardMinutes(Sub(f)
+                                        f.cboOfficers.DropDownList.GetRows()(0).IsChecked = True
+                                        f.cboOfficers.DropDownList.GetRows()(1).IsChecked = True
+                                    End Sub, "Minutes of a Meeting of the Members (LLP).docx"))
+        m_Minutes.AddOnDocumentsTab(Sub(f)
+                                        RegisterJobTests.ShowTab(f, f.tp_Officers)
+                                        f.rbtn_Add.InvokeOnClick()
+                                        f.rbtn_Add.InvokeOnClick()
+                                    End Sub, Function(f) f.tp_Minutes, Function(f) f.grd_Minutes, steps, llp:=True)
+        Dim text As String = RegisterMinutesTests.ZippedDocument(CStr(Dac.ExecuteDataTable("SELECT location_of_document FROM Minutes_log", Nothing).Rows(0)(0)), "Secret123")
+        Assert.Contains("Present:Mr John Smith (Member)Mr John Doe (Member)Appointments:Mr John Smith was appointed", text)
         Assert.DoesNotContain("«", text)
     End Sub
 

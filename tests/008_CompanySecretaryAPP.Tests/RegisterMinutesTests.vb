@@ -60,12 +60,12 @@ Public Class RegisterMinutesTests
 
     ''' <summary>
     ''' Adds a company as RegisterJobTests does, whose register runs its first steps, then Add on a tab of the Documents
-    ''' ribbon tab, whose document the steps save with the password Secret123 (the zip program in the program's folder);
+    ''' ribbon tab (an LLP's where llp is set), whose document the steps save with the password Secret123 (the zip program in the program's folder);
     ''' waits for the register's worker that opens the document made, while the harness answers its message (no program
     ''' opens a .docx here). Gives the rows of the tab's grid; then the register runs the last step given (with the
     ''' dialog steps that follow the document's).
     ''' </summary>
-    Friend Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep), Optional last As Action(Of frm_CombRegister) = Nothing, Optional lastSteps As RegisterJobTests.DialogStep() = Nothing) As Integer
+    Friend Function AddOnDocumentsTab(first As Action(Of frm_CombRegister), page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX), steps As List(Of RegisterJobTests.DialogStep), Optional last As Action(Of frm_CombRegister) = Nothing, Optional lastSteps As RegisterJobTests.DialogStep() = Nothing, Optional llp As Boolean = False) As Integer
         Dim listed As Integer
         steps.Add(RegisterJobTests.InForm(Of frmPDFExport)(Sub(f)
                                                                 f.chk_Secure.Checked = True
@@ -74,7 +74,7 @@ Public Class RegisterMinutesTests
                                                                 f.OK_Button.PerformClick()
                                                             End Sub))
         If lastSteps IsNot Nothing Then steps.AddRange(lastSteps)
-        TimesheetBillingReportTests.WithZipProgram(Sub() m_Register.AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+        TimesheetBillingReportTests.WithZipProgram(Sub() m_Register.AddClient(If(llp, m_Register.m_List.dd_CreateLLP, m_Register.m_List.dd_CreateCoShares), "EXAMPLE TRADING LIMITED", {}, Sub(f)
                                                                                                                first(f)
                                                                                                                f.rib_CombReg.SelectedTab = f.rtab_MainComms
                                                                                                                RegisterJobTests.ShowTab(f, page(f))
