@@ -213,11 +213,12 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.DoesNotContain("1970", dob)
     End Sub
 
-    ' The officer's own differences: a new officer from Add Officer, given a home address of his own (a double-click on
-    ' Companies House's frees the boxes) and saved, lists Companies House's residential address, ticked; Update applies
-    ' it to his residential address, and Save keeps it.
-    <Fact>
-    Public Sub OfficerFormUpdateAppliesTheTickedResidentialAddress()
+    ''' <summary>
+    ''' The first officer difference's Add Officer > Create a new Officer, on the person form: the step given before, Save,
+    ''' the differences listed, Update, what is left listed, the step given after, Save; then Close and No to the filing
+    ''' dialog. Gives the differences listed before and after Update.
+    ''' </summary>
+    Private Function UpdatingNewOfficer(Optional before As Action(Of FrmPersonMaintain) = Nothing, Optional after As Action(Of FrmPersonMaintain) = Nothing) As (listed As List(Of String), left As List(Of String))
         AddCompany()
         Dim listed, left As List(Of String)
         Dim failed As Exception = Nothing
@@ -229,14 +230,12 @@ Partial Public Class CompaniesHouseFilingTests
                                             Dim rows = Function() f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
                                             ' A failure here is given once the form is closed, so that the run goes on to it.
                                             Try
-                                                Dim at As New Drawing.Point(5, 5)
-                                                JanusFormTests.SendMouse(f.tb_Premise, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
-                                                Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premise, "3 Other Road"}, {f.tb_Town, "Leeds"}, {f.tb_Postcode, "LS1 1AA"}})
-                                                f.MCountryCombo.SelectedIndex = 0
+                                                before?.Invoke(f)
                                                 f.rbtn_Save.InvokeOnClick()
                                                 listed = rows()
                                                 f.btn_Update.PerformClick()
                                                 left = rows()
+                                                after?.Invoke(f)
                                                 f.rbtn_Save.InvokeOnClick()
                                             Catch ex As Exception
                                                 failed = ex
@@ -245,8 +244,22 @@ Partial Public Class CompaniesHouseFilingTests
                                         End Sub),
             Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
         Assert.Null(failed)
-        Assert.Contains("Residential Address: 3 Other Road Leeds LS1 1AA England > 12 Park Lane York YO10 3AB England", listed)
-        Assert.DoesNotContain(left, Function(r) r.StartsWith("Residential Address"))
+        Return (listed, left)
+    End Function
+
+    ' The officer's own differences: a new officer from Add Officer, given a home address of his own (a double-click on
+    ' Companies House's frees the boxes) and saved, lists Companies House's residential address, ticked; Update applies
+    ' it to his residential address, and Save keeps it.
+    <Fact>
+    Public Sub OfficerFormUpdateAppliesTheTickedResidentialAddress()
+        Dim diffs = UpdatingNewOfficer(before:=Sub(f)
+                                                   Dim at As New Drawing.Point(5, 5)
+                                                   JanusFormTests.SendMouse(f.tb_Premise, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                                   Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premise, "3 Other Road"}, {f.tb_Town, "Leeds"}, {f.tb_Postcode, "LS1 1AA"}})
+                                                   f.MCountryCombo.SelectedIndex = 0
+                                               End Sub)
+        Assert.Contains("Residential Address: 3 Other Road Leeds LS1 1AA England > 12 Park Lane York YO10 3AB England", diffs.listed)
+        Assert.DoesNotContain(diffs.left, Function(r) r.StartsWith("Residential Address"))
         Assert.Equal("12 Park Lane", FirstValue("SELECT n.[1Address1] FROM Contact n INNER JOIN CLIENTSTORE p ON n.Clientno = p.Refno WHERE p.Surname = 'Smith'"))
     End Sub
 
@@ -254,34 +267,13 @@ Partial Public Class CompaniesHouseFilingTests
     ' Update applies it to the Officer tab's date and removes the row, and Save keeps it.
     <Fact>
     Public Sub OfficerFormUpdateAppliesTheTickedAppointmentDate()
-        AddCompany()
-        Dim listed, left As List(Of String)
         Dim appointed As String = Nothing
-        Dim failed As Exception = Nothing
-        WithCoordinator(Sub() Running("OK", AddressOf m_List.OpenTheClient,
-            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text)
-                                                                                                     End Sub),
-            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
-            Step_(Of FrmPersonMaintain)(Sub(f)
-                                            Dim rows = Function() f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
-                                            ' A failure here is given once the form is closed, so that the run goes on to it.
-                                            Try
-                                                f.rbtn_Save.InvokeOnClick()
-                                                listed = rows()
-                                                f.btn_Update.PerformClick()
-                                                left = rows()
-                                                f.UiLinks.SelectedTab = f.UiTabOfficer
-                                                appointed = f.cDateAppointed.Text
-                                                f.rbtn_Save.InvokeOnClick()
-                                            Catch ex As Exception
-                                                failed = ex
-                                            End Try
-                                            f.btn_Close.InvokeOnClick()
-                                        End Sub),
-            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
-        Assert.Null(failed)
-        Assert.Contains("Appointed Date:  > 02/04/2012", listed)
-        Assert.DoesNotContain(left, Function(r) r.EndsWith("02/04/2012"))
+        Dim diffs = UpdatingNewOfficer(after:=Sub(f)
+                                                  f.UiLinks.SelectedTab = f.UiTabOfficer
+                                                  appointed = f.cDateAppointed.Text
+                                              End Sub)
+        Assert.Contains("Appointed Date:  > 02/04/2012", diffs.listed)
+        Assert.DoesNotContain(diffs.left, Function(r) r.EndsWith("02/04/2012"))
         Assert.Equal("02/04/2012", appointed)
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
     End Sub
