@@ -435,7 +435,7 @@ Public Class DownloadDifference
                 _Description = "Service Street"
             Case Utility.OfficerFields.ServTown
                 _Description = "Service Town"
-            Case Utility.OfficerFields.DateResigned
+            Case Utility.OfficerFields.DateResigned, Utility.OfficerFields.PSCTo
                 _Description = "Resigned Date"
             Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom
                 _Description = "Appointed Date"
@@ -532,7 +532,7 @@ Public Class DownloadDifference
         Select Case sFieldIn
             Case Utility.PSCFields.StartDate
                 _Description = "PSC From"
-            Case Utility.PSCFields.CeasedDate
+            Case Utility.PSCFields.CeasedDate, Utility.PSCFields.PSC_DateCeased
                 _Description = "PSC Ceased"
             Case Utility.PSCFields.ServPremise
                 _Description = "Premise"
@@ -546,33 +546,33 @@ Public Class DownloadDifference
                 _Description = "Post code"
             Case Utility.PSCFields.ServCountry
                 _Description = "Country"
-            Case Utility.PSCFields.Status
+            Case Utility.PSCFields.Status, Utility.PSCFields.FilingStatus
                 _Description = "Status"
-            Case Utility.PSCFields.Condition1
+            Case Utility.PSCFields.Condition1, Utility.PSCFields.PSCCondition1
                 _Description = "Ownership/Rights"
-            Case Utility.PSCFields.Condition1Firm
+            Case Utility.PSCFields.Condition1Firm, Utility.PSCFields.FirmCondition1
                 _Description = "Ownership/Rights as firm"
-            Case Utility.PSCFields.Condition1Trust
+            Case Utility.PSCFields.Condition1Trust, Utility.PSCFields.TrustCondition1
                 _Description = "Ownership/Rights as trust"
-            Case Utility.PSCFields.Condition2
+            Case Utility.PSCFields.Condition2, Utility.PSCFields.PSCCondition2
                 _Description = "Voting"
-            Case Utility.PSCFields.Condition2Firm
+            Case Utility.PSCFields.Condition2Firm, Utility.PSCFields.FirmCondition2
                 _Description = "Voting as firm"
-            Case Utility.PSCFields.Condition2Trust
+            Case Utility.PSCFields.Condition2Trust, Utility.PSCFields.TrustCondition2
                 _Description = "Voting as trust"
-            Case Utility.PSCFields.Condition3
+            Case Utility.PSCFields.Condition3, Utility.PSCFields.PSCCondition3
                 _Description = "Appoint/Dismiss"
-            Case Utility.PSCFields.Condition3Firm
+            Case Utility.PSCFields.Condition3Firm, Utility.PSCFields.FirmCondition3
                 _Description = "Appoint/Dismiss as firm"
-            Case Utility.PSCFields.Condition3Trust
+            Case Utility.PSCFields.Condition3Trust, Utility.PSCFields.TrustCondition3
                 _Description = "Appoint/Dismiss as trust"
-            Case Utility.PSCFields.Condition4
+            Case Utility.PSCFields.Condition4, Utility.PSCFields.PSCCondition4
                 _Description = "Significant influence"
-            Case Utility.PSCFields.Condition4Firm
+            Case Utility.PSCFields.Condition4Firm, Utility.PSCFields.FirmCondition4
                 _Description = "Significant influence as firm"
-            Case Utility.PSCFields.Condition4Trust
+            Case Utility.PSCFields.Condition4Trust, Utility.PSCFields.TrustCondition4
                 _Description = "Significant influence as trust"
-            Case Utility.PSCFields.Condition5
+            Case Utility.PSCFields.Condition5, Utility.PSCFields.TrusteeOrFirm
                 _Description = "Firm/trust"
             ' The type and address entries share a label, so such rows read alike and can only be
             ' told apart by FieldName.

@@ -338,11 +338,11 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cc_PSCFrom, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PSCFields.DateCeased.ToString
+                Case Utility.PSCFields.DateCeased.ToString, Utility.PSCFields.PSC_DateCeased.ToString, Utility.OfficerFields.PSCTo.ToString
                     DownloadView.Set_CHView(cc_PSCTo, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PSCFields.Status.ToString
+                Case Utility.PSCFields.Status.ToString, Utility.PSCFields.FilingStatus.ToString
                     bUpdate = True
                     ' The status code is read from PSCDownload, not from dd; a missing or null
                     ' code becomes 0 before translation.
@@ -351,7 +351,7 @@ Partial Public Class FrmPersonMaintain
                     dd.Dirty = True
                     bUpdate = False
 
-                Case Utility.PSCFields.Condition1.ToString
+                Case Utility.PSCFields.Condition1.ToString, Utility.PSCFields.PSCCondition1.ToString, Utility.PSCFields.FirmCondition1.ToString, Utility.PSCFields.TrustCondition1.ToString
                     bUpdate = True
                     Dim Condition1Value As String = String.Empty
                     Condition1Value = clsConditionManager.TranslateRefNoToShortStatement(NzLong(PSCDownload("Condition1"), 0))
@@ -366,7 +366,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cbo_Condition1, ToolTip1)
                     dd.Dirty = True
                     bUpdate = False
-                Case Utility.PSCFields.Condition2.ToString
+                Case Utility.PSCFields.Condition2.ToString, Utility.PSCFields.PSCCondition2.ToString, Utility.PSCFields.FirmCondition2.ToString, Utility.PSCFields.TrustCondition2.ToString
                     bUpdate = True
                     Dim Condition2Value As String = String.Empty
                     Condition2Value = clsConditionManager.TranslateRefNoToShortStatement(NzLong(PSCDownload("Condition2"), 0))
@@ -380,7 +380,7 @@ Partial Public Class FrmPersonMaintain
                     dd.Dirty = True
                     bUpdate = False
 
-                Case Utility.PSCFields.Condition3.ToString
+                Case Utility.PSCFields.Condition3.ToString, Utility.PSCFields.PSCCondition3.ToString, Utility.PSCFields.FirmCondition3.ToString, Utility.PSCFields.TrustCondition3.ToString
                     bUpdate = True
                     ' Any code above zero ticks the box, while zero or a missing value clears it.
                     If NzLong(PSCDownload("Condition3"), 0) > 0 Then
@@ -392,7 +392,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cb_Condition3, ToolTip1)
                     dd.Dirty = True
                     bUpdate = False
-                Case Utility.PSCFields.Condition4.ToString
+                Case Utility.PSCFields.Condition4.ToString, Utility.PSCFields.PSCCondition4.ToString, Utility.PSCFields.FirmCondition4.ToString, Utility.PSCFields.TrustCondition4.ToString
                     bUpdate = True
                     If NzLong(PSCDownload("Condition4"), 0) > 0 Then
                         cb_Condition4.Checked = True
@@ -403,7 +403,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cb_Condition4, ToolTip1)
                     dd.Dirty = True
                     bUpdate = False
-                Case Utility.PSCFields.LinkedToEntity.ToString
+                Case Utility.PSCFields.LinkedToEntity.ToString, Utility.PSCFields.TrusteeOrFirm.ToString
                     bLoading = True
                     ' An empty download value means no linked trust or firm, so the selector is
                     ' hidden and the box unticked.
