@@ -393,19 +393,19 @@ Public Class DownloadDifference
         Select Case sFieldIn
             Case Utility.OfficerFields.Title
                 _Description = "Title"
-            Case Utility.OfficerFields.Forename
+            Case Utility.OfficerFields.Forename, Utility.OfficerFields.OfficerForename
                 _Description = "Forename"
-            Case Utility.OfficerFields.BusinessName
+            Case Utility.OfficerFields.BusinessName, Utility.OfficerFields.OfficerIsCorporate
                 _Description = "Business Name"
-            Case Utility.OfficerFields.DOB
+            Case Utility.OfficerFields.DOB, Utility.OfficerFields.OfficerDOB
                 _Description = "DOB"
-            Case Utility.OfficerFields.GovLaw
+            Case Utility.OfficerFields.GovLaw, Utility.OfficerFields.OfficerGovLaw, Utility.OfficerFields.Goverining_Law
                 _Description = "Gov. Law"
-            Case Utility.OfficerFields.LegalForm
+            Case Utility.OfficerFields.LegalForm, Utility.OfficerFields.OfficerLegalForm, Utility.OfficerFields.Legal_Form
                 _Description = "Legal Form"
             Case Utility.OfficerFields.Occupation
                 _Description = "Occupation"
-            Case Utility.OfficerFields.PlaceOfReg
+            Case Utility.OfficerFields.PlaceOfReg, Utility.OfficerFields.Place_of_Registration, Utility.OfficerFields.OfficerPlaceOfReg
                 _Description = "Place of Reg."
             Case Utility.OfficerFields.ResCountry
                 _Description = "Residence Country"
@@ -419,9 +419,9 @@ Public Class DownloadDifference
                 _Description = "Residence Street"
             Case Utility.OfficerFields.ResTown
                 _Description = "Residence Town"
-            Case Utility.OfficerFields.Surname
+            Case Utility.OfficerFields.Surname, Utility.OfficerFields.OfficerIsHuman
                 _Description = "Surname"
-            Case Utility.OfficerFields.Nationality
+            Case Utility.OfficerFields.Nationality, Utility.OfficerFields.OfficerNationality
                 _Description = "Nationality"
             Case Utility.OfficerFields.ServCountry
                 _Description = "Service Country"
@@ -439,7 +439,7 @@ Public Class DownloadDifference
                 _Description = "Resigned Date"
             Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom
                 _Description = "Appointed Date"
-            Case Utility.OfficerFields.RegNo
+            Case Utility.OfficerFields.RegNo, Utility.OfficerFields.OfficerRegNo, Utility.OfficerFields.CompanyRegNo
                 _Description = "Registered Number"
             Case Utility.OfficerFields.BusCountry
                 _Description = "Business Country"
@@ -478,7 +478,7 @@ Public Class DownloadDifference
     Public Sub SetPersonFieldName(ByVal sFieldIn As Utility.PersonFields)
 
         Select Case sFieldIn
-            Case Utility.PersonFields.Title
+            Case Utility.PersonFields.Title, Utility.PersonFields.OfficerTitle
                 _Description = "Title"
             Case Utility.PersonFields.Forename
                 _Description = "Forename"
@@ -490,7 +490,7 @@ Public Class DownloadDifference
                 _Description = "Gov. Law"
             Case Utility.PersonFields.LegalForm
                 _Description = "Legal Form"
-            Case Utility.PersonFields.Occupation
+            Case Utility.PersonFields.Occupation, Utility.PersonFields.Default_Occupation
                 _Description = "Occupation"
             Case Utility.PersonFields.ResCountry
                 _Description = "Residence Country"

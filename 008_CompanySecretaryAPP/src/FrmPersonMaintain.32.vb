@@ -178,17 +178,17 @@ Partial Public Class FrmPersonMaintain
             dd = dr
             'get value and apply
             Select Case dd.FieldName
-                Case Utility.PersonFields.Forenames.ToString
+                Case Utility.PersonFields.Forenames.ToString, Utility.OfficerFields.OfficerForename.ToString
                     DownloadView.Set_CHView(tb_Forenames, ToolTip1)
                     dd.Dirty = True
                     NameChanges()
 
-                Case Utility.PersonFields.Surname.ToString
+                Case Utility.PersonFields.Surname.ToString, Utility.OfficerFields.OfficerIsHuman.ToString
                     DownloadView.Set_CHView(tb_Surname, ToolTip1)
                     dd.Dirty = True
                     NameChanges()
 
-                Case Utility.PersonFields.CorporateName.ToString
+                Case Utility.PersonFields.CorporateName.ToString, Utility.OfficerFields.OfficerIsCorporate.ToString
                     DownloadView.Set_CHView(tb_Surname, ToolTip1)
                     dd.Dirty = True
                     SurnameChanges()
@@ -204,19 +204,19 @@ Partial Public Class FrmPersonMaintain
                         DownloadView.Set_CHView(cDateAppointed, ToolTip1)
                         dd.Dirty = True
                     End If
-                Case Utility.PersonFields.Dob.ToString
+                Case Utility.PersonFields.Dob.ToString, Utility.OfficerFields.OfficerDOB.ToString
                     DownloadView.Set_CHView(tb_Dob, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PersonFields.GoverningLaw.ToString
+                Case Utility.PersonFields.GoverningLaw.ToString, Utility.OfficerFields.OfficerGovLaw.ToString, Utility.OfficerFields.Goverining_Law.ToString
                     DownloadView.Set_CHView(tb_GoverningLaw, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PersonFields.LegalForm.ToString
+                Case Utility.PersonFields.LegalForm.ToString, Utility.OfficerFields.OfficerLegalForm.ToString, Utility.OfficerFields.Legal_Form.ToString
                     DownloadView.Set_CHView(tb_LegalForm, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PersonFields.Nationality.ToString
+                Case Utility.PersonFields.Nationality.ToString, Utility.OfficerFields.OfficerNationality.ToString
                     If PMDebugNationality Then
                         ' The item is looked up by the downloaded text, so that text must exist in
                         ' the combo's items.
@@ -230,7 +230,7 @@ Partial Public Class FrmPersonMaintain
                         NationalityChanges()
                     End If
 
-                Case Utility.OfficerFields.OfficerOccupation.ToString
+                Case Utility.OfficerFields.OfficerOccupation.ToString, Utility.OfficerFields.Occupation.ToString, Utility.PersonFields.Default_Occupation.ToString
                     ' With default authority on, the download occupation fills both the default
                     ' and the officer occupation boxes.
                     If cb_UseDefaultAuth.Checked Then
@@ -244,7 +244,7 @@ Partial Public Class FrmPersonMaintain
                     OfficerOccupationChanges()
 
 
-                Case Utility.PersonFields.PlaceOfRegistration.ToString
+                Case Utility.PersonFields.PlaceOfRegistration.ToString, Utility.OfficerFields.PlaceOfReg.ToString, Utility.OfficerFields.Place_of_Registration.ToString, Utility.OfficerFields.OfficerPlaceOfReg.ToString
                     DownloadView.Set_CHView(tb_PlaceOfRegistration, ToolTip1)
                     dd.Dirty = True
 
@@ -443,7 +443,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cdateLeft, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PersonFields.Title.ToString
+                Case Utility.PersonFields.Title.ToString, Utility.PersonFields.OfficerTitle.ToString
                     Dim downloadValue As String = ""
                     Dim errMsg As String = ""
                     downloadValue = dd.DownloadValue
