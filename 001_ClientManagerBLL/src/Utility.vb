@@ -393,17 +393,17 @@ Public Class DownloadDifference
         Select Case sFieldIn
             Case Utility.OfficerFields.Title
                 _Description = "Title"
-            Case Utility.OfficerFields.Forename, Utility.OfficerFields.OfficerForename
+            Case Utility.OfficerFields.Forename, Utility.OfficerFields.OfficerForename, Utility.OfficerFields.Forenames
                 _Description = "Forename"
-            Case Utility.OfficerFields.BusinessName, Utility.OfficerFields.OfficerIsCorporate
+            Case Utility.OfficerFields.BusinessName, Utility.OfficerFields.OfficerIsCorporate, Utility.OfficerFields.CorporateName
                 _Description = "Business Name"
             Case Utility.OfficerFields.DOB, Utility.OfficerFields.OfficerDOB
                 _Description = "DOB"
-            Case Utility.OfficerFields.GovLaw, Utility.OfficerFields.OfficerGovLaw, Utility.OfficerFields.Goverining_Law
+            Case Utility.OfficerFields.GovLaw, Utility.OfficerFields.OfficerGovLaw, Utility.OfficerFields.Goverining_Law, Utility.OfficerFields.GoverningLaw
                 _Description = "Gov. Law"
             Case Utility.OfficerFields.LegalForm, Utility.OfficerFields.OfficerLegalForm, Utility.OfficerFields.Legal_Form
                 _Description = "Legal Form"
-            Case Utility.OfficerFields.Occupation
+            Case Utility.OfficerFields.Occupation, Utility.OfficerFields.OfficerOccupation
                 _Description = "Occupation"
             Case Utility.OfficerFields.PlaceOfReg, Utility.OfficerFields.Place_of_Registration, Utility.OfficerFields.OfficerPlaceOfReg
                 _Description = "Place of Reg."
