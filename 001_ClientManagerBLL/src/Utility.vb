@@ -435,7 +435,7 @@ Public Class DownloadDifference
                 _Description = "Service Street"
             Case Utility.OfficerFields.ServTown
                 _Description = "Service Town"
-            Case Utility.OfficerFields.DateResigned
+            Case Utility.OfficerFields.DateResigned, Utility.OfficerFields.Date_Left, Utility.OfficerFields.OfficerResigned
                 _Description = "Resigned Date"
             Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom
                 _Description = "Appointed Date"
@@ -461,9 +461,9 @@ Public Class DownloadDifference
                 _Description = "Residential Address"
             Case Utility.OfficerFields.RegisteredAddressOfficer
                 _Description = "Registered Address"
-            Case Utility.OfficerFields.isEEA
+            Case Utility.OfficerFields.isEEA, Utility.OfficerFields.Within_EEA
                 _Description = "EEA"
-            Case Utility.OfficerFields.DesignatedInd
+            Case Utility.OfficerFields.DesignatedInd, Utility.OfficerFields.Designated_Member, Utility.OfficerFields.OfficerDesignatedInd
                 _Description = "Designated Indicator"
             Case Utility.OfficerFields.ServAddressType
                 _Description = "Service Address Type"

@@ -439,7 +439,9 @@ Partial Public Class FrmPersonMaintain
                         rb_RegisteredOfficeAddressPSC.Checked = True
                     End If
 
-                Case Utility.OfficerFields.ResignedOn.ToString
+                Case Utility.OfficerFields.ResignedOn.ToString,
+                    Utility.OfficerFields.Date_Left.ToString,
+                    Utility.OfficerFields.OfficerResigned.ToString
                     DownloadView.Set_CHView(cdateLeft, ToolTip1)
                     dd.Dirty = True
 
@@ -456,7 +458,9 @@ Partial Public Class FrmPersonMaintain
                         dd.Dirty = True
                     End If
 
-                Case Utility.OfficerFields.IsDesignatedMember.ToString
+                Case Utility.OfficerFields.IsDesignatedMember.ToString,
+                    Utility.OfficerFields.Designated_Member.ToString,
+                    Utility.OfficerFields.OfficerDesignatedInd.ToString
                     dd.Dirty = True
                     ' True only when there is no officer record, that is OfficerKey = 0.
                     Dim ispscoff = OfficerKey = 0
@@ -468,7 +472,9 @@ Partial Public Class FrmPersonMaintain
                     bUpdate = False
 
 
-                Case Utility.OfficerFields.eea.ToString
+                Case Utility.OfficerFields.eea.ToString,
+                    Utility.OfficerFields.Within_EEA.ToString,
+                    Utility.OfficerFields.isEEA.ToString
                     dd.Dirty = True
                     Dim ispscoff = OfficerKey = 0
                     bUpdate = True

@@ -278,4 +278,28 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
     End Sub
 
+    ' Issue 49: the new officer from Add Officer, saved, given a resignation date on his Officer tab and saved again, lists
+    ' it against Companies House's (none) under its label, ticked; Update applies Companies House's to the Date resigned
+    ' box and removes the row.
+    <Fact>
+    Public Sub OfficerFormUpdateAppliesTheTickedResignationDate()
+        Dim listed, left As List(Of String)
+        Dim resigned As String = Nothing
+        UpdatingNewOfficer(after:=Sub(f)
+                                      Dim rows = Function() f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
+                                      f.UiLinks.SelectedTab = f.UiTabOfficer
+                                      f.ActiveControl = f.cdateLeft
+                                      f.cdateLeft.Value = New Date(2026, 12, 16)
+                                      f.ActiveControl = f.cb_ConsentToAct
+                                      f.rbtn_Save.InvokeOnClick()
+                                      listed = rows()
+                                      f.btn_Update.PerformClick()
+                                      left = rows()
+                                      resigned = f.cdateLeft.Text
+                                  End Sub)
+        Assert.Contains("Resigned Date: 16/12/2026 > ", listed)
+        Assert.DoesNotContain(left, Function(r) r.Contains("16/12/2026"))
+        Assert.DoesNotContain("2026", resigned)
+    End Sub
+
 End Class
