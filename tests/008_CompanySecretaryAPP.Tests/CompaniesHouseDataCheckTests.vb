@@ -28,17 +28,18 @@ Partial Public Class CompaniesHouseFilingTests
 
     ''' <summary>
     ''' The register's step: Data Check, then on the page given a click on the link (the first or second link column) of
-    ''' the first row of the differences grid, as the user does, whose text goes to clicked; then Save and Close.
+    ''' the row given (the first by default) of the differences grid, as the user does, whose text goes to clicked; then
+    ''' Save and Close.
     ''' </summary>
     Friend Shared Function ClickingDifference(page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage), grid As Func(Of frm_CombRegister, Janus.Windows.GridEX.GridEX),
-                                              link As Integer, clicked As Action(Of String)) As KeyValuePair(Of Type, Action(Of Form))
+                                              link As Integer, clicked As Action(Of String), Optional row As Integer = 0) As KeyValuePair(Of Type, Action(Of Form))
         Return Step_(Of frm_CombRegister)(Sub(f)
                                               f.bt_Check.InvokeOnClick()
                                               RegisterJobTests.ShowTab(f, page(f))
                                               Dim view As DataGridView = grid(f).Controls.OfType(Of DataGridView).First()
                                               Dim column As Integer = view.Columns.OfType(Of DataGridViewLinkColumn).ElementAt(link).Index
-                                              clicked(CStr(view.Rows(0).Cells(column).FormattedValue))
-                                              GridClicks.ClickCell(grid(f), 0, column, {&H201, &H202})
+                                              clicked(CStr(view.Rows(row).Cells(column).FormattedValue))
+                                              GridClicks.ClickCell(grid(f), row, column, {&H201, &H202})
                                               f.rbtn_Save.InvokeOnClick()
                                               f.bt_Close.InvokeOnClick()
                                           End Sub)
@@ -276,6 +277,28 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.DoesNotContain(diffs.left, Function(r) r.EndsWith("02/04/2012"))
         Assert.Equal("02/04/2012", appointed)
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
+    End Sub
+
+    ' Issue 49: Mary Jones, the register's secretary with no appointment date, has no stored date of birth (Companies
+    ' House gives none for a secretary); the data check lists her after John Smith, whom the register lacks, and View
+    ' Officer opens her person form with her differences (closed unsaved).
+    <Fact>
+    Public Sub ViewOfficerOpensAnOfficerWithNoDateOfBirth()
+        AddCompany()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Title, Forename, Surname, Gender, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Mary Jones', 'Mrs', 'Mary', 'Jones', 'Female', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG' FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
+        Dim link As String = Nothing
+        Dim listed As List(Of String) = Nothing
+        WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text) link = text, 1),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            listed = f.grdOfficerDownloadDiffs.GetRows().Select(Function(r) r.Cells("Description").Text & ": " & r.Cells("CurrentValue").Text.Trim() & " > " & r.Cells("DownloadValue").Text).ToList()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Equal("View Officer", link)
+        Assert.Contains("Appointed Date:  > 02/04/2012", listed)
     End Sub
 
 End Class
