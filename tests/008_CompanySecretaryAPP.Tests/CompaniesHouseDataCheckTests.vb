@@ -191,14 +191,13 @@ Partial Public Class CompaniesHouseFilingTests
                                        f.bt_Select.PerformClick()
                                    End Sub),
             Step_(Of FrmPersonMaintain)(Sub(f)
-                                            Dim rows = Function() ListedDifferences(f)
                                             ' A failure here is given once the form is saved and closed, so that the run goes on to it.
                                             Try
-                                                listed = rows()
+                                                listed = ListedDifferences(f)
                                                 Dim view As DataGridView = f.grdOfficerDownloadDiffs.Controls.OfType(Of DataGridView).First()
                                                 GridClicks.ClickCell(f.grdOfficerDownloadDiffs, listed.FindIndex(Function(r) r.StartsWith("DOB")), view.Columns("Select").Index, {&H201, &H202})
                                                 f.btn_Update.PerformClick()
-                                                left = rows()
+                                                left = ListedDifferences(f)
                                                 title = CStr(f.MTitle.Value)
                                                 dob = f.tb_Dob.Text
                                             Catch ex As Exception
@@ -235,14 +234,13 @@ Partial Public Class CompaniesHouseFilingTests
                                                                                                      End Sub),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of FrmPersonMaintain)(Sub(f)
-                                            Dim rows = Function() ListedDifferences(f)
                                             ' A failure here is given once the form is closed, so that the run goes on to it.
                                             Try
                                                 before?.Invoke(f)
                                                 f.rbtn_Save.InvokeOnClick()
-                                                listed = rows()
+                                                listed = ListedDifferences(f)
                                                 f.btn_Update.PerformClick()
-                                                left = rows()
+                                                left = ListedDifferences(f)
                                                 after?.Invoke(f)
                                                 f.rbtn_Save.InvokeOnClick()
                                             Catch ex As Exception
