@@ -28,6 +28,10 @@ Public Class StartAndDiaryTests
     Private ReadOnly m_OldPath As String = GetSetting("CM+", "Controls", "DataPath", Nothing)
 
     Public Sub New()
+        ' The forms and fonts the last test left are finalized here, while no form draws: Mono's libgdiplus corrupts
+        ' its heap when the finalizer thread deletes a font or font family while another thread draws text.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         ' As the program's Startup event: the Access engine whose readers BLL casts to its own types.
         Type.GetType("System.Data.OleDb.OleDbFactory, ClientManagerBLL", True).GetMethod("Install").Invoke(Nothing, {"ClientManagerBLL"})
         Directory.CreateDirectory(m_Folder)
