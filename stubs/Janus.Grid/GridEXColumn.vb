@@ -36,19 +36,18 @@ Namespace Janus.Windows.GridEX
             Dim name As String = If(String.IsNullOrEmpty(FontName), baseFont.FontFamily.Name, FontName)
             If st = baseFont.Style AndAlso size = baseFont.Size AndAlso name = baseFont.FontFamily.Name Then Return baseFont
             ' A cell painted again takes the font it had, not a new one each paint.
-            Dim key As String = name & "|" & size.ToString(Globalization.CultureInfo.InvariantCulture) & "|" & CInt(st)
             SyncLock s_Fonts
                 Dim f As Font = Nothing
-                If Not s_Fonts.TryGetValue(key, f) Then
+                If Not s_Fonts.TryGetValue((name, size, st), f) Then
                     f = New Font(name, size, st)
-                    s_Fonts.Add(key, f)
+                    s_Fonts.Add((name, size, st), f)
                 End If
                 Return f
             End SyncLock
         End Function
 
         ''' <summary>The fonts the styles gave, by name, size and style.</summary>
-        Private Shared ReadOnly s_Fonts As New Dictionary(Of String, Font)
+        Private Shared ReadOnly s_Fonts As New Dictionary(Of (String, Single, FontStyle), Font)
 
         Private Shared Function Flag(st As FontStyle, f As FontStyle, v As TriState) As FontStyle
             If v = TriState.True Then Return st Or f
