@@ -221,7 +221,13 @@ Namespace Janus.Windows.CalendarCombo
         Public Overrides Property Text As String
             Get
                 If mNull Then Return ""
-                Return mPicker.Text
+                ' Mono's DateTimePicker has no Text until its handle exists: the date in the picker's format.
+                Select Case mPicker.Format
+                    Case DateTimePickerFormat.Long : Return mPicker.Value.ToLongDateString()
+                    Case DateTimePickerFormat.Time : Return mPicker.Value.ToLongTimeString()
+                    Case DateTimePickerFormat.Custom : Return mPicker.Value.ToString(mPicker.CustomFormat)
+                    Case Else : Return mPicker.Value.ToShortDateString()
+                End Select
             End Get
             Set(value As String)
                 If String.IsNullOrWhiteSpace(value) Then
