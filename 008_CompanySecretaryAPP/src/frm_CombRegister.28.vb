@@ -319,7 +319,7 @@ Partial Public Class frm_CombRegister
         ' marks the form edited in every mode.
         bEdit = True '-- Validating event is not calling when tabbing
 
-        If Not Me.Is_Download OrElse bLoading OrElse bUpdate Then Exit Sub
+        If Not Me.Is_Download OrElse bLoading OrElse bUpdate OrElse m_blstCompanyDownloadDiffs Is Nothing Then Exit Sub
         ' The loading flag stays set while the difference list and download view are updated.
         ' Events raised by that work then return early instead of re-entering this handler.
         bLoading = True

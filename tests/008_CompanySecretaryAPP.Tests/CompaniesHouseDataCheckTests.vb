@@ -131,6 +131,34 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE c.OfficerTypeID = 9 AND p.CLIENTID = 'SMI01'")))
     End Sub
 
+    ' Issue 52 item 4: a company whose register holds a PSC statement (no PSCs, "PSC Exists But Not Identified" chosen
+    ' and saved in the register): its first Data Check shows no system error and lists the company's differences.
+    <Fact>
+    Public Sub DataCheckOfACompanyWithAPscStatementShowsItsDifferences()
+        AddCompany()
+        Dim differences As New List(Of String)
+        Dim asked As List(Of String) = Nothing
+        WithCoordinator(Sub() RegisterJobTests.UnderPscRules(Function() Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           RegisterJobTests.ShowTab(f, f.tp_PSCs)
+                                           f.cbo_CompanyStatement.SelectedIndex = f.cbo_CompanyStatement.FindStringExact("PSC Exists But Not Identified")
+                                           f.cc_DateFrom.Value = Today
+                                           f.rbtn_Save.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))))
+        ' Data Check, then Close, not saving the differences.
+        WithCoordinator(Sub() asked = RegisterJobTests.UnderPscRules(Function() Running("No", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           differences.AddRange(f.grdCompanyDownloadDiffs.GetRows().Select(Function(r) CType(r.DataRow, DownloadDifference).DownloadValue))
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub))))
+        Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT PSCRegisterState FROM CLIENTSTORE WHERE [Name] = 'EXAMPLE TRADING LIMITED'")))
+        Assert.DoesNotContain(asked, Function(m) m.Contains("SYSTEM ERROR"))
+        Assert.Contains("02/04/2012", differences)
+    End Sub
+
     ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
     <Fact>
     Public Sub PrintFormKeepsTheDetailsAndShowsTheReport()
