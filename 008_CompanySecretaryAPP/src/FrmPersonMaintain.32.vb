@@ -465,8 +465,8 @@ Partial Public Class FrmPersonMaintain
                     ' True only when there is no officer record, that is OfficerKey = 0.
                     Dim ispscoff = OfficerKey = 0
                     bUpdate = True
-                    ' The box is always ticked here, whatever the download value is.
-                    cb_DesignatedMember.Checked = True
+                    ' The box takes Companies House's value: ticked for true, unticked for false.
+                    cb_DesignatedMember.Checked = dd.DownloadValue.ToLower = "true"
                     DownloadView.Set_CHView(cb_DesignatedMember, ToolTip1, ispscoff)
                     cb_LLPMemberStatCorp_DataChanged.Checked = False
                     bUpdate = False
@@ -478,7 +478,7 @@ Partial Public Class FrmPersonMaintain
                     dd.Dirty = True
                     Dim ispscoff = OfficerKey = 0
                     bUpdate = True
-                    cb_WithinTheEEA.Checked = True
+                    cb_WithinTheEEA.Checked = dd.DownloadValue.ToLower = "true"
                     DownloadView.Set_CHView(cb_WithinTheEEA, ToolTip1, ispscoff)
                     bUpdate = False
 

@@ -307,6 +307,45 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.DoesNotContain("2026", resigned)
     End Sub
 
+    ' Issue 52: Clare Black, appointed the LLP's member not designated (its LLAP01 accepted), then designated in the
+    ' register and not filed; View Member lists her designated indicator against Companies House's (false), ticked;
+    ' Update unticks the box, and Save stores her as not designated.
+    <Fact>
+    Public Sub OfficerFormDesignatedFalseAppliedUnticksTheBox()
+        AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
+        ' The register's Members tab: Add while it has no member, then Edit of its first.
+        Dim members = Step_(Of frm_CombRegister)(Sub(f)
+                                                     f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                                     f.GrdOfficers.Row = 0
+                                                     If f.GrdOfficers.RowCount = 0 Then f.rbtn_Add.InvokeOnClick() Else f.rbtn_Edit.InvokeOnClick()
+                                                     f.bt_Close.InvokeOnClick()
+                                                 End Sub)
+        FileFromTheRegister("bt_eFile", members, Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+                            AppointingDirector(New Date(2013, 1, 4), Sub(f) f.cb_DesignatedMember.Checked = False))
+        Running("No", AddressOf m_List.OpenTheClient, members, Step_(Of FrmPersonMaintain)(Sub(f)
+                                                                                              f.cb_DesignatedMember.Checked = True
+                                                                                              f.rbtn_Save.InvokeOnClick()
+                                                                                              f.btn_Close.InvokeOnClick()
+                                                                                          End Sub),
+                Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))
+        Dim listed As List(Of String) = Nothing
+        Dim ticked As Boolean = True
+        WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text)
+                                                                                                     End Sub, 2),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            listed = ListedDifferences(f)
+                                            f.btn_Update.PerformClick()
+                                            ticked = f.cb_DesignatedMember.Checked
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Contains("Designated Indicator: True > False", listed)
+        Assert.False(ticked)
+        Assert.False(CBool(FirstValue("SELECT LLP_DesignatedMember FROM CVOfficers")))
+    End Sub
+
     ' Issue 49: Mary Jones, the register's secretary with no appointment date, has no stored date of birth (Companies
     ' House gives none for a secretary); the data check lists her after John Smith, whom the register lacks, and View
     ' Officer opens her person form with her differences (closed unsaved).

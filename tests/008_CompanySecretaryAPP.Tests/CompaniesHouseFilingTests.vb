@@ -195,8 +195,8 @@ Public Class CompaniesHouseFilingTests
                                           End Sub)
     End Function
 
-    ''' <summary>The step of the officer's form: Ms Clare Black, a director appointed on the date given with her consent, saved and closed.</summary>
-    Friend Shared Function AppointingDirector(appointed As Date) As KeyValuePair(Of Type, Action(Of Form))
+    ''' <summary>The step of the officer's form: Ms Clare Black, a director (or what the office given makes her) appointed on the date given with her consent, saved and closed.</summary>
+    Friend Shared Function AppointingDirector(appointed As Date, Optional office As Action(Of FrmPersonMaintain) = Nothing) As KeyValuePair(Of Type, Action(Of Form))
         Return Step_(Of FrmPersonMaintain)(Sub(f)
                                                f.MTitle.Value = "Ms"
                                                Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Clare"}, {f.tb_Surname, "Black"}, {f.tb_DefaultOfficerForename, "Clare"},
@@ -205,7 +205,7 @@ Public Class CompaniesHouseFilingTests
                                                f.cbo_Nationality.Text = "British"
                                                f.MCountryCombo.SelectedIndex = 0
                                                f.rbtn_Save.InvokeOnClick()
-                                               f.rb_Is_Director.Checked = True
+                                               Call If(office, Sub(x) x.rb_Is_Director.Checked = True).Invoke(f)
                                                ' As the user enters the date and moves on.
                                                f.ActiveControl = f.cDateAppointed
                                                f.cDateAppointed.Value = appointed
