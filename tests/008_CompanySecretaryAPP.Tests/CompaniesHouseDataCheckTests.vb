@@ -329,4 +329,27 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("Appointed Date:  > 02/04/2012", listed)
     End Sub
 
+    ' Issue 52: Mary Jones, the register's secretary, holds the appointment date Companies House holds (02/04/2012) and
+    ' another title (Ms; Companies House's Mrs); View Officer opens her person form, whose Officer tab has not been shown,
+    ' and lists the title but no appointment date row (closed unsaved).
+    <Fact>
+    Public Sub ViewOfficerListsNoAppointedDateWhereTheStoredDateIsCompaniesHouses()
+        AddCompany()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Title, Forename, Surname, Gender, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Mary Jones', 'Ms', 'Mary', 'Jones', 'Female', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType, DateAppointed) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG', #2012-04-02# FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
+        Dim link As String = Nothing
+        Dim listed As List(Of String) = Nothing
+        WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text) link = text, 1),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            listed = ListedDifferences(f)
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Equal("View Officer", link)
+        Assert.Contains("Title: Ms > Mrs", listed)
+        Assert.DoesNotContain(listed, Function(r) r.StartsWith("Appointed Date"))
+    End Sub
+
 End Class
