@@ -395,7 +395,7 @@ Public Class DownloadDifference
                 _Description = "Title"
             Case Utility.OfficerFields.Forename, Utility.OfficerFields.OfficerForename, Utility.OfficerFields.Forenames
                 _Description = "Forename"
-            Case Utility.OfficerFields.BusinessName, Utility.OfficerFields.OfficerIsCorporate, Utility.OfficerFields.CorporateName
+            Case Utility.OfficerFields.BusinessName, Utility.OfficerFields.OfficerIsCorporate, Utility.OfficerFields.CorporateName, Utility.OfficerFields.Name
                 _Description = "Business Name"
             Case Utility.OfficerFields.DOB, Utility.OfficerFields.OfficerDOB
                 _Description = "DOB"
@@ -435,9 +435,9 @@ Public Class DownloadDifference
                 _Description = "Service Street"
             Case Utility.OfficerFields.ServTown
                 _Description = "Service Town"
-            Case Utility.OfficerFields.DateResigned, Utility.OfficerFields.Date_Left, Utility.OfficerFields.OfficerResigned, Utility.OfficerFields.PSCTo
+            Case Utility.OfficerFields.DateResigned, Utility.OfficerFields.Date_Left, Utility.OfficerFields.OfficerResigned, Utility.OfficerFields.PSCTo, Utility.OfficerFields.Ceased
                 _Description = "Resigned Date"
-            Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom
+            Case Utility.OfficerFields.DateAppointed, Utility.OfficerFields.Appointed_Date, Utility.OfficerFields.OfficerAppointed, Utility.OfficerFields.PSCFrom, Utility.OfficerFields.Notified
                 _Description = "Appointed Date"
             Case Utility.OfficerFields.RegNo, Utility.OfficerFields.OfficerRegNo, Utility.OfficerFields.CompanyRegNo
                 _Description = "Registered Number"
@@ -465,7 +465,7 @@ Public Class DownloadDifference
                 _Description = "EEA"
             Case Utility.OfficerFields.DesignatedInd, Utility.OfficerFields.Designated_Member, Utility.OfficerFields.OfficerDesignatedInd
                 _Description = "Designated Indicator"
-            Case Utility.OfficerFields.ServAddressType
+            Case Utility.OfficerFields.ServAddressType, Utility.OfficerFields.OfficerAddressType, Utility.OfficerFields.OfficerServiceAddressType
                 _Description = "Service Address Type"
             Case Utility.OfficerFields.Type
         End Select
@@ -548,29 +548,29 @@ Public Class DownloadDifference
                 _Description = "Country"
             Case Utility.PSCFields.Status, Utility.PSCFields.FilingStatus
                 _Description = "Status"
-            Case Utility.PSCFields.Condition1, Utility.PSCFields.PSCCondition1
+            Case Utility.PSCFields.Condition1, Utility.PSCFields.PSCCondition1, Utility.PSCFields.ConditionO1
                 _Description = "Ownership/Rights"
             Case Utility.PSCFields.Condition1Firm, Utility.PSCFields.FirmCondition1
                 _Description = "Ownership/Rights as firm"
-            Case Utility.PSCFields.Condition1Trust, Utility.PSCFields.TrustCondition1
+            Case Utility.PSCFields.Condition1Trust, Utility.PSCFields.TrustCondition1, Utility.PSCFields.ConditionF1
                 _Description = "Ownership/Rights as trust"
-            Case Utility.PSCFields.Condition2, Utility.PSCFields.PSCCondition2
+            Case Utility.PSCFields.Condition2, Utility.PSCFields.PSCCondition2, Utility.PSCFields.ConditionO2
                 _Description = "Voting"
             Case Utility.PSCFields.Condition2Firm, Utility.PSCFields.FirmCondition2
                 _Description = "Voting as firm"
-            Case Utility.PSCFields.Condition2Trust, Utility.PSCFields.TrustCondition2
+            Case Utility.PSCFields.Condition2Trust, Utility.PSCFields.TrustCondition2, Utility.PSCFields.ConditionF2
                 _Description = "Voting as trust"
-            Case Utility.PSCFields.Condition3, Utility.PSCFields.PSCCondition3
+            Case Utility.PSCFields.Condition3, Utility.PSCFields.PSCCondition3, Utility.PSCFields.ConditionO3
                 _Description = "Appoint/Dismiss"
             Case Utility.PSCFields.Condition3Firm, Utility.PSCFields.FirmCondition3
                 _Description = "Appoint/Dismiss as firm"
-            Case Utility.PSCFields.Condition3Trust, Utility.PSCFields.TrustCondition3
+            Case Utility.PSCFields.Condition3Trust, Utility.PSCFields.TrustCondition3, Utility.PSCFields.ConditionF3
                 _Description = "Appoint/Dismiss as trust"
-            Case Utility.PSCFields.Condition4, Utility.PSCFields.PSCCondition4
+            Case Utility.PSCFields.Condition4, Utility.PSCFields.PSCCondition4, Utility.PSCFields.ConditionO4
                 _Description = "Significant influence"
             Case Utility.PSCFields.Condition4Firm, Utility.PSCFields.FirmCondition4
                 _Description = "Significant influence as firm"
-            Case Utility.PSCFields.Condition4Trust, Utility.PSCFields.TrustCondition4
+            Case Utility.PSCFields.Condition4Trust, Utility.PSCFields.TrustCondition4, Utility.PSCFields.ConditionF4
                 _Description = "Significant influence as trust"
             Case Utility.PSCFields.Condition5, Utility.PSCFields.TrusteeOrFirm
                 _Description = "Firm/trust"

@@ -665,16 +665,17 @@ SKIP:
                     AndAlso _OfficerDownloadBreakdown(0).DownloadChanges.Count > 0 Then
                     For Each odd As DownloadDifference In _OfficerDownloadBreakdown(0).DownloadChanges
 
-                        ' This removes duplicates by reference identity of PropertyInfo, so each
-                        ' property appears once.
-                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo) Is Nothing Then
+                        ' A field already listed, by reference identity of PropertyInfo or by its label
+                        ' (the register names a field otherwise, but the names of one field share one
+                        ' label), is left out, so each field appears once and the form's own row stands.
+                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo OrElse (odd.Description <> "" AndAlso p.Description = odd.Description)) Is Nothing Then
                             m_lstOfficerDDiffs.Add(odd)
                         End If
                     Next
 
                 ElseIf _DownloadDiffList IsNot Nothing AndAlso _DownloadDiffList.Count > 0 Then
                     For Each odd As DownloadDifference In _DownloadDiffList
-                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo) Is Nothing Then
+                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo OrElse (odd.Description <> "" AndAlso p.Description = odd.Description)) Is Nothing Then
                             m_lstOfficerDDiffs.Add(odd)
                         End If
                     Next

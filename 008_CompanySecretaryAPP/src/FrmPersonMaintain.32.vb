@@ -196,7 +196,7 @@ Partial Public Class FrmPersonMaintain
                 Case Utility.OfficerFields.AppointedOn.ToString,
                     Utility.OfficerFields.Appointed_Date.ToString,
                     Utility.OfficerFields.OfficerAppointed.ToString,
-                    Utility.OfficerFields.PSCFrom.ToString
+                    Utility.OfficerFields.PSCFrom.ToString, Utility.OfficerFields.Notified.ToString
                     If _MyMode = Modes.PSC Then
                         DownloadView.Set_CHView(cc_PSCFrom, ToolTip1)
                         dd.Dirty = True
@@ -338,7 +338,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(cc_PSCFrom, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PSCFields.DateCeased.ToString, Utility.PSCFields.PSC_DateCeased.ToString, Utility.OfficerFields.PSCTo.ToString
+                Case Utility.PSCFields.DateCeased.ToString, Utility.PSCFields.PSC_DateCeased.ToString, Utility.OfficerFields.PSCTo.ToString, Utility.OfficerFields.Ceased.ToString
                     DownloadView.Set_CHView(cc_PSCTo, ToolTip1)
                     dd.Dirty = True
 

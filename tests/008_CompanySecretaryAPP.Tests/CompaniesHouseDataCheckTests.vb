@@ -284,6 +284,51 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
     End Sub
 
+    ' Issue 52: Mary Jones, the register's secretary appointed 01/01/2013 where Companies House holds 02/04/2012: View
+    ' Officer lists the appointment date once, under its label, ticked with the rest; Update straight away applies it to
+    ' the Officer tab's date, and Save keeps it.
+    <Fact>
+    Public Sub ViewOfficerListsAChangedAppointmentDateOnceAndUpdateAppliesIt()
+        AddCompany()
+        AddSecretaryJones()
+        Dac.ExecNonQuery("UPDATE CVOfficers SET DateAppointed = #01/01/2013# WHERE PersonName = 'Mary Jones'")
+        Dim listed, left As List(Of String)
+        Dim appointed As String = Nothing
+        Dim failed As Exception = Nothing
+        WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
+            ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text)
+                                                                                                     End Sub, 1),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            ' A failure here is given once the form is closed, so that the run goes on to it.
+                                            Try
+                                                listed = ListedDifferences(f)
+                                                f.btn_Update.PerformClick()
+                                                left = ListedDifferences(f)
+                                                f.UiLinks.SelectedTab = f.UiTabOfficer
+                                                appointed = f.cDateAppointed.Text
+                                                f.rbtn_Save.InvokeOnClick()
+                                            Catch ex As Exception
+                                                failed = ex
+                                            End Try
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Null(failed)
+        Assert.Equal({"Appointed Date: 01/01/2013 > 02/04/2012"}, listed.Where(Function(r) r.EndsWith("02/04/2012")))
+        Assert.DoesNotContain(left, Function(r) r.EndsWith("02/04/2012"))
+        Assert.Equal("02/04/2012", appointed)
+        Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Jones'")))
+    End Sub
+
+    ''' <summary>
+    ''' Mary Jones (JON01), the register's secretary of the company, with no stored date of birth or appointment date.
+    ''' </summary>
+    Private Shared Sub AddSecretaryJones()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Title, Forename, Surname, Gender, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Mary Jones', 'Mrs', 'Mary', 'Jones', 'Female', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG' FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
+    End Sub
+
     ' Issue 49: the new officer from Add Officer, saved, given a resignation date on his Officer tab and saved again, lists
     ' it against Companies House's (none) under its label, ticked; Update applies Companies House's to the Date resigned
     ' box and removes the row.
@@ -313,9 +358,7 @@ Partial Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub ViewOfficerOpensAnOfficerWithNoDateOfBirth()
         AddCompany()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Title, Forename, Surname, Gender, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Mary Jones', 'Mrs', 'Mary', 'Jones', 'Female', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
-        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
-        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG' FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
+        AddSecretaryJones()
         Dim link As String = Nothing
         Dim listed As List(Of String) = Nothing
         WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
