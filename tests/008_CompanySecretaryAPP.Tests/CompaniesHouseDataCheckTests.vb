@@ -297,23 +297,8 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("12 Park Lane", FirstValue("SELECT n.[1Address1] FROM Contact n INNER JOIN CLIENTSTORE p ON n.Clientno = p.Refno WHERE p.Surname = 'Smith'"))
     End Sub
 
-    ' Issue 46: a new officer from Add Officer, saved, lists Companies House's appointment date under its label, ticked;
-    ' Update applies it to the Officer tab's date and removes the row, and Save keeps it.
-    <Fact>
-    Public Sub OfficerFormUpdateAppliesTheTickedAppointmentDate()
-        Dim appointed As String = Nothing
-        Dim diffs = UpdatingNewOfficer(after:=Sub(f)
-                                                  f.UiLinks.SelectedTab = f.UiTabOfficer
-                                                  appointed = f.cDateAppointed.Text
-                                              End Sub)
-        Assert.Contains("Appointed Date:  > 02/04/2012", diffs.listed)
-        Assert.DoesNotContain(diffs.left, Function(r) r.EndsWith("02/04/2012"))
-        Assert.Equal("02/04/2012", appointed)
-        Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT c.DateAppointed FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE p.Surname = 'Smith'")))
-    End Sub
-
-    ' Issue 52: Mary Jones, the register's secretary appointed 01/01/2013 where Companies House holds 02/04/2012: View
-    ' Officer lists the appointment date once, under its label, ticked with the rest; Update straight away applies it to
+    ' Issues 46 and 52: Mary Jones, the register's secretary appointed 01/01/2013 where Companies House holds 02/04/2012:
+    ' View Officer lists the appointment date once, under its label, ticked with the rest; Update straight away applies it to
     ' the Officer tab's date, and Save keeps it.
     <Fact>
     Public Sub ViewOfficerListsAChangedAppointmentDateOnceAndUpdateAppliesIt()
@@ -445,9 +430,9 @@ Partial Public Class CompaniesHouseFilingTests
     <Fact>
     Public Sub ViewOfficerListsNoAppointedDateWhereTheStoredDateIsCompaniesHouses()
         AddCompany()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Title, Forename, Surname, Gender, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('JON01', 'Mary Jones', 'Ms', 'Mary', 'Jones', 'Female', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0)")
-        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'JON01'")
-        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType, DateAppointed) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG', #2012-04-02# FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
+        AddSecretaryJones()
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Title = 'Ms' WHERE CLIENTID = 'JON01'")
+        Dac.ExecNonQuery("UPDATE CVOfficers SET DateAppointed = #2012-04-02# WHERE PersonName = 'Mary Jones'")
         Dim link As String = Nothing
         Dim listed As List(Of String) = Nothing
         WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
