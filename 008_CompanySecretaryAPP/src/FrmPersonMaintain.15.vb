@@ -660,22 +660,23 @@ SKIP:
                 If m_lstOfficerDDiffs Is Nothing Then
                     m_lstOfficerDDiffs = New List(Of DownloadDifference)
                 End If
+                ' A field already listed, by reference identity of PropertyInfo or by its label
+                ' (the register names a field otherwise, but the names of one field share one
+                ' label), is left out, so each field appears once and the form's own row stands.
+                Dim listed = Function(odd As DownloadDifference) m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo OrElse (odd.Description <> "" AndAlso p.Description = odd.Description)) IsNot Nothing
                 If _OfficerDownloadBreakdown IsNot Nothing AndAlso _OfficerDownloadBreakdown.Count > 0 AndAlso _OfficerDownloadBreakdown(0) IsNot Nothing _
                     AndAlso _OfficerDownloadBreakdown(0).DownloadChanges IsNot Nothing _
                     AndAlso _OfficerDownloadBreakdown(0).DownloadChanges.Count > 0 Then
                     For Each odd As DownloadDifference In _OfficerDownloadBreakdown(0).DownloadChanges
 
-                        ' A field already listed, by reference identity of PropertyInfo or by its label
-                        ' (the register names a field otherwise, but the names of one field share one
-                        ' label), is left out, so each field appears once and the form's own row stands.
-                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo OrElse (odd.Description <> "" AndAlso p.Description = odd.Description)) Is Nothing Then
+                        If Not listed(odd) Then
                             m_lstOfficerDDiffs.Add(odd)
                         End If
                     Next
 
                 ElseIf _DownloadDiffList IsNot Nothing AndAlso _DownloadDiffList.Count > 0 Then
                     For Each odd As DownloadDifference In _DownloadDiffList
-                        If m_lstOfficerDDiffs.Find(Function(p) p.PropertyInfo Is odd.PropertyInfo OrElse (odd.Description <> "" AndAlso p.Description = odd.Description)) Is Nothing Then
+                        If Not listed(odd) Then
                             m_lstOfficerDDiffs.Add(odd)
                         End If
                     Next
