@@ -144,9 +144,9 @@ Public Class CompaniesHouseFilingTests
                                                For Each reminder As ReminderForm In Application.OpenForms.OfType(Of ReminderForm).Where(Function(x) x.Visible).ToList()
                                                    reminder.btn_Close.PerformClick()
                                                Next
-                                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()))
+                                               Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso steps.Any(Function(s) s.Key Is x.GetType()) AndAlso RegisterJobTests.Settled(x))
                                                If f Is Nothing Then Return
-                                               ' Shown a few ticks, so that it has also run its Shown handlers.
+                                               ' Shown a few ticks after its Load and Shown handlers.
                                                shown(f) = If(shown.ContainsKey(f), shown(f), 0) + 1
                                                If shown(f) < 4 Then Return
                                                f.Tag = "done"

@@ -55,6 +55,11 @@ Public Class RegisterJobTests
         Return New DialogStep With {.FormType = GetType(T), .Act = Sub(f) act(DirectCast(f, T))}
     End Function
 
+    ''' <summary>Whether the form has run its Load and Shown: Mono shows a form before them, and they may let ticks through.</summary>
+    Friend Shared Function Settled(f As Form) As Boolean
+        Return CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    End Function
+
     ''' <summary>
     ''' Runs the work while a timer hands each form, as it shows and has loaded, to the next step and answers each
     ''' message box with the reply given for a part of its text (else No), closing the reminder of the Company
@@ -93,7 +98,7 @@ Public Class RegisterJobTests
                        reminder.btn_Close.PerformClick()
                    Next
                    If pending.Count = 0 Then Return
-                   Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x))
+                   Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pending.Peek().FormType.IsInstanceOfType(x) AndAlso Not done.Contains(x) AndAlso Settled(x))
                    If f Is Nothing Then Return
                    seen(f) = If(seen.ContainsKey(f), seen(f), 0) + 1
                    If seen(f) < 4 Then Return
