@@ -344,8 +344,9 @@ namespace QuameRia
             }
             catch (Exception ex)
             {
-                // Errors are shown and swallowed, so 0 means either failure or no rows affected.
+                // Errors are shown and passed on to the caller.
                 Interaction.MsgBox(ex.Message);
+                throw;
             }
 
             return checked((int)retID);
@@ -353,7 +354,7 @@ namespace QuameRia
 
         public static DbDataReader ExecReader(string txt)
         {
-            DbConnection Cn;
+            DbConnection Cn = null;
             DbCommand SqlCmd;
             DbDataReader res = null;
             try
@@ -364,14 +365,14 @@ namespace QuameRia
                 SqlCmd = GetCommand(sProviderName);
                 SqlCmd.CommandText = txt;
                 SqlCmd.Connection = Cn;
-                // The connection is never disposed here; it stays open for as long as the caller
-                // keeps the reader.
-                res = SqlCmd.ExecuteReader();
+                // The connection stays open until the caller closes the reader, which closes it.
+                res = SqlCmd.ExecuteReader(CommandBehavior.CloseConnection);
             }
             catch (Exception ex)
             {
                 // On failure the error is shown and null is returned, so callers must check for
                 // null.
+                Cn?.Dispose();
                 Interaction.MsgBox(ex.ToString());
             }
 
@@ -388,7 +389,7 @@ namespace QuameRia
             var dtReturn = new DataTable();
             DbConnection Cn = null;
 
-            Cn = GetConnection(sProviderName, false);
+            Cn = GetConnection(sProviderName, m_Password, false);
 
             using (Cn)
             {
@@ -419,7 +420,7 @@ namespace QuameRia
             var dtReturn = new DataTable();
             DbConnection Cn = null;
 
-            Cn = GetConnection(sProviderName, false);
+            Cn = GetConnection(sProviderName, m_Password, false);
 
             using (Cn)
             {
@@ -437,9 +438,10 @@ namespace QuameRia
                             SqlCmd.Parameters.Add(param);
                     }
 
-                    // The adapter has no SelectCommand attached, so the command and parameters
-                    // built above are not what Fill runs.
-                    GetAdapter(sProviderName).Fill(dtReturn);
+                    // The command and parameters built above are attached as the SelectCommand.
+                    var adapter = GetAdapter(sProviderName);
+                    adapter.SelectCommand = SqlCmd;
+                    adapter.Fill(dtReturn);
                 }
             }
 
