@@ -78,7 +78,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Model {
 
             string dir = Path.GetDirectoryName(file);
             // Creates any missing parent folders so Save does not fail on a fresh path.
-            if(!Directory.Exists(dir)) {
+            if(!string.IsNullOrEmpty(dir) && !Directory.Exists(dir)) {
                 Directory.CreateDirectory(dir);
             }
 
