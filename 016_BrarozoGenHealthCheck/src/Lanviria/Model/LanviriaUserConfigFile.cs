@@ -70,7 +70,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Model {
                     new XAttribute(XInstallerNames.ROOT_TIMESTAMP, DateTime.Now),
                     new XElement(XInstallerNames.INSTALLER_NODE,
                         new XAttribute(XInstallerNames.INSTALL_DIR, InstallDir),
-                        new XAttribute(XInstallerNames.DATA_DIR, DataDir),
+                        new XAttribute(XInstallerNames.DATA_DIR, DataDir ?? string.Empty),
                         new XAttribute(XInstallerNames.LANVIRIA_INSTALL_TYPE, InstallMode),
                         new XElement(XInstallerNames.CUSTOMER_NODE,
                             new XAttribute(XInstallerNames.COMPANY_NAME, (string.IsNullOrEmpty(CompanyName) ? "Unregistered" : CompanyName)),

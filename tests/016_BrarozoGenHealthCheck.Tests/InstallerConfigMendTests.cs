@@ -1,0 +1,34 @@
+using System;
+using System.ComponentModel.Composition.Hosting;
+using System.IO;
+using System.Text;
+using System.Xml.Linq;
+using Brarozo.GenHealthCheck.Lanviria.Model;
+using Brarozo.GenHealthCheck.XmlSchema.Common.v1_0;
+using Brarozo.Lanviria.Common.Schema;
+using Xunit;
+
+namespace Brarozo.GenHealthCheck.Lanviria.Tests
+{
+    public class InstallerConfigMendTests
+    {
+        [Fact]
+        public void TheConfigIsSavedWithNoDataFolderChosen()
+        {
+            var catalog = new AggregateCatalog(
+                new AssemblyCatalog(typeof(LanviriaUserConfigFile).Assembly),
+                new AssemblyCatalog(typeof(IGenHealthCheckModel).Assembly));
+            var master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
+            master.HealthModel.InstallerInfo = new LanviriaCurrentInstallerInfo { RawConfigDoc = new XElement(XPIHCNames.NODE_PIHC_CONFIG) };
+            var userConfig = (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+            userConfig.InstallDir = @"C:\Lanviria";
+            var file = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"), "InstallerConfig.xml");
+
+            Assert.True(userConfig.SerializeToFile(file, master, new StringBuilder()));
+
+            var installer = XDocument.Load(file).Root.Element(XInstallerNames.INSTALLER_NODE);
+            Assert.Equal(@"C:\Lanviria", (string)installer.Attribute(XInstallerNames.INSTALL_DIR));
+            Assert.Equal("", (string)installer.Attribute(XInstallerNames.DATA_DIR));
+        }
+    }
+}
