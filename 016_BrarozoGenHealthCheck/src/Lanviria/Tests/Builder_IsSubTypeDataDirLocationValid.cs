@@ -264,7 +264,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
             {
                 //following not always required but
                 //we can easily parse out the drive root if we need it
-                mdi.DriveRoot = dataDir.Substring(0, 3);
+                mdi.DriveRoot = dataDir.Length >= 3 ? dataDir.Substring(0, 3) : dataDir + "\\";
 
                 //do we have a rooted path ?
                 //Have we got an actual drive ?
@@ -320,8 +320,10 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
                 helper.TraceMessage("Scanning for drives as non-elevated user...");
                 // The returned process is not awaited. Completion is detected only by its output
                 // file appearing.
-                System.Diagnostics.Process pstart = Brarozo.IfxLite.Uac.Uac.CreateProcessAsStandardUser(
-                   launchExeName, options.ToString(), tempGenDir);
+                using (System.Diagnostics.Process pstart = Brarozo.IfxLite.Uac.Uac.CreateProcessAsStandardUser(
+                   launchExeName, options.ToString(), tempGenDir))
+                {
+                }
             }
             catch (Exception ex)
             {
