@@ -97,9 +97,9 @@ Unable to determine your Customer Reference number."},
                 // templates.
                 bool res = ScanHKU(helper, "2019", errMsg);
 
-                // errMsg is traced only on success; on failure the collected errors are dropped
-                // and the status is still set to OK.
-                if (res) {
+                // errMsg is traced on failure so the collected errors are kept; the status is
+                // still set to OK.
+                if (!res) {
                     helper.TraceMessage(errMsg.ToString());
                 }
 
@@ -203,22 +203,22 @@ Unable to determine your Customer Reference number."},
         }
 
         /// <summary>
-        /// Swaps the current SID for each target SID in the key path; the first failure ends the
-        /// loop, so later users are skipped and one error is counted.
+        /// Swaps the current SID for each target SID in the key path; a failure for one user is
+        /// counted and the loop goes on with the remaining users.
         /// </summary>
         private int CloneOurKey(ISimpleTraceLog helper, string sid, string currentUserKey, List<string> otherUsers, StringBuilder errors) {
 
             int errorCount = 0;             //if this is >zero then we return false
-            try {
-                //At this point we KNOW currentUserKey exists so we just need to clone all of its values
+            //At this point we KNOW currentUserKey exists so we just need to clone all of its values
 
-                foreach (string userKey in otherUsers) {
+            foreach (string userKey in otherUsers) {
+                try {
                     string newKey = currentUserKey.Replace(sid, userKey);
                     LocalRegEx.CloneRegistryKey(LocalRegEx.HKU, currentUserKey, newKey);
+                } catch (Exception ex) {
+                    ++errorCount;
+                    errors.AppendFormat("Failed to clone [{0}]", currentUserKey).AppendLine().AppendLine(ex.ExceptionToDetailsString(true));
                 }
-            } catch (Exception ex) {
-                ++errorCount;
-                errors.AppendFormat("Failed to clone [{0}]", currentUserKey).AppendLine().AppendLine(ex.ExceptionToDetailsString(true));
             }
 
             return errorCount;
