@@ -58,7 +58,7 @@ namespace Brarozo.GenHealthCheck.Sequence
       // Grab the preconfigured directories from the system...
       var lanviriaDirectories = Model.TestFrwx.PcInfo.DetectedState.TestedDirectories.FirstOrDefault();
       // If no tested directories were detected, InstallDir stays null, and choosing existing
-      // directories would then fail in ExecuteTheGoNextAction.
+      // directories then sets no directories in ExecuteTheGoNextAction.
       if (lanviriaDirectories != null)
       {
         this.InstallDir = lanviriaDirectories.ToLanviriaInstallDirectoryInfo();
@@ -203,7 +203,7 @@ namespace Brarozo.GenHealthCheck.Sequence
           UserConfig.InstallDir = defs.InstallDir;
           UserConfig.DataDir = defs.DataDir;
         }
-        else if (this.UsingExistingDirectories)
+        else if (this.UsingExistingDirectories && this.InstallDir != null)
         {
           UserConfig.InstallDir = InstallDir.InstallDir;
           UserConfig.DataDir = InstallDir.DataDir;

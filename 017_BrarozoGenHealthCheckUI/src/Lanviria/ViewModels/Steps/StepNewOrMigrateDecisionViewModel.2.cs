@@ -29,8 +29,8 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
             Step = step as IStep_NewOrMigrateDecision;
             
             // The folders are copied once here and are not refreshed later.
-            InstallDir = Step.InstallDir.InstallDir;
-            DataDir = Step.InstallDir.DataDir; 
+            InstallDir = Step.InstallDir?.InstallDir;
+            DataDir = Step.InstallDir?.DataDir; 
         }
         #endregion
 
