@@ -123,27 +123,29 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
         {
             if (CanBrowseToDataDirectory)
             {
-                var dialog = new FolderBrowserDialog();
-                dialog.ShowNewFolderButton = true;
-                dialog.Description = $"Select the data directory for {ProductName}.";
-
-                // An empty field opens the dialog at the install's default data folder.
-                if (string.IsNullOrWhiteSpace(DataDirectory))
+                using (var dialog = new FolderBrowserDialog())
                 {
-                    dialog.SelectedPath = Step.Model.ActiveInstall.DefaultDataDir;
-                }
-                else
-                {
-                    dialog.SelectedPath = DataDirectory;
-                }
+                    dialog.ShowNewFolderButton = true;
+                    dialog.Description = $"Select the data directory for {ProductName}.";
 
-                DialogResult result = dialog.ShowDialog();
+                    // An empty field opens the dialog at the install's default data folder.
+                    if (string.IsNullOrWhiteSpace(DataDirectory))
+                    {
+                        dialog.SelectedPath = Step.Model.ActiveInstall.DefaultDataDir;
+                    }
+                    else
+                    {
+                        dialog.SelectedPath = DataDirectory;
+                    }
 
-                // Assigning only when the path differs avoids a redundant normalise and notify
-                // round.
-                if (result == DialogResult.OK && dialog.SelectedPath != DataDirectory)
-                {
-                    DataDirectory = dialog.SelectedPath;
+                    DialogResult result = dialog.ShowDialog();
+
+                    // Assigning only when the path differs avoids a redundant normalise and notify
+                    // round.
+                    if (result == DialogResult.OK && dialog.SelectedPath != DataDirectory)
+                    {
+                        DataDirectory = dialog.SelectedPath;
+                    }
                 }
             }
         }
