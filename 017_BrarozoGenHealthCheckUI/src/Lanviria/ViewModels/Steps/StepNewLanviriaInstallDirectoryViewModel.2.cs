@@ -116,25 +116,27 @@ namespace Brarozo.GenHealthCheck.UI.Lanviria.ViewModels.Steps
         {
             if (CanBrowseToInstallDirectory)
             {
-                var dialog = new FolderBrowserDialog();
-                dialog.ShowNewFolderButton = true;
-                dialog.Description = $"Select the installation directory for {ProductName}.";
-
-                // An empty field opens the dialog at the install's default folder.
-                if (string.IsNullOrWhiteSpace(InstallDirectory))
+                using (var dialog = new FolderBrowserDialog())
                 {
-                    dialog.SelectedPath = Step.Model.ActiveInstall.DefaultInstallDir;
-                }
-                else
-                {
-                    dialog.SelectedPath = InstallDirectory;
-                }
+                    dialog.ShowNewFolderButton = true;
+                    dialog.Description = $"Select the installation directory for {ProductName}.";
 
-                DialogResult result = dialog.ShowDialog();
+                    // An empty field opens the dialog at the install's default folder.
+                    if (string.IsNullOrWhiteSpace(InstallDirectory))
+                    {
+                        dialog.SelectedPath = Step.Model.ActiveInstall.DefaultInstallDir;
+                    }
+                    else
+                    {
+                        dialog.SelectedPath = InstallDirectory;
+                    }
 
-                if (result == DialogResult.OK && dialog.SelectedPath != InstallDirectory)
-                {
-                    InstallDirectory = dialog.SelectedPath;
+                    DialogResult result = dialog.ShowDialog();
+
+                    if (result == DialogResult.OK && dialog.SelectedPath != InstallDirectory)
+                    {
+                        InstallDirectory = dialog.SelectedPath;
+                    }
                 }
             }
         }
