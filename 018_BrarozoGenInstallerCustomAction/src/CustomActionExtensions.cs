@@ -134,7 +134,7 @@ namespace Brarozo.GenInstaller.CustomAction
         /// </summary>
         public static StringBuilder AppendSingleNullableValueLine(this StringBuilder sb, string fmtLabel, object arg)
         {
-            // The value's text is escaped only when it holds braces; e.g. "a{b}" becomes "a{{b}}".
+            // The value's text is passed as an argument, so braces in it such as "a{b}" are kept as they are.
             if (arg != null)
             {
                 try
@@ -148,15 +148,15 @@ namespace Brarozo.GenInstaller.CustomAction
                     }
                     else
                     {
-                        sb.AppendFormat(fmtLabel, tmp.Replace(@"{", @"{{").Replace(@"}", @"}}")).AppendLine();
+                        sb.AppendFormat(fmtLabel, tmp).AppendLine();
                     }
                 }
                 catch (System.Exception ex)
                 {
                     // A bad fmtLabel makes these calls throw too, and that exception escapes.
                     sb.AppendFormat(fmtLabel, "Threw exception in Format statement").AppendLine();
-                    // Used as a format string, so braces in the details can themselves throw.
-                    sb.AppendFormat(ex.ExceptionToExpandedDetails(true)).AppendLine();
+                    // Appended as plain text, so braces in the details are kept as they are.
+                    sb.Append(ex.ExceptionToExpandedDetails(true)).AppendLine();
                 }
             }
             else // Dump the Null label and use no try/catch
