@@ -119,8 +119,8 @@ namespace Brarozo.GenInstaller.CustomAction
                     // iterate over all record fields
                     for (int recFlds = 1; recFlds <= errRec.FieldCount; recFlds++)
                     {
-                        // A null field throws here and stops the whole report.
-                        string v = errRec[recFlds].ToString();
+                        // A null field is written as an empty value.
+                        string v = Convert.ToString(errRec[recFlds]);
 
                         sb.AppendFormat("[{0}]=[{1}]", recFlds, v).AppendLine();
                     }
