@@ -77,7 +77,7 @@ using Brarozo.Generic;
                             }
                             else
                             {
-                                helper.LogMessage(InstallLogMsgType.Error, info.ToResultString(responseCode), new object[0]);
+                                helper.LogMessage(InstallLogMsgType.Error, info.ToResultString(error.HResult), new object[0]);
                                 // The exception details follow the result line so the command and
                                 // its output appear first.
                                 helper.LogMessage(InstallLogMsgType.Error, error.ExceptionToExpandedDetails(true), new object[0]);
