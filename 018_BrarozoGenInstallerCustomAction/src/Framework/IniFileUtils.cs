@@ -53,13 +53,17 @@ namespace Brarozo.GenInstaller.CustomAction.Framework
 
         try
         {
-          // The delete has to come first because the copy below does not overwrite.
+          // The backup is copied next to the ini first, so a failed copy leaves the ini in place.
+          var restoredIniFile = info.PathToIniFile + ".restore";
+          File.Copy(info.PathToArchiveIniFile, restoredIniFile, true);
+
+          // The delete has to come before the move below because the move does not overwrite.
           if (info.DoesIniFileExist)
           {
             File.Delete(info.PathToIniFile);
           }
 
-          File.Copy(info.PathToArchiveIniFile, info.PathToIniFile);
+          File.Move(restoredIniFile, info.PathToIniFile);
           result.Append("Succeeded.");
         }
         catch (Exception ex)
