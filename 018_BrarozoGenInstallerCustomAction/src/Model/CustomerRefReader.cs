@@ -124,7 +124,13 @@ namespace Brarozo.GenInstaller.CustomAction.Model
 
                     info.ErrorMessage = helper.TraceMessage(sb.ToString());
 
-                    DumpAppConfigFileToTrace(helper, configFile);
+                    try
+                    {
+                        DumpAppConfigFileToTrace(helper, configFile);
+                    }
+                    catch (Exception)
+                    {
+                    }
 
                 }
             }
