@@ -50,11 +50,13 @@ namespace Brarozo.GenInstaller.CustomAction.Model
 
         internal static XElement LoadTemplateText(string dialogId)
         {
-            Stream xmlTemplateMsgStream = System.Reflection.Assembly.GetExecutingAssembly()
+            XDocument xdoc;
+            using (Stream xmlTemplateMsgStream = System.Reflection.Assembly.GetExecutingAssembly()
                 .GetManifestResourceStream(
-                    "Brarozo.GenInstaller.CustomAction.Data.AbortDialogsText.xml");
-
-            XDocument xdoc = XDocument.Load(xmlTemplateMsgStream);
+                    "Brarozo.GenInstaller.CustomAction.Data.AbortDialogsText.xml"))
+            {
+                xdoc = XDocument.Load(xmlTemplateMsgStream);
+            }
 
             // SingleOrDefault throws when two templates share an id ignoring case, and a template
             // without an idx attribute throws on .Value.
@@ -187,7 +189,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
                     StringBuilder newItem = new StringBuilder(WHAT_NEXT_SPACER);
                     newItem.Append(WHAT_NEXT_PARA_BEGIN);
                     newItem.AppendFormat(
-                        "<a href='file:///{0}'>The log directory<a/>",
+                        "<a href='file:///{0}'>The log directory</a>",
                         errorInfo.MainLogDir.Replace("\\", "/"));
                     newItem.Append(WHAT_NEXT_PARA_END);
                     sb.Replace("[LOG_FILE_DIR]", newItem.ToString());
@@ -203,7 +205,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
                     StringBuilder newItem = new StringBuilder(WHAT_NEXT_SPACER);
                     newItem.Append(WHAT_NEXT_PARA_BEGIN);
                     newItem.AppendFormat(
-                        "<a href='file:///{0}'>The additional trace log<a/>",
+                        "<a href='file:///{0}'>The additional trace log</a>",
                         errorInfo.TraceLogFile.Replace("\\", "/"));
                     newItem.Append(WHAT_NEXT_PARA_END);
                     sb.Replace("[TRACE_LOG_FILE]", newItem.ToString());
