@@ -95,13 +95,20 @@ namespace Brarozo.GenInstaller.CustomAction.Model
             {
                 if (oldRegAreaExist)
                 {
-                    UnivHelper.TraceMessage("About to update existing registry committed flag to 'No' in case of cancel prior to copying it to backup area");
-                    // Set to "No" before copying, so the backup carries "No" if the install is
-                    // cancelled before it commits.
-                    UnivHelper.SetAndTraceRegistryValueString("Z_Active\\Install Committed", "No", true);
+                    try
+                    {
+                        UnivHelper.TraceMessage("About to update existing registry committed flag to 'No' in case of cancel prior to copying it to backup area");
+                        // Set to "No" before copying, so the backup carries "No" if the install is
+                        // cancelled before it commits.
+                        UnivHelper.SetAndTraceRegistryValueString("Z_Active\\Install Committed", "No", true);
 
-                    UnivHelper.TraceMessage("About to copy current registry to backup area in preparation for current install. [{0}] to [{1}]", AGlobal.Reg.REGKEY_INSTALLER, UnivHelper.Model.RollbackKeys.RegKey_Installer_Rollback);
-                    CloneRegistryNode(AGlobal.Reg.REGKEY_INSTALLER, UnivHelper.Model.RollbackKeys.RegKey_Installer_Rollback, "current active", "backup");
+                        UnivHelper.TraceMessage("About to copy current registry to backup area in preparation for current install. [{0}] to [{1}]", AGlobal.Reg.REGKEY_INSTALLER, UnivHelper.Model.RollbackKeys.RegKey_Installer_Rollback);
+                        CloneRegistryNode(AGlobal.Reg.REGKEY_INSTALLER, UnivHelper.Model.RollbackKeys.RegKey_Installer_Rollback, "current active", "backup");
+                    }
+                    catch (System.Security.SecurityException se)
+                    {
+                        UnivHelper.Result = UnivHelper.LogError(se, "Unable to copy registry key [{0}] to [{1}]", AGlobal.Reg.REGKEY_INSTALLER, UnivHelper.Model.RollbackKeys.RegKey_Installer_Rollback);
+                    }
                 }
                 else
                 {
