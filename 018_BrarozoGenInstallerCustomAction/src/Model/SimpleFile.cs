@@ -58,7 +58,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
             {
                 // Case-insensitive comparison, so a change of case only is ignored, e.g. "a.txt"
                 // stays when "A.TXT" is assigned.
-                if (!_fileName.Equals(value, StringComparison.OrdinalIgnoreCase))
+                if (!string.Equals(_fileName, value, StringComparison.OrdinalIgnoreCase))
                 {
                     _fileName = value;
                 }
@@ -70,7 +70,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
             get { return _fileDirectory; }
             set
             {
-                if (!_fileDirectory.Equals(value, StringComparison.OrdinalIgnoreCase))
+                if (!string.Equals(_fileDirectory, value, StringComparison.OrdinalIgnoreCase))
                 {
                     _fileDirectory = value;
                 }
@@ -86,7 +86,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
             get { return _fullPath; }
             set
             {
-                if (!_fullPath.Equals(value, StringComparison.OrdinalIgnoreCase))
+                if (!string.Equals(_fullPath, value, StringComparison.OrdinalIgnoreCase))
                 {
                     _fullPath = value;
                     // Null or empty clears both the name and the directory.
