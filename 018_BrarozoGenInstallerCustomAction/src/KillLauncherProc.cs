@@ -72,7 +72,7 @@ namespace Brarozo.GenInstaller.CustomAction
 					.AppendLine()
 					.AppendLine(ex.ExceptionToExpandedDetails(true));
 
-				helper.LogMessage(InstallLogMsgType.Error, sb2.ToString());
+				helper.LogMessage(InstallLogMsgType.Error, "{0}", sb2.ToString());
 			}
 			finally
 			{

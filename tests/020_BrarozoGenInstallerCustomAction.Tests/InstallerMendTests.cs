@@ -45,6 +45,36 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
             }
         }
 
+        /// <summary>
+        /// Cancel on a dialog closes the user log (made in the support folder) with its block: the run's id stands on
+        /// a line of its own.
+        /// </summary>
+        [Fact]
+        public void OnCancelPressed_ClosesTheUserLogWithTheRunIdOnItsOwnLine()
+        {
+            var root = NewRoot();
+            try
+            {
+                var session = NewSession(root);
+                session["INSTALLPROCESS"] = "New";
+
+                Assert.Equal(ActionResult.Success, CA.InitialiseTraceSettings(session));
+                Assert.Equal(ActionResult.Success, CA.SetFlavourAndSecure(session));
+                Assert.Equal(ActionResult.Success, CA.PreDialogActions(session));
+                session["CURRENT_DIALOG"] = "Destination_Folder";
+                Assert.Equal(ActionResult.UserExit, CA.OnCancelPressed(session));
+
+                var lines = File.ReadAllLines(session["USER_LOG_FILE"]);
+                var runIdLine = Array.IndexOf(lines, "->- Run ID: " + session["INSTALL_ATTEMPT_GUID"]);
+                Assert.True(runIdLine > 0, string.Join(Environment.NewLine, lines));
+            }
+            finally
+            {
+                Registry.LocalMachine.DeleteSubKeyTree(BrarozoKey, false);
+                Directory.Delete(root, true);
+            }
+        }
+
         private static string NewRoot()
         {
             var root = Path.Combine(Path.GetTempPath(), "020-mend-" + Guid.NewGuid().ToString("N"));

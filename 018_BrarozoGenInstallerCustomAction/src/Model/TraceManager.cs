@@ -308,10 +308,11 @@ namespace Brarozo.GenInstaller.CustomAction.Model
         contents.AppendLine("->- Status: Installation Aborted");
       }
 
-      // The Run ID line has no newline after it, so the next AppendLine ends it. On the duration
-      // path this also gives a bare "->-" line.
+      // The Run ID line ends with its own newline. On the duration path a bare "->-" line follows
+      // it.
       contents.AppendLine("->-")
-        .AppendFormat("->- Run ID: {0}", methodData.InstallAttemptGuidTxt);
+        .AppendFormat("->- Run ID: {0}", methodData.InstallAttemptGuidTxt)
+        .AppendLine();
 
       if (r)
       {
@@ -367,7 +368,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
         {
           try
           {
-            string fullTestDir = Path.Combine(@"C:", traceLogDefaultDir);
+            string fullTestDir = Path.Combine(@"C:\", traceLogDefaultDir);
             if (!Directory.Exists(fullTestDir))
             {
               Directory.CreateDirectory(fullTestDir);
@@ -865,7 +866,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
       // problem goes only to the trace and internal log.
       if (!errorInfo.AbortDialogId.Equals("UNKNOWN_DIALOG_ID", StringComparison.OrdinalIgnoreCase))
       {
-        LogMessage(FormatLogMessage("DisplayAbortHelp", errorInfo.TextForLogs.ToString(), InstallLogMsgType.Error));
+        LogMessage("{0}", FormatLogMessage("DisplayAbortHelp", errorInfo.TextForLogs.ToString(), InstallLogMsgType.Error));
 
         Brarozo.Generic.ExternalProcessFactory.RunExplorer.Invoke("explorer.exe", htmlFilename);
       }
@@ -938,9 +939,9 @@ namespace Brarozo.GenInstaller.CustomAction.Model
         {
           File.AppendAllText(userLogFile, $"{Environment.NewLine}{formattedMessage}");
         }
-        // formattedMessage goes through string.Format again in TraceMessage, so braces in the
-        // logged text can throw here and land in the handler below.
-        TraceMessage(formattedMessage);
+        // formattedMessage is passed to TraceMessage as an argument, so braces in the logged text
+        // are kept as they are.
+        TraceMessage("{0}", formattedMessage);
       }
       catch(InstallerException)
       {
@@ -1225,13 +1226,14 @@ namespace Brarozo.GenInstaller.CustomAction.Model
         string userLogFile = GetLogFilePath();
 
         // The text is written with AppendAllText, not through string.Format, so the block keeps
-        // its own braces in the user log. TraceMessage below still formats it.
+        // its own braces in the user log. TraceMessage below gets it as an argument, so the braces
+        // are kept there too.
         if (!string.IsNullOrEmpty(userLogFile) && File.Exists(userLogFile))
         {
           File.AppendAllText(userLogFile, Environment.NewLine + msg);
         }
 
-        TraceMessage(msg.ToString());
+        TraceMessage("{0}", msg.ToString());
       }
       catch(Exception ex)
       {

@@ -165,7 +165,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
                         failMsg.AppendLine().AppendLine();
                         // Failure is reported through UnivHelper.Result rather than by throwing;
                         // callers must check it.
-                        this.UnivHelper.Result = this.UnivHelper.LogError(failMsg.ToString());
+                        this.UnivHelper.Result = this.UnivHelper.LogError("{0}", failMsg.ToString());
                     }
                 }
                 else

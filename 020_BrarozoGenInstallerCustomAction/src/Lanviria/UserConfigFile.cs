@@ -95,7 +95,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
                 .AppendFormat("Install Dir : '{0}'", InstallDir).AppendLine()
                 .AppendFormat("Data Dir    : '{0}'",DataDir).AppendLine()
                 ;
-            UnivHelper.LogMessage(InstallLogMsgType.Informationl, sbr.ToString());
+            UnivHelper.LogMessage(InstallLogMsgType.Informationl, "{0}", sbr.ToString());
         }
 
         protected override List<Stream> InternalGetConfigSchemas()
