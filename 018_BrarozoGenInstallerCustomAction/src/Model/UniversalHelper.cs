@@ -675,7 +675,7 @@ namespace Brarozo.GenInstaller.CustomAction.Model
 
         IRegHelper helper = this.Reg;
         // A missing flag counts as not cancelled. The value is stored as "Yes" or "No".
-        if (helper.DoesRegistryValueExist(AGlobal.TempReg.REGKEY_TEMP_HAS_USER_CANCELLED_FLAG))
+        if (helper.DoesRegistryFullPathValueExist(AGlobal.TempReg.REGKEY_TEMP_HAS_USER_CANCELLED_FLAG))
         {
           result = helper.GetFromFullRegistryString(AGlobal.TempReg.REGKEY_TEMP_HAS_USER_CANCELLED_FLAG, false).IsYes();
         }
@@ -796,10 +796,9 @@ namespace Brarozo.GenInstaller.CustomAction.Model
 
     public void DiagnosticDumpToTrace()
     {
-      // The whole dump goes out as a single trace message and is also used as a format string, so
-      // braces in the dump text may make formatting fail.
+      // The whole dump goes out as a single trace message.
       var buffer = DiagnosticDump();
-      TraceMessage(buffer.ToString());
+      TraceMessage("{0}", buffer.ToString());
     }
 
     #endregion
