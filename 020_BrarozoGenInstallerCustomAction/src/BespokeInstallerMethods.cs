@@ -129,8 +129,8 @@ namespace Brarozo.GenInstaller.CustomAction
             helper.TraceMessage("--> In BespokeGetInstallDirFromRegistry");
             // The install path is read from the value "Installation Path", defaulting to empty
             // when it is absent.
-            var parentInstallDir = helper.TraceRegistryValueString("Installation Path", string.Empty);
-            helper.TraceMessage("<-- Out BespokeGetInstallDirFromRegistry [{0}]", parentInstallDir).TrimTrailingSlash();
+            var parentInstallDir = helper.TraceRegistryValueString("Installation Path", string.Empty).TrimTrailingSlash();
+            helper.TraceMessage("<-- Out BespokeGetInstallDirFromRegistry [{0}]", parentInstallDir);
             return parentInstallDir;
         }
 
@@ -268,9 +268,9 @@ namespace Brarozo.GenInstaller.CustomAction
                 // The tax year is passed as text because it is substituted into the key-name
                 // templates inside CloneHKU.
                 bool clonedOk = CloneHKU(helper, helper.Model.MethodData.CurrentTaxYear.ToString(), errors);
-                if (clonedOk == true)
+                if (clonedOk == false)
                 {
-                    helper.LogMessage(InstallLogMsgType.Error, errors.ToString());
+                    helper.LogMessage(InstallLogMsgType.Error, "{0}", errors.ToString());
                 }
             }
             catch 
@@ -329,7 +329,7 @@ namespace Brarozo.GenInstaller.CustomAction
                         .Where(skn => skn.Length > 12 && skn.IndexOf("_Classes") == -1 && !string.Equals(skn, userSid))
                         .ToList();
 
-                    if (otherWindowsIdentities != null)
+                    if (otherWindowsIdentities.Count > 0)
                     {
                         foreach (var key in keysToClone)
                         {
