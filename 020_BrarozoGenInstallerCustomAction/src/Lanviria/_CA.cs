@@ -439,7 +439,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
                                 // trace_log element, so it is cut out by position rather than read
                                 // as child elements. If "<?xml version=" is absent, IndexOf
                                 // returns -1 and Substring throws; that exception lands in the
-                                // catch below, which logs it and skips the standard-user fallback.
+                                // catch below, which logs it and runs the standard-user fallback.
                                 var discoveredDrivesFirstPos = drivesTraceLogContent.IndexOf("<?xml version=", StringComparison.OrdinalIgnoreCase);
                                 // The +7 moves the end position past the closing tag so it is
                                 // kept. If "</root>" is missing, IndexOf gives -1 and this becomes
@@ -498,7 +498,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
 
                                 // This is set even if individual mappings failed, because failures
                                 // are only traced. The standard-user fallback therefore runs only
-                                // when the config file or the test output could not be found.
+                                // when the config file or the test output could not be found or read.
                                 mappedAllDrives = true;
                             }
                             else
@@ -515,6 +515,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
                         // mapping runs instead.
                         if(!mappedAllDrives)
                         {
+                            mappedAllDrives = true;
                             GenInstaller.CustomAction.CA.MapAllKnownDrivesAsStandardUser(session);
                         }
                     }
@@ -525,7 +526,19 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria
                             .AppendLine()
                             .AppendLine(ex.ExceptionToDetailsString(true))
                             ;
-                        helper.LogMessage(InstallLogMsgType.Error, msgBuilder.ToString());
+                        helper.LogMessage(InstallLogMsgType.Error, "{0}", msgBuilder.ToString());
+
+                        if(!mappedAllDrives)
+                        {
+                            try
+                            {
+                                GenInstaller.CustomAction.CA.MapAllKnownDrivesAsStandardUser(session);
+                            }
+                            catch (Exception fallbackEx)
+                            {
+                                helper.LogMessage(InstallLogMsgType.Error, "{0}", fallbackEx.ExceptionToDetailsString(true));
+                            }
+                        }
                     }
 
                     // Success is always reported, even after an exception, so drive mapping
