@@ -45,9 +45,8 @@ namespace Brarozo.Lanviria.AccessQueryRunner
 
             try
             {
-                // OpenDatabaseConnection swallows exceptions raised inside this action, so the
-                // catch below sees mainly failures while loading the passwords. If no password
-                // opens the file, no error is recorded and an empty id is returned.
+                // Exceptions raised inside this action, and the last open failure when no password
+                // opens the file, reach the catch below, which records them and returns an empty id.
                 OpenDatabaseConnection
                 (
                     dbFileName,
@@ -231,8 +230,8 @@ namespace Brarozo.Lanviria.AccessQueryRunner
         }
 
         /// <summary>
-        /// This returns false only when the file is missing. A file that no password opens still
-        /// returns true and adds no error.
+        /// This returns false only when the file is missing. A file that no password opens throws
+        /// the last open failure to the caller.
         /// </summary>
         public bool OpenDatabaseConnection(string dbFileName,
                                            string dataDirectory,
@@ -273,17 +272,19 @@ namespace Brarozo.Lanviria.AccessQueryRunner
                         try
                         {
                             // repeat is cleared only after Open succeeds. An exception thrown by
-                            // the action therefore does not cause a retry with the next password;
-                            // it is swallowed.
+                            // the action does not cause a retry with the next password; it
+                            // reaches the caller.
                             connection.Open();
 
                             repeat = false;
-
-                            action(connection);
                         }
                         catch
                         {
+                            // The last password failed too, so the open failure reaches the caller.
+                            if (index + 1 >= blockData.Count) { throw; }
                         }
+
+                        if (!repeat) { action(connection); }
 
                         // Advance to the next password only when Open failed.
                         if (repeat) { index++; }
