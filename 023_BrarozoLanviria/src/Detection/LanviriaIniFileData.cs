@@ -79,14 +79,16 @@ namespace Brarozo.Lanviria.Detection
                     // place of spaces.
                     iniFileData.IniData = parser.LoadFile(tempFile, true);
                     iniFileData.IsOK = IsChecked.Yes;
-                    FileUtils.SafeDeleteTempFile(tempFile);
                 }
                 catch (Exception ex)
                 {
-                    // On failure the temp copy is not deleted, and the raw original file is dumped
-                    // into msg for diagnosis.
+                    // On failure the raw original file is dumped into msg for diagnosis.
                     msg.AppendFormat("Failed to parse the file '{0}'.", iniLocation.IniFilePath).AppendLine().AppendLine(ExceptionToDetailsHelper.ExceptionToDetailsString(ex, true));
                     msg.AppendLine().AppendFormat("Dumping {0}", "Lanviria Payroll.ini").AppendLine().AppendLine("======================================================================").AppendLine().AppendLine(File.ReadAllText(iniLocation.IniFilePath)).AppendLine("======================================================================").AppendFormat("End of {0}", "Lanviria Payroll.ini").AppendLine();
+                }
+                finally
+                {
+                    FileUtils.SafeDeleteTempFile(tempFile);
                 }
             }
 
