@@ -402,6 +402,7 @@ namespace Brarozo.Lanviria.Framework
                         {
                             registryKeyRef.Close();
                         }                        
+                        hiveParentRefs.Clear();
                     }
                     else
                     {
@@ -415,6 +416,10 @@ namespace Brarozo.Lanviria.Framework
                 }
                 finally
                 {
+                    foreach (var registryKeyRef in hiveParentRefs)
+                    {
+                        registryKeyRef.Close();
+                    }
                     if (hiveParentRef != null)
                     {
                         hiveParentRef.Close();
@@ -683,7 +688,7 @@ namespace Brarozo.Lanviria.Framework
                             // For the first segment GetParentKey has no backslash to find and
                             // throws, so the top segment must already exist.
                             RegistryKey newParentRef = hive.OpenSubKey(saveSegment.GetParentKey(), LocalRegEx.OPEN_AS_WRITABLE);
-                            newParentRef.CreateSubKey(segments[i]);
+                            using (RegistryKey createdRef = newParentRef.CreateSubKey(segments[i])) { }
                             newParentRef.Close();
                         }
 
@@ -754,7 +759,7 @@ namespace Brarozo.Lanviria.Framework
         {
             foreach (string v in sourceKey.GetValueNames())
             {
-                object objValue = sourceKey.GetValue(v);
+                object objValue = sourceKey.GetValue(v, null, RegistryValueOptions.DoNotExpandEnvironmentNames);
                 // The value kind is copied along with the data, so types such as DWORD or
                 // MultiString keep their type instead of being stored as strings.
                 RegistryValueKind valKind = sourceKey.GetValueKind(v);
