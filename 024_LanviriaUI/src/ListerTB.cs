@@ -54,7 +54,7 @@ namespace Lanviria.UI
 
             if (sStart.Length > 0)
             {
-                sCheck = sStart.Substring(sStart.Length - 2);
+                sCheck = sStart.Substring(sStart.Length - 1);
                 if (sCheck != @"\")
                 {
                     sStart = sStart + @"\";
