@@ -311,7 +311,7 @@ namespace Xero.Api.Lanviria.Application.Public
 					// An empty email or password leaves the page for the user to complete.
 					if (UserName.GetAttribute("value").ToString().Length > 0 & Password.GetAttribute("value").ToString().Length > 0)
 					{
-                        document.GetElementById("submitbutton").InvokeMember("click");
+                        SubmitButton.InvokeMember("click");
 						bPress = true;
 					}
 				}
