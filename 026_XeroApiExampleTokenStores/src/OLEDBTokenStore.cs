@@ -185,13 +185,13 @@ namespace Xero.Api.Example.TokenStores
             {
                 conn.Open();
                 
-                // A row is replaced per organisation, not per user, so a second user on the same
-                // organisation overwrites the first.
-                const string deleteStatement = @"DELETE FROM tokens WHERE OrganisationId = @OrganisationId";
+                // A row is replaced per organisation and client, not per user, so a second user on
+                // the same organisation overwrites the first.
+                const string deleteStatement = @"DELETE FROM tokens WHERE OrganisationId = @OrganisationId and ClientGUID = @ClientGUID";
 
                 // OLE DB binds parameters by position rather than by name, so a difference in case
                 // between OrganisationID and @OrganisationId does not stop the match.
-                conn.Execute(deleteStatement, new {OrganisationID = token.OrganisationId});
+                conn.Execute(deleteStatement, new {OrganisationID = token.OrganisationId, ClientGUID = ClientGUID});
 
                 // The parameter order in VALUES must match the column list, because Jet binds the
                 // values positionally.
@@ -265,8 +265,8 @@ namespace Xero.Api.Example.TokenStores
             using(var conn = new OleDbConnection(ConnectionString))
             {
                 conn.Open();                
-                const string deleteStatement = @"DELETE FROM tokens WHERE OrganisationId = @OrganisationId";
-                conn.Execute(deleteStatement, new { OrganisationID = token.OrganisationId});
+                const string deleteStatement = @"DELETE FROM tokens WHERE OrganisationId = @OrganisationId and ClientGUID = @ClientGUID";
+                conn.Execute(deleteStatement, new { OrganisationID = token.OrganisationId, ClientGUID = ClientGUID});
                 conn.Close();
             }
         }
@@ -350,6 +350,7 @@ namespace Xero.Api.Example.TokenStores
             // DataPath value gives just the file name, which is relative to the working directory.
             aReg = Registry.CurrentUser.OpenSubKey(@"Software\VB and VBA Program Settings\AP 2010\Controls");
             string rpaths = aReg.GetValue("DataPath", "").ToString();
+            aReg.Close();
 
             // Adds a trailing backslash so that the file name is not joined straight onto the
             // folder name.
@@ -366,6 +367,7 @@ namespace Xero.Api.Example.TokenStores
         {
             aReg = Registry.CurrentUser.OpenSubKey(@"Software\VB and VBA Program Settings\CM+\Controls");
             string rpaths = aReg.GetValue("DataPath", "").ToString();
+            aReg.Close();
 
             if (!rpaths.EndsWith(@"\")) { rpaths = rpaths + @"\"; }
 
