@@ -783,7 +783,7 @@ Public Class AR_LoadData
 
         ' Cycle through Results table
         For Each Row As DataRow In data.Rows
-            Get_LeavingDate = Row("LeavingDate")
+            If Not IsDBNull(Row("LeavingDate")) Then Get_LeavingDate = Row("LeavingDate")
         Next
 
         Return Get_LeavingDate
@@ -1451,7 +1451,7 @@ Public Class AR_LoadData
             If IsDBNull(Row_In("ShareType")) Then
                 .ShareType = ""
             Else
-                .ShareType = "Unknown"
+                .ShareType = CStr(Row_In("ShareType"))
             End If
 
             If IsDBNull(Row_In("ShareClass")) Then
@@ -1651,15 +1651,16 @@ Public Class AR_LoadData
                 Type_Key = Officer.OfficerType
             Else
                 Name_Key = Officer.OfficerName
+                Forename_Key = Officer.OfficerForename
                 DOB_Key = Officer.OfficerDOB
                 Type_Key = Officer.OfficerType
             End If
 
-            ' If this officer is found in the amalgamated list, don't do anything
+            ' If this officer is found in the CH list, don't do anything
             ' if not, this is a case where we have a director in cosec but not dowloaded from CH
 
-            If AmalgamateOfficers.Find(AddressOf FindOfficerID2) Is Nothing Then
-                ' Searches the result list, which holds only CH officers with no Cosec match.
+            If CH_Officers_In.Find(AddressOf FindOfficerID2) Is Nothing Then
+                ' Searches the full CH list, matched and unmatched officers alike.
                 NumOfMissingCH += 1
             End If
             ' End of code block which checks the cosec list to identify directors who are in cosec but not in the dowload
@@ -2228,7 +2229,7 @@ Public Class AR_LoadData
 
         ' We will generate a list updating the exising record(Master)
 
-        If ls_Own.OfficerType.ToLower = "llp member" Or ls_Own.OfficerType.ToLower = "corporate llp member" Then
+        If ls_Own IsNot Nothing AndAlso (ls_Own.OfficerType.ToLower = "llp member" Or ls_Own.OfficerType.ToLower = "corporate llp member") Then
             If ls_Own.OfficerDesignatedInd.ToUpper <> ls_CH.OfficerDesignatedInd.ToUpper Then
                 iErrorCountOld += 1
                 If bAddDownloadDiffs Then lstDiffs.Add(New DownloadDifference("Officer", Utility.OfficerFields.DesignatedInd, ls_Own.OfficerDesignatedInd, ls_CH.OfficerDesignatedInd, 0))

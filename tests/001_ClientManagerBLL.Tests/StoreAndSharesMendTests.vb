@@ -1,0 +1,32 @@
+Imports ClientManager_BLL
+Imports ClientManager_DAL
+Imports DAC_DAL
+
+''' <summary>
+''' Issue 55: the client store's and the share register's jobs whose mends a run can show, on the run's database made
+''' from the schema (DataFolder).
+''' </summary>
+<Collection("Data folder")>
+Public Class StoreAndSharesMendTests
+
+    Public Sub New(ByVal data As DataFolder)
+        ClsUser.SetDetails("ADMINISTRATOR")
+    End Sub
+
+    ' A shareholder whose brought-forward holding was transferred away holds nothing at the made-up date and has no
+    ' allotment date to leave on: the annual return's shareholder list still loads.
+    <Fact>
+    Public Sub ShareholderWithOnlyBroughtForwardDatesWhoLeftIsLoaded()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5510, 'AR55', 'Mend Trading Ltd', 'company limited by shares'), (5511, 'SH55', 'Ann Lee', 'Individual')")
+        Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Surname = 'Lee', Forename = 'Ann' WHERE Refno = 5511")
+        Dac.ExecNonQuery("INSERT INTO Contact (Clientno) VALUES (5511)")
+        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, client_no, [Class], [Currency], Share_Type) VALUES (5512, 5510, 'Ordinary', 'GBP', '1')")
+        Dac.ExecNonQuery("INSERT INTO CoShareAllotment (client_no, Member_no, TypeofShare, NumberofShares, BFwdDateAllocated, Method) VALUES (5510, 5511, '5512', 100, #2019-04-01#, 0), (5510, 5511, '5512', -100, #2020-04-01#, 1)")
+
+        Dim holders As List(Of AR_Shareholder) = New AR_LoadData().Load_ShareholdersFromCosec(5510, #3/31/2025#)
+
+        Assert.NotEmpty(holders)
+        Assert.All(holders, Sub(h) Assert.Equal(0, h.NumberHeld))
+    End Sub
+
+End Class
