@@ -87,8 +87,8 @@ Public Class CVCompanyAddressesBLL
         Dim iRtnValue As Integer = 0
         Try
             ' Only changed rows are sent. AcceptChanges runs only after Update succeeds, so a
-            ' failure leaves the rows pending.
-            iRtnValue = Adapter.Update(tbIn.GetChanges)
+            ' failure leaves the rows not yet saved pending.
+            iRtnValue = Adapter.Update(tbIn)
             tbIn.AcceptChanges()
         Catch ex As System.Exception
             Throw ex
@@ -114,6 +114,7 @@ Public Class CVCompanyAddressesBLL
         Dim iRtnValue As Integer = 0
         Try
             ' Returns the number of rows the adapter reports as affected.
+            If tbIn.GetChanges Is Nothing Then Return 0
             iRtnValue = Adapter.Update(tbIn.GetChanges)
             tbIn.AcceptChanges()
         Catch ex As System.Data.DBConcurrencyException
