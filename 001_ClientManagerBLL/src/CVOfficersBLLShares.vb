@@ -122,7 +122,7 @@ Partial Public Class CVOfficersBLL
                         ' Add Detail
                         lParams(0) = Dac.Parameter("@ClientNo", pCompany_ID)
                         lParams(1) = Dac.Parameter("@PersonKey", pPersonKey)
-                        lParams(2) = Dac.Parameter("@OldShareKey", 0)
+                        lParams(2) = Dac.Parameter("@OldShareKey", pShareKey)
                         strSQL.AppendFormat("UPDATE CoShareAllotment SET Officer_No = {0}, JointShareHolding = {1} WHERE Client_No = @ClientNo AND Member_No = @PersonKey AND ", ThisKey, pJointShareHolders)
                         If pShareKey = 0 Then
                             strSQL.Append("(Officer_No = @OldShareKey or Officer_No is null)")
@@ -329,7 +329,9 @@ Partial Public Class CVOfficersBLL
 
         ' The company is checked as well as the ID.
         Dim strSQL As String = String.Format("SELECT JointShareHolding FROM CVOfficers WHERE CompanyID = {0} AND CVOfficerID = {1}", pCompanyID, pOfficerKey)
-        Return Dac.ExecScalar(strSQL)
+        Dim oValue As Object = Dac.ExecScalar(strSQL)
+        If IsDBNull(oValue) Then Return False
+        Return oValue
     End Function
 
 
