@@ -312,14 +312,14 @@ Public Class ClientCompanyFieldsBLL
                 If dtCords.Columns("ClientRefNo").DefaultValue Is Nothing OrElse IsDBNull(dtCords.Columns("ClientRefNo").DefaultValue) Then
                     params(0) = Dac.Parameter("@CNO", System.DBNull.Value)
                 Else
-                    params(0) = Dac.Parameter("@CNO", CInt(dtCords.Columns("ClientNo").DefaultValue))
+                    params(0) = Dac.Parameter("@CNO", CInt(dtCords.Columns("ClientRefNo").DefaultValue))
                 End If
             End If
             sFields.Append("@CNO,")
 
             sSQL.Append("[YearEnd])")
             If (drRow.Table.Columns.Contains("YearEnd")) Then
-                params(1) = Dac.Parameter("@YEAREND", ClientManager_BLL.GlobalFunctions.NzString(drRow("YearEnd"), ""))
+                params(1) = Dac.Parameter("@YEAREND", drRow("YearEnd"))
             Else
                 If dtCords.Columns("YearEnd").DefaultValue Is Nothing OrElse IsDBNull(dtCords.Columns("YearEnd").DefaultValue) Then
                     params(1) = Dac.Parameter("@YearEnd", System.DBNull.Value)
@@ -332,7 +332,7 @@ Public Class ClientCompanyFieldsBLL
             sSQL.Append(" VALUES (")
             sSQL.Append(sFields.ToString)
 
-            Dac.ExecNonQueryParamnoscalar(sSQL.ToString, params)
+            Return Dac.ExecNonQueryParamnoscalar(sSQL.ToString, params)
 
 
         Catch ex As Exception
