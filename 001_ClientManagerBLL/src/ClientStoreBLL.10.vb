@@ -588,7 +588,7 @@ Partial Public Class ClientStoreBLL
 
                         ' Related types are grouped so a clash is found across them. For example,
                         ' an LLP is also checked against partnerships.
-                        Case "individual", "sole trader" ' (UTR types 35,36)
+                        Case "individual", "sole trader", "soletrader" ' (UTR types 35,36)
                             bottomSql = ") AND ([TYPE] = 'Individual' OR [TYPE] = 'Sole Trader') AND Refno <> " & pClientRefNo.ToString
 
                         Case "llp", "partnership" ' (UTR types 37,38)
