@@ -61,6 +61,20 @@ Partial Public Class ClientStoreBLL
             dt = DAC_DAL.Dac.LoadDataTableReadonly(sSQL, False)
             Dim dttemp As DataTable = GetPeopleWhoAreWithCompanies()
 
+            ' The role-less rows carry blank text in ApptDt and ResDt, so they are copied into a
+            ' table whose date columns match the role rows, with those two values left empty.
+            Dim dtPeople As DataTable = dt.Clone()
+            For Each sCol As String In New String() {"ApptDt", "ResDt"}
+                dtPeople.Columns(sCol).DataType = dttemp.Columns(sCol).DataType
+            Next
+            For Each drPerson As DataRow In dt.Rows
+                Dim values() As Object = drPerson.ItemArray
+                values(dt.Columns("ApptDt").Ordinal) = DBNull.Value
+                values(dt.Columns("ResDt").Ordinal) = DBNull.Value
+                dtPeople.Rows.Add(values)
+            Next
+            dt = dtPeople
+
             ' Merge adds the role rows under the role-less rows. A person with roles never appears
             ' in the first set, because the NOT EXISTS above shuts them out.
             dt.Merge(dttemp)
