@@ -185,8 +185,7 @@ Partial Public Class ClientStoreBLL
         Dim sSQL As String = String.Format("DELETE FROM coJointShareHoldingNames WHERE Member_No = {0} AND Company_No = {1}", pOfficerKey, pCompanyID)
 
         Try
-            Dim aTable As DataTable = DAC_DAL.Dac.ExecDataReader(sSQL, False)
-            bRet = (aTable.Rows.Count <> 0)
+            bRet = DAC_DAL.Dac.ExecNonQuery(sSQL) <> 0
         Catch ex As Exception
             Throw ex
         End Try
@@ -390,6 +389,7 @@ Partial Public Class ClientStoreBLL
 
         Try
             DAC_DAL.Dac.ExecNonQuery(sSQL)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
@@ -403,6 +403,7 @@ Partial Public Class ClientStoreBLL
 
         Try
             DAC_DAL.Dac.ExecNonQuery(sSQL)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
