@@ -595,7 +595,7 @@ Partial Public Class ClientStoreBLL
             Else
                 pars(77) = Dac.Parameter("@COULEG", tbIn.CountryForLegislation)
             End If
-            sb.Append("@COUREG, ")
+            sb.Append("@COULEG, ")
 
 
             sb.Append("[OpenspaceUsername] = ")
