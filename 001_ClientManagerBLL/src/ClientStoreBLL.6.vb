@@ -295,10 +295,10 @@ Partial Public Class ClientStoreBLL
             strHW.Append("@MOBILE,")
 
             strSQL.Append("[Description],")
-            If tbIn.IsMOBILENull Then
+            If tbIn.IsDescriptionNull Then
                 param(29) = Dac.Parameter("@Descript", DBNull.Value)
             Else
-                param(29) = Dac.Parameter("@Descript", tbIn.MOBILE)
+                param(29) = Dac.Parameter("@Descript", tbIn.Description)
             End If
             strHW.Append("@Descript,")
 

@@ -29,4 +29,20 @@ Public Class StoreAndSharesMendTests
         Assert.All(holders, Sub(h) Assert.Equal(0, h.NumberHeld))
     End Sub
 
+    ' A corporate person added with a mobile number and a description keeps both, each in its own column.
+    <Fact>
+    Public Sub CorporatePersonKeepsItsDescription()
+        Dim row As ds_ClientManager.CLIENTSTORERow = New ds_ClientManager.CLIENTSTOREDataTable().NewCLIENTSTORERow()
+        With row
+            .REPID = Guid.NewGuid().ToString() : .NAME = "Mend Holdings Ltd" : .RegisteredNo = "05500001" : .CosecType = ""
+            .TYPE = "Corporate" : .PlaceOfReg = "" : .GovLaw = "" : .LegalForm = "" : .EEA = False : .VisibleToClientManager = False
+            .OfficerSurname = "" : .OfficerForename = "" : .CLIENTID = "MEND55"
+            .Auth1_Text = "" : .Auth2_Text = "" : .Auth3_Text = "" : .Auth1_Value = "" : .Auth2_Value = "" : .Auth3_Value = ""
+            .ASSIGNEDTO = "ADMINISTRATOR" : .UTYPE = "" : .STATUS = "Active"
+            .MOBILE = "07700 900123" : .DESCRIPTION = "Holding company"
+        End With
+        Dim refNo As Integer = New ClientStoreBLL().InsertPersonCorporate(row)
+        Assert.Equal("Holding company", Dac.ExecScalarString("SELECT [Description] FROM CLIENTSTORE WHERE Refno = " & refNo))
+    End Sub
+
 End Class
