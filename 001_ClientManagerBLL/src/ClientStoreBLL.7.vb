@@ -305,7 +305,7 @@ Partial Public Class ClientStoreBLL
                 If dtDefaults.Columns("Status").DefaultValue Is Nothing OrElse IsDBNull(dtDefaults.Columns("Status").DefaultValue) Then
                     objParams(22) = Parameter("@STS", "Active")
                 Else
-                    objParams(22) = Parameter("@STS", CBool(dtDefaults.Columns("Status").DefaultValue))
+                    objParams(22) = Parameter("@STS", CStr(dtDefaults.Columns("Status").DefaultValue))
                 End If
             End If
             strParamTerms.Append("@STS,")
@@ -323,7 +323,7 @@ Partial Public Class ClientStoreBLL
                 If dtDefaults.Columns("VATNo").DefaultValue Is Nothing OrElse IsDBNull(dtDefaults.Columns("VATNo").DefaultValue) Then
                     objParams(24) = Parameter("@VAT", DBNull.Value)
                 Else
-                    objParams(24) = Parameter("@VAT", CBool(dtDefaults.Columns("VAT").DefaultValue))
+                    objParams(24) = Parameter("@VAT", CStr(dtDefaults.Columns("VATNo").DefaultValue))
                 End If
             End If
             strParamTerms.Append("@VAT,")
@@ -336,10 +336,10 @@ Partial Public Class ClientStoreBLL
                 If dtDefaults.Columns("PlaceOfReg").DefaultValue Is Nothing OrElse IsDBNull(dtDefaults.Columns("PlaceOfReg").DefaultValue) Then
                     objParams(25) = Parameter("@PLACEREG", DBNull.Value)
                 Else
-                    objParams(25) = Parameter("@PLACEREG", CBool(dtDefaults.Columns("RegPlace").DefaultValue))
+                    objParams(25) = Parameter("@PLACEREG", CStr(dtDefaults.Columns("PlaceOfReg").DefaultValue))
                 End If
             End If
-            strParamTerms.Append("@PLACEOFREG,")
+            strParamTerms.Append("@PLACEREG,")
 
             strSql.Append("[TYPE],")
             If drRow.Table.Columns.Contains("TYPE") Then
@@ -376,7 +376,7 @@ Partial Public Class ClientStoreBLL
                 If dtDefaults.Columns("DoormantCompany").DefaultValue Is Nothing OrElse IsDBNull(dtDefaults.Columns("DoormantCompany").DefaultValue) Then
                     objParams(28) = Parameter("@DORM", DBNull.Value)
                 Else
-                    objParams(28) = Parameter("@DORM", CBool(dtDefaults.Columns("DormantCompany").DefaultValue))
+                    objParams(28) = Parameter("@DORM", CBool(dtDefaults.Columns("DoormantCompany").DefaultValue))
                 End If
             End If
             strParamTerms.Append("@DORM")
