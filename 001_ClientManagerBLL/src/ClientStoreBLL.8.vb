@@ -436,9 +436,9 @@ Partial Public Class ClientStoreBLL
             result = Dac.ExecDataTable(sSQL)
 
         Catch ex As SqlException
-            ' After the message is shown, result is never assigned, so callers get Nothing back
-            ' and must check for it.
+            ' After the message is shown, the exception is passed on to the caller.
             MsgBox(ex.Message)
+            Throw
         End Try
 
         Return result
@@ -458,8 +458,9 @@ Partial Public Class ClientStoreBLL
             dt = Dac.ExecDataTable(sql)
 
         Catch ex As SqlException
-            ' On a SqlException, dt stays unassigned and Nothing is returned.
+            ' On a SqlException, the message is shown and the exception is passed on.
             MsgBox(ex.Message)
+            Throw
         End Try
 
         Return dt
