@@ -420,6 +420,7 @@ Partial Public Class ClientStoreBLL
             End If
         Catch ex As Exception
             sSelected = String.Empty
+            Throw
         End Try
         res = Nothing
         Return sSelected
@@ -436,6 +437,7 @@ Partial Public Class ClientStoreBLL
             End If
         Catch ex As Exception
             sSelected = String.Empty
+            Throw
         End Try
         res = Nothing
         Return sSelected
