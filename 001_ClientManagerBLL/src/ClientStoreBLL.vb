@@ -143,7 +143,7 @@ Partial Public Class ClientStoreBLL
         End If
 
         If Not ShowArchived Then
-            sfrom.Append(" AND CS.[Status] <> 'archived'")
+            sfrom.Append(" AND [Status] <> 'archived'")
         End If
         sfrom.Append(" AND MAINCLIENT.[Type] Not IN ('solicitor', 'banker', 'custodian trustee', 'senior management', 'pricipal advisor')")
 
@@ -217,11 +217,11 @@ Partial Public Class ClientStoreBLL
 
             If bfilterUsed Then
 
-                sfrom.Append(" AND CS.[Status] <> 'archived'")
+                sfrom.Append(" AND [Status] <> 'archived'")
 
             Else
 
-                sfrom.Append(" AND CS.[Status] <> 'archived'")
+                sfrom.Append(" AND [Status] <> 'archived'")
 
             End If
 
