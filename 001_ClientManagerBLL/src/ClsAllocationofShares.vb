@@ -12,7 +12,7 @@ Public Class ClsAllocationofShares
     ''' allotments, and Allotted falls back to 0 whenever the sum is NULL or not positive. For
     ''' example, allotments of 100 and 50 give 150, and none give 0.
     ''' </summary>
-    Public Function getShareCapitalDetailsByClient(ByVal lClient As Long, Optional ByVal pErrored As Boolean = False) As DataTable
+    Public Function getShareCapitalDetailsByClient(ByVal lClient As Long, Optional ByRef pErrored As Boolean = False) As DataTable
         Dim sSQL As StringBuilder = New StringBuilder
         Try
             sSQL.Append("SELECT CoShareCapital.ref_no as Ref_no, CoShareCapital.Class as Class , CoShareCapital.Share_Type as [stype], CoShareCapital.AuthSharecapital as Authorised, ")
