@@ -19,9 +19,9 @@ Public Class ClsClientAddresses
     ''' </summary>
     Public Function GetClientAddressByClient(ByVal Refno_In As Integer) As DataTable
 
-        ' Clearing here also empties any table an earlier call on this instance returned, since dt
-        ' still refers to it until the query below replaces it.
-        dt.Clear()
+        ' A new table is used here so any table an earlier call on this instance returned keeps
+        ' its rows until the query below replaces dt.
+        dt = New DataTable
 
         Client_Id = Refno_In
 
@@ -380,23 +380,23 @@ Public Class ClsClientAddresses
 
         ' These aliases are the column names read by ConvertRowtoclass and PopulateClass; renaming
         ' one makes the DataRow lookup throw ArgumentException.
-        sb.Append("[CO.ClientNo] As Refno,")
+        sb.Append("CO.[ClientNo] As Refno,")
 
         ' Contact address groups 1, 2 and 3 map to business, billing and registered addresses in
         ' that order.
-        sb.Append("[CO.1Address1] As BUS_Premise, [CO.1Address2] As BUS_Street,")
-        sb.Append("[CO.1Address3] As BUS_PostTown,[CO.1Address4] As BUS_County, [CO.1Country] As BUS_Country, [CO.1Postcode] As BUS_Postcode,")
+        sb.Append("CO.[1Address1] As BUS_Premise, CO.[1Address2] As BUS_Street,")
+        sb.Append("CO.[1Address3] As BUS_PostTown,CO.[1Address4] As BUS_County, CO.[1Country] As BUS_Country, CO.[1Postcode] As BUS_Postcode,")
 
-        sb.Append("[CO.2Address1] As BIL_Premise, [CO.2Address2] As BIL_Street,")
-        sb.Append("[CO.2Address3] As BIL_PostTown,[CO.2Address4] As BIL_County, [CO.2Country] As BIL_Country, [CO.2Postcode] As BIL_Postcode,")
+        sb.Append("CO.[2Address1] As BIL_Premise, CO.[2Address2] As BIL_Street,")
+        sb.Append("CO.[2Address3] As BIL_PostTown,CO.[2Address4] As BIL_County, CO.[2Country] As BIL_Country, CO.[2Postcode] As BIL_Postcode,")
 
-        sb.Append("[CO.3Address1] As REG_Premise, [CO.3Address2] As REG_Street,")
-        sb.Append("[CO.3Address3] As REG_PostTown,[CO.3Address4] As REG_County, [CO.3Country] As REG_Country, [CO.3Postcode] As REG_Postcode,")
+        sb.Append("CO.[3Address1] As REG_Premise, CO.[3Address2] As REG_Street,")
+        sb.Append("CO.[3Address3] As REG_PostTown,CO.[3Address4] As REG_County, CO.[3Country] As REG_Country, CO.[3Postcode] As REG_Postcode,")
 
         ' Provider fields come from SYSTEM_INFO, not from the contact, so they are the same for
         ' every client. Its country column is Cosec_Country, not Country.
-        sb.Append("[SYS.Address1] As PRS_Premise, [SYS.Address2] As PRS_Street,")
-        sb.Append("[SYS.Address3] As PRS_PostTown,[SYS.Address4] As PRS_County, [SYS.Cosec_Country] As PRS_Country, [SYS.Postcode] As PRS_Postcode")
+        sb.Append("SYS.[Address1] As PRS_Premise, SYS.[Address2] As PRS_Street,")
+        sb.Append("SYS.[Address3] As PRS_PostTown,SYS.[Address4] As PRS_County, SYS.[Cosec_Country] As PRS_Country, SYS.[Postcode] As PRS_Postcode")
         sb.Append(" FROM ")
 
         ' The two tables are listed without a join condition, so each SYSTEM_INFO row is paired
