@@ -159,7 +159,7 @@ Public Class ClsShareAllocated
             Get
                 ' The flag is recomputed on every read, so a value stored through the setter is
                 ' overwritten before it is returned.
-                If (IsDate(DateAllocated) = True) Then
+                If (DateAllocated <> Date.MinValue) Then
                     _isDateAllocatedNull = False
                 Else
                     _isDateAllocatedNull = True
@@ -175,7 +175,7 @@ Public Class ClsShareAllocated
             Get
                 ' Same recomputation as isDateAllocatedNull: the stored flag never survives a
                 ' read.
-                If (IsDate(DatePaid) = True) Then
+                If (DatePaid <> Date.MinValue) Then
                     _isDatePaidNull = False
                 Else
                     _isDatePaidNull = True
@@ -184,7 +184,7 @@ Public Class ClsShareAllocated
 
             End Get
             Set(ByVal value As Boolean)
-                _isDateAllocatedNull = value
+                _isDatePaidNull = value
             End Set
         End Property
 
@@ -207,6 +207,7 @@ Public Class ClsShareAllocated
                         names = ""
                     End If
                 End While
+                dr.Close()
                 ' If no clientstore row matches _MemberNo, names is never assigned and the
                 ' property returns Nothing. ToMemberName returns "" in that case.
                 Return names
@@ -252,6 +253,7 @@ Public Class ClsShareAllocated
                         sToMemberName = ""
                     End If
                 End While
+                dr.Close()
                 Return sToMemberName
             End Get
 
