@@ -251,7 +251,7 @@ Public Class ClsShareList
                     _lstDifferences.Add(New DownloadDifference("Currency", Utility.ShareFields.VotingRights, sCurrency, SC.sCurrency))
                 End If
                 'VotingRights
-                If Not MatchingVotingRights_WithoutCRs(Voting, SC.Voting) Then
+                If Not MatchingVotingRights_WithoutCRs(If(Voting, ""), If(SC.Voting, "")) Then
                     If Voting = "" And SC.Voting Is Nothing Then
                     Else
                         _lstDifferences.Add(New DownloadDifference("Voting Rights", Utility.ShareFields.VotingRights, Voting, SC.Voting))
