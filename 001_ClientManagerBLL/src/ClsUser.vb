@@ -235,6 +235,7 @@ Public Class ClsUser
             If dTable.Rows.Count > 0 Then
                 dRow = dTable.Rows(0)
                 SetDetails(dRow)
+                Return True
             End If
         Catch ex As Exception
             Throw ex
@@ -421,7 +422,7 @@ Public Class ClsUser
             _systemUser.Code.Replace("'", "''") & "' ")
         sSQL.Append("and Clientstore.Refno = Invoices.ClientRefno")
         Dim sSQLstring As String = sSQL.ToString
-        Dim drd As IDataReader
+        Dim drd As IDataReader = Nothing
         Dim oInvoice As Invoice
         Try
             drd = DAC_DAL.Dac.ExecReader(sSQLstring)
@@ -444,9 +445,10 @@ Public Class ClsUser
                 End With
                 slist.Add(oInvoice)
             End While
-            drd.Close()
         Catch ex As Exception
             Throw ex
+        Finally
+            If drd IsNot Nothing Then drd.Close()
         End Try
 
         sSQLstring = "Select InvoiceHeader.*, Clientstore.Name, Clientstore.ClientID from Clientstore,InvoiceHeader inner join InvoiceSuspend on InvoiceHeader.InvoiceHeaderID " & _
@@ -476,6 +478,8 @@ Public Class ClsUser
             End While
         Catch ex As Exception
             Throw ex
+        Finally
+            If drd IsNot Nothing Then drd.Close()
         End Try
 
         Return slist
@@ -494,7 +498,7 @@ Public Class ClsUser
                     params(0) = Parameter("@INVHEADID", 0)
                     params(1) = Parameter("@INVINVID", inv.InvoiceRef)
                 End If
-                params(2) = Parameter("@INVUCODE", inv.Staff)
+                params(2) = Parameter("@INVUCODE", _systemUser.Code.ToString())
                 ExecNonQueryParam("INSERT INTO InvoiceSuspend (invoiceheaderid, invoiceid, usercode) VALUES(@INVHEADID, @INVINVID, @INVUCODE)", params)
             Next
 
