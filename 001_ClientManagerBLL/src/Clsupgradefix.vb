@@ -319,7 +319,7 @@ Public Class ClsUpgradefix
                                     ' no same-day link are appended to it for the date-free second
                                     ' pass.
                                     aDrA = missingOfficers.Select("DateAppointed Is  null and CompanyID =" & aDr("CompanyID"))
-                                    addressCount = aDar.Count
+                                    addressCount = aDrA.Length
                                     For Each officerLoop As DataRow In aDar
                                         sb.Clear()
                                         sb.AppendFormat("DATELINKED >= '{0}' AND DATELINKED <= '{1}' AND ", Format(officerLoop("DateAppointed"), "yyyy-MM-dd 00:00:00"), Format(officerLoop("DateAppointed"), "yyyy-MM-dd 23:59:59"))
@@ -1715,13 +1715,15 @@ Public Class ClsUpgradefix
 
     Private Function SaveNationalityFileFromTheWeb(ByVal sPath As String) As Boolean
         Dim wrq As System.Net.WebRequest
+        Dim wrs As System.Net.WebResponse = Nothing
         Dim web As New System.Net.WebClient
         Dim Success As Boolean
         Try
             wrq = System.Net.WebRequest.Create("http://www.vendor.example/registrations/Docs/Nationality1.csv")
             ' A redirect makes ResponseUri differ from RequestUri and is treated as a missing
             ' file. Only WebException is caught; other errors propagate.
-            If wrq.GetResponse.ResponseUri = wrq.RequestUri Then
+            wrs = wrq.GetResponse
+            If wrs.ResponseUri = wrq.RequestUri Then
                 'page exists
                 Success = True
                 web.DownloadFile("http://www.vendor.example/registrations/Docs/Nationality1.csv", sPath)
@@ -1730,6 +1732,9 @@ Public Class ClsUpgradefix
         Catch ex As Net.WebException
             'page does not exist
             Success = False
+        Finally
+            If wrs IsNot Nothing Then wrs.Close()
+            web.Dispose()
         End Try
         Return Success
     End Function

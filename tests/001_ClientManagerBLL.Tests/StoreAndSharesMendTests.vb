@@ -45,4 +45,18 @@ Public Class StoreAndSharesMendTests
         Assert.Equal("Holding company", Dac.ExecScalarString("SELECT [Description] FROM CLIENTSTORE WHERE Refno = " & refNo))
     End Sub
 
+    ' The upgrade links each partner of a partnership to its partner link: undated partners and a dated partner whose
+    ' link was made on another day alike.
+    <Fact>
+    Public Sub UpgradeLinksEveryPartnerOfAPartnership()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5520, 'PA55', 'Lee and Co', 'Partnership')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefNo, OfficerTypeID, DateAppointed) VALUES (5521, 5520, 5531, 6, #2020-05-01#), (5522, 5520, 5532, 6, NULL), (5523, 5520, 5533, 6, NULL)")
+        Dac.ExecNonQuery("INSERT INTO LinkManagement (RefNo, Link_Ref_ID, ClientNo, AssosiateClientID, DescriptionOfAss, DATELINKED) VALUES (5541, 5541, 5520, '5531', 'Partner', #2021-06-01#), (5542, 5542, 5520, '5532', 'Partner', #2021-06-01#), (5543, 5543, 5520, '5533', 'Partner', #2021-06-01#)")
+
+        Call New ClsUpgradefix().UpdateLinkManagementWithOfficerIDForPartnerships(0)
+
+        Dim links As DataTable = Dac.ExecDataTable("SELECT RefNo, CVOfficerID FROM LinkManagement WHERE ClientNo = 5520 ORDER BY RefNo")
+        Assert.Equal({5521L, 5522L, 5523L}, links.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("CVOfficerID"))))
+    End Sub
+
 End Class
