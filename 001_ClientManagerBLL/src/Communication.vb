@@ -280,6 +280,7 @@ Public Class clsCommunicationEmail
     Inherits absCommunication
 
     Dim m_Signature As String
+    Private m_MergeAttachment As clsCommunicationAttachment
     Public Property Signature As String
         Get
             Return m_Signature
@@ -375,18 +376,20 @@ Public Class clsCommunicationEmail
         Dim rtf2html As New RTFtoHTML
         Dim BodyHTML As String
         Dim oMapiUtils As Global.Redemption.MAPIUtils
+        Dim bLoggedOn As Boolean = False
 
         Try
             mySafeMail = RedemptionLoader.new_SafeMailItem()
             oMapiUtils = RedemptionLoader.new_MAPIUtils()
 
             ' ProcessMerge must run before the attachment loop because it appends the merged
-            ' letter to m_Attachments. Each call appends it again, so processing the same
-            ' object twice attaches the letter twice.
+            ' letter to m_Attachments. A later call reuses that attachment, so processing the
+            ' same object twice still attaches the letter once.
             ProcessMerge()
 
             objNS = objOutlook.GetNamespace("MAPI")
             objNS.Logon(, , , )
+            bLoggedOn = True
             ' The wait is the EmailDelay setting in seconds, defaulting to 1. For example,
             ' "2.5" gives 2500 ms.
             If k.Count = 0 Then
@@ -438,11 +441,9 @@ Public Class clsCommunicationEmail
             objNS.SendAndReceive(False)
             bAns = True
 
-            objNS.Logoff()
-
         Catch Ex As Exception
-            ' Any failure, including a failed Logon or send, only yields False. Logoff is
-            ' skipped when an error occurs.
+            ' Any failure, including a failed Logon or send, only yields False. Logoff runs
+            ' in Finally once Logon has succeeded.
             bAns = False
         Finally
             If mySafeMail IsNot Nothing Then
@@ -454,6 +455,12 @@ Public Class clsCommunicationEmail
             End If
 
             If objNS IsNot Nothing Then
+                If bLoggedOn Then
+                    Try
+                        objNS.Logoff()
+                    Catch
+                    End Try
+                End If
                 objNS = Nothing
             End If
 
@@ -574,7 +581,7 @@ Public Class clsCommunicationEmail
 
         ' Check the registry for Office 16.0 down to 14.0
         Do
-            sBit = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Office\" + Format(x, "0.0") + "\Outlook", "Bitness", ""))
+            sBit = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Office\" + x.ToString("0.0", System.Globalization.CultureInfo.InvariantCulture) + "\Outlook", "Bitness", ""))
             If sBit <> "" Then
                 If sBit = "x64" Then
                     iBitness = OutlookVersion.Office64Bit
@@ -590,7 +597,7 @@ Public Class clsCommunicationEmail
             Dim registry64 = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry64)
             x = 16
             Do
-                Dim outLookKey = registry64.OpenSubKey("Software\Microsoft\Office\" + Format(x, "0.0") + "\Outlook")
+                Dim outLookKey = registry64.OpenSubKey("Software\Microsoft\Office\" + x.ToString("0.0", System.Globalization.CultureInfo.InvariantCulture) + "\Outlook")
                 If outLookKey IsNot Nothing Then sBit = CStr(outLookKey.GetValue("bitness"))
                 If sBit <> "" Then
                     If sBit = "x64" Then
@@ -609,7 +616,8 @@ Public Class clsCommunicationEmail
 
     ''' <summary>
     ''' Runs only when m_MailMerge is set. It generates the merged letter at a temporary path
-    ''' and adds it as a new attachment, which the Path setter marks dirty.
+    ''' and adds it as an attachment, reusing the one added by an earlier call, which the Path
+    ''' setter marks dirty.
     ''' </summary>
     Private Function ProcessMerge() As Boolean
         Dim bAns As Boolean = False
@@ -624,10 +632,16 @@ Public Class clsCommunicationEmail
                 m_SavePath = m_CoSec.RecordMinutesNoSave(m_Meeting, m_TemplatePath)
 
                 Dim attach As New clsCommunicationAttachment
+                For Each a As clsCommunicationAttachment In m_Attachments
+                    If a Is m_MergeAttachment Then attach = a
+                Next
 
                 attach.Path = m_SavePath
 
-                m_Attachments.Add(attach)
+                If attach IsNot m_MergeAttachment Then
+                    m_MergeAttachment = attach
+                    m_Attachments.Add(attach)
+                End If
 
 
                 bAns = True

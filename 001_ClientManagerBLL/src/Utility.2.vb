@@ -940,9 +940,9 @@ Public Class Utility
         ' decides the result.
         For iVersion As Long = 16 To 14 Step -1
 
-            ' Format gives "16.0" and so on. A missing key or value yields an empty result, and
+            ' The version reads "16.0" and so on. A missing key or value yields an empty result, and
             ' the loop moves to the next version.
-            sVersion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Office\" & Format(iVersion, "0.0") & "\Outlook", "Bitness", "")
+            sVersion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Office\" & iVersion.ToString("0.0", System.Globalization.CultureInfo.InvariantCulture) & "\Outlook", "Bitness", "")
             If sVersion <> "" Then
                 Select Case sVersion
                     Case "x64"
