@@ -175,7 +175,7 @@ Public Class Company
         vwCompany.RowFilter = "clientrefno = " & MyBase.Refno.ToString
         If vwCompany.Count > 0 Then
             drCom = vwCompany(0)
-            If MyBase.ClientType.ToLower = "sole trader" Or MyBase.ClientType.ToLower = "partnership" Or MyBase.ClientType.ToLower = "trust" Then
+            If MyBase.ClientType.ToLower = "sole trader" Or MyBase.ClientType.ToLower = "soletrader" Or MyBase.ClientType.ToLower = "partnership" Or MyBase.ClientType.ToLower = "trust" Then
                 'Sole traders, partner and trusts have started trading date
                 If Not IsDBNull(drCom("startedtradingdate")) Then
                     MyBase.StartedTrading = drCom("startedtradingdate")
@@ -211,7 +211,7 @@ Public Class Company
         vwIndividual.RowFilter = "clientrefno = " & MyBase.Refno.ToString
         If vwIndividual.Count > 0 Then
             drInd = vwIndividual(0)
-            If MyBase.ClientType.ToLower = "individual" Or MyBase.ClientType.ToLower = "partnership" Or MyBase.ClientType.ToLower = "sole trader" Then
+            If MyBase.ClientType.ToLower = "individual" Or MyBase.ClientType.ToLower = "partnership" Or MyBase.ClientType.ToLower = "sole trader" Or MyBase.ClientType.ToLower = "soletrader" Then
                 MyBase.AccountsOfficeReference = IIf(IsDBNull(drInd("accounts_office_ref")), "", drInd("accounts_office_ref"))
             End If
         End If
@@ -232,6 +232,7 @@ Public Class Company
 
             rdr = DAC_DAL.Dac.ExecReader(sb.ToString)
             While rdr.Read
+                objOfficer = Nothing
                 If MyBase.ClientType = "LLP" Then
                     If rdr("officertypeid") = 4 Then  '4 for LLP members 
                         'officerid As Long, ByVal sPersonName As String, ByVal lOfficerRefno As Long, ByVal bIsCorporation As Boolean, ByVal iOTypeId As Integer, ByVal lCompanyid As Long
@@ -254,7 +255,7 @@ Public Class Company
                         objOfficer.AppointmentDate = rdr("dateappointed")
                     End If
                 End If
-                fLstOfficers.Add(objOfficer)
+                If objOfficer IsNot Nothing Then fLstOfficers.Add(objOfficer)
             End While
         Catch ex As Exception
             ' The error is shown and not passed on, so the list keeps the officers read before the
@@ -325,15 +326,16 @@ Public Class Company
 
                 objDiv = New ClsDividend.DividendPaid
 
-                ' These columns are read without a DBNull check. A null in one of them ends the
-                ' loop through the catch below, keeping the dividends added so far.
-                objDiv.PaymentDate = rdrD("paymentdate")
-                objDiv.DescriptionofDiv = rdrD("descriptionofdiv")
+                ' A dividend saved without a date or description is still listed; its dates take
+                ' the 01/01/1700 no-date value that ClsDividendData also reads back. The other
+                ' columns are read without a DBNull check.
+                objDiv.PaymentDate = IIf(IsDBNull(rdrD("paymentdate")), "01/01/1700", rdrD("paymentdate"))
+                objDiv.DescriptionofDiv = IIf(IsDBNull(rdrD("descriptionofdiv")), "", rdrD("descriptionofdiv"))
                 objDiv.Signedby = rdrD("signedby")
                 objDiv.TotalRate = rdrD("totalrate")
                 objDiv.TaxRate = rdrD("taxrate")
 
-                objDiv.Holdexdate = rdrD("holdersat")
+                objDiv.Holdexdate = IIf(IsDBNull(rdrD("holdersat")), "01/01/1700", rdrD("holdersat"))
 
                 'dividend refno not dividend type or share refno
                 objDiv.Refno = rdrD("drefno")
@@ -490,15 +492,18 @@ Public Class Company
         rdrC1 = DAC_DAL.Dac.ExecReader(sSQL.ToString)
         objRegAddress = New Address
 
-        While rdrC1.Read
-            objRegAddress.Premise = rdrC1("3Address1")
-            objRegAddress.Street = rdrC1("3Address2")
-            objRegAddress.Town = rdrC1("3Address3")
-            objRegAddress.County = rdrC1("3Address4")
-            objRegAddress.Country = rdrC1("3Country")
-            objRegAddress.Postcode = rdrC1("3Postcode")
-        End While
-        rdrC1.Close()
+        Try
+            While rdrC1.Read
+                objRegAddress.Premise = rdrC1("3Address1").ToString
+                objRegAddress.Street = rdrC1("3Address2").ToString
+                objRegAddress.Town = rdrC1("3Address3").ToString
+                objRegAddress.County = rdrC1("3Address4").ToString
+                objRegAddress.Country = rdrC1("3Country").ToString
+                objRegAddress.Postcode = rdrC1("3Postcode").ToString
+            End While
+        Finally
+            rdrC1.Close()
+        End Try
         Return objRegAddress
     End Function
     ''' <summary>
@@ -863,6 +868,7 @@ Public Class Company
                             oShareAlloc.ltype = dtRow("typeofshare")
                             lArr.Add(oShareAlloc)
                         Next
+                        objShareCert.ListShareAllocations.AddRange(lArr)
                     End If
 
                     arrList.Add(objShareCert)
@@ -1030,7 +1036,7 @@ Public Class Company
 
             If dtreader.Rows.Count > 0 Then
                 For Each objrow As DataRow In dtreader.Rows
-                    If Not IsDBNull(objrow) Then
+                    If Not IsDBNull(objrow("cert_number")) Then
                         If objrow("cert_number") = iCertno Then
                             Taken = True
                         End If
@@ -1156,115 +1162,115 @@ Public Class Company
             ' Thirty-six slots, indices 0 to 35. Every slot is overwritten below, so nothing from
             ' the company update is carried over.
             ReDim Preserve params(35)
-            sbupdate.Append("1Address1 = ")
+            sbupdate.Append("[1Address1] = ")
             params(0) = DAC_DAL.Dac.Parameter("@1ADD1", BusinessAddress.Premise)
             sbupdate.Append("@1ADD1,")
-            sbupdate.Append("1Address2 = ")
+            sbupdate.Append("[1Address2] = ")
             params(1) = DAC_DAL.Dac.Parameter("@1ADD2", BusinessAddress.Street)
             sbupdate.Append("@1ADD2,")
-            sbupdate.Append("1Address3 = ")
+            sbupdate.Append("[1Address3] = ")
             params(2) = DAC_DAL.Dac.Parameter("@1ADD3", BusinessAddress.Town)
             sbupdate.Append("@1ADD3,")
-            sbupdate.Append("1Address4 = ")
+            sbupdate.Append("[1Address4] = ")
             params(3) = DAC_DAL.Dac.Parameter("@1ADD4", BusinessAddress.County)
             sbupdate.Append("@1ADD4,")
-            sbupdate.Append("1Postcode = ")
+            sbupdate.Append("[1Postcode] = ")
             params(4) = DAC_DAL.Dac.Parameter("@1POST", BusinessAddress.Postcode)
             sbupdate.Append("@1POST,")
-            sbupdate.Append("1Telephone = ")
+            sbupdate.Append("[1Telephone] = ")
             params(5) = DAC_DAL.Dac.Parameter("@1TEL", BusinessAddress.Telephone)
             sbupdate.Append("@1TEL,")
-            sbupdate.Append("1Fax = ")
+            sbupdate.Append("[1Fax] = ")
             params(6) = DAC_DAL.Dac.Parameter("@1FAX", BusinessAddress.Fax)
             sbupdate.Append("@1FAX,")
-            sbupdate.Append("1Email = ")
+            sbupdate.Append("[1Email] = ")
             params(7) = DAC_DAL.Dac.Parameter("@1EMAIL", BusinessAddress.Email)
             sbupdate.Append("@1EMAIL, ")
-            sbupdate.Append("1Salutation = ")
+            sbupdate.Append("[1Salutation] = ")
             params(8) = DAC_DAL.Dac.Parameter("@1SAL", BusinessAddress.Salutation)
             sbupdate.Append("@1SAL,")
-            sbupdate.Append("1Contact = ")
+            sbupdate.Append("[1Contact] = ")
             params(9) = DAC_DAL.Dac.Parameter("@1CON", BusinessAddress.Contact)
             sbupdate.Append("@1CON,")
-            sbupdate.Append("1Country = ")
+            sbupdate.Append("[1Country] = ")
             params(10) = DAC_DAL.Dac.Parameter("@1CTRY", BusinessAddress.Country)
             sbupdate.Append("@1CTRY,")
-            sbupdate.Append("1Mobile = ")
+            sbupdate.Append("[1Mobile] = ")
             params(11) = DAC_DAL.Dac.Parameter("@1MOB", BusinessAddress.Mobile)
             sbupdate.Append("@1MOB,")
 
             'params for billing address
-            sbupdate.Append("2Address1 = ")
+            sbupdate.Append("[2Address1] = ")
             params(12) = DAC_DAL.Dac.Parameter("@2ADD1", BillingAddress.Premise)
             sbupdate.Append("@2ADD1,")
-            sbupdate.Append("2Address2 = ")
+            sbupdate.Append("[2Address2] = ")
             params(13) = DAC_DAL.Dac.Parameter("@2ADD2", BillingAddress.Street)
             sbupdate.Append("@2ADD2,")
-            sbupdate.Append("2Address3 = ")
+            sbupdate.Append("[2Address3] = ")
             params(14) = DAC_DAL.Dac.Parameter("@2ADD3", BillingAddress.Town)
             sbupdate.Append("@2ADD3,")
-            sbupdate.Append("2Address4 = ")
+            sbupdate.Append("[2Address4] = ")
             params(15) = DAC_DAL.Dac.Parameter("@2ADD4", BillingAddress.County)
             sbupdate.Append("@2ADD4,")
-            sbupdate.Append("2Postcode = ")
+            sbupdate.Append("[2Postcode] = ")
             params(16) = DAC_DAL.Dac.Parameter("@2POST", BillingAddress.Postcode)
             sbupdate.Append("@2POST,")
-            sbupdate.Append("2Telephone = ")
+            sbupdate.Append("[2Telephone] = ")
             params(17) = DAC_DAL.Dac.Parameter("@2TEL", BillingAddress.Telephone)
             sbupdate.Append("@2TEL,")
-            sbupdate.Append("2Fax = ")
+            sbupdate.Append("[2Fax] = ")
             params(18) = DAC_DAL.Dac.Parameter("@2FAX", BillingAddress.Fax)
             sbupdate.Append("@2FAX,")
-            sbupdate.Append("2Email = ")
+            sbupdate.Append("[2Email] = ")
             params(19) = DAC_DAL.Dac.Parameter("@2EMAIL", BillingAddress.Email)
             sbupdate.Append("@2EMAIL, ")
-            sbupdate.Append("2Salutation = ")
+            sbupdate.Append("[2Salutation] = ")
             params(20) = DAC_DAL.Dac.Parameter("@2SAL", BillingAddress.Salutation)
             sbupdate.Append("@2SAL,")
-            sbupdate.Append("2Contact = ")
+            sbupdate.Append("[2Contact] = ")
             params(21) = DAC_DAL.Dac.Parameter("@2CON", BillingAddress.Contact)
             sbupdate.Append("@2CON,")
-            sbupdate.Append("2Country = ")
+            sbupdate.Append("[2Country] = ")
             params(22) = DAC_DAL.Dac.Parameter("@2CTRY", BillingAddress.Country)
             sbupdate.Append("@2CTRY,")
-            sbupdate.Append("2Mobile = ")
+            sbupdate.Append("[2Mobile] = ")
             params(23) = DAC_DAL.Dac.Parameter("@2MOB", BillingAddress.Mobile)
             sbupdate.Append("@2MOB,")
             'params for registered office
-            sbupdate.Append("3Address1 = ")
+            sbupdate.Append("[3Address1] = ")
             params(24) = DAC_DAL.Dac.Parameter("@3ADD1", RegisteredOfficeAddress.Premise)
             sbupdate.Append("@3ADD1,")
-            sbupdate.Append("3Address2 = ")
+            sbupdate.Append("[3Address2] = ")
             params(25) = DAC_DAL.Dac.Parameter("@3ADD2", RegisteredOfficeAddress.Street)
             sbupdate.Append("@3ADD2,")
-            sbupdate.Append("3Address3 = ")
+            sbupdate.Append("[3Address3] = ")
             params(26) = DAC_DAL.Dac.Parameter("@3ADD3", RegisteredOfficeAddress.Town)
             sbupdate.Append("@3ADD3,")
-            sbupdate.Append("3Address4 = ")
+            sbupdate.Append("[3Address4] = ")
             params(27) = DAC_DAL.Dac.Parameter("@3ADD4", RegisteredOfficeAddress.County)
             sbupdate.Append("@3ADD4,")
-            sbupdate.Append("3Postcode = ")
+            sbupdate.Append("[3Postcode] = ")
             params(28) = DAC_DAL.Dac.Parameter("@3POST", RegisteredOfficeAddress.Postcode)
             sbupdate.Append("@3POST,")
-            sbupdate.Append("3Telephone = ")
+            sbupdate.Append("[3Telephone] = ")
             params(29) = DAC_DAL.Dac.Parameter("@3TEL", RegisteredOfficeAddress.Telephone)
             sbupdate.Append("@3TEL,")
-            sbupdate.Append("3Fax = ")
+            sbupdate.Append("[3Fax] = ")
             params(30) = DAC_DAL.Dac.Parameter("@3FAX", RegisteredOfficeAddress.Fax)
             sbupdate.Append("@3FAX,")
-            sbupdate.Append("3Email = ")
+            sbupdate.Append("[3Email] = ")
             params(31) = DAC_DAL.Dac.Parameter("@3EMAIL", RegisteredOfficeAddress.Email)
             sbupdate.Append("@3EMAIL, ")
-            sbupdate.Append("3Salutation = ")
+            sbupdate.Append("[3Salutation] = ")
             params(32) = DAC_DAL.Dac.Parameter("@3SAL", RegisteredOfficeAddress.Salutation)
             sbupdate.Append("@3SAL,")
-            sbupdate.Append("3Contact = ")
+            sbupdate.Append("[3Contact] = ")
             params(33) = DAC_DAL.Dac.Parameter("@3CON", RegisteredOfficeAddress.Contact)
             sbupdate.Append("@3CON,")
-            sbupdate.Append("3Country = ")
+            sbupdate.Append("[3Country] = ")
             params(34) = DAC_DAL.Dac.Parameter("@3CTRY", RegisteredOfficeAddress.Country)
             sbupdate.Append("@3CTRY,")
-            sbupdate.Append("3Mobile = ")
+            sbupdate.Append("[3Mobile] = ")
             params(35) = DAC_DAL.Dac.Parameter("@3MOB", RegisteredOfficeAddress.Mobile)
             sbupdate.Append("@3MOB")
             sbupdate.AppendFormat(" where clientno = {0}", Refno)
@@ -1280,9 +1286,9 @@ Public Class Company
         Return iResult <> 0
     End Function
     Public Overrides Function Equals(ByVal oObj As Object) As Boolean
-        Dim bIsEqual As Boolean = True
+        Dim bIsEqual As Boolean = oObj IsNot Nothing AndAlso oObj.ToString = "Client Company Object"
         'concrete equals
-        If oObj.ToString = "Client Company Object" Then
+        If bIsEqual Then
 
             If Not BusinessAddress.Equals(oObj.BusinessAddress) Then
                 bIsEqual = False
