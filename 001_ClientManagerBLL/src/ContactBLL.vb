@@ -356,7 +356,7 @@ Public Class ContactBLL
         SQLStatement.Append("@ppcode_cosec,")
 
         SQLStatement.Append("[padd_cosec_change] = ")
-        If tbIn.Isppcode_cosecNull Then
+        If tbIn.Ispadd_cosec_changeNull Then
             parms(41) = DAC_DAL.Dac.Parameter("@padd_cosec_change", 0)
         Else
             parms(41) = DAC_DAL.Dac.Parameter("@padd_cosec_change", tbIn.padd_cosec_change)
@@ -827,7 +827,7 @@ Public Class ContactBLL
         SQLValues.Append("@ppcode_cosec,")
 
         SQLStatement.Append("[padd_cosec_change], ")
-        If tbIn.Isppcode_cosecNull Then
+        If tbIn.Ispadd_cosec_changeNull Then
             parms(41) = DAC_DAL.Dac.Parameter("@padd_cosec_change", 0)
         Else
             parms(41) = DAC_DAL.Dac.Parameter("@padd_cosec_change", tbIn.padd_cosec_change)
@@ -1399,7 +1399,9 @@ Public Class ContactBLL
     End Sub
 
     Public Sub dispose()
-        Me.dispose()
+        If _ClientStoreTableAdapter IsNot Nothing Then
+            _ClientStoreTableAdapter.Dispose()
+        End If
     End Sub
 
     ''' <summary>

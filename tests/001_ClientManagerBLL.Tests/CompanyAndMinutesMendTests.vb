@@ -41,4 +41,21 @@ Public Class CompanyAndMinutesMendTests
 
         Assert.Equal({"Mary Member"}, oComp.Officers.Select(Function(o) o.OfficerName))
     End Sub
+
+    ' The company's "private address changed" flag is kept when it is saved with no private postcode.
+    <Fact>
+    Public Sub ContactAddressChangeFlagIsSavedWithoutAPostcode()
+        Dim oContact As New ContactBLL
+        oContact.AddBlank(5511)
+        Dim tbl As ClientManager_DAL.ds_ClientManager.ContactDataTable = oContact.GetBy_ClientNo(5511)
+        tbl(0).padd_cosec_change = True
+        Assert.Equal(1, oContact.Update(tbl(0)))
+        Assert.True(oContact.GetBy_ClientNo(5511)(0).padd_cosec_change)
+
+        Dim newRow As ClientManager_DAL.ds_ClientManager.ContactRow = tbl.NewContactRow()
+        newRow.Clientno = 5512
+        newRow.padd_cosec_change = True
+        oContact.Add(newRow)
+        Assert.True(oContact.GetBy_ClientNo(5512)(0).padd_cosec_change)
+    End Sub
 End Class
