@@ -519,7 +519,7 @@ Public Class DataMineTableClient
         sSql += "iif(LCASE(CS.[TYPE]) = 'charity incorporated', 'Charity Incorporated', "
         sSql += "iif(LCASE(CS.[TYPE]) = 'charitable trust', 'Charitable Trust', "
         sSql += " iif(LCASE(CS.[TYPE]) = 'sole trader', 'Sole Trader',  "
-        sSql += "iif(LCASE(CS.[TYPE]) = 'other', 'Other', [CS.Type]))))))))))) AS [Clientstore_Type], "
+        sSql += "iif(LCASE(CS.[TYPE]) = 'other', 'Other', CS.[Type]))))))))))) AS [Clientstore_Type], "
         sSql += "CS.[Status] As [Clientstore_Status],"
         ' Status is returned twice, under two aliases, so both fields in Init read the same value.
         sSql += "CS.[Status] As [Clientstore_Archived],"
@@ -624,7 +624,7 @@ Public Class DataMineTableClient
         End If
         ' The duplicate-row pass below relies on this ordering to keep all rows for one client
         ' together.
-        sSql += "ORDER BY C.clientno "
+        sSql += "ORDER BY CS.Refno "
 
         Dim lstRowsToRemove As New List(Of DataRow)
         Dim g As Integer
