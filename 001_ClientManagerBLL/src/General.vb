@@ -6,7 +6,7 @@ Public Class Search
     '//-----------------------------------------------------------------------
     Public Shared Function FindClientFromId(ByVal sClientID As String) As clsClient
         Dim sSQL As String, Name As String = ""
-        Dim thisReader As IDataReader  'declare the recordset
+        Dim thisReader As IDataReader = Nothing  'declare the recordset
         sSQL = "SELECT * FROM clientstore WHERE clientid = '" & Replace(sClientID, "'", "''") & "' "     '//run query
         Try
             thisReader = DAC_DAL.Dac.ExecReader(sSQL)
@@ -29,6 +29,8 @@ Public Class Search
             End While
         Catch ex As Exception
             Throw ex
+        Finally
+            If thisReader IsNot Nothing Then thisReader.Dispose()
         End Try
     End Function
 

@@ -488,8 +488,8 @@ Public Class Dac
     End Function
 
     ''' <summary>
-    ''' The connection stays open because the reader needs it. On error, the message is shown and
-    ''' Nothing is returned.
+    ''' The connection stays open because the reader needs it, and closing the reader closes it. On
+    ''' error, the message is shown and Nothing is returned.
     ''' </summary>
     Public Shared Function ExecReader(ByVal txt As String) As DbDataReader
         Dim objConn As DbConnection
@@ -500,7 +500,7 @@ Public Class Dac
             Dim cmd As DbCommand = GetCommand(sProviderName)
             cmd.CommandText = txt
             cmd.Connection = objConn
-            objRs = cmd.ExecuteReader
+            objRs = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
