@@ -70,10 +70,10 @@ Public Class GlobalFunctions
             Try
                 Return Obj
             Catch ex As Exception
-                Return Nothing
+                Return Def
             End Try
         Else
-            Return Nothing
+            Return Def
         End If
     End Function
 
@@ -187,8 +187,10 @@ CheckUTR:
         End If
 
         If TimeString.Length = IntDef Then
-            Hour = CType(Microsoft.VisualBasic.Left(TimeString, 2), Long)
-            Minute = CType(Microsoft.VisualBasic.Right(TimeString, 2), Long)
+            If Not Long.TryParse(Microsoft.VisualBasic.Left(TimeString, 2), Hour) OrElse
+                    Not Long.TryParse(Microsoft.VisualBasic.Right(TimeString, 2), Minute) Then
+                Return False
+            End If
             Select Case Hour
 
                 Case CType(0, Long) To CType(23, Long)
@@ -211,9 +213,8 @@ CheckUTR:
 
     Public Shared Function CurrentPayrollYearStartDate(ByVal pDate As Date) As Date
 
-        ' The string is parsed with the current culture, so it reads as 6 April only where the
-        ' day comes first. Example: 1 March 2024 gives 6 April 2023.
-        CurrentPayrollYearStartDate = CType("06/04/" & pDate.Year.ToString, Date)
+        ' The payroll year starts on 6 April. Example: 1 March 2024 gives 6 April 2023.
+        CurrentPayrollYearStartDate = New Date(pDate.Year, 4, 6)
 
         If pDate < CurrentPayrollYearStartDate Then
             CurrentPayrollYearStartDate = DateAdd(DateInterval.Year, CDbl(-1), CurrentPayrollYearStartDate)
@@ -253,11 +254,11 @@ CheckUTR:
 
         Select Case pInterval
             Case Intervals.Weekly
-                result = DateDiff(DateInterval.WeekOfYear, CurrentPayrollYearStartDate, pDate)
+                result = DateDiff(DateInterval.Day, CurrentPayrollYearStartDate, pDate) \ 7
             Case Intervals.Fortnightly
-                result = DateDiff(DateInterval.WeekOfYear, CurrentPayrollYearStartDate, pDate) \ 2
+                result = DateDiff(DateInterval.Day, CurrentPayrollYearStartDate, pDate) \ 14
             Case Intervals.Lunar
-                result = DateDiff(DateInterval.WeekOfYear, CurrentPayrollYearStartDate, pDate) \ 4
+                result = DateDiff(DateInterval.Day, CurrentPayrollYearStartDate, pDate) \ 28
             Case Intervals.Monthly
                 ' DateDiff by month counts month boundaries only, so a date before the start
                 ' day of its month has not completed that month; 5 May against 6 April gives
@@ -313,7 +314,7 @@ CheckUTR:
         ext = System.IO.Path.GetExtension(pFullFileAndPath)
 
         outputFile = pFullFileAndPath
-        outputFileNoExt = pFullFileAndPath.Replace(ext, "")
+        outputFileNoExt = pFullFileAndPath.Substring(0, pFullFileAndPath.Length - ext.Length)
 
 
         ' Appends (1), (2) and so on before the extension until no file has the name;
@@ -361,11 +362,11 @@ CheckUTR:
 
         If Not String.IsNullOrEmpty(ReplaceXMLEntities) Then
             ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&quot;", """", , , CompareMethod.Text)
-            ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&amp;", "&", , , CompareMethod.Text)
             ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&apos;", "'", , , CompareMethod.Text)
             ReplaceXMLEntities = Replace(ReplaceXMLEntities, "`", "'", , , CompareMethod.Text)
             ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&lt;", "<", , , CompareMethod.Text)
             ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&gt;", ">", , , CompareMethod.Text)
+            ReplaceXMLEntities = Replace(ReplaceXMLEntities, "&amp;", "&", , , CompareMethod.Text)
         End If
 
     End Function
@@ -413,7 +414,7 @@ CheckUTR:
         ' value in "firm", or when the condition ends in "trust" and the PSC value is empty. A
         ' null ConditionValue raises an exception.
         If (ConditionValue.ToLower.EndsWith("firm") AndAlso PSCForValue.ToLower.EndsWith("firm")) OrElse
-                (ConditionValue.ToLower.EndsWith("trust") AndAlso PSCForValue.ToLower.EndsWith("firm")) OrElse
+                (ConditionValue.ToLower.EndsWith("trust") AndAlso NzString(PSCForValue).ToLower.EndsWith("firm")) OrElse
                         (Not ConditionValue.ToLower.EndsWith("firm") AndAlso ConditionValue.ToLower.EndsWith("trust") AndAlso String.IsNullOrEmpty(PSCForValue)) Then
 
             ConditionMatchPSCFor = True
@@ -536,6 +537,10 @@ CheckUTR:
     End Sub
 
 
+    ''' <summary>
+    ''' True when no accepted CS01 is on record for the company, False when one is; the register's
+    ''' confirmation statement step relies on this.
+    ''' </summary>
     Public Shared Function CompanyHasAnAcceptedCS01(ByVal sCompanyRegNo As String) As Boolean
         CompanyHasAnAcceptedCS01 = True
 

@@ -103,7 +103,7 @@ Public Class BllTests
         Assert.Equal(7L, GlobalFunctions.NzLong("twelve", 7))
         Assert.True(GlobalFunctions.NzBoolean(DBNull.Value, True))
         Assert.Equal(New Date?(#12:00:00 AM#), GlobalFunctions.NzDate(DBNull.Value))
-        Assert.Null(GlobalFunctions.NzNullableOfDate(DBNull.Value, #1/1/2020#))
+        Assert.Equal(New Date?(#1/1/2020#), GlobalFunctions.NzNullableOfDate(DBNull.Value, #1/1/2020#))
     End Sub
 
     ''' <summary>
