@@ -58,8 +58,8 @@ Public Class Grade
         fLstRates = New List(Of ChargeOutRate)
 
         sSql.Append("SELECT * FROM ChargeOutRate WHERE grade_id = " & GradeID & " ")
-        ' Today's date is written day first with a two-digit year to match the CDATE text.
-        sSql.Append("AND rate_date <= CDATE('" & Now.ToString("dd/MM/yy") & "') ")
+        ' Today's date is written as a month-first # literal, the form the query engine always reads.
+        sSql.Append("AND rate_date <= #" & Now.ToString("MM\/dd\/yyyy") & "# ")
         sSql.Append("ORDER BY ref_no ")
 
         ' dtStart starts at Date.MinValue, so the first row always replaces it. The strict > keeps
@@ -133,9 +133,9 @@ Public Class Grade
 
         Dim sSql As String
         Dim oRate As New ChargeOutRate
-        ' The date goes into a # literal written as dd/MM/yyyy.
+        ' The date goes into a # literal written as MM/dd/yyyy.
         sSql = "SELECT * FROM ChargeOutRate WHERE grade_id = " & GradeID.ToString & " AND rate_name = '" & Replace(sRateName, "'", "''") & "' " & _
-            " AND rate_date <=  #" & dtStart.ToString("dd/MM/yyyy") & "# "
+            " AND rate_date <=  #" & dtStart.ToString("MM\/dd\/yyyy") & "# ORDER BY rate_date, ref_no "
         '- more than one rate could be detected here - for different dates!!
         'therefore get rate with highest rate date??
         Dim da As Data.DataTable
@@ -157,7 +157,7 @@ Public Class Grade
     Public Function getJobRateGradeID(ByVal oJb As clsServiceItem) As Long
         Dim lID As Long
         Dim s As String = "SELECT [job_rate_grade_id] FROM jobRateGrade WHERE grade_id = " & GradeID.ToString & " AND job_id = " & oJb.RefNo.ToString
-        Dim rdr As Data.IDataReader
+        Dim rdr As Data.IDataReader = Nothing
         Try
             rdr = DAC_DAL.Dac.ExecReader(s)
             ' If several rows match, the last one read wins. The result is 0 when none match or
@@ -167,6 +167,11 @@ Public Class Grade
             End While
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If rdr IsNot Nothing Then
+                rdr.Close()
+                rdr.Dispose()
+            End If
         End Try
         Return lID
     End Function
@@ -199,8 +204,9 @@ Public Class Grade
     End Function
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        ' Equality rests on GradeID alone. obj is late-bound, so it must expose a GradeID member.
-        If GradeID = obj.GradeID Then
+        ' Equality rests on GradeID alone. Anything that is not a Grade is never equal.
+        Dim other As Grade = TryCast(obj, Grade)
+        If other IsNot Nothing AndAlso GradeID = other.GradeID Then
             Return True
         End If
     End Function
