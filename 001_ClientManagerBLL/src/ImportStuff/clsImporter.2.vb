@@ -22,8 +22,8 @@ Partial Public Class clsImporter
         If Me.isMapValue(ClientEnum.CustCode, Me.MapArray, 1) Then
             ' This means the import file does contain case number
             If customerArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1)) IsNot Nothing Then
-                If customerArray(Me.MapArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1))).Length > 50 Then
-                    customerArray(Me.MapArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1))) = Left(customerArray(Me.MapArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1))), 50)
+                If customerArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1)).Length > 50 Then
+                    customerArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1)) = Left(customerArray(Me.MapValue(ClientEnum.CustCode, Me.MapArray, 1)), 50)
                     fsError = fsError & "Line " & iline.ToString & " Client Id - The information in the field is too long. Only the first 50 characters have been included."
                 End If
             End If
@@ -59,7 +59,7 @@ Partial Public Class clsImporter
                     ' way.
                     If strOrganisationType.Length > 50 Then
                         customerArray(Me.MapValue(ClientEnum.OrganisationType, Me.MapArray, 1) + Me.fArrayOffsetNumber) = Left(strOrganisationType, 50)
-                        fsError = "Line " & iline.ToString & " Client Type - The information in the field is too long. Only the first 50 characters have been included."
+                        fsError = fsError & "Line " & iline.ToString & " Client Type - The information in the field is too long. Only the first 50 characters have been included."
                     End If
                     ' Matching is on the lower-cased client type, so 'Company' and 'COMPANY' both
                     ' get the company rules. Spaces are not trimmed, so ' company' matches
@@ -78,7 +78,7 @@ Partial Public Class clsImporter
                             ' replaced by 'Other'. The client type cell itself is left unchanged.
                             If strOrganisationType.ToLower <> "limited by shares" Then
                                 customerArray(Me.MapValue(ClientEnum.OrganisationType, Me.MapArray, 1) + Me.fArrayOffsetNumber) = "Other"
-                                fsError = "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
+                                fsError = fsError & "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
                             End If
                         Case "business"
                             ' The empty Then branch keeps the listed business organisation types.
@@ -87,7 +87,7 @@ Partial Public Class clsImporter
                             If strOrganisationType.ToLower = "sole trade" Or strOrganisationType.ToLower = "llp" Or strOrganisationType.ToLower = "partnership" Or strOrganisationType.ToLower = "ltd co." Or strOrganisationType.ToLower = "ltd gte." Or strOrganisationType.ToLower = "trust" Or strOrganisationType.ToLower = "other" Then
                             Else
                                 customerArray(Me.MapValue(ClientEnum.OrganisationType, Me.MapArray, 1) + Me.fArrayOffsetNumber) = "Other"
-                                fsError = "Line " & iline.ToString & " client type not recognised in Lanviria and converted to type 'Other'."
+                                fsError = fsError & "Line " & iline.ToString & " client type not recognised in Lanviria and converted to type 'Other'."
                             End If
                         Case "charity"
                             ' A charity keeps only 'charity trust', 'charity uninc' or 'charity
@@ -95,7 +95,7 @@ Partial Public Class clsImporter
                             ' the client type stays as it was.
                             If strOrganisationType.ToLower <> "charity trust" And strOrganisationType.ToLower <> "charity uninc" And strOrganisationType.ToLower <> "charity inc" Then
                                 customerArray(Me.MapValue(ClientEnum.OrganisationType, Me.MapArray, 1) + Me.fArrayOffsetNumber) = "Other"
-                                fsError = "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
+                                fsError = fsError & "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
                             End If
                     End Select
                 Else
@@ -104,7 +104,7 @@ Partial Public Class clsImporter
                     If customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)) IsNot Nothing Then
                         If customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)).Length > 50 Then
                             customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)) = Left(customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)), 50)
-                            fsError = "Line " & iline.ToString & " client type - The information in the field is too long. Only the first 50 characters have been included."
+                            fsError = fsError & "Line " & iline.ToString & " client type - The information in the field is too long. Only the first 50 characters have been included."
                         End If
                         ' Matching here runs on the value after the 50-character cut,
                         ' case-insensitively and without trimming.
@@ -117,15 +117,15 @@ Partial Public Class clsImporter
                             ' where an organisation type is present. Without one they are replaced
                             ' by 'Other', the same as an unlisted value.
                             Case "company", "charity", "business"
-                                Me.fsError = "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
+                                Me.fsError = Me.fsError & "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
                                 customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)) = "Other"
                             Case Else
                                 customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)) = "Other"
-                                Me.fsError = "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
+                                Me.fsError = Me.fsError & "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
                         End Select
                     Else
                         customerArray(Me.MapValue(ClientEnum.__ClientType, Me.MapArray, 1)) = "Other"
-                        Me.fsError = "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
+                        Me.fsError = Me.fsError & "Line " & iline.ToString & " Client Type not recognised in Lanviria and converted to type 'Other'."
                     End If
                 End If
             Else
@@ -447,9 +447,9 @@ Partial Public Class clsImporter
         End If
         If Me.isMapValue(ClientEnum.AddressEmail, Me.MapArray, 1) Then
             If customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)) IsNot Nothing Then
-                If customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)).Length > 50 Then
-                    customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)) = Left(customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)), 50)
-                    fsError = fsError & "Line " & iline.ToString & " Main Address Email - The information in the field is too long. Only the first 50 characters have been included.."
+                If customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)).Length > 100 Then
+                    customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)) = Left(customerArray(Me.MapValue(ClientEnum.AddressEmail, Me.MapArray, 1)), 100)
+                    fsError = fsError & "Line " & iline.ToString & " Main Address Email - The information in the field is too long. Only the first 100 characters have been included.."
                 End If
             End If
         End If
