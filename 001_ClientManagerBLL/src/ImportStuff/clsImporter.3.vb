@@ -311,7 +311,7 @@ Namespace ImportStuff
                 If Now.Date.Month < 4 Then
                     Return Now.Year - 1
                 ElseIf Now.Date.Month = 4 Then
-                    If Now.Day < 5 Then
+                    If Now.Day < 6 Then
                         Return Now.Year - 1
                     Else
                         Return Now.Year
