@@ -194,7 +194,7 @@ Partial Public Class clsImporter
 
             If isMapValue(42, MapArray, 1) Then
                 If fClientTable(0).IsPAYERefNull() Then
-                    If customerArray(MapValue(42, MapArray, 1)) <> "" Then
+                    If customerArray(MapValue(42, MapArray, 1) + fArrayOffsetNumber) <> "" Then
                         iPos = 0
                         ' Splits a combined "district/reference" value. If the separator is at
                         ' position 4 in "123/AB456" (length 9), the district becomes Left(..., 3)
@@ -214,7 +214,7 @@ Partial Public Class clsImporter
                             bChanged = True
                         End If
                     End If
-                ElseIf fClientTable(0).PAYERef = "" AndAlso customerArray(MapValue(42, MapArray, 1)) <> "" Then
+                ElseIf fClientTable(0).PAYERef = "" AndAlso customerArray(MapValue(42, MapArray, 1) + fArrayOffsetNumber) <> "" Then
                     iPos = 0
                     iPos = findSeparatorPosition("/", customerArray(MapValue(42, MapArray, 1) + fArrayOffsetNumber))
                     If iPos > 0 Then
@@ -247,7 +247,7 @@ Partial Public Class clsImporter
                         fClientTable(0).RegisteredNo = customerArray(MapValue(38, MapArray, 1) + fArrayOffsetNumber)
                         bChanged = True
                     End If
-                ElseIf fClientTable(0).RegisteredNo = "" AndAlso customerArray(MapValue(38, MapArray, 1)) <> "" Then
+                ElseIf fClientTable(0).RegisteredNo = "" AndAlso customerArray(MapValue(38, MapArray, 1) + fArrayOffsetNumber) <> "" Then
                     fClientTable(0).RegisteredNo = customerArray(MapValue(38, MapArray, 1) + fArrayOffsetNumber)
                     bChanged = True
                 End If
@@ -261,7 +261,7 @@ Partial Public Class clsImporter
                         fClientTable(0).DateofBirth = CDate(customerArray(MapValue(48, MapArray, 1) + fArrayOffsetNumber))
                         bChanged = True
                     End If
-                ElseIf fClientTable(0).DateofBirth = Nothing AndAlso customerArray(MapValue(48, MapArray, 1)) <> "" Then
+                ElseIf fClientTable(0).DateofBirth = Nothing AndAlso customerArray(MapValue(48, MapArray, 1) + fArrayOffsetNumber) <> "" Then
                     fClientTable(0).DateofBirth = CDate(customerArray(MapValue(48, MapArray, 1) + fArrayOffsetNumber))
                     bChanged = True
                 End If
