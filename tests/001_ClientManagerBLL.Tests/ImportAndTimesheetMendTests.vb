@@ -14,6 +14,31 @@ Public Class ImportAndTimesheetMendTests
         ClsUser.SetDetails("ADMINISTRATOR")
     End Sub
 
+    ' A company imported again, its PAYE district missing, takes district and reference from its
+    ' "district/reference" column, and the run counts it as updated.
+    <Fact>
+    Public Sub ReimportedCompanySplitsItsPayeReferenceIntoTheMissingDistrict()
+        Dim sLine As String = "PAYE55,business,ltd co.,Paye Test Ltd,123/AB456"
+        Dim first As New clsImporter
+        first.SetMapArray(New List(Of Integer) From {0, 37, 46, 1, 42})
+        Dim fields As String() = Nothing
+        Dim sJob As String = ""
+        Assert.True(first.ValidateMapping(sLine, fields, 1))
+        first.ImportClientMapped(fields, sJob)
+        Dim lRefno As Long = CLng(Dac.ExecDataTable("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'PAYE55'").Rows(0)("Refno"))
+        Dac.ExecNonQuery("UPDATE ClientCompanyFields SET PAYEDistrict = NULL, PAYERef = NULL WHERE ClientRefno = " & lRefno.ToString)
+
+        Dim again As New clsImporter
+        again.SetMapArray(New List(Of Integer) From {0, 37, 46, 1, 42})
+        Assert.True(again.ValidateMapping(sLine, fields, 1))
+        again.ImportClientMapped(fields, sJob)
+
+        Dim ccf As DataRow = Dac.ExecDataTable("SELECT PAYEDistrict, PAYERef FROM ClientCompanyFields WHERE ClientRefno = " & lRefno.ToString).Rows(0)
+        Assert.Equal("123", CStr(ccf("PAYEDistrict")))
+        Assert.Equal("AB456", CStr(ccf("PAYERef")))
+        Assert.Equal(1, again.UpdateCount)
+    End Sub
+
     ' Payroll periods count whole weeks, fortnights and four-week spans from 6 April, and each
     ' period's date gives that period back.
     <Fact>

@@ -37,13 +37,13 @@ Partial Public Class clsImporter
                     If customerarray(MapValue(39, MapArray) + fArrayOffsetNumber) <> "" Then
                         ' IsDate and the implicit string-to-date assignment both use the current
                         ' culture, so day/month order follows the machine's regional settings.
-                        If IsDate(customerarray(MapValue(39, MapArray))) Then
+                        If IsDate(customerarray(MapValue(39, MapArray) + fArrayOffsetNumber)) Then
                             fClientCompanyTable(0).IncorporationDate = customerarray(MapValue(39, MapArray) + fArrayOffsetNumber)
                             aBool = True
                         End If
                     End If
                 Else
-                    If customerarray(MapValue(39, MapArray)) <> "" Then
+                    If customerarray(MapValue(39, MapArray) + fArrayOffsetNumber) <> "" Then
                         If IsDate(customerarray(MapValue(39, MapArray) + fArrayOffsetNumber)) Then
                             fClientCompanyTable(0).IncorporationDate = customerarray(MapValue(39, MapArray) + fArrayOffsetNumber)
                             aBool = True
@@ -109,7 +109,7 @@ Partial Public Class clsImporter
                 If fClientCompanyTable(0).IsPAYEDistrictNull Then
                     If customerarray(MapValue(42, MapArray) + fArrayOffsetNumber) <> "" Then
                         asplitpos = 0
-                        asplitpos = findSeparatorPosition("/", customerarray(MapValue(19, MapArray)))
+                        asplitpos = findSeparatorPosition("/", customerarray(MapValue(42, MapArray) + fArrayOffsetNumber))
                         ' Zero means no separator was found, and then neither the district nor the
                         ' reference is set.
                         If asplitpos > 0 Then
@@ -126,7 +126,7 @@ Partial Public Class clsImporter
                     If fClientCompanyTable(0).PAYEDistrict = "" Then
                         If customerarray(MapValue(42, MapArray) + fArrayOffsetNumber) <> "" Then
                             asplitpos = 0
-                            asplitpos = findSeparatorPosition("/", customerarray(MapValue(19, MapArray) + fArrayOffsetNumber))
+                            asplitpos = findSeparatorPosition("/", customerarray(MapValue(42, MapArray) + fArrayOffsetNumber))
                             If asplitpos > 0 Then
                                 fClientCompanyTable(0).PAYEDistrict = Strings.Left(customerarray(MapValue(42, MapArray) + fArrayOffsetNumber), asplitpos - 1)
                                 fClientCompanyTable(0).PAYERef = Strings.Right(customerarray(MapValue(42, MapArray) + fArrayOffsetNumber), Len(customerarray(MapValue(42, MapArray) + fArrayOffsetNumber)) - asplitpos)
@@ -162,9 +162,9 @@ Partial Public Class clsImporter
                         End If
                     End If
                 Else
-                    If customerarray(MapValue(55, MapArray)) <> "" Then
-                        If IsDate(customerarray(MapValue(55, MapArray))) Then
-                            fClientCompanyTable(0).StartedTradingDate = customerarray(MapValue(55, MapArray))
+                    If customerarray(MapValue(55, MapArray) + fArrayOffsetNumber) <> "" Then
+                        If IsDate(customerarray(MapValue(55, MapArray) + fArrayOffsetNumber)) Then
+                            fClientCompanyTable(0).StartedTradingDate = customerarray(MapValue(55, MapArray) + fArrayOffsetNumber)
                             aBool = True
                         End If
                     End If
@@ -194,6 +194,7 @@ Partial Public Class clsImporter
             If aBool Then
                 oCCF_BLL.Update(fClientCompanyTable(0))
             End If
+            Return aBool
 
         Catch ex As Exception
             Throw ex
@@ -350,7 +351,7 @@ Partial Public Class clsImporter
     ''' An empty file returns False; a header-only file returns True with an empty mapping.
     ''' </summary>
     Public Function ReadMappingFile(ByVal sFilepath As String, ByVal enImportFileType As ImportFileType) As Boolean
-        Dim sr As New System.IO.StreamReader(sFilepath)
+        Using sr As New System.IO.StreamReader(sFilepath)
         Dim i As Integer = 0
         Dim boolRead As Boolean = True
         ' Replaced before reading, so a rejected header leaves an empty mapping behind.
@@ -404,10 +405,11 @@ SkipFirstLine:
         Else
             Return False
         End If
+        End Using
 
     End Function
     Public Function ReadDefaultMappingFile(ByVal sFilepath As String, ByVal enImportFileType As ImportFileType, ByVal arHeadingLine As String()) As Boolean
-        Dim sr As New System.IO.StreamReader(sFilepath)
+        Using sr As New System.IO.StreamReader(sFilepath)
         Dim i As Integer = 0
         Dim boolRead As Boolean = True
         Dim DicDefaultmapping As New Dictionary(Of String, Integer)
@@ -478,6 +480,7 @@ SkipFirstLine:
             Return False
         End If
 
+        End Using
     End Function
 #End Region
 
