@@ -303,7 +303,7 @@ Namespace ImportStuff
                                     If customerArray(MapValue(46, MapArray, 1)).ToLower() <> "sole trade" Then
                                         ' In VB a Nothing string compares equal to "", so an
                                         ' absent field counts as a missing name here.
-                                        If customerArray(MapValue(1, MapArray, 1)) = "" Then
+                                        If Not isMapValue(1, MapArray, 1) OrElse customerArray(MapValue(1, MapArray, 1)) = "" Then
                                             bValid = False
                                             fsError = "Line " & iline.ToString() & " did not import due to missing client name."
                                         Else
@@ -311,11 +311,11 @@ Namespace ImportStuff
                                         End If
                                     ElseIf isMapValue(1, MapArray, 1) Then
                                         If customerArray(MapValue(1, MapArray, 1)) = "" Then
-                                            If customerArray(MapValue(40, MapArray, 1)) = "" Then
+                                            If Not isMapValue(40, MapArray, 1) OrElse customerArray(MapValue(40, MapArray, 1)) = "" Then
                                                 ' And, not Or: the line fails only when both 49 and
                                                 ' 50 are empty. One forename or surname is enough
                                                 ' once business name and 40 are blank.
-                                                If customerArray(MapValue(49, MapArray, 1)) = "" And customerArray(MapValue(50, MapArray, 1)) = "" Then
+                                                If (Not isMapValue(49, MapArray, 1) OrElse customerArray(MapValue(49, MapArray, 1)) = "") And (Not isMapValue(50, MapArray, 1) OrElse customerArray(MapValue(50, MapArray, 1)) = "") Then
                                                     bValid = False
                                                     fsError = "Line " & iline.ToString() & " did not import due to missing business name, surname and forename."
                                                 Else
