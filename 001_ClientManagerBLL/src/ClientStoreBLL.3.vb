@@ -63,7 +63,7 @@ Partial Public Class ClientStoreBLL
             ' Success means at least one row was inserted.
             bRet = DAC_DAL.Dac.ExecNonQueryParam(sSQL.ToString, param) <> 0
         Catch ex As Exception
-            Throw New System.Exception("Insert Joint Share Holders", ex.InnerException)
+            Throw New System.Exception("Insert Joint Share Holders", ex)
         End Try
 
         Return bRet
@@ -112,7 +112,7 @@ Partial Public Class ClientStoreBLL
             bRet = DAC_DAL.Dac.ExecNonQueryParam(sSQL.ToString, param) <> 0
 
         Catch ex As Exception
-            Throw New System.Exception("Update Joint Share Holders", ex.InnerException)
+            Throw New System.Exception("Update Joint Share Holders", ex)
         End Try
 
         Return bRet
@@ -148,7 +148,7 @@ Partial Public Class ClientStoreBLL
 
 
         Catch ex As Exception
-            Throw New System.Exception("Delete Joint Share Holders", ex.InnerException)
+            Throw New System.Exception("Delete Joint Share Holders", ex)
         End Try
         Return bRet
     End Function
@@ -172,7 +172,7 @@ Partial Public Class ClientStoreBLL
             bRet = DAC_DAL.Dac.ExecNonQuery(sSQL) <> 0
 
         Catch ex As Exception
-            Throw New System.Exception("Delete Joint Share Holders", ex.InnerException)
+            Throw New System.Exception("Delete Joint Share Holders", ex)
         End Try
 
         Return bRet

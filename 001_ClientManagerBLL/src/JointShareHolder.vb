@@ -91,7 +91,7 @@ Public Class JointShareHolder
         Catch ex As Exception
             ' Any failure here, such as a missing column, is rethrown as a general Exception
             ' with this message.
-            Throw New Exception("Class JointShareHolder - DataRow passed to New is not in the correct format!", ex.InnerException)
+            Throw New Exception("Class JointShareHolder - DataRow passed to New is not in the correct format!", ex)
         End Try
     End Sub
 

@@ -137,7 +137,7 @@ Public Class FrmJointShare
             LL = Nothing
             JSH = Nothing
         Catch ex As Exception
-            Throw New Exception("Save Joint Name To Grid", ex.InnerException)
+            Throw New Exception("Save Joint Name To Grid", ex)
         End Try
     End Sub
 
@@ -158,7 +158,7 @@ Public Class FrmJointShare
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception("Joint Shareholder Grid Select", ex.InnerException)
+            Throw New Exception("Joint Shareholder Grid Select", ex)
         End Try
     End Sub
 
@@ -283,7 +283,7 @@ Public Class FrmJointShare
             End If
             grd_JointShareHolders.Enabled = True
         Catch ex As Exception
-            Throw New Exception("Remove Joint Shareholder", ex.InnerException)
+            Throw New Exception("Remove Joint Shareholder", ex)
         End Try
     End Sub
 
@@ -399,7 +399,7 @@ Public Class FrmJointShare
                 bJointChanged = False
             End If
         Catch ex As Exception
-            Throw New Exception("Save Joint Share Names", ex.InnerException)
+            Throw New Exception("Save Joint Share Names", ex)
         Finally
             Me.ResumeLayout()
         End Try
