@@ -123,7 +123,8 @@ Public Function Add(ByVal tbIn As ClientManager_DAL.ds_ClientManager.Log_EventsD
     Try
         ' GetChanges sends only added, modified or deleted rows. The return value is the adapter's
         ' count of rows written.
-        nReturn = Adapter.Update(CType(tbIn.GetChanges, ClientManager_DAL.ds_ClientManager.Log_EventsDataTable))
+        Dim tbChanges As ClientManager_DAL.ds_ClientManager.Log_EventsDataTable = CType(tbIn.GetChanges, ClientManager_DAL.ds_ClientManager.Log_EventsDataTable)
+        If tbChanges IsNot Nothing Then nReturn = Adapter.Update(tbChanges)
         ' AcceptChanges runs only after Update returns, so a failed save leaves the rows pending
         ' in tbIn.
         tbIn.AcceptChanges()
@@ -145,7 +146,8 @@ End Function
 Public Function Update(ByVal tbIn As ClientManager_DAL.ds_ClientManager.Log_EventsDataTable) As Integer
     Dim nReturn As Integer = 0
     Try
-        nReturn = Adapter.Update(CType(tbIn.GetChanges, ClientManager_DAL.ds_ClientManager.Log_EventsDataTable))
+        Dim tbChanges As ClientManager_DAL.ds_ClientManager.Log_EventsDataTable = CType(tbIn.GetChanges, ClientManager_DAL.ds_ClientManager.Log_EventsDataTable)
+        If tbChanges IsNot Nothing Then nReturn = Adapter.Update(tbChanges)
         tbIn.AcceptChanges()
     Catch ex As DBConcurrencyException
         MsgBox("Another User is currently updating this record so this update will not be saved." & vbNewLine _
