@@ -297,9 +297,10 @@ Public Class Meeting
                 fLstAppointedOfficers.Add(oOfficer)
             Next
         Catch ex As Exception
-            ' On failure the message is shown and the list keeps whatever rows were added before
-            ' the error, possibly none.
+            ' On failure the message is shown and the error is passed on, so no minutes are made
+            ' from a partial list.
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -355,6 +356,7 @@ Public Class Meeting
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -424,11 +426,21 @@ Public Class Meeting
                 oDividend = New ClsDividend.DividendPaid
                 oDividend.Refno = dataRow("drefno")
                 oDividend.PaymentDate = dataRow("paymentdate")
-                oDividend.Holdexdate = dataRow("holdersat")
+                ' A dividend saved without a holders date or description is still listed; the
+                ' date takes the 01/01/1700 no-date value that ClsDividendData also reads back.
+                If dataRow("holdersat").Equals(DBNull.Value) Then
+                    oDividend.Holdexdate = "01/01/1700"
+                Else
+                    oDividend.Holdexdate = dataRow("holdersat")
+                End If
                 oDividend.TaxRate = dataRow("taxrate")
                 oDividend.TotalRate = dataRow("totalrate")
                 oDividend.ldivtype = dataRow("dividendtype")
-                oDividend.DescriptionofDiv = dataRow("descriptionofdiv")
+                If dataRow("descriptionofdiv").Equals(DBNull.Value) Then
+                    oDividend.DescriptionofDiv = ""
+                Else
+                    oDividend.DescriptionofDiv = dataRow("descriptionofdiv")
+                End If
 
                 ' Null share capital columns are mapped to "" or 0 before setShareCapital is
                 ' called.
@@ -478,6 +490,7 @@ Public Class Meeting
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 

@@ -58,4 +58,23 @@ Public Class CompanyAndMinutesMendTests
         oContact.Add(newRow)
         Assert.True(oContact.GetBy_ClientNo(5512)(0).padd_cosec_change)
     End Sub
+
+    ' Dividends saved without a holders date or a description still go into the minutes, as do those after them.
+    <Fact>
+    Public Sub MinutesListDividendsSavedWithoutAHoldersDate()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5521, 'DIV55', 'Dividends Ltd', 'Company Limited by Shares')")
+        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, client_no, [Class], [Currency], NominalValue, Share_Type) VALUES (5522, 5521, 'Ordinary', 'GBP', 1, '1')")
+        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5521, 5522, #2024-03-01#, 0, 100, 'Dan')")
+        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, DescriptionofDiv, Holdersat, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5521, 5522, 'Final', #2024-05-31#, #2024-06-01#, 0, 200, 'Dan')")
+
+        Dim oMeeting As New Meeting
+        Dim shown As Integer = MessageBoxesDuring(Sub()
+                                                      oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5521))
+                                                      oMeeting.setEvents(#1/1/2024#, #12/31/2024#, False, False, True, False, False)
+                                                  End Sub)
+
+        Assert.Equal(0, shown)
+        Assert.Equal({100.0, 200.0}, oMeeting.DividendsPaid.OrderBy(Function(d) d.PaymentDate).Select(Function(d) CDbl(d.TotalRate)))
+        Assert.Equal(2, oMeeting.CompanyDetails.DividendsList.Count)
+    End Sub
 End Class
