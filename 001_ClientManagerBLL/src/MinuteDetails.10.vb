@@ -3,7 +3,7 @@ Partial Public Class MinuteDetails
     ''' <summary>
     ''' Fills the four class-level addresses from the first contact row of the meeting's client.
     ''' Which contact slot feeds which address depends on the client type. For the four
-    ''' company-style types, item1 goes to busAdd, item2 to bilAdd and item3 to regAdd (or to
+    ''' company-style types and "trust", item1 goes to busAdd, item2 to bilAdd and item3 to regAdd (or to
     ''' homeAdd when the type is "trust"). For every other type, item1 goes to homeAdd, item2 to
     ''' busAdd and item3 to bilAdd, and regAdd is blanked. For example, item3Postcode lands in
     ''' regAdd.Postcode for "llp" but in bilAdd.Postcode for any type outside the list.
@@ -28,10 +28,10 @@ Partial Public Class MinuteDetails
                     ' so which contact counts as primary depends on the row order returned by
                     ' GetBy_ClientNo.
                     primeContactRow = cnt.Rows(0)
-                    ' Only these four exact lower-case strings take the company branch. Any other
+                    ' Only these five exact lower-case strings take the company branch. Any other
                     ' value, including an empty type or one with a stray space, falls to the Else
                     ' branch and is treated as a non-company.
-                    If type = "company limited by shares" OrElse type = "company limited by guarantee" OrElse type = "partnership" OrElse type = "llp" Then                       'do the postal and business addresses
+                    If type = "company limited by shares" OrElse type = "company limited by guarantee" OrElse type = "partnership" OrElse type = "llp" OrElse type = "trust" Then                       'do the postal and business addresses
                         With busAdd 'postal address excluding store 
                             ' Each column is tested for null before it is read, because a typed
                             ' DataSet property throws when its column holds DBNull. Fields are

@@ -30,8 +30,8 @@ Partial Public Class MinuteDetails
                 ' mapping.
                 Select Case MeetingDetails.CompanyDetails.ClientType.ToLower
                     ' For these types, slot 1 is the business address, slot 2 is billing and slot
-                    ' 3 is registered.
-                    Case "company limited by shares", "company limited by guarantee", "partnership", "llp"
+                    ' 3 is registered, or home for a trust.
+                    Case "company limited by shares", "company limited by guarantee", "partnership", "llp", "trust"
                         With busAdd
                             ' IIf evaluates both branches, so the column is read even when it is
                             ' DBNull. The check only swaps DBNull for "". A column name missing

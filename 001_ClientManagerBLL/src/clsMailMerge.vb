@@ -303,7 +303,7 @@ Partial Public Class clsMailMerge
             drContacts = CType(dtContacts.Rows(0), ds_ClientManager.ContactRow)
 
             If sType = "company limited by shares" OrElse sType = "company limited by guarantee" _
-            OrElse sType = "partnership" OrElse sType = "llp" Then
+            OrElse sType = "partnership" OrElse sType = "llp" OrElse sType = "trust" Then
 
 
                 ' Each column is checked for null before it is read, because a typed DataSet row

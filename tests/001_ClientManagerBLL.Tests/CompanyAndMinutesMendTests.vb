@@ -77,4 +77,24 @@ Public Class CompanyAndMinutesMendTests
         Assert.Equal({100.0, 200.0}, oMeeting.DividendsPaid.OrderBy(Function(d) d.PaymentDate).Select(Function(d) CDbl(d.TotalRate)))
         Assert.Equal(2, oMeeting.CompanyDetails.DividendsList.Count)
     End Sub
+
+    ' A trust's minutes and letters take its first address as the business address and its third as its home.
+    <Fact>
+    Public Sub TrustMinutesTakeTheThirdAddressAsHome()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5531, 'TRU55', 'Family Trust', 'Trust')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1], [2Address1], [3Address1]) VALUES (5531, '1 Trade Street', '2 Bill Lane', '3 Home Road')")
+
+        Dim oMeeting As New Meeting
+        Dim oMinutes As MinuteDetails = Nothing
+        MessageBoxesDuring(Sub()
+                               oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5531))
+                               oMinutes = New MinuteDetails(oMeeting)
+                               oMinutes.SetBookmarksForAClient()
+                           End Sub)
+
+        Dim valueOf = Function(name As String) oMinutes.BookmarkValues(Array.IndexOf(oMinutes.Bookmarks, name))
+        Assert.Equal("1 Trade Street", valueOf("BusinessAddress1"))
+        Assert.Equal("2 Bill Lane", valueOf("BillingAddress1"))
+        Assert.Equal("3 Home Road", valueOf("HomeAddress1"))
+    End Sub
 End Class
