@@ -98,6 +98,7 @@ Partial Public Class MinuteDetails
         End If
 
         Dim ict As Integer
+        Dim sBaseLocation As String = fLocation
 
         'NB - the date/time is within the file name so this shuoldnt matter!!! - if it is okay then edit..
         Do While File.Exists(fLocation)
@@ -105,7 +106,7 @@ Partial Public Class MinuteDetails
             ict += 1
             ' A counter is appended until the name is free, for example "_Subject_12_30(1).docx",
             ' then "(2)".
-            fLocation = System_InfoBLL.MinutesDocumentsPath & "\" & sCompany & "_" & sDocName & "_" & sDatetime & "(" & ict & ")" & ".docx"
+            fLocation = Path.Combine(Path.GetDirectoryName(sBaseLocation), Path.GetFileNameWithoutExtension(sBaseLocation) & "(" & ict & ")" & Path.GetExtension(sBaseLocation))
         Loop
 
         File.Copy(ftemplate, fLocation)
@@ -116,6 +117,7 @@ Partial Public Class MinuteDetails
             body = wordDoc.MainDocumentPart.Document.Body
         Catch ex As Exception
             MsgBox(ex.ToString())
+            Throw
         End Try
 
         removeUnNeededParagraphs(body)
