@@ -28,10 +28,9 @@ Partial Public Class MinuteDetails
                 Dim newPara As Wordprocessing.Paragraph
                 Dim iShareClassCount As Integer
                 Dim sMergeFieldText As String
-                ' No initializer, so VB keeps this flag and sMergeFieldText from the previous
-                ' paragraph. Instruction text that never completed in one paragraph keeps
-                ' collecting into the next.
-                Dim bMergeFieldFound As Boolean
+                ' Reset for every paragraph, so instruction text that never completed in one
+                ' paragraph is not carried into the next.
+                Dim bMergeFieldFound As Boolean = False
 
                 ' A field code's instruction can be split over several instrText runs. The pieces
                 ' are joined until the text reads as a complete MERGEFIELD.
@@ -242,10 +241,9 @@ Partial Public Class MinuteDetails
 
                     iShareClassCount = 0
                     If Not bshareAllotmentInfo Then
-                        ' This list matches allottedNominalValue but not allottedNominalShareValue
-                        ' or allottedShareDesc, unlike the field-code list. A name in only one
-                        ' list expands only in that field form.
-                        If mergeFieldName = "allottedShareDate" OrElse mergeFieldName = "allottedShareholderName" OrElse mergeFieldName = "allottedNumberOfShares" OrElse mergeFieldName = "allottedAmountPayablePerShare" OrElse mergeFieldName = "allottedShareType" OrElse mergeFieldName = "allottedShareCurrency" OrElse mergeFieldName = "allottedTotalPayable" OrElse mergeFieldName = "allottedTotalPaid" OrElse mergeFieldName = "allottedNominalValue" Then
+                        ' This list also matches allottedNominalValue, unlike the field-code
+                        ' list. A name in only one list expands only in that field form.
+                        If mergeFieldName = "allottedShareDate" OrElse mergeFieldName = "allottedShareholderName" OrElse mergeFieldName = "allottedNumberOfShares" OrElse mergeFieldName = "allottedAmountPayablePerShare" OrElse mergeFieldName = "allottedShareType" OrElse mergeFieldName = "allottedShareCurrency" OrElse mergeFieldName = "allottedTotalPayable" OrElse mergeFieldName = "allottedTotalPaid" OrElse mergeFieldName = "allottedNominalValue" OrElse mergeFieldName = "allottedNominalShareValue" OrElse mergeFieldName = "allottedShareDesc" Then
                             If fMeeting.ShareDetails IsNot Nothing Then
                                 For Each shareClass In fMeeting.ShareDetails.Keys
                                     For j As Integer = 0 To fMeeting.ShareDetails(shareClass).Count - 1 'loop through the number of shareholders for this different "share" on the same meeting.
@@ -271,11 +269,8 @@ Partial Public Class MinuteDetails
                     End If
 
                     If Not bShareTransferInfo Then
-                        ' This list is shorter than the field-code list;
-                        ' nominalShareValueTransferred, totalPayableTransferred,
-                        ' totalPaidTransferred and shareDescTransferred do not trigger expansion
-                        ' as simple fields.
-                        If mergeFieldName = "dateTransferred" OrElse mergeFieldName = "shareTypeTransferred" OrElse mergeFieldName = "numberOfSharesTransferred" OrElse mergeFieldName = "currencyTransferred" OrElse mergeFieldName = "amountPerShareTransferred" OrElse mergeFieldName = "transferredFrom" OrElse mergeFieldName = "transferredTo" Then
+                        ' This list matches the field-code list.
+                        If mergeFieldName = "dateTransferred" OrElse mergeFieldName = "shareTypeTransferred" OrElse mergeFieldName = "numberOfSharesTransferred" OrElse mergeFieldName = "currencyTransferred" OrElse mergeFieldName = "amountPerShareTransferred" OrElse mergeFieldName = "transferredFrom" OrElse mergeFieldName = "transferredTo" OrElse mergeFieldName = "nominalShareValueTransferred" OrElse mergeFieldName = "totalPayableTransferred" OrElse mergeFieldName = "totalPaidTransferred" OrElse mergeFieldName = "shareDescTransferred" Then
                             If fMeeting.ShareTransferDetails IsNot Nothing Then
                                 For Each shareClass In fMeeting.ShareTransferDetails.Keys
 
