@@ -62,10 +62,11 @@ Partial Public Class MinuteDetails
                 ' Reset per paragraph, so the RepeatOff and End checks below see only markers in
                 ' this paragraph.
                 lastfound = ""
-                Dim bIsFound As Boolean
+                Dim bIsFound As Boolean = False
                 Dim fieldData As String
                 ' A complex field's code can be split over several FieldCode elements. They are
-                ' joined until the MERGEFORMAT switch marks the end of one field.
+                ' joined until the MERGEFORMAT switch or the next field character run marks the
+                ' end of one field.
                 For Each oFieldCode As FieldCode In par.Descendants(Of FieldCode)
                     If bIsFound = False Then
                         fieldData = oFieldCode.InnerXml
@@ -73,7 +74,8 @@ Partial Public Class MinuteDetails
                     Else
                         fieldData = fieldData & oFieldCode.InnerXml
                     End If
-                    If fieldData.Contains("\* MERGEFORMAT ") Then
+                    Dim oNextRun As Run = oFieldCode.Parent.NextSibling(Of Run)()
+                    If fieldData.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
                         bIsFound = False
                         fieldData = GlobalFunctions.PreProcessMergeField(fieldData)
                         sFieldName = GetFieldName(fieldData)
