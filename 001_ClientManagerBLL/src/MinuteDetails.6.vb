@@ -237,10 +237,10 @@ Partial Public Class MinuteDetails
 
                 Case Else
                     ' Names with no case of their own come from the Bookmarks/BookmarkValues pair.
-                    ' A name not in Bookmarks gives -1 from IndexOf, and that -1 is used as the
-                    ' index.
+                    ' A name not in Bookmarks gives -1 from IndexOf, and then no value is read and
+                    ' Nothing is returned.
                     val = Array.IndexOf(Bookmarks, bmark)
-                    fieldValue = BookmarkValues(val)
+                    If val >= 0 Then fieldValue = BookmarkValues(val)
 
             End Select
 
