@@ -116,7 +116,7 @@ Partial Public Class MinuteDetails
 
     Private Function getCountryFromCode(ByVal aCode As String) As String
         Dim sql As String
-        Dim data As IDataReader
+        Dim data As IDataReader = Nothing
         Dim CountryName As String = ""
 
         ' An empty code skips the query and returns "".
@@ -135,6 +135,8 @@ Partial Public Class MinuteDetails
                 ' On a failure the error is shown, and the name read so far (usually "") is
                 ' returned.
                 MsgBox(ex.Message)
+            Finally
+                If data IsNot Nothing Then data.Dispose()
             End Try
         End If
 
@@ -362,7 +364,6 @@ Partial Public Class MinuteDetails
                     ' one.
                     tempString = ""
                 Else
-                    childText.Text = ""
                     breakList.Add(childText)
                 End If
             Next
