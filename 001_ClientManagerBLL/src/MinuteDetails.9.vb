@@ -19,20 +19,14 @@ Partial Public Class MinuteDetails
         ' never changed while it runs.
         Dim lParagraphToBeRemoved As New List(Of Paragraph)
         For Each p As Paragraph In oBody.Descendants(Of Paragraph)()
+            bFirstOccurence = False
             For Each s As SimpleField In p.Descendants(Of SimpleField)()
 
-                ' A field code can be split across several elements, so text keeps accumulating
-                ' until "\* MERGEFORMAT " appears. This state carries across both loops and across
-                ' paragraphs.
-                If bFirstOccurence = False Then
-                    sFieldCode = s.Instruction.InnerText
-                    bFirstOccurence = True
-                Else
-                    sFieldCode = sFieldCode & s.Instruction.InnerText
-                End If
+                ' A simple field holds its whole code in its instruction, so it is read on its own
+                ' and does not touch the accumulation used for field codes below.
+                sFieldCode = s.Instruction.InnerText
 
-                If sFieldCode.Contains("\* MERGEFORMAT ") = True Or s.Instruction.InnerText.Contains("\* MERGEFORMAT ") = True Then 'merge code done.
-                    bFirstOccurence = False
+                If sFieldCode.Length > 0 Then 'merge code done.
                     sFieldCode = GlobalFunctions.PreProcessMergeField(sFieldCode)
                     sFieldName = GetFieldName(sFieldCode)
                     Select Case sFieldName
@@ -66,7 +60,10 @@ Partial Public Class MinuteDetails
                     sFieldCode = sFieldCode & fc.InnerXml
                 End If
 
-                If sFieldCode.Contains("\* MERGEFORMAT ") Then 'merge code done.
+                ' The code ends at the MERGEFORMAT switch or where the next run holds a field
+                ' character, so a code without the switch does not run into the next one.
+                Dim oNextRun As Run = fc.Parent.NextSibling(Of Run)()
+                If sFieldCode.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then 'merge code done.
                     bFirstOccurence = False
                     sFieldCode = GlobalFunctions.PreProcessMergeField(sFieldCode)
                     sFieldName = GetFieldName(sFieldCode)
