@@ -617,7 +617,7 @@ Public Class PSC_QS_HistoryLine
 
         dt = ExecDataReader(strSQL, False)
         If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
-            lngRefNo = dt(0)("refno")
+            lngRefNo = dt.Rows(0)("refno")
         End If
         Return lngRefNo
     End Function
@@ -637,7 +637,7 @@ Public Class PSC_QS_HistoryLine
                 ' IIf evaluates both branches. That is harmless here, because reading a NULL
                 ' column yields DBNull rather than throwing, and only the chosen branch is
                 ' converted.
-                lngStatementRefNo = IIf(IsDBNull(dt(0)("PSC_ChangeLog_Statement_Key")), 0, dt(0)("PSC_ChangeLog_Statement_Key"))
+                lngStatementRefNo = IIf(IsDBNull(dt.Rows(0)("PSC_ChangeLog_Statement_Key")), 0, dt.Rows(0)("PSC_ChangeLog_Statement_Key"))
             End If
         Catch ex As Exception
             Throw ex
@@ -657,7 +657,7 @@ Public Class PSC_QS_HistoryLine
         Try
             dt = ExecDataReader(strSQL, False)
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
-                lngStatementRefNo = IIf(IsDBNull(dt(0)("PSC_ChangeLog_Withdrawal_Key")), 0, dt(0)("PSC_ChangeLog_Withdrawal_Key"))
+                lngStatementRefNo = IIf(IsDBNull(dt.Rows(0)("PSC_ChangeLog_Withdrawal_Key")), 0, dt.Rows(0)("PSC_ChangeLog_Withdrawal_Key"))
             End If
         Catch ex As Exception
             Throw ex
