@@ -126,7 +126,7 @@ Public Class PSCCoordination
                                 ' NatureOfControls always ends with five items; index 0 holds
                                 ' condition 1. A positive value is a statement reference; zero or
                                 ' less gets a placeholder that carries only the ordinal.
-                                If rw("PSCCondition1") > 0 Then
+                                If ct1 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition1"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -135,7 +135,7 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(1, "DOES NOT APPLY")
                                     psCorp.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition2") > 0 Then
+                                If ct2 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition2"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -144,7 +144,7 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(2, "DOES NOT APPLY")
                                     psCorp.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition3") > 0 Then
+                                If ct3 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition3"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -153,7 +153,7 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(3, "DOES NOT APPLY")
                                     psCorp.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition4") > 0 Then
+                                If ct4 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition4"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -162,7 +162,7 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(4, "DOES NOT APPLY")
                                     psCorp.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition5") > 0 Then
+                                If ct5 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition5"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -272,7 +272,7 @@ Public Class PSCCoordination
                                     psNote.Person = psPers
 
                                 Next
-                                If rw("PSCCondition1") > 0 Then
+                                If ct1 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition1"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -281,7 +281,7 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(1, "DOES NOT APPLY")
                                     psNote.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition2") > 0 Then
+                                If ct2 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition2"))
                                     conDets = GetPSConditionStatement(rwCon)
@@ -290,34 +290,34 @@ Public Class PSCCoordination
                                     conDets = New PSCNatureOfControl(2, "DOES NOT APPLY")
                                     psNote.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition3") > 0 Then
+                                If ct3 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition3"))
                                     conDets = GetPSConditionStatement(rwCon)
                                     psNote.NatureOfControls.Add(conDets)
                                 Else
                                     ' For individuals, the placeholder text for conditions 3 to 5
-                                    ' is "False", while conditions 1 and 2 and all corporate
-                                    ' conditions use "DOES NOT APPLY".
-                                    conDets = New PSCNatureOfControl(3, "False")
+                                    ' is "DOES NOT APPLY", as for conditions 1 and 2 and all
+                                    ' corporate conditions.
+                                    conDets = New PSCNatureOfControl(3, "DOES NOT APPLY")
                                     psNote.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition4") > 0 Then
+                                If ct4 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition4"))
                                     conDets = GetPSConditionStatement(rwCon)
                                     psNote.NatureOfControls.Add(conDets)
                                 Else
-                                    conDets = New PSCNatureOfControl(4, "False")
+                                    conDets = New PSCNatureOfControl(4, "DOES NOT APPLY")
                                     psNote.NatureOfControls.Add(conDets)
                                 End If
-                                If rw("PSCCondition5") > 0 Then
+                                If ct5 > 0 Then
                                     Dim rwCon As DataRow
                                     rwCon = clsConditionManager.GetStatementByRefNo(rw("PSCCondition5"))
                                     conDets = GetPSConditionStatement(rwCon)
                                     psNote.NatureOfControls.Add(conDets)
                                 Else
-                                    conDets = New PSCNatureOfControl(5, "False")
+                                    conDets = New PSCNatureOfControl(5, "DOES NOT APPLY")
                                     psNote.NatureOfControls.Add(conDets)
                                 End If
                                 lstPSCs.Add(psNote)
