@@ -216,7 +216,8 @@ Public Class SAILBLL
         Try
             ' Only changed rows are sent; AcceptChanges then marks the whole table as
             ' unchanged.
-            iRows = Me.Adapter.Update(tbIn.GetChanges)
+            Dim tbChanges As DataTable = tbIn.GetChanges
+            If tbChanges IsNot Nothing Then iRows = Me.Adapter.Update(tbChanges)
             tbIn.AcceptChanges()
         Catch ex As DBConcurrencyException
             MsgBox("Another User is currently updating this record so this update will not be saved." & vbCrLf & vbCrLf & _
