@@ -221,6 +221,7 @@ Public Class ShareCertificate
                 ' The value returned here is written as share_cert_id on every allotment in the
                 ' list, so allotments must be added with SetShareAllocation before saving.
                 iRefno = ExecNonQueryParam(sExec, Args)
+                Me.Refno = iRefno
 
                 For Each oShareAlloc In fLstShareAllocations
                     'we need to update the corresponding share allocation with a certificate ref
@@ -282,7 +283,7 @@ Public Class ShareCertificate
     End Sub
 
     Function GetTotalPayable() As Double
-        Dim iTotal As Integer
+        Dim iTotal As Double
         Dim SAllotment As ClsShareAllocated.ShareAllotted
         For Each SAllotment In Me.fLstShareAllocations
             iTotal += SAllotment.AmountPayable
@@ -293,7 +294,7 @@ Public Class ShareCertificate
     End Function
 
     Function GetTotalPaid() As Double
-        Dim iTotal As Integer
+        Dim iTotal As Double
         Dim SAllotment As ClsShareAllocated.ShareAllotted
         For Each SAllotment In Me.fLstShareAllocations
             iTotal += SAllotment.TotalPaid

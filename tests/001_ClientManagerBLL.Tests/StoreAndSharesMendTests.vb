@@ -59,4 +59,14 @@ Public Class StoreAndSharesMendTests
         Assert.Equal({5521L, 5522L, 5523L}, links.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("CVOfficerID"))))
     End Sub
 
+    ' A share certificate's total paid is the sum of its allotments' amounts, pence and all.
+    <Fact>
+    Public Sub ShareCertificateTotalsKeepThePence()
+        Dim cert As New ShareCertificate()
+        cert.SetShareAllocation(New ClsShareAllocated.ShareAllotted With {.TotalPaid = 12.25, .AmountPayable = 0.25})
+        cert.SetShareAllocation(New ClsShareAllocated.ShareAllotted With {.TotalPaid = 7.5, .AmountPayable = 0.5})
+        Assert.Equal(19.75, cert.GetTotalPaid())
+        Assert.Equal(0.75, cert.GetTotalPayable())
+    End Sub
+
 End Class
