@@ -113,10 +113,11 @@ Public Class SharedFunctions
                                   , Optional ByVal pFont As String = "Arial" _
                                   , Optional ByVal pFontSize As Single = 10) As Double
 
-        Dim lFont As Drawing.Font = New Drawing.Font(New Drawing.FontFamily(pFont), pFontSize)
+        Using lFamily As New Drawing.FontFamily(pFont), lFont As Drawing.Font = New Drawing.Font(lFamily, pFontSize)
 
-        ' Only the width in pixels is returned; the height is ignored.
-        Return System.Windows.Forms.TextRenderer.MeasureText(pText, lFont).Width
+            ' Only the width in pixels is returned; the height is ignored.
+            Return System.Windows.Forms.TextRenderer.MeasureText(pText, lFont).Width
+        End Using
 
     End Function
 
@@ -183,10 +184,10 @@ Public Class SharedFunctions
                                     V.ID = 0 Then
                                     V.ID = Row(col.Ordinal)
                                 Else
-                                    V.StringValue = Row(col.Ordinal)
+                                    V.StringValue = Row(col.Ordinal).ToString
                                 End If
                             Else
-                                V.StringValue = Row(col.Ordinal)
+                                V.StringValue = Row(col.Ordinal).ToString
                             End If
                         Next col
                         ' Rows with a zero ID or no text are dropped. In VB, a string compared
@@ -281,7 +282,7 @@ Public Class SharedFunctions
         Dim blnBold, blnItalic As Boolean
         Dim intLast, intCount As Long
         Dim strTemp As String
-        Dim intFontSize As Short
+        Dim intFontSize As Single
 
         intLast = 0
         intCount = Box.TextLength  ' Includes all text, incl CR
@@ -295,7 +296,7 @@ Public Class SharedFunctions
         Box.Select(0, 1)
 
         strHTML = "<html>"
-        strColor = Box.SelectionColor.ToKnownColor.ToString
+        strColor = ColorTranslator.ToHtml(Box.SelectionColor)
         blnBold = Box.SelectionFont.Bold
         blnItalic = Box.SelectionFont.Italic
         strFont = Box.SelectionFont.FontFamily.Name
@@ -310,7 +311,7 @@ Public Class SharedFunctions
             strHTML = strHTML & "<i>"
         End If
 
-        strHTML = strHTML & Box.Text.Substring(0, 1)
+        strHTML = strHTML & System.Net.WebUtility.HtmlEncode(Box.Text.Substring(0, 1))
         ' i starts at 1. Select(i - 1) is 0-based and Mid$(…, i, 1) is 1-based, so both refer to
         ' the same character.
         For i As Integer = 2 To Box.Text.Length
@@ -324,12 +325,12 @@ Public Class SharedFunctions
             End If
 
 
-            If (Box.SelectionColor.ToKnownColor.ToString <> strColor) = True Or
+            If (ColorTranslator.ToHtml(Box.SelectionColor) <> strColor) = True Or
                 (Box.SelectionFont.FontFamily.Name <> strFont) = True Or
                 (Box.SelectionFont.Size <> intFontSize) = True Then
 
                 ' Any change of font, size or colour closes the current span and opens a new one.
-                strHTML = strHTML & "</span><span style=""font-family: " & Box.SelectionFont.FontFamily.Name & "; font-size: " & Box.SelectionFont.Size & "pt; color: " & Box.SelectionColor.ToKnownColor.ToString & """>"
+                strHTML = strHTML & "</span><span style=""font-family: " & Box.SelectionFont.FontFamily.Name & "; font-size: " & Box.SelectionFont.Size & "pt; color: " & ColorTranslator.ToHtml(Box.SelectionColor) & """>"
             End If
             If Box.SelectionFont.Bold <> blnBold Then
                 If Box.SelectionFont.Bold = False Then
@@ -346,11 +347,11 @@ Public Class SharedFunctions
                 End If
             End If
             strTemp = Mid$(Box.Text, i, 1)
-            strHTML = strHTML & strTemp
+            strHTML = strHTML & System.Net.WebUtility.HtmlEncode(strTemp)
 
             ' The state is saved after each character, so the next one is compared with the one
             ' before it.
-            strColor = Box.SelectionColor.ToKnownColor.ToString
+            strColor = ColorTranslator.ToHtml(Box.SelectionColor)
             blnBold = Box.SelectionFont.Bold
             blnItalic = Box.SelectionFont.Italic
             strFont = Box.SelectionFont.FontFamily.Name
@@ -358,11 +359,11 @@ Public Class SharedFunctions
         Next
 
         If blnBold = True Then
-            strHTML = strHTML & ""
+            strHTML = strHTML & "</b>"
         End If
 
         If blnItalic = True Then
-            strHTML = strHTML & ""
+            strHTML = strHTML & "</i>"
         End If
         strHTML = strHTML & "</span></html>"
         Box.Select(intLast, intCount)
