@@ -145,18 +145,19 @@ Public Class SubmissionNo_BLL
 
     ''' <summary>
     ''' Returns the incremented value, not the stored one: a stored AA0041 yields AA0042, and AA0042
-    ''' is saved. The update always targets the row with ID 1.
+    ''' is saved. The update targets the ID of the row that was read.
     ''' </summary>
     Public Function bo_GetNextSubmissionNumber() As String
 
         Dim qrystr As New Text.StringBuilder
         Dim oSubmissionNo_BO As New SubmissionNo_BO
         oSubmissionNo_BO = bo_GetCurrentSubNoRecord()
+        If oSubmissionNo_BO.ID = 0 Then oSubmissionNo_BO = bo_GetCurrentSubNoRecord()
 
         Dim IUsedNumber As Long = 0
         IUsedNumber = oSubmissionNo_BO.SubmissionNo
         oSubmissionNo_BO = IncrementSubNo(oSubmissionNo_BO)
-        bo_Update_SubNo(oSubmissionNo_BO, 1)
+        bo_Update_SubNo(oSubmissionNo_BO, oSubmissionNo_BO.ID)
         With oSubmissionNo_BO
             Dim SubNo As String
             SubNo = .SubmissionNo
@@ -171,11 +172,12 @@ Public Class SubmissionNo_BLL
     End Function
 
     ''' <summary>
-    ''' Writes oData's prefix and counter to the row with ID 1; oData.ID is not used.
+    ''' Writes oData's prefix and counter to the row that bo_GetCurrentSubNoRecord reads.
     ''' </summary>
     Public Function bo_ResetSubmissionNumber(ByVal oData As SubmissionNo_BO) As Integer
         Dim retVal As Integer = 0
-        retVal = bo_Update_SubNo(oData, 1)
+        If oData.ID = 0 Then oData.ID = bo_GetCurrentSubNoRecord().ID
+        retVal = bo_Update_SubNo(oData, oData.ID)
         Return retVal
     End Function
 

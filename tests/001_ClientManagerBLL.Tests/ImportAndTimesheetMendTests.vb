@@ -39,6 +39,22 @@ Public Class ImportAndTimesheetMendTests
         Assert.Equal(1, again.UpdateCount)
     End Sub
 
+    ' A counter row not kept under ID 1 still advances at each filing, and a reset is kept there.
+    <Fact>
+    Public Sub SubmissionNumberAdvancesAndResetsOnItsOwnRow()
+        Dac.ExecNonQuery("DELETE FROM Cosec_SubNo")
+        Dac.ExecNonQuery("INSERT INTO Cosec_SubNo (ID, PrefixChars, SubmissionNo) VALUES (7, 'AB', '41')")
+        Dim oBLL As New SubmissionNo_BLL
+        Assert.Equal("AB0042", oBLL.bo_GetNextSubmissionNumber())
+        Assert.Equal("AB0043", oBLL.bo_GetNextSubmissionNumber())
+
+        Dim oReset As SubmissionNo_BO = oBLL.bo_GetCurrentSubNoRecord()
+        oReset.PrefixChars = "CD"
+        oReset.SubmissionNo = 100
+        oBLL.bo_ResetSubmissionNumber(oReset)
+        Assert.Equal("CD0101", oBLL.bo_GetNextSubmissionNumber())
+    End Sub
+
     ' Payroll periods count whole weeks, fortnights and four-week spans from 6 April, and each
     ' period's date gives that period back.
     <Fact>
