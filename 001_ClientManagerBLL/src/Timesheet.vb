@@ -53,7 +53,7 @@ Public Class Timesheet
                     Me.fDirty = True
                 End If
             End If
-            If fType = "N"c Then
+            If value = "N"c Then
                 fAmount = 0.0
             End If
 
@@ -836,9 +836,9 @@ Public Class Timesheet
             iresult = ExecNonQuery("DELETE FROM timesheetbuilduplog WHERE timesheet_id = " & Me.Refno)
             iresult = ExecNonQuery("DELETE FROM timesheetbuildup WHERE refno = " & Me.Refno)
         Catch ex As Exception
-            ' Errors are shown, not rethrown. If the second statement fails, the result still
-            ' holds the value from the first.
+            ' Errors are shown, not rethrown. If either statement fails, the result is 0.
             MsgBox(ex.Message)
+            iresult = 0
         End Try
         Return iresult
 
