@@ -118,16 +118,19 @@ Public Class TimesheetCoordinator
 
         SetTimesheetAnnualDates(iYear)
         fLstTimesheets = GetTimesheetObjects(StartDate, EndDate)
+        Dim dicCurrentDates As Dictionary(Of String, List(Of Date)) = fDicDates
+        Dim dicYearDates As Dictionary(Of String, List(Of Date)) = Me.setTimesheetWeeksAndDatesIII(iYear)
+        fDicDates = dicCurrentDates
         ' "All" reports every staff member. An unknown single code gives an empty list.
         If sStaffCode = "All" Then
             If (Not fLstTimesheets Is Nothing) Then
-                ' fDicDates is passed as last built by setTimesheetWeeksAndDatesII or III; this
-                ' method does not rebuild it for iYear.
-                lstTimesheetReport = oProcessor.ProcessAllTimesheetSummary(fLstTimesheets, fDicDates)
+                ' Week ranges are built for iYear by setTimesheetWeeksAndDatesIII; fDicDates keeps
+                ' the ranges it held before this call.
+                lstTimesheetReport = oProcessor.ProcessAllTimesheetSummary(fLstTimesheets, dicYearDates)
             End If
         Else
             If (Not fLstTimesheets Is Nothing AndAlso Not user Is Nothing) Then
-                lstTimesheetReport = oProcessor.ProcessStaffTimesheetSummary(fLstTimesheets, fDicDates, user)
+                lstTimesheetReport = oProcessor.ProcessStaffTimesheetSummary(fLstTimesheets, dicYearDates, user)
             End If
         End If
 
