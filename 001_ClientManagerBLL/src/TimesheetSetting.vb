@@ -94,7 +94,7 @@ Public Class TimesheetSetting
             ' Single quotes are doubled so a name like O'Neil stays inside its SQL literal. Dates
             ' are wrapped in # to form date literals.
             Dim sSQL As String = "INSERT INTO settingstimesheetuserfilters (usercode, periodoption, startdate, enddate, staff) " & _
-                                "VALUES('" & Replace(sUserCode, "'", "''") & "', " & Period.ToString & ", #" & StartDate.ToShortDateString & "#, #" & EndDate.ToShortDateString & "#, '" & Replace(StaffCode, "'", "''") & "')"
+                                "VALUES('" & Replace(sUserCode, "'", "''") & "', " & Period.ToString & ", #" & StartDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, #" & EndDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, '" & Replace(StaffCode, "'", "''") & "')"
             Try
                 Dac.ExecNonQuery(sSQL)
             Catch ex As Exception
@@ -106,8 +106,8 @@ Public Class TimesheetSetting
 
             str.Append("UPDATE settingstimesheetuserfilters SET usercode = '" & Replace(sUserCode, "'", "''") & "', ")
             str.Append("periodoption = " & Period.ToString & ", ")
-            str.Append("startdate = #" & StartDate.Date & "#, ")
-            str.Append("enddate = #" & EndDate.Date & "#, ")
+            str.Append("startdate = #" & StartDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, ")
+            str.Append("enddate = #" & EndDate.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, ")
             str.Append("staff = '" & Replace(StaffCode, "'", "''") & "' ")
             str.Append("WHERE SettingsTimesheetUserFilterID = " & Refno.ToString)
             Dim sSQL As String = str.ToString
