@@ -417,7 +417,7 @@ Public Class TimesheetSummaryReport
         Dim amount As Decimal = 0
 
         StartDate = lstDates(0)
-        EndDate = lstDates(0)
+        EndDate = lstDates(1)
         Dim sDate1 As String = StartDate.ToString("dd MMM")
         Dim sDate2 As String = EndDate.ToString("dd MMM")
         fWeek = iWeek

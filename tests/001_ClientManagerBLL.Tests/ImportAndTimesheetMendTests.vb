@@ -39,6 +39,31 @@ Public Class ImportAndTimesheetMendTests
         Assert.Equal(1, again.UpdateCount)
     End Sub
 
+    ' The summary of a past year puts an entry in that year's week, labelled with the week's first
+    ' and last day, for its staff member and among all staff; the timesheet screen's own weeks stay
+    ' those of this year.
+    <Fact>
+    Public Sub PastYearSummaryCountsAnEntryInItsWeek()
+        Dim coordinator As New TimesheetCoordinator
+        Dim entry As New Timesheet("N"c, #1/9/2023#)
+        With entry
+            .StaffCode = "ADMINISTRATOR"
+            .ClientID = ""
+            .JobCode = ""
+            .Description = "Training"
+            .TotalTime = "02:30"
+        End With
+        Assert.True(coordinator.AddTimesheet(entry) > 0)
+
+        Dim weeks As List(Of TimesheetSummaryReport) = coordinator.getTimesheetSummary("ADMINISTRATOR", 2023)
+        Dim week As TimesheetSummaryReport = weeks.Single(Function(w) w.NonChargeableTime <> "00:00")
+        Assert.Equal("WEEK 2 (08 Jan-14 Jan)", week.WeekNo)
+        Assert.Equal("02:30", week.NonChargeableTime)
+        Dim allStaff As TimesheetSummaryReport = coordinator.getTimesheetSummary("All", 2023).Single(Function(w) w.NonChargeableTime <> "00:00")
+        Assert.Equal("WEEK 2 (08 Jan-14 Jan)", allStaff.ListOfStaffReports.Single(Function(w) w.NonChargeableTime <> "00:00").WeekNo)
+        Assert.Equal(Now.Year, coordinator.TimesheetWeeksAndDates("WEEK 1")(0).Year)
+    End Sub
+
     ' A counter row not kept under ID 1 still advances at each filing, and a reset is kept there.
     <Fact>
     Public Sub SubmissionNumberAdvancesAndResetsOnItsOwnRow()
