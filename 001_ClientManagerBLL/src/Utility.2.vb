@@ -144,7 +144,7 @@ Public Class Utility
         Dim grd As Grade
         Dim lst As New List(Of Grade)
         Dim sSQL As String
-        Dim dr As IDataReader
+        Dim dr As IDataReader = Nothing
 
         sSQL = "SELECT * FROM Grade "
         Try
@@ -158,6 +158,8 @@ Public Class Utility
             ' On error, shows the message and returns whatever grades were read before the
             ' failure, possibly none.
             MsgBox(ex.Message)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
         Return lst
     End Function
@@ -426,8 +428,8 @@ Public Class Utility
     End Sub
 
     Public Shared Sub DeleteEmail64Files(ByVal sPath As String)
-        Utility.DeleteFiles(sPath, ".bdy")
-        Utility.DeleteFiles(sPath, ".att")
+        Utility.DeleteFiles(sPath, "*.bdy")
+        Utility.DeleteFiles(sPath, "*.att")
     End Sub
     Private Shared Sub DeleteFiles(ByVal sInPath As String, ByVal sWildcard As String)
         If IO.Directory.Exists(sInPath) Then
@@ -963,8 +965,8 @@ Public Class Utility
     End Function
 
     ''' <summary>
-    ''' Returns the calendar year in which the tax year starts. For example, 4 April 2023 gives
-    ''' 2022, while 5 April 2023 and 1 May 2023 give 2023.
+    ''' Returns the calendar year in which the tax year starts. For example, 5 April 2023 gives
+    ''' 2022, while 6 April 2023 and 1 May 2023 give 2023.
     ''' </summary>
     Public Shared Function GetTaxYear(ByVal dt As Date) As Integer
         Dim iYear As Integer
@@ -972,7 +974,7 @@ Public Class Utility
         If dt.Month < 4 Then
             iYear = dt.Year - 1
         ElseIf dt.Month = 4 Then
-            If dt.Day < 5 Then
+            If dt.Day < 6 Then
                 iYear = dt.Year - 1
             Else
                 iYear = dt.Year
