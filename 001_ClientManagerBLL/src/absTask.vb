@@ -609,6 +609,7 @@ Public MustInherit Class absTask
 
         Catch ex As Exception
             blnRtnVal = False
+            m_Loading = False
             Throw
         End Try
 
@@ -984,7 +985,7 @@ Public MustInherit Class absTask
                     If m_DeadLineDate.Equals(DateTime.MinValue) OrElse m_Status.ToLower = "unassigned" Then
                         paramsU(17) = Dac.Parameter("@SNT", DBNull.Value)
                     Else
-                        paramsU(17) = Dac.Parameter("@SNT", Format(m_DeadLineDate, ""))
+                        paramsU(17) = Dac.Parameter("@SNT", Format(m_DeadLineDate, sintDateFormat))
                     End If
 
                 Else
