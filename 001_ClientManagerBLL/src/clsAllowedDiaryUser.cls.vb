@@ -102,6 +102,7 @@ Public Class clsAllowedDiaryUser
       Dim success As Boolean = False
 
       m_Loading = True
+      Try
 
       mySQL.Append("SELECT RefNo, [OwnerCode],[AllowedCode],[AllowedName] ")
       mySQL.Append("FROM AllowedDiary ")
@@ -120,7 +121,9 @@ Public Class clsAllowedDiaryUser
          End If
       End If
 
-      m_Loading = False
+      Finally
+         m_Loading = False
+      End Try
 
       Return success
 
