@@ -111,6 +111,7 @@ Public Class clsAllowedUser
         Dim dRow As DataRow
 
         m_Loading = True
+        Try
         'Build the SQL to select the Allowed User
         sSql.Append("SELECT RefNo, [CODE],[AllowedUsers],[AllowedName] FROM AllowedUser WHERE RefNo = @RefNo")
         'Add the parameters
@@ -128,7 +129,9 @@ Public Class clsAllowedUser
             End If
         End If
 
-        m_Loading = False
+        Finally
+            m_Loading = False
+        End Try
         Return bOK
     End Function
 
