@@ -802,9 +802,11 @@ Public Class clsArchive
             ' *** eLog ***
             Dim oTblHeader As DataTable, oTblDetails As DataTable, ParamArray17(1) As DbParameter
             ' Errors and rejections go before their details, and details before headers.
-            ' Details are removed for every header of the client. The date test applies only
-            ' to the header delete.
-            oTblHeader = Dac.ExecDataReader("SELECT id FROM eLog_Header WHERE client_id = " & Me._lClientRefno.ToString, False)
+            ' Details are removed only for headers dated on or before dtFrom, the same
+            ' headers that the header delete removes.
+            ParamArray17(0) = clsClientM.Parameter("@CLIENTREF", Me._lClientRefno)
+            ParamArray17(1) = clsClientM.Parameter("@DELDATE", dtFrom)
+            oTblHeader = Dac.ExecuteDataTable("SELECT id FROM eLog_Header WHERE client_id = @CLIENTREF AND DateCreated <= @DELDATE", ParamArray17)
             If oTblHeader IsNot Nothing Then
                 If oTblHeader.Rows.Count > 0 Then
                     For Each objHeader As DataRow In oTblHeader.Rows

@@ -1,0 +1,28 @@
+Imports ClientManager_BLL
+Imports DAC_DAL
+
+''' <summary>
+''' Issue 55: the client jobs whose mends a run can show, on the run's database made from the schema (DataFolder).
+''' </summary>
+<Collection("Data folder")>
+Public Class ClientMendTests
+
+    Public Sub New(ByVal data As DataFolder)
+        ClsUser.SetDetails("ADMINISTRATOR")
+    End Sub
+
+    ' Deleting a client's history up to a date keeps the filing log's details of the filings made after it.
+    <Fact>
+    Public Sub DeletingHistoryKeepsTheLogDetailsOfLaterFilings()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5502, 'LOG55', 'Filer Ltd')")
+        Dac.ExecNonQuery("INSERT INTO eLog_Header (Id, Client_Id, DateCreated) VALUES ('H55-OLD', 5502, #2020-01-10#), ('H55-NEW', 5502, #2025-01-10#)")
+        Dac.ExecNonQuery("INSERT INTO eLog_Details (Id, Header_Id, [Status]) VALUES ('D55-OLD', 'H55-OLD', 'accept'), ('D55-NEW', 'H55-NEW', 'accept')")
+
+        Dim archive As New clsArchive With {.lClientRefno = 5502}
+        archive.DeleteClientDataFrom(New Date(2022, 12, 31), False)
+
+        Dim left As DataTable = Dac.ExecDataTable("SELECT D.Id FROM eLog_Details AS D INNER JOIN eLog_Header AS H ON D.Header_Id = H.Id WHERE H.Client_Id = 5502")
+        Assert.Equal({"D55-NEW"}, left.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Id"))))
+    End Sub
+
+End Class
