@@ -243,8 +243,8 @@ Public Class R64_8Submission
         Select Case Type
             Case Utility.R64_8Types.CT
                 msg = "CT 64-8 authorisation submitted"
-                ' SaveActivation finds the open task by the text "activate code", so every
-                ' deadline message here must keep that phrase.
+                ' SaveActivation finds the open task by its type's text "CT 64-8 activate code",
+                ' so every deadline message here must keep that form.
                 sDeadMsg = "CT 64-8 activate code"
 
             Case Utility.R64_8Types.SA
@@ -413,9 +413,10 @@ Public Class R64_8Submission
 
         'Complete Activate Deadline   
         For Each actDead As clsTaskEvent In fLstDeadlines
-            ' The match is case-sensitive and runs over every task loaded for the client, whatever
-            ' its tax type, so any task containing "activate code" is marked complete.
-            If actDead.Deadline.Contains("activate code") Then
+            ' The match is case-sensitive and only open tasks whose text carries this tax type's
+            ' "64-8 activate code" phrase are marked complete. The names follow SaveSubmission's
+            ' texts in the enum's order; Type.ToString would give an alias such as CorporationTax.
+            If actDead.Deadline.Contains({"CT", "PAYE", "CIS", "SA"}(Type) & " 64-8 activate code") AndAlso Not actDead.Complete Then
                 Dim lref As Integer = actDead.RefNo
                 actDead.ClientNo = lClientNo
                 actDead.Complete = True
@@ -536,11 +537,13 @@ Public Class R64_8Submission
 
             Try
                 Dac.ExecNonQueryParam(sSQL, params)
+                Return True
             Catch ex As Exception
                 Throw ex
             End Try
 
         End If
+        Return False
 
     End Function
 #End Region
@@ -590,7 +593,7 @@ Public Class clsDateKey
         For Each val As Integer In enumValArray
             Dim eVal As IDAndStringValue = New IDAndStringValue()
             eVal.ID = [Enum].Parse(enumType, val.ToString())
-            eVal.StringValue = GetEnumDescription(CType(eVal.ID, eDateKey))
+            eVal.StringValue = GetEnumDescription(DirectCast([Enum].Parse(enumType, val.ToString()), [Enum]))
 
             enumValList.Add(eVal)
         Next

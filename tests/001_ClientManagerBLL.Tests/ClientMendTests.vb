@@ -11,6 +11,28 @@ Public Class ClientMendTests
         ClsUser.SetDetails("ADMINISTRATOR")
     End Sub
 
+    ' A client with a CT and an SA 64-8 sent: activating the CT one completes the CT task to activate its code and
+    ' leaves the SA one open.
+    <Fact>
+    Public Sub ActivatingOne64_8CompletesOnlyItsOwnTask()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5501, 'R6455', 'Agent Ltd')")
+        For Each eType As Utility.R64_8Types In {Utility.R64_8Types.CT, Utility.R64_8Types.SA}
+            Dim sent As New R64_8Submission With {.Type = eType, .SubmittedDate = Now, .SubType = Utility.SubmissionType.Authorise}
+            Assert.True(sent.SaveSubmission(5501))
+        Next
+
+        Dim ct As New R64_8Submission
+        ct.CheckSubmissionStatus(5501, Utility.R64_8Types.CT)
+        ct.AuthorisationCode = "CODE55"
+        ct.ActivatedDate = Now
+        Assert.True(ct.SaveActivation(5501))
+
+        Dim tasks As DataTable = Dac.ExecDataTable("SELECT Deadline, Complete FROM Deadlines WHERE ClientNo = 5501 AND Deadline LIKE '%activate code'")
+        Dim complete = tasks.Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Deadline")), Function(r) CBool(r("Complete")))
+        Assert.True(complete("CT 64-8 activate code"))
+        Assert.False(complete("SA 64-8 activate code"))
+    End Sub
+
     ' Deleting a client's history up to a date keeps the filing log's details of the filings made after it.
     <Fact>
     Public Sub DeletingHistoryKeepsTheLogDetailsOfLaterFilings()
