@@ -227,7 +227,7 @@ Public Class clsChargeOutRate
          sql.Append("[Rate_Date], ")
          sqlParams.Append("@RDATE, ")
          ' Any date on or before this cutoff, including the unset Date default, is stored as NULL.
-         If m_RateDate <= CDate("30/12/1899") Then
+         If m_RateDate <= New Date(1899, 12, 30) Then
             params(2) = Parameter("@RDATE", DBNull.Value)
          Else
             params(2) = Parameter("@RDATE", m_RateDate)
@@ -278,7 +278,7 @@ Public Class clsChargeOutRate
          params(1) = Parameter("@AMM", m_Amount)
 
          sql.Append("[Rate_Date] = @RDATE, ")
-         If m_RateDate <= CDate("30/12/1899") Then
+         If m_RateDate <= New Date(1899, 12, 30) Then
             params(2) = Parameter("@RDATE", DBNull.Value)
          Else
             params(2) = Parameter("@RDATE", m_RateDate)
