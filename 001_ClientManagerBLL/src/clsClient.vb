@@ -1251,6 +1251,7 @@ Public Class clsClient
                 End If
             Next
         End While
+        rdr.Close()
 
 
     End Sub
@@ -1572,8 +1573,12 @@ Public Class clsClient
         End If
 
         If Not tblClient(0).IsASSIGNEDTONull Then
+            AssignedTo = tblClient(0).ASSIGNEDTO
             For Each oStaff In AssignedToItems.PopulatedList
-                fStaff = oStaff
+                If oStaff.Code = tblClient(0).ASSIGNEDTO Then
+                    fStaff = oStaff
+                    Exit For
+                End If
             Next
         End If
         If tblClient(0).IsSTATUSNull Then
@@ -1631,6 +1636,7 @@ Public Class clsClient
             While rdr.Read
                 fContactDetailsLoaded = IIf(IsDBNull(rdr("contactdetailsloaded")), False, rdr("contactdetailsloaded"))
             End While
+            rdr.Close()
 
         Catch ex As Exception
             MsgBox("Error reading Contact Detail Loaded field", MsgBoxStyle.Critical, "Database Error")
@@ -1766,128 +1772,128 @@ Public Class clsClient
             sbSQL.Append("UPDATE [CONTACT] SET ")
             ' Grows the array to 36 slots: twelve per address, in the same field order for each.
             ReDim Preserve oParams(35)
-            sbSQL.Append("1Address1 = ")
+            sbSQL.Append("[1Address1] = ")
             ' Index 0 to 11 is the business address, 12 to 23 billing and 24 to 35 the registered
             ' office.
             oParams(0) = Dac.Parameter("@1ADD1", BusinessAddress.Premise)
             sbSQL.Append("@1ADD1,")
-            sbSQL.Append("1Address2 = ")
+            sbSQL.Append("[1Address2] = ")
             oParams(1) = Dac.Parameter("@1ADD2", BusinessAddress.Street)
             sbSQL.Append("@1ADD2,")
-            sbSQL.Append("1Address3 = ")
+            sbSQL.Append("[1Address3] = ")
             oParams(2) = Dac.Parameter("@1ADD3", BusinessAddress.Town)
             sbSQL.Append("@1ADD3,")
-            sbSQL.Append("1Address4 = ")
+            sbSQL.Append("[1Address4] = ")
             oParams(3) = Dac.Parameter("@1ADD4", BusinessAddress.County)
             sbSQL.Append("@1ADD4,")
-            sbSQL.Append("1Postcode = ")
+            sbSQL.Append("[1Postcode] = ")
             oParams(4) = Dac.Parameter("@1POST", BusinessAddress.Postcode)
             sbSQL.Append("@1POST,")
-            sbSQL.Append("1Telephone = ")
+            sbSQL.Append("[1Telephone] = ")
             oParams(5) = Dac.Parameter("@1TEL", BusinessAddress.Telephone)
             sbSQL.Append("@1TEL,")
 
-            sbSQL.Append("1Fax = ")
+            sbSQL.Append("[1Fax] = ")
             oParams(6) = Dac.Parameter("@1FAX", BusinessAddress.Fax)
             sbSQL.Append("@1FAX,")
 
 
-            sbSQL.Append("1Email = ")
+            sbSQL.Append("[1Email] = ")
             oParams(7) = Dac.Parameter("@1EMAIL", BusinessAddress.Email)
             sbSQL.Append("@1EMAIL, ")
 
-            sbSQL.Append("1Salutation = ")
+            sbSQL.Append("[1Salutation] = ")
             oParams(8) = Dac.Parameter("@1SAL", BusinessAddress.Salutation)
             sbSQL.Append("@1SAL,")
-            sbSQL.Append("1Contact = ")
+            sbSQL.Append("[1Contact] = ")
             oParams(9) = Dac.Parameter("@1CON", BusinessAddress.Contact)
             sbSQL.Append("@1CON,")
-            sbSQL.Append("1Country = ")
+            sbSQL.Append("[1Country] = ")
             oParams(10) = Dac.Parameter("@1CTRY", BusinessAddress.Country)
             sbSQL.Append("@1CTRY,")
-            sbSQL.Append("1Mobile = ")
+            sbSQL.Append("[1Mobile] = ")
             oParams(11) = Dac.Parameter("@1MOB", BusinessAddress.Mobile)
             sbSQL.Append("@1MOB,")
-            sbSQL.Append("2Address1 = ")
+            sbSQL.Append("[2Address1] = ")
             oParams(12) = Dac.Parameter("@2ADD1", BillingAddress.Premise)
             sbSQL.Append("@2ADD1,")
-            sbSQL.Append("2Address2 = ")
+            sbSQL.Append("[2Address2] = ")
             oParams(13) = Dac.Parameter("@2ADD2", BillingAddress.Street)
             sbSQL.Append("@2ADD2,")
-            sbSQL.Append("2Address3 = ")
+            sbSQL.Append("[2Address3] = ")
             oParams(14) = Dac.Parameter("@2ADD3", BillingAddress.Town)
             sbSQL.Append("@2ADD3,")
-            sbSQL.Append("2Address4 = ")
+            sbSQL.Append("[2Address4] = ")
             oParams(15) = Dac.Parameter("@2ADD4", BillingAddress.County)
             sbSQL.Append("@2ADD4,")
-            sbSQL.Append("2Postcode = ")
+            sbSQL.Append("[2Postcode] = ")
             oParams(16) = Dac.Parameter("@2POST", BillingAddress.Postcode)
             sbSQL.Append("@2POST,")
-            sbSQL.Append("2Telephone = ")
+            sbSQL.Append("[2Telephone] = ")
             oParams(17) = Dac.Parameter("@2TEL", BillingAddress.Telephone)
             sbSQL.Append("@2TEL,")
 
-            sbSQL.Append("2Fax = ")
+            sbSQL.Append("[2Fax] = ")
             oParams(18) = Dac.Parameter("@2FAX", BillingAddress.Fax)
             sbSQL.Append("@2FAX,")
 
 
-            sbSQL.Append("2Email = ")
+            sbSQL.Append("[2Email] = ")
             oParams(19) = Dac.Parameter("@2EMAIL", BillingAddress.Email)
             sbSQL.Append("@2EMAIL, ")
 
-            sbSQL.Append("2Salutation = ")
+            sbSQL.Append("[2Salutation] = ")
             oParams(20) = Dac.Parameter("@2SAL", BillingAddress.Salutation)
             sbSQL.Append("@2SAL,")
-            sbSQL.Append("2Contact = ")
+            sbSQL.Append("[2Contact] = ")
             oParams(21) = Dac.Parameter("@2CON", BillingAddress.Contact)
             sbSQL.Append("@2CON,")
-            sbSQL.Append("2Country = ")
+            sbSQL.Append("[2Country] = ")
             oParams(22) = Dac.Parameter("@2CTRY", BillingAddress.Country)
             sbSQL.Append("@2CTRY,")
-            sbSQL.Append("2Mobile = ")
+            sbSQL.Append("[2Mobile] = ")
             oParams(23) = Dac.Parameter("@2MOB", BillingAddress.Mobile)
             sbSQL.Append("@2MOB,")
-            sbSQL.Append("3Address1 = ")
+            sbSQL.Append("[3Address1] = ")
             oParams(24) = Dac.Parameter("@3ADD1", RegisteredOfficeAddress.Premise)
             sbSQL.Append("@3ADD1,")
-            sbSQL.Append("3Address2 = ")
+            sbSQL.Append("[3Address2] = ")
             oParams(25) = Dac.Parameter("@3ADD2", RegisteredOfficeAddress.Street)
             sbSQL.Append("@3ADD2,")
-            sbSQL.Append("3Address3 = ")
+            sbSQL.Append("[3Address3] = ")
             oParams(26) = Dac.Parameter("@3ADD3", RegisteredOfficeAddress.Town)
             sbSQL.Append("@3ADD3,")
-            sbSQL.Append("3Address4 = ")
+            sbSQL.Append("[3Address4] = ")
             oParams(27) = Dac.Parameter("@3ADD4", RegisteredOfficeAddress.County)
             sbSQL.Append("@3ADD4,")
-            sbSQL.Append("3Postcode = ")
+            sbSQL.Append("[3Postcode] = ")
             oParams(28) = Dac.Parameter("@3POST", RegisteredOfficeAddress.Postcode)
             sbSQL.Append("@3POST,")
-            sbSQL.Append("3Telephone = ")
+            sbSQL.Append("[3Telephone] = ")
             oParams(29) = Dac.Parameter("@3TEL", RegisteredOfficeAddress.Telephone)
             sbSQL.Append("@3TEL,")
 
-            sbSQL.Append("3Fax = ")
+            sbSQL.Append("[3Fax] = ")
             oParams(30) = Dac.Parameter("@3FAX", RegisteredOfficeAddress.Fax)
             sbSQL.Append("@3FAX,")
 
 
-            sbSQL.Append("3Email = ")
+            sbSQL.Append("[3Email] = ")
             oParams(31) = Dac.Parameter("@3EMAIL", RegisteredOfficeAddress.Email)
             sbSQL.Append("@3EMAIL, ")
 
-            sbSQL.Append("3Salutation = ")
+            sbSQL.Append("[3Salutation] = ")
             oParams(32) = Dac.Parameter("@3SAL", RegisteredOfficeAddress.Salutation)
             sbSQL.Append("@3SAL,")
-            sbSQL.Append("3Contact = ")
+            sbSQL.Append("[3Contact] = ")
             oParams(33) = Dac.Parameter("@3CON", RegisteredOfficeAddress.Contact)
 
             sbSQL.Append("@3CON,")
-            sbSQL.Append("3Country = ")
+            sbSQL.Append("[3Country] = ")
             oParams(34) = Dac.Parameter("@3CTRY", RegisteredOfficeAddress.Country)
 
             sbSQL.Append("@3CTRY,")
-            sbSQL.Append("3Mobile = ")
+            sbSQL.Append("[3Mobile] = ")
             oParams(35) = Dac.Parameter("@3MOB", RegisteredOfficeAddress.Mobile)
             sbSQL.Append("@3MOB")
 
@@ -1971,7 +1977,7 @@ Public Class clsClient
     ''' False.
     ''' </summary>
     Public Overrides Function Equals(oClient As Object) As Boolean
-        If Me.Refno = oClient.Refno Then
+        If TypeOf oClient Is IClient AndAlso Me.Refno = CType(oClient, IClient).Refno Then
             Equals = True
         End If
 
