@@ -222,8 +222,8 @@ Public Class clsClientCode
 #Region "Save"
 
    ''' <summary>
-   ''' Only ever updates the row loaded for this type, keyed on RefNo. There is no insert path, so a
-   ''' type with no row is updated with RefNo 0.
+   ''' Only ever updates the row loaded for this type, keyed on RefNo. There is no insert path, so for a
+   ''' type with no row (RefNo 0) Save returns False and the changes stay Dirty.
    ''' </summary>
    Public Function Save() As Boolean
 
@@ -232,7 +232,9 @@ Public Class clsClientCode
       Dim params(8) As DbParameter
 
       Try
-         If m_Dirty = True Then
+         If m_Dirty = True And m_RefNo = 0 Then
+            success = False
+         ElseIf m_Dirty = True Then
 
             sqlUpdate.Append("UPDATE [Client Code] SET ")
 
