@@ -473,14 +473,16 @@ Public Class clsClientM
 
     ''' <summary>
     ''' Example: iYr = 2017 reads the "P11D 2017" setting, looks for psp11d2017.mdb and uses the
-    ''' literal for 2016 and 2017. Any year before 2016, including those before 2014, gets the first
-    ''' literal. Returns "" when the file does not exist.
+    ''' literal for 2016 and 2017. Years 2014 and 2015 get the first literal, and years before 2014
+    ''' use "''". Returns "" when the file does not exist.
     ''' </summary>
     Public Shared Function GetP11DHistoricalConnectionString(ByVal iYr As Integer) As String
         Dim sReturn As String = ""
         If System.IO.File.Exists(System.IO.Path.Combine(GetSetting("P11D " + iYr.ToString(), "Paths", "taxData"), "psp11d" + iYr.ToString() + ".mdb")) Then
             sReturn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + System.IO.Path.Combine(GetSetting("P11D " + iYr.ToString(), "Paths", "taxData"), "psp11d" + iYr.ToString() + ".mdb")
-            If iYr < 2016 Then
+            If iYr < 2014 Then
+                sReturn = sReturn + ";Jet OLEDB:Database Password=''"
+            ElseIf iYr < 2016 Then
                 sReturn = sReturn + ";Jet OLEDB:Database Password=DB_PASSWORD_2014"
             ElseIf iYr < 2018 Then
                 sReturn = sReturn + ";Jet OLEDB:Database Password=DB_PASSWORD_2016"
@@ -837,6 +839,7 @@ Public Class clsClientM
                     sqlConn.ConnectionString = GetConnectionString(enDB)
                 Else
                     ExecuteTable2 = Nothing
+                    If Not sqlConn.State = ConnectionState.Closed Then sqlConn.Close()
                     Throw
                 End If
             End Try
