@@ -82,7 +82,7 @@ Public Class clsCommunicationFactory
             oResults.Columns.Add("DateofComm", GetType(DateTime))
             For Each oRow As DataRow In oResults.Rows
                 Try
-                    If String.IsNullOrEmpty(CType(oRow("DatepfCommtemp"), String)) OrElse Not IsDate(oRow("DatepfCommtemp")) Then
+                    If oRow.IsNull("DatepfCommtemp") OrElse String.IsNullOrEmpty(CType(oRow("DatepfCommtemp"), String)) OrElse Not IsDate(oRow("DatepfCommtemp")) Then
                         oRow("DateofComm") = DBNull.Value
                     Else
                         oRow("DateofComm") = CType(oRow("DatepfCommtemp"), Date)
@@ -167,7 +167,7 @@ Public Class clsCommunicationFactory
             If oResults IsNot Nothing Then
                 oResults.Columns.Add("DateofComm", GetType(DateTime))
                 For Each oRow As DataRow In oResults.Rows
-                    If String.IsNullOrEmpty(CType(oRow("DatepfCommtemp"), String)) OrElse Not IsDate(oRow("DatepfCommtemp")) Then
+                    If oRow.IsNull("DatepfCommtemp") OrElse String.IsNullOrEmpty(CType(oRow("DatepfCommtemp"), String)) OrElse Not IsDate(oRow("DatepfCommtemp")) Then
                         oRow("DateofComm") = DBNull.Value
                     Else
                         oRow("DateofComm") = CType(oRow("DatepfCommtemp"), Date)

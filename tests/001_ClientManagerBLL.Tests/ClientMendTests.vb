@@ -47,4 +47,17 @@ Public Class ClientMendTests
         Assert.Equal({"D55-NEW"}, left.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Id"))))
     End Sub
 
+    ' A communication with no date still shows in the client's list and in the staff member's, with no error.
+    <Fact>
+    Public Sub CommunicationWithNoDateIsListed()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5503, 'COM55', 'Letters Ltd')")
+        Dac.ExecNonQuery("INSERT INTO COMMUNICATIONS (ClientNo, [STAFF], DATEOFCOMM, SUBJECT, [STATUS]) VALUES (5503, 'ADMINISTRATOR', #2025-03-04#, 'Dated letter', 'Open'), (5503, 'ADMINISTRATOR', Null, 'Undated letter', 'Open')")
+
+        Dim bErrored As Boolean
+        Assert.Equal(2, clsCommunicationFactory.GetCommunicationsForDisplay(5503, bErrored).Rows.Count)
+        Assert.False(bErrored)
+        Dim mine As DataTable = clsCommunicationFactory.GetCommunicationsForUser("ADMINISTRATOR", "C.CLIENTNo = 5503", 10, 0, 0)
+        Assert.Equal({"Dated letter", "Undated letter"}, mine.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SUBJECT"))))
+    End Sub
+
 End Class
