@@ -15,7 +15,7 @@ Public Class clsConditionManager
     ''' m_FullSet below must therefore keep no initialiser, or it would overwrite the table Setup
     ''' has just loaded.
     ''' </summary>
-    Private Shared m_SetUp As Boolean = Setup(True)
+    Private Shared m_SetUp As Boolean = TrySetup()
     Private Shared m_FullSet As DataTable
     Private Shared m_FilteredSet As DataTable = Nothing
     Private Shared m_AllRegisters As DataTable
@@ -43,6 +43,14 @@ Public Class clsConditionManager
 #End Region
 
 #Region "PSC and Statement statuses - setup and translation to string constants"
+
+    Private Shared Function TrySetup() As Boolean
+        Try
+            Return Setup(True)
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     Private Shared Function Setup(Optional ByVal pUsesZeroLine As Boolean = True) As Boolean
 
@@ -414,7 +422,7 @@ Public Class clsConditionManager
                 If gTbl IsNot Nothing AndAlso gTbl.Rows.Count > 0 Then
                     gRow = gTbl(0)
                     If gRow IsNot Nothing Then
-                        gRtnVal = gRow("ShortStatement")
+                        gRtnVal = NzString(gRow("ShortStatement"), "")
                     End If
                 End If
 
@@ -452,7 +460,7 @@ Public Class clsConditionManager
                 If gTbl IsNot Nothing AndAlso gTbl.Rows.Count > 0 Then
                     gRow = gTbl(0)
                     If gRow IsNot Nothing Then
-                        gRtnVal = gRow("Statement")
+                        gRtnVal = NzString(gRow("Statement"), "")
                     End If
                 End If
 
@@ -537,9 +545,9 @@ Public Class clsConditionManager
     Public Shared Function GetOfficersCurrentDateFrom(ByVal pCVOfficerRefNo As Long) As Date
 
         Dim gRtnVal As Date = Nothing
-        ' The active row with the highest RefNo is taken as the current one. No row, a null
-        ' DateFrom and any error all give Date.MinValue, because Nothing for a Date is
-        ' Date.MinValue. Errors are not rethrown.
+        ' The active row with the highest RefNo is taken as the current one. No row and a null
+        ' DateFrom both give Date.MinValue, because Nothing for a Date is
+        ' Date.MinValue. Errors are rethrown.
         Const sql As String = "SELECT [DateFrom] FROM [PSC_QuantificationStatementLog] WHERE RefNo IN (SELECT MAX([RefNo]) AS R FROM [PSC_QuantificationStatementLog] WHERE [Active] <> 0 AND CVOfficerRefNo = @OREF)"
         Dim gParam(0) As System.Data.Common.DbParameter
         Dim gRow As System.Data.DataRow
@@ -555,6 +563,7 @@ Public Class clsConditionManager
 
         Catch ex As Exception
             gRtnVal = Nothing
+            Throw
 
         End Try
 
@@ -980,6 +989,7 @@ Public Class clsConditionManager
                 " UNION ALL" &
                 " SELECT distinct CV.CompanyID AS CompanyRefNo,CV.PSCStatus FROM CVOFFICERS as cv WHERE CV.OfficerTypeID=9" &
                 " and not isdate(DateResigned)")
+            gRtnVal = True
 
         Catch ex As Exception
             m_AllRegisters = Nothing
@@ -1446,8 +1456,8 @@ Public Class clsConditionManager
     '-------------------------------------------------------------------------------
     Public Shared Function SetAllToSubmitted(ByVal CompanyRefNo As Long) As Boolean
         ' Each step commits on its own. A later step that throws leaves the earlier updates
-        ' applied. SetAllPSCConditionsToSubmitted returns False for a company with no type 9
-        ' officers. This method then returns False even though the first two steps ran.
+        ' applied. SetAllPSCConditionsToSubmitted also returns True for a company with no type 9
+        ' officers.
         SetAllToSubmitted = False
         SetAllToSubmitted = SetCurrentCompanyStatementToSubmitted(CompanyRefNo)
 
@@ -1554,9 +1564,9 @@ Public Class clsConditionManager
                     ExecNonQuery("UPDATE [PSC_QuantificationStatementLog] SET [DateSubmitted] = '" & Format(Date.Today, "yyyy-MM-dd") & "' " &
                                  "WHERE [CVOfficerRefNo] = " & gRow("CVOfficerID") & " AND [Active] <> 0 AND [DateSubmitted] Is Null")
                 Next
-                ' Stays False when the company has no type 9 officers, even though nothing failed.
-                SetAllPSCConditionsToSubmitted = True
             End If
+            ' Also True when the company has no type 9 officers, as nothing failed.
+            SetAllPSCConditionsToSubmitted = True
 
         Catch ex As Exception
             SetAllPSCConditionsToSubmitted = False
