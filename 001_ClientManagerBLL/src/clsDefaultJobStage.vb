@@ -227,7 +227,7 @@ Public Class clsDefaultJobStage
         Dim Par(0) As System.Data.Common.DbParameter
         m_Loading = True
         Par(0) = DAC_DAL.Dac.Parameter("@Refno", CObj(pRefNo))
-        sTmpSql = "SELECT * FROM DefaultPatterns WHERE [RefNo] = @RefNo"
+        sTmpSql = "SELECT * FROM DefaultDeadline WHERE [RefNo] = @RefNo"
         If getData(sTmpSql, Par) Then
             m_Dirty = False
             ReturnValue = True
