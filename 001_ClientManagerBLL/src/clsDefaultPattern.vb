@@ -12,7 +12,7 @@ Public Class clsDefaultPattern
     Private m_DefaultCode As String
     Private m_WeekDay As Long
     Private m_HrsPerDay As String
-    Private m_Rate As Long
+    Private m_Rate As Single
     Private m_Enabled As Boolean
     Private m_Unit As String
     Private m_Time As Long
