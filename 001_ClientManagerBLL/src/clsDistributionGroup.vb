@@ -162,13 +162,16 @@ Public Class clsDistributionGroup
         Dim SQL As New StringBuilder
 
         m_Loading = True
-        ' RefNo is numeric, so it is placed in the query text without quotes.
-        SQL.AppendFormat("SELECT RefNo,GroupName, sub_group_refno FROM TemplateLetter WHERE Refno = {0}", pRefNo)
-        If getData(SQL.ToString) Then
-            m_Dirty = False
-            Success = True
-        End If
-        m_Loading = False
+        Try
+            ' RefNo is numeric, so it is placed in the query text without quotes.
+            SQL.AppendFormat("SELECT RefNo,GroupName, sub_group_refno FROM TemplateLetter WHERE Refno = {0}", pRefNo)
+            If getData(SQL.ToString) Then
+                m_Dirty = False
+                Success = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
         Return Success
     End Function
     Public Function Load(ByVal pGroupName As String) As Boolean
@@ -181,14 +184,17 @@ Public Class clsDistributionGroup
         Dim SQL As New StringBuilder
 
         m_Loading = True
-        ' Each apostrophe in the name is doubled so it stays inside the literal. For example,
-        ' Staff's list becomes 'Staff''s list'.
-        SQL.AppendFormat("SELECT RefNo,GroupName, sub_group_refno FROM TemplateLetter WHERE GroupName = '{0}'", Replace(pGroupName, "'", "''"))
-        If getData(SQL.ToString) Then
-            m_Dirty = False
-            Success = True
-        End If
-        m_Loading = False
+        Try
+            ' Each apostrophe in the name is doubled so it stays inside the literal. For example,
+            ' Staff's list becomes 'Staff''s list'.
+            SQL.AppendFormat("SELECT RefNo,GroupName, sub_group_refno FROM TemplateLetter WHERE GroupName = '{0}'", Replace(pGroupName, "'", "''"))
+            If getData(SQL.ToString) Then
+                m_Dirty = False
+                Success = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
         Return Success
     End Function
     Private Function getData(ByVal pSQL As String) As Boolean
