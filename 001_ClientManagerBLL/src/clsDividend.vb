@@ -151,8 +151,7 @@ Public Class ClsDividend
             oQuery.Append("SELECT * FROM CoShareCapital WHERE ref_no = " & ldivtype)
             Dim sQuery As String = oQuery.ToString
             Try
-                Dim datareader As OleDb.OleDbDataReader
-                datareader = Dac.ExecReader(sQuery)
+                Using datareader As OleDb.OleDbDataReader = Dac.ExecReader(sQuery)
                 ' With no matching row ShareCapital keeps its earlier value, or Nothing if never
                 ' set. With several rows the last one read wins.
                 While datareader.Read
@@ -168,6 +167,7 @@ Public Class ClsDividend
                     Me._ShareCapital.Voting = datareader("votingrights")
 
                 End While
+                End Using
 
 
             Catch ex As Exception
@@ -180,7 +180,7 @@ Public Class ClsDividend
             Dim oQuery As New StringBuilder
             ' Each call replaces the whole list, so allocations are never added twice on reload.
             Me._lstMemberAllocations = New List(Of ClsMemberAllocation)()
-            Dim data As IDataReader = Dac.ExecReader("SELECT * FROM MemberAllocation WHERE dividendid = " & Me.Refno.ToString())
+            Using data As IDataReader = Dac.ExecReader("SELECT * FROM MemberAllocation WHERE dividendid = " & Me.Refno.ToString())
             While data.Read
                 Dim memberAllocation As New ClsMemberAllocation()
                 ' A null amount, tax credit, rate or share count becomes zero, so later totals
@@ -213,6 +213,7 @@ Public Class ClsDividend
                 End If
                 Me._lstMemberAllocations.Add(memberAllocation)
             End While
+            End Using
         End Sub
         'rate per share of the dividend, taken from the first member allocation
         Public Function getDividendRatePerShare() As Double
