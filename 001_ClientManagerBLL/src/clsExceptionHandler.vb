@@ -45,27 +45,27 @@ Public Class clsExceptionHandler
 
             With sMsg
                 .AppendLine("<<Operating System>>")
-                ' Quotes are doubled because the text ends up inside a single-quoted SQL literal.
-                .AppendFormat(">OS : {0}", My.Computer.Info.OSFullName.Replace("'", "''"))
+                ' Quotes are doubled once, when the whole text goes into a single-quoted SQL literal below.
+                .AppendFormat(">OS : {0}", My.Computer.Info.OSFullName)
                 .AppendLine()
-                .AppendFormat(">Platform : {0}", My.Computer.Info.OSPlatform.Replace("'", "''"))
+                .AppendFormat(">Platform : {0}", My.Computer.Info.OSPlatform)
                 .AppendLine()
-                .AppendFormat(">Version : {0}", My.Computer.Info.OSVersion.Replace("'", "''"))
+                .AppendFormat(">Version : {0}", My.Computer.Info.OSVersion)
                 .AppendLine()
 
                 .AppendLine("<<Computer>>")
-                .AppendFormat(">Name : {0}", My.Computer.Name.Replace("'", "''"))
+                .AppendFormat(">Name : {0}", My.Computer.Name)
                 .AppendLine()
 
-                .AppendFormat(">User : {0}", My.User.Name.Replace("'", "''"))
+                .AppendFormat(">User : {0}", My.User.Name)
                 .AppendLine()
 
                 .AppendLine("<<Product>>")
-                .AppendFormat(">Name : {0}", My.Application.Info.Title.Replace("'", "''"))
+                .AppendFormat(">Name : {0}", My.Application.Info.Title)
                 .AppendLine()
-                ' The part order here (Major, MajorRevision, Minor, MinorRevision) is repeated for
+                ' The part order here (Major, Minor, Build, Revision) is repeated for
                 ' the Version column below. Keep both in step so log rows and details agree.
-                .AppendFormat(">Version : {0}.{1}.{2}.{3}", My.Application.Info.Version.Major.ToString(), My.Application.Info.Version.MajorRevision.ToString(), My.Application.Info.Version.Minor.ToString(), My.Application.Info.Version.MinorRevision.ToString())
+                .AppendFormat(">Version : {0}.{1}.{2}.{3}", My.Application.Info.Version.Major.ToString(), My.Application.Info.Version.Minor.ToString(), My.Application.Info.Version.Build.ToString(), My.Application.Info.Version.Revision.ToString())
                 .AppendLine()
 
                 .AppendFormat(">Subroutine : {0}", pProcedureName)
@@ -84,7 +84,7 @@ Public Class clsExceptionHandler
                 .Append(Format(Date.Now(), "yyyy-MM-dd HH:mm:ss"))
                 .Append("', '")
                 .Append("PM','")
-                .AppendFormat("{0}.{1}.{2}.{3}", My.Application.Info.Version.Major.ToString(), My.Application.Info.Version.MajorRevision.ToString(), My.Application.Info.Version.Minor.ToString(), My.Application.Info.Version.MinorRevision.ToString())
+                .AppendFormat("{0}.{1}.{2}.{3}", My.Application.Info.Version.Major.ToString(), My.Application.Info.Version.Minor.ToString(), My.Application.Info.Version.Build.ToString(), My.Application.Info.Version.Revision.ToString())
                 .Append("', '")
                 ' Truncation happens before quotes are doubled. Each doubled quote is read back as
                 ' one character, so the stored Bug text is at most 100 characters.
@@ -114,6 +114,8 @@ Public Class clsExceptionHandler
 
         Finally
 
+            cLogCommand.Dispose()
+            cLogConnection.Dispose()
             cLogConnection = Nothing
             cLogCommand = Nothing
 
