@@ -243,11 +243,10 @@ Public Class clsExporter
                     'write this off
                     i = i + 1
 
-                    If (i = alUsers.Count - 1) Then
-                        ioWriter.Write(sNextLine)
-                    Else
-                        ioWriter.WriteLine(sNextLine)
+                    If (i > 1) Then
+                        ioWriter.WriteLine()
                     End If
+                    ioWriter.Write(sNextLine)
                 End If
 
             Next
@@ -255,6 +254,7 @@ Public Class clsExporter
             ioWriter.Close()
 
         Catch ex As Exception
+            ioWriter.Close()
             Throw ex
 
         End Try
@@ -278,8 +278,9 @@ Public Class clsExporter
         'need to represent the reporter_id as the engagement partner and id 
 
         m_bFileSaved = False
+        Dim ioWriter As System.IO.StreamWriter = Nothing
         Try
-            Dim ioWriter As New System.IO.StreamWriter(sPath)
+            ioWriter = New System.IO.StreamWriter(sPath)
             Dim i As Integer
             Dim sHeading As String = "Name, Ref, Type, AddCareOf, Add1, Add2, Add3, Town, County, Postcode, Country, Reg No, ContAddCareOf, ContAdd1, ContAdd2, ContAdd3, ContAddTown, ContAddCounty, ContAddPostcode, ContAddCountry, Tel1, Fax, Email, EngagementPrincipal, Engagementmanager, OfficeName, 3rdPartyUniqueRef, Notes"
 
@@ -555,7 +556,7 @@ Public Class clsExporter
                             sCountryDesc = "England"
                         Case "England"
                             sCountryDesc = "England"
-                        Case "GB-SCO"
+                        Case "GB-SCO", "GB-SCT"
                             sCountryDesc = "Scotland"
                         Case "Scotland"
                             sCountryDesc = "Scotland"
@@ -642,6 +643,9 @@ Public Class clsExporter
             m_bFileSaved = True
 
         Catch ex As Exception
+            If ioWriter IsNot Nothing Then
+                ioWriter.Close()
+            End If
             Throw ex
 
         End Try
@@ -662,10 +666,11 @@ Public Class clsExporter
         ' The message is cleared here, so any warnings left by an earlier SavePersonnel call must
         ' be read before this method runs.
         ErrorMessageString = ""
+        Dim ioWriter As System.IO.StreamWriter = Nothing
         Try
 
 
-            Dim ioWriter As New System.IO.StreamWriter(sPath)
+            ioWriter = New System.IO.StreamWriter(sPath)
             Dim i As Integer
             Dim sHeading As String = "Surname, Forenames, FiledAs, Title, Hons, Nationality, DOB, Add1, Add2, Add3, AddTown, AddCounty, AddPostcode, AddCountry, NI No, Ref, TelNo, Mobile, Email, (leave blank), ClientName, Relationship, Start, End, IndividualEngagementPrincipal, IndividualEngagementManager, BillingOfficeName, IndividualIdentifier, 3rdPartyUniqueRef, Notes"
 
@@ -723,8 +728,6 @@ Public Class clsExporter
                         Else
                             oBuilder.Append("""" & sFiledAsName & """,") '[FiledAs]
                         End If
-
-                        oBuilder.Append("""" & sSurname & " " & sForename & """,") '[Surname]
 
                     Else
                         ' Without a surname the person is written under name, which fills both
@@ -849,7 +852,7 @@ Public Class clsExporter
                             sCountryDesc = "England"
                         Case "England"
                             sCountryDesc = "England"
-                        Case "GB-SCO"
+                        Case "GB-SCO", "GB-SCT"
                             sCountryDesc = "Scotland"
                         Case "Scotland"
                             sCountryDesc = "Scotland"
@@ -982,6 +985,9 @@ Public Class clsExporter
             m_bFileSaved = True
 
         Catch ex As Exception
+            If ioWriter IsNot Nothing Then
+                ioWriter.Close()
+            End If
             Throw ex
 
         End Try
