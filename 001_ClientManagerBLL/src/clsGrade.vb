@@ -100,7 +100,7 @@ Public Class clsGrade
         Set(ByVal value As Date?)
             ' While no rate date is set, any assignment marks the grade dirty, even Nothing.
             If m_RateDate IsNot Nothing Then
-                If m_RateDate <> value Then
+                If Not Nullable.Equals(m_RateDate, value) Then
                     m_RateDate = value
                     If Not m_Loading Then m_Dirty = True
                 End If
@@ -340,7 +340,7 @@ Public Class clsGrade
             StrValues.Append("@APPDATE, ")
             ' An unset Applied_Date (Date.MinValue) falls on or before this cut-off and is stored
             ' as null.
-            If Me.m_AppliedDate <= CDate("30/12/1899") Then
+            If Me.m_AppliedDate <= New Date(1899, 12, 30) Then
                 params(2) = Dac.Parameter("@APPDATE", DBNull.Value)
             Else
                 params(2) = Dac.Parameter("@APPDATE", m_AppliedDate)
@@ -406,7 +406,7 @@ Public Class clsGrade
             End If
 
             StrUpdate.Append("[Applied_Date] = @APPDATE, ")
-            If Me.m_AppliedDate <= CDate("30/12/1899") Then
+            If Me.m_AppliedDate <= New Date(1899, 12, 30) Then
                 Params(2) = Dac.Parameter("@APPDATE", DBNull.Value)
             Else
                 Params(2) = Dac.Parameter("@APPDATE", m_AppliedDate)
@@ -463,7 +463,7 @@ Public Class clsGrade
             End If
 
             StrUpdate.Append("[Applied_Date] = @APPDATE, ")
-            If Me.m_AppliedDate <= CDate("30/12/1899") Then
+            If Me.m_AppliedDate <= New Date(1899, 12, 30) Then
                 Params(1) = Dac.Parameter("@APPDATE", DBNull.Value)
             Else
                 Params(1) = Dac.Parameter("@APPDATE", m_AppliedDate)
@@ -583,7 +583,7 @@ Public Class clsGrade
         Dim Dtcols(0) As DataColumn
 
         ' CDate needs m_RateDate to hold a value.
-        m_RatesInUseTable = clsOptionsManager.RatesInUseTable(m_GradeID, CDate(m_RateDate))
+        m_RatesInUseTable = If(m_RateDate Is Nothing, Nothing, clsOptionsManager.RatesInUseTable(m_GradeID, CDate(m_RateDate)))
 
         If m_RatesInUseTable IsNot Nothing Then
             Dtcols(0) = m_RatesInUseTable.Columns("rate_name")
