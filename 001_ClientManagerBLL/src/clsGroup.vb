@@ -184,6 +184,7 @@ Public Class clsGroup
         Dim sb As New StringBuilder
         ' While m_Loading is set, the Name and Priority setters do not mark the group dirty.
         m_Loading = True
+        Try
         sb.AppendFormat("SELECT [RefNo], [Name], [Priority] FROM Sys_Groups WHERE RefNo = {0}", pRefNo)
         aDaTable = DAC_DAL.Dac.ExecDataReader(sb.ToString, False)
 
@@ -195,7 +196,9 @@ Public Class clsGroup
                 bOK = True
             End If
         End If
-        m_Loading = False
+        Finally
+            m_Loading = False
+        End Try
         Return bOK
     End Function
     ''' <summary>
