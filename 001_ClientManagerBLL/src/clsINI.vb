@@ -12,7 +12,7 @@ Public Class clsINI
     Private Declare Auto Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileString" _
         (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Declare Auto Function GetPrivateProfileSection Lib "kernel32" Alias "GetPrivateProfileSection" _
-        (ByVal lpAppName As String, ByVal lpReturnedString As Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+        (ByVal lpAppName As String, <Out()> ByVal lpReturnedString As Char(), ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Auto Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileString" _
         (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 
@@ -65,9 +65,14 @@ Public Class clsINI
     Public Shared Function ReadSection(ByVal filename As String, ByVal Section As String) As String
         Dim sb As New System.Text.StringBuilder(128)
         Try
-            If GetPrivateProfileSection(Section, sb, sb.Capacity, filename) = 0 Then
-                sb.Clear()
-            End If
+            Dim buf(sb.Capacity - 1) As Char
+            Dim n As Integer = GetPrivateProfileSection(Section, buf, buf.Length, filename)
+            Do While n = buf.Length - 2
+                buf = New Char(buf.Length * 2 - 1) {}
+                n = GetPrivateProfileSection(Section, buf, buf.Length, filename)
+            Loop
+            sb.Clear()
+            sb.Append(buf, 0, n)
         Catch ex As Exception
             sb.Clear()
             Throw
