@@ -219,13 +219,16 @@ Public Class clsInvoicePreference
 
         Dim lSQL As String = String.Empty
         m_Loading = True
-        ' SELECT * is used, so the table must supply every column that RowToClass reads.
-        lSQL = String.Format("SELECT * FROM InvoicePreferences WHERE [InvoicePreferencesID] = {0}", pRefNo)
-        If getData(lSQL) Then
-            m_Dirty = False
-            bOK = True
-        End If
-        m_Loading = False
+        Try
+            ' SELECT * is used, so the table must supply every column that RowToClass reads.
+            lSQL = String.Format("SELECT * FROM InvoicePreferences WHERE [InvoicePreferencesID] = {0}", pRefNo)
+            If getData(lSQL) Then
+                m_Dirty = False
+                bOK = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
         Return bOK
     End Function
 
