@@ -418,6 +418,7 @@ Public Class clsJobStage
             End If
         Catch ex As Exception
             Load = False
+            m_Loading = False
             Throw
 
         End Try
@@ -453,10 +454,10 @@ Public Class clsJobStage
         Dim lParams(24) As System.Data.Common.DbParameter
 
         Try
-            ' This tests the field m_Dirty, not the Dirty property. A change made only to the
-            ' GUIDs is written only if something has read Dirty first. Otherwise the method
-            ' returns True without touching the database.
-            If m_Dirty Then
+            ' This tests the Dirty property, so a change made only to the GUIDs is also
+            ' written. When nothing has changed the method returns True without touching the
+            ' database.
+            If Dirty Then
                 sFields.Append("INSERT INTO [JobStages] (")
                 sValues.Append(" VALUES(")
 
@@ -685,9 +686,8 @@ Public Class clsJobStage
         Dim lParams(25) As System.Data.Common.DbParameter
 
         Try
-            ' As in the insert, this tests m_Dirty, so GUID-only changes count only after Dirty
-            ' has been read.
-            If m_Dirty Then
+            ' As in the insert, this tests the Dirty property, so GUID-only changes count.
+            If Dirty Then
                 sFields.Append("UPDATE [JobStages] SET ")
                 sFields.Append("[ClientNo] = @CN, ")
                 lParams(0) = Dac.Parameter("@CN", m_ClientNo)
@@ -1074,9 +1074,8 @@ Public Class clsJobStage
                 'the copy job stage is then a Template job stage 
 
                 m_ID = ""
-                ' A stage built from a default is left clean. Save on it (RefNo 0) returns True
-                ' without inserting until a property change marks it dirty.
-                m_Dirty = False
+                ' A stage built from a default is marked dirty, so Save on it (RefNo 0) inserts it.
+                m_Dirty = True
                 Return True
             Else
                 Throw New FormatException("Job or Default Job Stage is Nothing!")
