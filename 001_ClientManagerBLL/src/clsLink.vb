@@ -118,7 +118,7 @@ Public Class clsLink
         Get
             ' The getter trims but the stored value is kept as assigned, and UpdateData writes
             ' that stored value.
-            Return m_Description.Trim()
+            Return If(m_Description, String.Empty).Trim()
         End Get
         Set(ByVal value As String)
             If (m_Description <> value) Then
@@ -132,7 +132,7 @@ Public Class clsLink
 
     Public Property Note() As String
         Get
-            Return m_Note.Trim()
+            Return If(m_Note, String.Empty).Trim()
         End Get
         Set(ByVal value As String)
             If (m_Note <> value) Then
