@@ -120,6 +120,7 @@ Public Class clsLookup
 
         'Set Loading Status
         m_Loading = True
+        Try
 
         'Build SQL Command
         SQL.Append("SELECT " & _
@@ -144,8 +145,10 @@ Public Class clsLookup
             End If
         End If
 
-        'Reset Loading
-        m_Loading = False
+        Finally
+            'Reset Loading
+            m_Loading = False
+        End Try
 
         Return blnReturnValue
 
