@@ -22,9 +22,9 @@ Partial Public Class clsMailMerge
         For Each oShareClass As ClsShareList.ShareClass In dicShareCapAlloc.Keys
 
             Dim lstShares As List(Of ClsShareAllocated.ShareAllotted) = dicShareCapAlloc.Item(oShareClass)
-            iOverallShareIndex = iOverallShareIndex + lstShares.Count
+            iOverallShareIndex = j + lstShares.Count
 
-            If iOverallShareIndex = 1 Then
+            If iOverallShareIndex >= 1 Then
                 iOverallShareIndex = iOverallShareIndex - 1
             Else
                 iOverallShareIndex = iOverallShareIndex + lstShares.Count
@@ -145,7 +145,7 @@ Partial Public Class clsMailMerge
             ' keys are used.
             Dim lstShares As List(Of ClsShareAllocated.ShareAllotted) = oShareClass.getShareAllocation
 
-            iArrayIndex = lstShares.Count - 1
+            iArrayIndex = j + lstShares.Count - 1
 
             oDoc.SetNewArrayIndex("ShareAllotmentDates", iArrayIndex)
             oDoc.SetNewArrayIndex("ShareAllotmentNumberOfShares", iArrayIndex)
@@ -212,6 +212,7 @@ Partial Public Class clsMailMerge
                 oDoc.SetNewBookmarkIndex(iArrayIndex)
                 oDoc.SetNewBookmarkValueIndex(iArrayIndex)
                 oDoc.SetBookMark("allottedShareDesc", oShareClass.sClass.ToString, iArrayIndex)
+                iArrayIndex = iArrayIndex + 1
 
                 oDoc.SetArray("ShareAllotmentDates", lstShares(i).DateAllocated, j)
                 oDoc.SetArray("ShareAllotmentShareholderNames", lstShares(i).MemberName, j)
@@ -442,11 +443,11 @@ Partial Public Class clsMailMerge
         ' date. With the seal it says it was given under the common seal on that date.
         If oShareCert.CommonSealofCompany = False Then
 
-            oDoc.SetBookMark("shareCertificateCommonSeal", "Executed by said company on " & String.Format(oShareCert.CertificateDate, "dd/MM/yyyy"),
+            oDoc.SetBookMark("shareCertificateCommonSeal", "Executed by said company on " & String.Format("{0:dd/MM/yyyy}", oShareCert.CertificateDate),
                             iArrayIndex)
         Else
 
-            oDoc.SetBookMark("shareCertificateCommonSeal", "Given under the common seal of the said company on " & String.Format(oShareCert.CertificateDate, "dd/MM/yyyy"), iArrayIndex)
+            oDoc.SetBookMark("shareCertificateCommonSeal", "Given under the common seal of the said company on " & String.Format("{0:dd/MM/yyyy}", oShareCert.CertificateDate), iArrayIndex)
 
         End If
 
