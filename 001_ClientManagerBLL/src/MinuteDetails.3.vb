@@ -125,7 +125,7 @@ Partial Public Class MinuteDetails
 
         ' Paragraphs collected by removeUnNeededParagraphs are detached in this separate pass.
         For Each paragraph In lstParagraphsRemoved
-            body.RemoveChild(paragraph)
+            paragraph.Remove()
         Next
         wordDoc.MainDocumentPart.Document.Save()
         ' Repeated blocks are added before merge fields are replaced, so each copied block gets

@@ -274,6 +274,8 @@ Partial Public Class clsMailMerge
 
             For i As Integer = 0 To lstSharesAllotted.Count - 1
 
+                Dim iIdx As Integer = iTot - lstSharesAllotted.Count + i
+
                 iBkMkCnt += 1 : oDoc.SetNewBookmarkIndex(iBkMkCnt) : oDoc.SetNewBookmarkValueIndex(iBkMkCnt)
                 oDoc.SetBookMark("dateTransferred", lstSharesAllotted(i).DateAllocated, iBkMkCnt)
 
@@ -307,17 +309,17 @@ Partial Public Class clsMailMerge
                 iBkMkCnt += 1 : oDoc.SetNewBookmarkIndex(iBkMkCnt) : oDoc.SetNewBookmarkValueIndex(iBkMkCnt)
                 oDoc.SetBookMark("shareDescTransferred", CStr(oClass.sClass), iBkMkCnt)
 
-                oDoc.SetArray("ShareTransferDates", CStr(lstSharesAllotted(i).DateAllocated), i)
-                oDoc.SetArray("ShareTypesTransferred", CStr(oClass.ShareType), i)
-                oDoc.SetArray("NominalShareValueTransferred", CStr(oClass.NominalValue), i)
-                oDoc.SetArray("NumberOfSharesTransferred", CStr(lstSharesAllotted(i).NumberofShares), i)
-                oDoc.SetArray("AmountsPerShareTransferred", CStr(oClass.NominalValue), i)
-                oDoc.SetArray("CurrenciesTransferred", CStr(oClass.sCurrency), i)
-                oDoc.SetArray("TotalPayableTransferred", CStr(lstSharesAllotted(i).TotalPayable), i)
-                oDoc.SetArray("TotalPaidTransferred", CStr(lstSharesAllotted(i).TotalPaid), i)
-                oDoc.SetArray("TransferredFrom", lstSharesAllotted(i).MemberName, i)
-                oDoc.SetArray("TransferredTo", lstSharesAllotted(i).ToMemberName, i)
-                oDoc.SetArray("ShareDescsTransferred", CStr(oClass.sClass), i)
+                oDoc.SetArray("ShareTransferDates", CStr(lstSharesAllotted(i).DateAllocated), iIdx)
+                oDoc.SetArray("ShareTypesTransferred", CStr(oClass.ShareType), iIdx)
+                oDoc.SetArray("NominalShareValuesTransferred", CStr(oClass.NominalValue), iIdx)
+                oDoc.SetArray("NumberOfSharesTransferred", CStr(lstSharesAllotted(i).NumberofShares), iIdx)
+                oDoc.SetArray("AmountsPerShareTransferred", CStr(oClass.NominalValue), iIdx)
+                oDoc.SetArray("CurrenciesTransferred", CStr(oClass.sCurrency), iIdx)
+                oDoc.SetArray("TotalPayableTransferred", CStr(lstSharesAllotted(i).TotalPayable), iIdx)
+                oDoc.SetArray("TotalPaidTransferred", CStr(lstSharesAllotted(i).TotalPaid), iIdx)
+                oDoc.SetArray("TransferredFrom", lstSharesAllotted(i).MemberName, iIdx)
+                oDoc.SetArray("TransferredTo", lstSharesAllotted(i).ToMemberName, iIdx)
+                oDoc.SetArray("ShareDescsTransferred", CStr(oClass.sClass), iIdx)
 
             Next
 
@@ -368,15 +370,16 @@ Partial Public Class clsMailMerge
                     sDocumentName = Utility.SetFilePath(sDocumentPath, "\" & sFileName & "_" & sDateTime & ".docx")
                 End If
 
-                ' Copy errors are shown in a message box and are not rethrown.
+                ' Copy errors are shown in a message box and then rethrown.
                 File.Copy(sTemplateFile, sDocumentName)
 
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                Throw
             End Try
         End If
         Try
-            ' Open errors are likewise only shown in a message box.
+            ' Open errors are likewise shown in a message box and then rethrown.
             doc = WordprocessingDocument.Open(sDocumentName, True)
             Dim docMain As Document = doc.MainDocumentPart.Document
 
@@ -384,11 +387,13 @@ Partial Public Class clsMailMerge
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         End Try
 
         ' The steps run in this order. Paragraphs are dropped and the body is saved before
         ' repeated blocks are added, so repetition works on the reduced body. Merge values are
         ' filled in after the copies exist. Start, end and repeat tags are removed last.
+        Try
         removeUnNeededParagraphs(oDoc, docBody)
 
 
@@ -397,7 +402,7 @@ Partial Public Class clsMailMerge
         ' finished. Removing them inside the Descendants loop would change the tree while it is
         ' still being walked.
         For Each par As Paragraph In lstParagraphsRemoved
-            docBody.RemoveChild(par)
+            par.Remove()
         Next
 
         doc.MainDocumentPart.Document.Save()
@@ -411,7 +416,9 @@ Partial Public Class clsMailMerge
         removeStartEndAndRepeatTags(docBody)
 
         doc.MainDocumentPart.Document.Save()
-        doc.Close()
+        Finally
+            doc.Close()
+        End Try
 
         Return sDocumentName
 
@@ -449,6 +456,7 @@ Partial Public Class clsMailMerge
 
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                Throw
             End Try
         End If
         Try
@@ -459,14 +467,16 @@ Partial Public Class clsMailMerge
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         End Try
 
+        Try
         removeUnNeededParagraphs(oDoc, docBody)
 
 
         doc.MainDocumentPart.Document.Save()
         For Each par As Paragraph In lstParagraphsRemoved
-            docBody.RemoveChild(par)
+            par.Remove()
         Next
 
         doc.MainDocumentPart.Document.Save()
@@ -480,7 +490,9 @@ Partial Public Class clsMailMerge
         removeStartEndAndRepeatTags(docBody)
 
         doc.MainDocumentPart.Document.Save()
-        doc.Close()
+        Finally
+            doc.Close()
+        End Try
 
         Return sDocumentName
 
