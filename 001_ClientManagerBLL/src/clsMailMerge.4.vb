@@ -36,10 +36,10 @@ Partial Public Class clsMailMerge
                 result = matchResult.Groups("name").ToString.Trim()
             Else
                 ' Fallback when the pattern fails: the switch text is stripped and the rest is
-                ' returned untrimmed. Example: "officerStart \* MERGEFORMAT x" gives "officerStart
+                ' returned trimmed. Example: "officerStart \* MERGEFORMAT x" gives "officerStart
                 ' x".
                 If instruction.Contains("\* MERGEFORMAT ") Then
-                    result = instruction.Replace("\* MERGEFORMAT ", "")
+                    result = instruction.Replace("\* MERGEFORMAT ", "").Trim()
                 End If
             End If
         End If
@@ -154,7 +154,7 @@ Partial Public Class clsMailMerge
                 result = matchResult.Groups("name").ToString.Trim()
             Else
                 If fieldValue.Contains("\* MERGEFORMAT ") Then
-                    result = fieldValue.Replace("\* MERGEFORMAT ", "")
+                    result = fieldValue.Replace("\* MERGEFORMAT ", "").Trim()
                 End If
             End If
         End If
