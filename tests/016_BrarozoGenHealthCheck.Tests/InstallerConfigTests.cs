@@ -38,5 +38,24 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
             Assert.NotNull(root.Element(XPIHCNames.NODE_PIHC_CONFIG));
             Assert.NotNull(root.Element(XTestReport.ROOT_NODE));
         }
+
+        [Fact]
+        public void TheConfigIsSavedWithNoDataFolderChosen()
+        {
+            var catalog = new AggregateCatalog(
+                new AssemblyCatalog(typeof(LanviriaUserConfigFile).Assembly),
+                new AssemblyCatalog(typeof(IGenHealthCheckModel).Assembly));
+            var master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
+            master.HealthModel.InstallerInfo = new LanviriaCurrentInstallerInfo { RawConfigDoc = new XElement(XPIHCNames.NODE_PIHC_CONFIG) };
+            var userConfig = (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+            userConfig.InstallDir = @"C:\Lanviria";
+            var file = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"), "InstallerConfig.xml");
+
+            Assert.True(userConfig.SerializeToFile(file, master, new StringBuilder()));
+
+            var installer = XDocument.Load(file).Root.Element(XInstallerNames.INSTALLER_NODE);
+            Assert.Equal(@"C:\Lanviria", (string)installer.Attribute(XInstallerNames.INSTALL_DIR));
+            Assert.Equal("", (string)installer.Attribute(XInstallerNames.DATA_DIR));
+        }
     }
 }

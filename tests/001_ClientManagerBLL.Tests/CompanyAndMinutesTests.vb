@@ -7,7 +7,7 @@ Imports DAC_DAL
 ''' and write them, on the run's database made from the schema (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
-Public Class CompanyAndMinutesMendTests
+Public Class CompanyAndMinutesTests
 
     Public Sub New(ByVal data As DataFolder)
     End Sub
@@ -32,12 +32,12 @@ Public Class CompanyAndMinutesMendTests
     ' repeats the member nor adds an empty officer.
     <Fact>
     Public Sub LlpOfficersHoldEachMemberOnce()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5501, 'LLP55', 'Partners LLP', 'LLP')")
-        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, DateAppointed) VALUES (5501, 5502, 4, 'Mary Member', 0, #2024-01-02#)")
-        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, DateAppointed) VALUES (5501, 5503, 1, 'Dan Director', 0, #2024-01-03#)")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5701, 'LLP55', 'Partners LLP', 'LLP')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, DateAppointed) VALUES (5701, 5702, 4, 'Mary Member', 0, #2024-01-02#)")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, DateAppointed) VALUES (5701, 5703, 1, 'Dan Director', 0, #2024-01-03#)")
 
         Dim oComp As Company = Nothing
-        MessageBoxesDuring(Sub() oComp = New CoSecCoordinator().getCompanyDetails(5501))
+        MessageBoxesDuring(Sub() oComp = New CoSecCoordinator().getCompanyDetails(5701))
 
         Assert.Equal({"Mary Member"}, oComp.Officers.Select(Function(o) o.OfficerName))
     End Sub
@@ -46,30 +46,30 @@ Public Class CompanyAndMinutesMendTests
     <Fact>
     Public Sub ContactAddressChangeFlagIsSavedWithoutAPostcode()
         Dim oContact As New ContactBLL
-        oContact.AddBlank(5511)
-        Dim tbl As ClientManager_DAL.ds_ClientManager.ContactDataTable = oContact.GetBy_ClientNo(5511)
+        oContact.AddBlank(5711)
+        Dim tbl As ClientManager_DAL.ds_ClientManager.ContactDataTable = oContact.GetBy_ClientNo(5711)
         tbl(0).padd_cosec_change = True
         Assert.Equal(1, oContact.Update(tbl(0)))
-        Assert.True(oContact.GetBy_ClientNo(5511)(0).padd_cosec_change)
+        Assert.True(oContact.GetBy_ClientNo(5711)(0).padd_cosec_change)
 
         Dim newRow As ClientManager_DAL.ds_ClientManager.ContactRow = tbl.NewContactRow()
-        newRow.Clientno = 5512
+        newRow.Clientno = 5712
         newRow.padd_cosec_change = True
         oContact.Add(newRow)
-        Assert.True(oContact.GetBy_ClientNo(5512)(0).padd_cosec_change)
+        Assert.True(oContact.GetBy_ClientNo(5712)(0).padd_cosec_change)
     End Sub
 
     ' Dividends saved without a holders date or a description still go into the minutes, as do those after them.
     <Fact>
     Public Sub MinutesListDividendsSavedWithoutAHoldersDate()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5521, 'DIV55', 'Dividends Ltd', 'Company Limited by Shares')")
-        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, client_no, [Class], [Currency], NominalValue, Share_Type) VALUES (5522, 5521, 'Ordinary', 'GBP', 1, '1')")
-        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5521, 5522, #2024-03-01#, 0, 100, 'Dan')")
-        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, DescriptionofDiv, Holdersat, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5521, 5522, 'Final', #2024-05-31#, #2024-06-01#, 0, 200, 'Dan')")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5721, 'DIV55', 'Dividends Ltd', 'Company Limited by Shares')")
+        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, client_no, [Class], [Currency], NominalValue, Share_Type) VALUES (5722, 5721, 'Ordinary', 'GBP', 1, '1')")
+        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5721, 5722, #2024-03-01#, 0, 100, 'Dan')")
+        Dac.ExecNonQuery("INSERT INTO Dividends (client_no, dividendtype, DescriptionofDiv, Holdersat, paymentdate, TaxRate, TotalRate, Signedby) VALUES (5721, 5722, 'Final', #2024-05-31#, #2024-06-01#, 0, 200, 'Dan')")
 
         Dim oMeeting As New Meeting
         Dim shown As Integer = MessageBoxesDuring(Sub()
-                                                      oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5521))
+                                                      oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5721))
                                                       oMeeting.setEvents(#1/1/2024#, #12/31/2024#, False, False, True, False, False)
                                                   End Sub)
 
@@ -81,13 +81,13 @@ Public Class CompanyAndMinutesMendTests
     ' A trust's minutes and letters take its first address as the business address and its third as its home.
     <Fact>
     Public Sub TrustMinutesTakeTheThirdAddressAsHome()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5531, 'TRU55', 'Family Trust', 'Trust')")
-        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1], [2Address1], [3Address1]) VALUES (5531, '1 Trade Street', '2 Bill Lane', '3 Home Road')")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5731, 'TRU55', 'Family Trust', 'Trust')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1], [2Address1], [3Address1]) VALUES (5731, '1 Trade Street', '2 Bill Lane', '3 Home Road')")
 
         Dim oMeeting As New Meeting
         Dim oMinutes As MinuteDetails = Nothing
         MessageBoxesDuring(Sub()
-                               oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5531))
+                               oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(5731))
                                oMinutes = New MinuteDetails(oMeeting)
                                oMinutes.SetBookmarksForAClient()
                            End Sub)

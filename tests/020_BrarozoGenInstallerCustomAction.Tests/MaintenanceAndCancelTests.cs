@@ -10,7 +10,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
     /// The installer's custom actions as the installer calls them, on what they write to the registry and the user log.
     /// </summary>
     [Collection(ManualInstallTests.InstallerRegistry)]
-    public class InstallerMendTests
+    public class MaintenanceAndCancelTests
     {
         private const string BrarozoKey = @"Software\BRAROZO Lanviria";
         private const string InstallerFlagsKey = @"Software\BRAROZO Lanviria\Lanviria Accountant Suite\Properties\Z_Active\Installer Flags";
@@ -77,7 +77,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
 
         private static string NewRoot()
         {
-            var root = Path.Combine(Path.GetTempPath(), "020-mend-" + Guid.NewGuid().ToString("N"));
+            var root = Path.Combine(Path.GetTempPath(), "020-maintenance-" + Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(root);
             Registry.LocalMachine.DeleteSubKeyTree(BrarozoKey, false);
             return root;

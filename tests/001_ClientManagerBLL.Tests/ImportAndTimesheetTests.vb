@@ -3,12 +3,12 @@ Imports ClientManager_BLL.ImportStuff
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: jobs of the business layer whose results were wrong (client import, the timesheet
+''' Issue 55: jobs of the business layer (client import, the timesheet
 ''' summary of a past year, submission numbers, payroll periods), on the run's database made from
 ''' the schema (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
-Public Class ImportAndTimesheetMendTests
+Public Class ImportAndTimesheetTests
 
     Public Sub New(ByVal data As DataFolder)
         ClsUser.SetDetails("ADMINISTRATOR")

@@ -3,11 +3,10 @@ Imports ClientManager_BLL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: jobs of the business layer that a mend of the lookup, export and merge group puts right, run as the
-''' program runs them on the data folder's database.
+''' Issue 55: the practice's export files as the program writes them from the data folder's database.
 ''' </summary>
 <Collection("Data folder")>
-Public Class LookupAndMergeMendTests
+Public Class ExporterTests
 
     Public Sub New(ByVal data As DataFolder)
     End Sub

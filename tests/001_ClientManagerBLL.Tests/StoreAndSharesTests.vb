@@ -3,11 +3,11 @@ Imports ClientManager_DAL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: the client store's and the share register's jobs whose mends a run can show, on the run's database made
-''' from the schema (DataFolder).
+''' Issue 55: the client store's and the share register's jobs, on the run's database made from the schema
+''' (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
-Public Class StoreAndSharesMendTests
+Public Class StoreAndSharesTests
 
     Public Sub New(ByVal data As DataFolder)
         ClsUser.SetDetails("ADMINISTRATOR")
