@@ -330,7 +330,7 @@ Public Class Company
                 ' the 01/01/1700 no-date value that ClsDividendData also reads back. The other
                 ' columns are read without a DBNull check.
                 objDiv.PaymentDate = IIf(IsDBNull(rdrD("paymentdate")), "01/01/1700", rdrD("paymentdate"))
-                objDiv.DescriptionofDiv = IIf(IsDBNull(rdrD("descriptionofdiv")), "", rdrD("descriptionofdiv"))
+                objDiv.DescriptionofDiv = NzString(rdrD("descriptionofdiv"))
                 objDiv.Signedby = rdrD("signedby")
                 objDiv.TotalRate = rdrD("totalrate")
                 objDiv.TaxRate = rdrD("taxrate")

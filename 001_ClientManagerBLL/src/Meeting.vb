@@ -428,19 +428,11 @@ Public Class Meeting
                 oDividend.PaymentDate = dataRow("paymentdate")
                 ' A dividend saved without a holders date or description is still listed; the
                 ' date takes the 01/01/1700 no-date value that ClsDividendData also reads back.
-                If dataRow("holdersat").Equals(DBNull.Value) Then
-                    oDividend.Holdexdate = "01/01/1700"
-                Else
-                    oDividend.Holdexdate = dataRow("holdersat")
-                End If
+                oDividend.Holdexdate = IIf(IsDBNull(dataRow("holdersat")), "01/01/1700", dataRow("holdersat"))
                 oDividend.TaxRate = dataRow("taxrate")
                 oDividend.TotalRate = dataRow("totalrate")
                 oDividend.ldivtype = dataRow("dividendtype")
-                If dataRow("descriptionofdiv").Equals(DBNull.Value) Then
-                    oDividend.DescriptionofDiv = ""
-                Else
-                    oDividend.DescriptionofDiv = dataRow("descriptionofdiv")
-                End If
+                oDividend.DescriptionofDiv = NzString(dataRow("descriptionofdiv"))
 
                 ' Null share capital columns are mapped to "" or 0 before setShareCapital is
                 ' called.
