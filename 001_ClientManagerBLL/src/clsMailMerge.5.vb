@@ -284,6 +284,7 @@ Partial Public Class clsMailMerge
             ' The handler sits outside the paragraph loop, so the first error stops the merge.
             ' Paragraphs after it keep their raw fields.
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
