@@ -55,6 +55,9 @@ Partial Public Class clsMailMerge
                                     End If
                                 Else
                                     ' Without venue details, only the plain value is written.
+                                    For Each aTextEl As Text In aMergeFldList
+                                        aTextEl.Text = ""
+                                    Next
                                     aText.Text = sFieldValue
                                 End If
                             ' Only address style 3 gets the address lines appended. Other styles
@@ -94,6 +97,9 @@ Partial Public Class clsMailMerge
                                         End If
                                     End If
                                 Else
+                                    For Each aTextEl As Text In aMergeFldList
+                                        aTextEl.Text = ""
+                                    Next
                                     aText.Text = sFieldValue
                                 End If
                             ' Unlike the address cases, the value lands in the element holding the
