@@ -181,7 +181,7 @@ Partial Public Class clsMailMerge
         oDoc.SetBookMark("FirstName", oClient.Forename, 53)
         oDoc.SetBookMark("Surname", oClient.Surname, 54) 
         oDoc.SetBookMark("FirstInitials", oClient.Initials, 55)
-        oDoc.SetBookMark("Title", oClient.Initials, 56)
+        oDoc.SetBookMark("Title", oClient.Title, 56)
         oDoc.SetBookMark("Gender", oClient.Gender, 57)
         If Not oClient.isDateOfBirthNull Then
             oDoc.SetBookMark("DateOfBirth", CStr(oClient.DateOfBirth), 58)
@@ -267,12 +267,13 @@ Partial Public Class clsMailMerge
             sSQL = "SELECT country FROM countrycodes WHERE code = '" & aCode.Replace("'", "''") & "' "
 
             Try
-                Dim reader As IDataReader = DAC_DAL.Dac.ExecReader(sSQL)
+                Using reader As IDataReader = DAC_DAL.Dac.ExecReader(sSQL)
 
                 ' If more than one row matches, the last one read is returned.
                 While reader.Read
                     sCountry = CStr(reader("country"))
                 End While
+                End Using
             Catch ex As Exception
                 ' The error is shown to the user, and the function still returns whatever name was
                 ' read before the failure, usually empty.
@@ -529,7 +530,7 @@ Partial Public Class clsMailMerge
         End If
 
         For i = iCount To imax
-            oDoc.SetBookMarkValueOnly("", iCount)
+            oDoc.SetBookMarkValueOnly("", i)
         Next
     End Sub
 
