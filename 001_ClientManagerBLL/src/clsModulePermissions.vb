@@ -229,12 +229,14 @@ Public Class clsModulePermissions
             sql.AppendFormat("SELECT [Ref_No], [Group_Ref_No], [opt_submission], [cosec_access], [TimeManagerAccess], [bill_override], [HMRCSubmission], [UseOpenSpace], [UseCredentials], [OpenSpaceUsername], [OpenSpacePassword], [encrypted_OS_password], [DisableJobDelete], [datamining] FROM Sys_ModulePermissions WHERE Ref_No = {0}", pRefNo)
         End If
         ' When no row matches, this returns False and the fields keep their previous values.
-        If getData(sql.ToString) Then
-            m_Dirty = False
-            loadIsSuccessful = True
-        End If
-
-        m_Loading = False
+        Try
+            If getData(sql.ToString) Then
+                m_Dirty = False
+                loadIsSuccessful = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
         Return loadIsSuccessful
     End Function
 
@@ -255,12 +257,14 @@ Public Class clsModulePermissions
             sql.AppendFormat("SELECT [Ref_No], [Group_Ref_No], [opt_submission], [cosec_access], [TimeManagerAccess], [bill_override], [HMRCSubmission], [UseOpenSpace], [UseCredentials], [OpenSpaceUsername], [OpenSpacePassword], [encrypted_OS_password], [DisableJobDelete], [datamining] FROM Sys_ModulePermissions WHERE Group_Ref_No = {0}", pGroupRefNo)
         End If
 
-        If getData(sql.ToString) Then
-            m_Dirty = False
-            loadIsSuccessful = True
-        End If
-
-        m_Loading = False
+        Try
+            If getData(sql.ToString) Then
+                m_Dirty = False
+                loadIsSuccessful = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
         Return loadIsSuccessful
     End Function
 
@@ -289,10 +293,14 @@ Public Class clsModulePermissions
                 ' becomes 0.
                 m_UseCredentials = NzLong(.Item("UseCredentials"), 0)
                 m_OpenspaceUsername = NzString(.Item("OpenSpaceUsername"), "")
-                ' Only the encrypted column is read, and the value is decrypted on load, so
-                ' m_OpenspacePassword holds the plain password in memory. The
-                ' OpenSpacePassword column is selected but not read.
-                m_OpenspacePassword = clsEncryptor.DecryptRijndael(NzString(.Item("encrypted_OS_password"), ""))
+                ' The encrypted column is decrypted on load, so m_OpenspacePassword holds
+                ' the plain password in memory. When the encrypted column is empty, the
+                ' plain OpenSpacePassword column is read instead.
+                If NzString(.Item("encrypted_OS_password"), "") = "" Then
+                    m_OpenspacePassword = NzString(.Item("OpenSpacePassword"), "")
+                Else
+                    m_OpenspacePassword = clsEncryptor.DecryptRijndael(NzString(.Item("encrypted_OS_password"), ""))
+                End If
                 m_DisableJobDelete = NzBoolean(.Item("DisableJobDelete"), False)
                 m_Datamining = NzBoolean(.Item("datamining"), False)
                 ' The flag needs both the column in the result and the setting on. Otherwise
