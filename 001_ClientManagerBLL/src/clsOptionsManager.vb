@@ -94,8 +94,8 @@ Public Class clsOptionsManager
     End Function
 
     ''' <summary>
-    ''' Uses the same list as AllowedUsersInClauseCode, including the user's own code, wrapped in
-    ''' NOT(...). So the user's own code is excluded as well.
+    ''' Uses the same list as AllowedUsersInClauseCode, including the user's own code, as a
+    ''' NOT IN list. So the user's own code is excluded as well.
     ''' </summary>
     Public Shared Function AllowedUsersNotInClauseCode(ByVal pSystemUser As clsSystemUser) As String
         Dim sRetVal As String = String.Empty
@@ -107,9 +107,9 @@ Public Class clsOptionsManager
             If Not sLineClause.Contains("'" & sUserCode & "'") Then
                 sLineClause = sLineClause & ",'" & sUserCode & "'"
             End If
-            sRetVal = "NOT(IN (" & sLineClause & "))"
+            sRetVal = "NOT IN (" & sLineClause & ")"
         Else
-            sRetVal = "NOT(IN ('" & sUserCode & "'))"
+            sRetVal = "NOT IN ('" & sUserCode & "')"
         End If
         Return sRetVal
     End Function
@@ -144,9 +144,9 @@ Public Class clsOptionsManager
             If Not oTmp.Contains(pSystemUser.RefNo.ToString) Then
                 sLineClause = sLineClause & "," & pSystemUser.RefNo.ToString
             End If
-            sRetVal = "NOT(IN (" & sLineClause & "))"
+            sRetVal = "NOT IN (" & sLineClause & ")"
         Else
-            sRetVal = "NOT(IN (" & pSystemUser.RefNo.ToString & "))"
+            sRetVal = "NOT IN (" & pSystemUser.RefNo.ToString & ")"
         End If
         Return sRetVal
     End Function
@@ -1284,7 +1284,7 @@ Public Class clsOptionsManager
         Dim bRetVal As Boolean = False
         Dim oRow As DataRow
         Try
-            oRow = Dac.ExecuteFirstDataRow(String.Format("SELECT [RefNo] FROM [SYS_USER] WHERE [grade_ID] = {0}", pGrade.RefNo), Nothing)
+            oRow = Dac.ExecuteFirstDataRow(String.Format("SELECT [RefNo] FROM [SYS_USER] WHERE [grade_ID] = {0}", pGrade.Grade_ID), Nothing)
 
             If oRow IsNot Nothing Then
                 bRetVal = NzLong(oRow("RefNo"), 0) > 0
