@@ -175,7 +175,7 @@ Partial Public Class clsPSCChangeManager
                                     End If
                                 Else
                                     'already filed so only add datachanged flags if updated
-                                    If ChangedArray.Contains("Appointed_DataChanged") Then
+                                    If ChangedArray.Contains("Appointed") Then
                                         sqlText.Append("[Appointed_DataChanged] = 0,")
                                         HasSetChangedFlagsToFalse = True
                                     End If
@@ -268,7 +268,7 @@ Partial Public Class clsPSCChangeManager
                                 End If
                                 If ChangedArray.Contains("GovLaw") Then
                                     If Sent Then
-                                        sqlText.Append("[GovLaw_DataChanged] = 0, [GovLaw_Filed] = -1, [GoveLaw_DateFiled] = @GovLawDate,")
+                                        sqlText.Append("[GovLaw_DataChanged] = 0, [GovLaw_Filed] = -1, [GovLaw_DateFiled] = @GovLawDate,")
                                         PCount += 1
                                         ReDim Preserve Parameters(PCount - 1)
                                         Parameters(PCount - 1) = Dac.Parameter("@GovLawDate", Format(Date.Today, MyDateParamFormat))
@@ -304,12 +304,13 @@ Partial Public Class clsPSCChangeManager
                                         PCount += 1
                                         ReDim Preserve Parameters(PCount - 1)
                                         Parameters(PCount - 1) = Dac.Parameter("@ResignedDate", Format(Date.Today, MyDateParamFormat))
+                                        HasSetChangedFlagsToFalse = True
                                     End If
                                 Else
                                     'already filed so only reset datachanged flag
                                     sqlText.Append("[Resigned_DataChanged] = 0,")
+                                    HasSetChangedFlagsToFalse = True
                                 End If
-                                HasSetChangedFlagsToFalse = True
 
                             ' Only the LLPMemberStat change is filed for these forms. Any other
                             ' set flags are left as they are.
