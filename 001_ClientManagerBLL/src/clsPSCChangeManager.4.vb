@@ -168,9 +168,8 @@ Partial Public Class clsPSCChangeManager
                 sSQL.Append("UPDATE [CVOfficers] SET ")
 
                 ' Contains on a String array is case-sensitive, so the names returned by
-                ' WhichDataChangedFlagsAreSet must match these spellings exactly, including the
-                ' lower-case "llpmemberstat". PSCGetFlags lowercases before comparing, so a casing
-                ' change there would still work while this method would silently skip the field.
+                ' WhichDataChangedFlagsAreSet (the column prefixes, e.g. "LLPMemberStat") must
+                ' match these spellings exactly.
                 If whichChanged.Contains("Appointed") Then
                   ' Appointed and Resigned clear only the DataChanged bit here. Their Filed flag
                   ' and DateFiled are set by MarkAppointedFiledInRange and
@@ -276,7 +275,7 @@ Partial Public Class clsPSCChangeManager
 
                 If whichChanged.Contains("GovLaw") Then
                   If Not (Flags.GovLaw) Then
-                    sSQL.Append("[GovLaw_DataChanged] = 0, [GovLaw_Filed] = -1, [GoveLaw_DateFiled] = @GovLawDate,")
+                    sSQL.Append("[GovLaw_DataChanged] = 0, [GovLaw_Filed] = -1, [GovLaw_DateFiled] = @GovLawDate,")
                     iUpdParams += 1
                     ReDim Preserve oParams(iUpdParams - 1)
                     oParams(iUpdParams - 1) = Dac.Parameter("@GovLawDate", Format(Now.Date, sDeleteDateFilter))
@@ -294,8 +293,8 @@ Partial Public Class clsPSCChangeManager
                   End If
                 End If
 
-                If whichChanged.Contains("llpmemberstat") Then
-                  If Not (Flags.Nature) Then
+                If whichChanged.Contains("LLPMemberStat") Then
+                  If Not (Flags.PSCEvent) Then
                     sSQL.Append("[llpmemberstat_DataChanged] = 0, [llpmemberstat_Filed] = -1, [llpmemberstat_DateFiled] = @llpmemberstatdate,")
                     iUpdParams += 1
                     ReDim Preserve oParams(iUpdParams - 1)
