@@ -27,12 +27,12 @@ Partial Public Class clsPSCChangeManager
         Dim lExecuted As Integer
         Dim lCsSSADefault As DateTime = DateTime.MinValue
 
-        ' Row 0 of this table is taken as the latest check data. At least one row is required.
+        ' Row 0 of this table is taken as the latest check data. Without a row nothing is filled in.
         lDtblCheckData = lBLL.bo_Get_PSCsCheckData(0, OfficerKey, CompanyKey, True)
         ' Log rows are chosen by OfficerKey alone; CompanyKey only narrows the check data.
         lLogHistoryTable = GetChangeHistory("OfficerKey", OfficerKey, PSCChangeRowType.None, Date.MinValue)
 
-        If lDtblCheckData Is Nothing = False Then
+        If lDtblCheckData Is Nothing = False AndAlso lDtblCheckData.Rows.Count > 0 Then
 
             'So now we have a valid check data table, lets get the most recent row!
             lCheckDataRow = lDtblCheckData(0)
@@ -268,8 +268,8 @@ Partial Public Class clsPSCChangeManager
                     If lMostRecentCHRow Is Nothing = False Then
 
                         ' The updates are the fields equal on the officer's latest regular row
-                        ' and latest Companies House row. Nothing comes back if the comparison
-                        ' failed.
+                        ' and latest Companies House row. A failed comparison is passed on to
+                        ' the caller.
                         lUpdates = MatchesDictionary(lLastRegularRow, lMostRecentCHRow)
 
                         If lUpdates Is Nothing = False AndAlso lUpdates.Count > 0 Then
@@ -379,7 +379,7 @@ Partial Public Class clsPSCChangeManager
                                             ' Boolean and DateTime blanks are normalised above.
                                             ' A blank in any other non-string column (Long,
                                             ' Decimal) makes ChangeType throw, and the catch
-                                            ' then drops the whole dictionary.
+                                            ' then passes the error on.
                                             MatchesDictionary.Add(lAscendantColumn.ColumnName, Convert.ChangeType(lOldVal, lAscendantColumn.DataType))
                                         End If
 
@@ -392,10 +392,9 @@ Partial Public Class clsPSCChangeManager
                 End If
             Next
         Catch ex As Exception
-            ' Any failure yields Nothing plus a message box, so callers must test for Nothing
-            ' as well as for an empty result.
+            ' Any failure is passed on to the caller.
             MatchesDictionary = Nothing
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Throw
         End Try
 
 
