@@ -149,15 +149,12 @@ Partial Public Class clsPSCChangeManager
     Public Shared Function GetLASTEntryForPSC(ByVal pOfficerKey As Long, ByRef pCompanyLog As DataTable) As DataRow
         Dim LastEntry As DataRow = Nothing
         Try
-            ' Each Order By here is a separate sort, and the second one re-sorts the whole
-            ' sequence. The sort is stable, so RefNo decides the order and DateChanged only breaks
-            ' ties between equal RefNo values. Last therefore yields the row with the highest
-            ' RefNo, not the latest DateChanged.
+            ' A single Order By sorts by DateChanged, and RefNo only breaks ties between equal
+            ' DateChanged values. Last therefore yields the row with the latest DateChanged.
             Dim dataLast As Object = (From row In pCompanyLog
                             Where CType(row("OfficerKey"), Long) = pOfficerKey
                             Select row
-                            Order By row.Field(Of Date)("DateChanged")
-                            Order By row.Field(Of Integer)("RefNo")).Last
+                            Order By row.Field(Of Date)("DateChanged"), row.Field(Of Integer)("RefNo")).Last
             If dataLast IsNot Nothing Then
                 LastEntry = CType(dataLast, DataRow)
             End If
@@ -311,7 +308,11 @@ Partial Public Class clsPSCChangeManager
                         'compare and record difference if any
                         If strDescendant.ToLower <> strAscendant.ToLower Then
                             'recast the returned value to its normal type
-                            Returned = Convert.ChangeType(strDescendant, dc.DataType)
+                            If strDescendant = "" AndAlso dc.DataType IsNot GetType(System.String) Then
+                                Returned = DBNull.Value
+                            Else
+                                Returned = Convert.ChangeType(strDescendant, dc.DataType)
+                            End If
                             ' Column names are unique within a table, so Add cannot meet a
                             ' duplicate key.
                             objReturnValues.Add(dc.ColumnName, Returned)
