@@ -1534,7 +1534,7 @@ Public Class clsPSCChangeRow
         If Row.Table.Columns.Contains("Condition4") Then
           m_Condition4 = GlobalFunctions.NzLong(Row.Item("Condition4"), 0)
         End If
-        If Row.Table.Columns.Contains("Condition4") Then
+        If Row.Table.Columns.Contains("Condition5") Then
           m_Condition5 = GlobalFunctions.NzLong(Row.Item("Condition5"), 0)
         End If
         If Row.Table.Columns.Contains("Status") Then
