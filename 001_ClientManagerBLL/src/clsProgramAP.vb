@@ -1335,10 +1335,10 @@ Public Class clsProgramAP
             result.Officers = 0
         Catch ex As Exception
 
-            ' Any exception during the import is swallowed here, and the result reports zero
-            ' clients and zero services, even if some rows were already written.
-            result.Clients = 0
-            result.Matters = 0
+            ' Any exception during the import is swallowed here, and the result reports the
+            ' clients and services already written before the error.
+            result.Clients = totalOfficersInserted
+            result.Matters = lServicesInserted
             result.Officers = 0
 
         End Try
@@ -1753,7 +1753,7 @@ Public Class clsProgramAP
                     If R("refNo") <> lRef Then
                         Dim o As New PMSelectedObject("Unknown", CInt(R("TypeOfAcc")))
 
-                        If lstTypes.Contains(o) Then
+                        If lstTypes Is Nothing OrElse lstTypes.Contains(o) Then
 
                             ' SetClient writes the class field iFoundClientinPM, and the CopyWhat
                             ' choice below reads it. It is cleared first so a previous row's match
@@ -1823,7 +1823,7 @@ Public Class clsProgramAP
                     If R("refno") <> lRef Then
                         Dim o As New PMSelectedObject("Unknown", CInt(R("TypeOfAcc")))
 
-                        If lstTypes.Contains(o) Then
+                        If lstTypes Is Nothing OrElse lstTypes.Contains(o) Then
 
                             iFoundClientinPM = 0
 
@@ -1837,6 +1837,7 @@ Public Class clsProgramAP
 
                                 SetClient(R, dr, tblResults, tblPMClients)
                                 dr("APrefno") = R("refno")
+                                sPeriod = NzString(dr("Period"), "")
 
                                 'Resolve REPID issue between this and AM.
                                 'AM has one REPID for the client.  Unfortunately we are having multiple REPID's for clients in AP,
@@ -1872,7 +1873,9 @@ Public Class clsProgramAP
                                             ' parent's, the accounts tables are rewritten so they
                                             ' reference the parent REPID instead.
                                             If ParentRecord <> NzString(R("RepID"), "") Then
-                                                ReflectNewToCurrent_RepID(R("RefNo"), R("REPID"), ParentRecord)
+                                                If Not ReflectNewToCurrent_RepID(R("RefNo"), R("REPID"), ParentRecord) Then
+                                                    dr("CopyWhat") = iImportable.CopyWhat.None
+                                                End If
                                             End If
 
                                         Else
@@ -2036,14 +2039,14 @@ Public Class clsProgramAP
                     Not IsBlankRegisteredNo(dtRow("Registered_No")) Then
 
                         sGUID = GlobalFunctions.ExistsInSource(dtSource,
-                                                               "RegisteredNo = '" + GlobalFunctions.EscapeSingleQuotes(dtRow("Registered_No")) + "'",
+                                                               "RegisteredNo = '" + GlobalFunctions.EscapeSingleQuotes(dtRow("Registered_No").ToString.Trim) + "'",
                                                                "GUIDAP")
 
                     End If
                     'now by name
                     If sGUID Is Nothing OrElse sGUID.Length = 0 Then
                         sGUID = GlobalFunctions.ExistsInSource(dtSource,
-                                                               "Name = '" + GlobalFunctions.EscapeSingleQuotes(dtRow("Company_Name")) + "'",
+                                                               "Name = '" + GlobalFunctions.EscapeSingleQuotes(dtRow("Company_Name").ToString.Trim) + "'",
                                                                "GUIDAP")
                     End If
 
@@ -2170,9 +2173,7 @@ Public Class clsProgramAP
                 'Update the APGUID
                 m_REPID = sNewRepID
 
-                Update_APRepID(sCurrentRepID)
-
-                bSuccess = True
+                bSuccess = Update_APRepID(sCurrentRepID)
 
             End If
 
