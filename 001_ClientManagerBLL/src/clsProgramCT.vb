@@ -1822,7 +1822,7 @@ Public Class clsProgramCT
             ClientType = "Company Limited By Shares"
             Period = String.Empty
 
-            iCurrentClient = 1
+            iCurrentClient = 0
             iNewInPM = 0
             '
             lTotalRecords = 0
@@ -2634,15 +2634,15 @@ Public Class clsProgramCT
         ' databases without these tables are therefore never sent deletes against them.
         If CheckCTTable(clsClientM.CTv3ConnectionString, "_600K_1_2017", LanviriaDatabase.CTV3) Then
             sForms(11) = "600K"
-            j = j + 1
+            j = 11
         End If
         If CheckCTTable(clsClientM.CTv3ConnectionString, "_600C_1_2017", LanviriaDatabase.CTV3) Then
             sForms(12) = "600C"
-            j = j + 1
+            j = 12
         End If
         If CheckCTTable(clsClientM.CTv3ConnectionString, "_600G_1_2017", LanviriaDatabase.CTV3) Then
             sForms(13) = "600G"
-            j = j + 1
+            j = 13
         End If
         '===========================================================================================================
         sTables(0) = sSubPrefix & "LOANS"
@@ -2716,6 +2716,7 @@ Public Class clsProgramCT
                             'Hardcodesd. Corp atx 600G splits show on 3 pages.
                             iReturnPages = 3
                     End Select
+                    If String.IsNullOrEmpty(sForms(iloop)) Then iReturnPages = 0
                     If iReturnPages <> 0 Then
                         'If sibilings then we need to delete the data, 
                         For iSubloop = 1 To iReturnPages
