@@ -24,7 +24,7 @@ Public Class clsProgramCompac
         Set(ByVal value As DateTime)
             ' The value is stored as a dd/MM/yyyy string, and the object is marked dirty only when
             ' a change is made outside loading.
-            If CDate(m_YearEnd) <> value Then
+            If String.IsNullOrEmpty(m_YearEnd) OrElse CDate(m_YearEnd) <> value Then
                 m_YearEnd = Format(value, "dd/MM/yyyy")
                 If m_Loading = False Then m_Dirty = True
             End If
@@ -261,7 +261,10 @@ Public Class clsProgramCompac
                                     sw2 = New StreamWriter(m_ConfigPath & m_ValidClientID & "\" & m_ValidClientID & ".OSGUID")
                                     sw2.WriteLine(m_REPID)
                                     sw2.Close()
-                                    AddCompacLink()
+                                    If Not AddCompacLink() Then
+                                        bolok = False
+                                        errMsg.Add("Unable to add Compac link.")
+                                    End If
                                     m_YearEnd = GetCompacYearEnd(pClientStore_RefNo)
                                     ' Example: a year end of "31-03-2024" gives "2403TBAS". This
                                     ' replaces m_YearEnd with the dd-MM-yyyy form, not the
@@ -270,7 +273,7 @@ Public Class clsProgramCompac
                                     sw1 = New StreamWriter(m_ConfigPath & m_ValidClientID & "\" & sFile)
                                     ' Sole traders get "994-1" in this file and every other type
                                     ' gets "994 1". The rest of the content is the same.
-                                    If m_Type.Equals("sole trader") Then
+                                    If m_Type.ToLower.Equals("sole trader") Then
                                         sw1.WriteLine(" 4 " & vbCrLf & "993 1 " & vbCrLf & "994-1 " & vbCrLf & _
                                                       "997 152 " & vbCrLf & "998 706 ")
                                     Else
@@ -305,6 +308,8 @@ Public Class clsProgramCompac
             bolok = False
             errMsg.Add(ex.Message)
         Finally
+            If sw1 IsNot Nothing Then sw1.Dispose()
+            If sw2 IsNot Nothing Then sw2.Dispose()
             ' Every collected error is shown to the user in a single message box.
             If errMsg.Count > 0 Then
                 Dim errText As New Text.StringBuilder
@@ -362,6 +367,7 @@ Public Class clsProgramCompac
 
         ' Search the L1CTL file to find the year end date.
         Dim sysCont As New StreamReader(m_ConfigPath & m_ValidClientID & "\" & "L1CTL")
+        Try
         sysCont.ReadLine()      'Skip the header record
         sysCont.ReadLine()
         sysCont.ReadLine()
@@ -371,7 +377,9 @@ Public Class clsProgramCompac
             sYearEnd = sysCont.ReadLine()
             sysCont.ReadLine()
         Loop
-        sysCont.Close()
+        Finally
+            sysCont.Close()
+        End Try
         ' Expects a ddMMyy value. Example: "310324" becomes "31-03-2024".
         Return Left(sYearEnd, 2) & "-" & Mid(sYearEnd, 3, 2) & "-20" & Right(sYearEnd, 2)
 
@@ -446,6 +454,9 @@ Public Class clsProgramCompac
         Catch ex As Exception
             bolok = False
             Throw
+        Finally
+            If sr IsNot Nothing Then sr.Close()
+            If sw IsNot Nothing Then sw.Close()
         End Try
         Return bolok
     End Function
@@ -502,10 +513,11 @@ Public Class clsProgramCompac
 
         Dim regKey As Microsoft.Win32.RegistryKey
         Dim installedPath As String
-        regKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Compac", True)
+        regKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Compac", False)
         ' A missing key or value gives an empty install path, not an error.
         If regKey IsNot Nothing Then
             installedPath = CStr(regKey.GetValue("InstallLocation", ""))
+            regKey.Close()
         Else
             installedPath = ""
         End If
