@@ -56,10 +56,10 @@ Public Class clsProgramP11D
     ''' <remarks></remarks>
     Property PAYEDistrict() As Int64
         Get
-            Return m_PAYEDistrict
+            Return CLng(Val(m_PAYEDistrict))
         End Get
         Set(ByVal value As Int64)
-            If Not m_PAYEDistrict = value Then
+            If Not m_PAYEDistrict = value.ToString Then
                 m_PAYEDistrict = value
                 If Not m_Loading Then m_Dirty = True
             End If
@@ -399,7 +399,7 @@ Public Class clsProgramP11D
                     iParams1(5) = clsClientM.Parameter("@PostCode", m_Address(0).Postcode)
                 End If
                 sSQL.Append("[Tax_District_No] = @TDN, ")
-                iParams1(6) = clsClientM.Parameter("@TDN", m_PAYEDistrict)
+                iParams1(6) = clsClientM.Parameter("@TDN", Val(m_PAYEDistrict))
                 sSQL.Append("[PAYE_REF] = @PAYEREF, ")
                 If String.IsNullOrEmpty(m_PAYERef) Then
                     iParams1(7) = clsClientM.Parameter("@PAYEREF", String.Empty)
@@ -575,7 +575,7 @@ Public Class clsProgramP11D
                 ' Retrieve from client company fields table
                 '
                 dt = oCCFDAL.bo_GetClientCompanyFields_ByClientRefNO(CInt(pRefNo))
-                If Not dt Is Nothing And dt.Rows.Count > 0 Then
+                If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     dr = dt.Rows(0)
                     If Not dr Is Nothing Then
                         m_AccountsOfficeRef = GlobalFunctions.NzString(dr.Item("accountsofficeref"), "")
