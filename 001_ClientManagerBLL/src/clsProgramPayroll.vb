@@ -403,9 +403,14 @@ Public Class clsProgramPayroll
     End Function
     Private Function GetCompanyCount(pPayrollFile) As Long
         Try
-            ' The INI text is converted to Long. A non-numeric value throws, and the error is
-            ' rethrown.
-            GetCompanyCount = clsINI.Read(pPayrollFile, "Companies", "NoCompanies")
+            ' The INI text is converted to Long, and an empty value counts as 0. Any other
+            ' non-numeric value throws, and the error is rethrown.
+            Dim countText As String = clsINI.Read(pPayrollFile, "Companies", "NoCompanies")
+            If String.IsNullOrEmpty(countText) Then
+                GetCompanyCount = 0
+            Else
+                GetCompanyCount = countText
+            End If
         Catch ex As Exception
             GetCompanyCount = 0
             Throw
