@@ -163,9 +163,9 @@ Partial Public Class clsProgramTAX
                         sSQL.Append(", [TAXREF] = @TAXREF ")
 
                         If String.IsNullOrEmpty(m_TaxRef) Then
-                            objParams(7) = clsClientM.Parameter("@UTR", String.Empty)
+                            objParams(7) = clsClientM.Parameter("@TAXREF", String.Empty)
                         Else
-                            objParams(7) = clsClientM.Parameter("@UTR", m_TaxRef)
+                            objParams(7) = clsClientM.Parameter("@TAXREF", m_TaxRef)
                         End If
 
                         If String.IsNullOrEmpty(pOldGUID) Then
@@ -440,9 +440,10 @@ Partial Public Class clsProgramTAX
                 clsClientM.ExecuteNonQuery(sConn, ssql, DbParam)
             Next
         Catch ex As Exception
-            ' Errors are shown to the user and not rethrown, so the caller sees no failure. The
+            ' Errors are shown to the user and then rethrown, so the caller sees the failure. The
             ' first failing table also stops the updates for the remaining years.
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
