@@ -384,8 +384,8 @@ Partial Public Class clsProgramTAX
 
     ''' <summary>
     ''' Deletes the tax records of every trust linked to the client through its SA900 services,
-    ''' passing dtFrom and bDelClient through to each record. No value is assigned to the function
-    ''' result.
+    ''' passing dtFrom and bDelClient through to each record. Returns True when at least one record
+    ''' has been deleted.
     ''' </summary>
     Public Function DeleteTrusts(lref As Long, dtFrom As Date, bDelClient As Boolean) As Boolean
         Dim TaxRec As New List(Of stTaxRecord)
@@ -414,6 +414,7 @@ Partial Public Class clsProgramTAX
                                     strRecord.sYear = dtTaxRecords(di)("taxyear").ToString
                                     TaxRec.Add(strRecord)
                                     DeleteTrustRecords(strRecord, dtFrom, bDelClient)
+                                    DeleteTrusts = True
                                     existingList.Add(.Trusts)
 
                                 Catch ex As Exception
