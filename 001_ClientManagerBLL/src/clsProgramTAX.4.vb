@@ -225,12 +225,12 @@ Partial Public Class clsProgramTAX
     ''' </summary>
     Private Function GetYear(ByVal checkyear As Long) As Long
         Dim result As Long = 0
+        If m_Year = 0 Then
+            m_Year = SelectMaxYear(m_REPID)
+        End If
         If checkyear < m_Year Then
             result = checkyear
         Else
-            If m_Year = 0 Then
-                m_Year = SelectMaxYear(m_REPID)
-            End If
             result = m_Year
         End If
         Return result
@@ -497,7 +497,7 @@ Partial Public Class clsProgramTAX
         End If
 
         sSqlIns.Append("[REF], ")
-        Vals.Append("@REF, ")
+        Vals.Append("@REPREF, ")
         If String.IsNullOrEmpty(m_ClientID) Then
             Params(3) = clsClientM.Parameter("@REPREF", String.Empty)
         Else

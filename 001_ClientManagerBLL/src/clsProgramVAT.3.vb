@@ -271,18 +271,18 @@ Partial Public Class clsProgramVAT
     End Function
     ''' <summary>
     ''' Returns checkyear when it is earlier than the cached m_Year, otherwise m_Year. With
-    ''' m_Year 2016, checkyear 2015 gives 2015 and 2017 gives 2016. On the call that first loads
-    ''' m_Year, the loaded year is returned without that comparison.
+    ''' m_Year 2016, checkyear 2015 gives 2015 and 2017 gives 2016. m_Year is loaded on first use,
+    ''' before that comparison.
     ''' </summary>
     Private Function GetYear(ByVal checkyear As Int64) As Int64
 
         Dim iRes As Int64 = 0
+        If m_Year = 0 Then
+            m_Year = SelectMaxYear(m_REPID)
+        End If
         If checkyear < m_Year Then
             iRes = checkyear
         Else
-            If m_Year = 0 Then
-                m_Year = SelectMaxYear(m_REPID)
-            End If
             iRes = m_Year
         End If
 
