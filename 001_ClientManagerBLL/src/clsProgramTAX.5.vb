@@ -307,7 +307,7 @@ Partial Public Class clsProgramTAX
                 ''''''''PCMI-965:The Client ID/REP REF field should be populated in relation to the assessment that has been imported.
                 strSQL.Append("[REP_REF] = @CLIENT ")
                 If String.IsNullOrEmpty(m_ClientID) Then
-                    prmSql(8) = Parameter("@CLIENT", 0)
+                    prmSql(8) = Parameter("@CLIENT", String.Empty)
                 Else
                     prmSql(8) = Parameter("@CLIENT", m_ClientID)
                 End If

@@ -612,7 +612,7 @@ Partial Public Class clsProgramVAT
                 ' 15. Get RepRef
                 strSQL.Append("[REP_REF] = @CLIENT ")
                 If String.IsNullOrEmpty(m_ClientID) Then
-                    Params(8) = Parameter("@CLIENT", 0)
+                    Params(8) = Parameter("@CLIENT", String.Empty)
                 Else
                     Params(8) = Parameter("@CLIENT", m_ClientID)
                 End If
