@@ -565,7 +565,7 @@ Partial Public Class clsProgramTAX
                         dtAdd = clsClientM.ExecuteTable2(sConnectionString, sSelect, selectDBType, Nothing)
 
                         ' Only the first returned row is used.
-                        If dtAdd IsNot Nothing And dtAdd.Rows.Count > 0 Then
+                        If dtAdd IsNot Nothing AndAlso dtAdd.Rows.Count > 0 Then
                             drAdd = dtAdd(0)
                         End If
 
@@ -740,6 +740,7 @@ Partial Public Class clsProgramTAX
                                 drNewRow.Item("RefNo") = 0
                                 drNewRow.Item("ClientNo") = 0
                                 drNewRow.Item("CreateForOfficer") = iImportable.CreateForOfficer.Officer
+                                sBName = String.Empty
                             End If
 
                         Else
