@@ -174,7 +174,7 @@ Partial Public Class clsProgramTAX
         Try
             If (Not dtOfficers Is Nothing) AndAlso (dtOfficers.Rows.Count > 0) Then
                 For Each oRow As DataRow In dtOfficers.Rows
-                    If (sTitle = oRow("Title")) AndAlso (sForename = oRow("Forename")) AndAlso (sSurname = oRow("Surname")) Then
+                    If (sTitle = NzString(oRow("Title"), "")) AndAlso (sForename = NzString(oRow("Forename"), "")) AndAlso (sSurname = NzString(oRow("Surname"), "")) Then
                         oRow("OfficerRefNo") = iRefNo
                         oRow("RefNo") = iRefNo
                         oRow("ClientNo") = iRefNo
@@ -223,8 +223,8 @@ Partial Public Class clsProgramTAX
                     rowParams(1) = ClientManager_BLL.clsClientM.Parameter("@Key", sCurrentRepID)
                 End If
                 ClientManager_BLL.clsClientM.ExecuteNonQueryWithReturnIdentity(sConnection, sSQL, rowParams)
+                rtn = True
             End If
-            rtn = False
         Catch ex As Exception
             rtn = False
             Throw

@@ -282,7 +282,7 @@ Partial Public Class clsProgramVAT
       If dtOfficers IsNot Nothing AndAlso dtOfficers.Rows.Count > 0 Then
         For Each dr In dtOfficers.Rows
           ' All three names must match for the row to take the reference.
-          If sTitle = dr.Item("Title") AndAlso sForename = dr.Item("Forename") AndAlso sSurname = dr.Item("Surname") Then
+          If sTitle = GlobalFunctions.NzString(dr.Item("Title"), "") AndAlso sForename = GlobalFunctions.NzString(dr.Item("Forename"), "") AndAlso sSurname = GlobalFunctions.NzString(dr.Item("Surname"), "") Then
             dr.Item("OfficerRefNo") = iRefNo
             dr.Item("RefNo") = iRefNo
             dr.Item("ClientNo") = iRefNo
@@ -310,7 +310,7 @@ Partial Public Class clsProgramVAT
   ''' <param name="iRefNo">Current RefNo from Search Result datatable</param>
   ''' <param name="sCurrentRepID">Current Client Reference (from Client Master.Persons</param>
   ''' <param name="sNewRepID">New Client Reference (from Import file)</param>
-  ''' <returns>always False</returns>
+  ''' <returns>True when the update has run</returns>
   Private Function ReflectNewToCurrent_RepID(ByVal sAssessment As String, _
                                            ByVal iRefNo As Int64, _
                                            ByVal sCurrentRepID As String, _
@@ -346,7 +346,7 @@ Partial Public Class clsProgramVAT
       'When this gets called, the ImportModule has already been instantiated so we have all SQL needed.
       '--------------------------------------------------------------------------------------------------
 
-      blnResult = False
+      blnResult = True
 
     Catch ex As System.Exception
       blnResult = False
