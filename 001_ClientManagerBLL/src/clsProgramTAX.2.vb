@@ -537,6 +537,7 @@ L0:
                                 'DELETE TAX RECORDS HERE
 
                                 DeleteTaxRecords(oTaxRecord, dtFrom, bDelClient)
+                                DeleteTax = True
                                 sProccessedGUIDs.Add(sGUIDs.TAX)
                             Catch ex As Exception
                                 Throw ex
@@ -550,8 +551,8 @@ L0:
                 End If
             Next
         End If
-        ' Always returns False. Failures surface as exceptions from the steps above.
-        Return False
+        ' True when at least one record was deleted. Failures surface as exceptions from the
+        ' steps above.
     End Function
 
 #End Region

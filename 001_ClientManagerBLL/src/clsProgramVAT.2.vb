@@ -401,8 +401,8 @@ Partial Public Class clsProgramVAT
         Dim sUpdate As String
         Dim params2(0) As System.Data.Common.DbParameter
         Try
-            ' The loop sits inside the Try, so the first failing year shows a message box and the
-            ' remaining years are not updated.
+            ' The loop sits inside the Try, so the first failing year shows a message box, the error
+            ' is passed on to the caller and the remaining years are not updated.
             For Each idx As Integer In dic.Keys
                 Select Case sProd.ToUpper
                     Case "SA100"
@@ -420,6 +420,7 @@ Partial Public Class clsProgramVAT
             Next idx
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -511,6 +512,7 @@ L0:
                                         Dim oTax As New clsProgramTAX
                                         oTax.DeleteTaxRecords(info, dtFrom, bDelClient)
                                         m_sInfo &= oTax.InformationMessage
+                                        DeleteTax = True
                                         allGUIDs.Add(.TAX)
                                     Catch ex As Exception
                                         Throw ex
