@@ -241,15 +241,16 @@ Partial Public Class clsProgramTAX
         Dim result As Long
         Dim RepParams(0) As DbParameter
         RepParams(0) = clsClientM.Parameter("@REPID", m_REPID)
-        ' All three return types read the persons table on the TAX connection. An assessment
-        ' outside these six codes leaves DR_MaxYear as Nothing, and the read below then fails.
+        ' SA100 and SA800 read the persons table on the TAX connection, SA900 on the TRUSTS one.
+        ' An assessment outside these six codes leaves DR_MaxYear as Nothing, and the read below
+        ' then fails.
         Select Case m_Assessment.ToLower
             Case "100", "sa100"
                 DR_MaxYear = clsClientM.ExecuteFirstDataRow(clsClientM.TAXConnectionString, "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", RepParams)
             Case "800", "sa800"
                 DR_MaxYear = clsClientM.ExecuteFirstDataRow(clsClientM.TAXConnectionString, "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", RepParams)
             Case "900", "sa900"
-                DR_MaxYear = clsClientM.ExecuteFirstDataRow(clsClientM.TAXConnectionString, "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", RepParams)
+                DR_MaxYear = clsClientM.ExecuteFirstDataRow(clsClientM.TRUSTSConnectionString, "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", RepParams)
         End Select
         ' A rep with no persons, or a null maximum, falls back to TAXVersion.
         If GlobalFunctions.NzLong(DR_MaxYear("TAXYEAR"), 0) <> 0 Then

@@ -299,14 +299,14 @@ Partial Public Class clsProgramVAT
         Dim parms(0) As DbParameter
         parms(0) = clsClientM.Parameter("@REPID", If(m_REPID, String.Empty))
 
-        ' Both cases send the same query to the TAX database. Any other assessment leaves dRow
-        ' Nothing, and reading it below throws.
+        ' Both cases send the same query, SA100 and SA800 to the TAX database and SA900 to the
+        ' TRUSTS database. Any other assessment leaves dRow Nothing, and reading it below throws.
         Select Case m_Assessment.ToLower
             Case Is = "100", "sa100", "800", "sa800"
                 dRow = clsClientM.ExecuteFirstDataRow(clsClientM.TAXConnectionString, _
                                                       "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", parms)
             Case Is = "900", "sa900"
-                dRow = clsClientM.ExecuteFirstDataRow(clsClientM.TAXConnectionString, _
+                dRow = clsClientM.ExecuteFirstDataRow(clsClientM.TRUSTSConnectionString, _
                                                       "Select max(TaxYear) as TAXYEAR from persons where Repid = @REPID", parms)
         End Select
 
