@@ -159,7 +159,8 @@ Partial Public Class clsProgramVAT
                 If RepID <> "" Then
                     ' RepID is passed as the command-line argument. Any exception from starting
                     ' the process is rethrown to the caller.
-                    Process.Start(sProgram, RepID)
+                    Using StartedProc As Process = Process.Start(sProgram, RepID)
+                    End Using
                 End If
 
             End If
@@ -167,6 +168,8 @@ Partial Public Class clsProgramVAT
         Catch ex As System.Exception
             bSuccess = False
             Throw
+        Finally
+            ExeProc.Dispose()
         End Try
 
         Return bSuccess
@@ -646,6 +649,7 @@ Partial Public Class clsProgramVAT
 
             ' Execute query
             ExecuteNonQueryWithReturnIdentity(pConStr, strSQL.ToString, Params)
+            bUpdate = True
 
         Catch ex As Exception
             bUpdate = False
