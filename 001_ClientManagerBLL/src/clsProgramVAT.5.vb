@@ -178,6 +178,8 @@ Partial Public Class clsProgramVAT
                ' clients are checked against the same licence limit.
                iCurrentPMClientCount += added
                iDisplayCount = 0
+               iNextNum = 1
+               kp = 1
                added = 0
                RaiseEvent ReportStatus("Return Section Complete.", 100)
                Application.DoEvents()
