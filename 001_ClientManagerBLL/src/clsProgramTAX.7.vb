@@ -669,7 +669,7 @@ Partial Public Class clsProgramTAX
 
                 ' A zero max year falls back to the current TAX version, matching the year rule
                 ' used in ParseSource.
-                sSQL1 = String.Format("SELECT * FROM [Partners] WHERE [RepID] = {0} AND [YEAR] = {1}", dr("RepID"), IIf(dr("MYEAR") = 0, clsClientM.TAXVersion, dr("MYEAR")))
+                sSQL1 = String.Format("SELECT * FROM [Partners] WHERE [RepID] = '{0}' AND [YEAR] = {1}", EscapeSingleQuotes(NzString(dr("RepID"), "")), IIf(dr("MYEAR") = 0, clsClientM.TAXVersion, dr("MYEAR")))
                 DtPartners = clsClientM.ExecuteTable2(clsClientM.TAXConnectionString, sSQL1, eDBType, Nothing)
 
                 If DtPartners IsNot Nothing AndAlso DtPartners.Rows.Count > 0 Then

@@ -24,7 +24,7 @@ Partial Public Class clsProgramVAT
         Dim sType As String = String.Empty
         Dim sGUID As String = String.Empty
         Dim sBName As String = String.Empty
-        ' Compared with each source row's RefNo to skip rows; see the test in the loop.
+        ' Not used by the row test in the loop.
         Dim iMostRecentYear As Long = 21
         Dim iMaxYear As Long = 0
         Dim iPeriod As Long = 0
@@ -83,9 +83,9 @@ Partial Public Class clsProgramVAT
                 ' Keeps the form responsive during long imports, so events can run between rows.
                 Application.DoEvents()
 
-                ' Rows flagged PARTCREATE and rows whose RefNo equals iMostRecentYear produce no
-                ' result row. They still count towards progress.
-                If NzBoolean(drRow("PARTCREATE"), False) = False AndAlso drRow("RefNo") <> iMostRecentYear Then
+                ' Rows flagged PARTCREATE produce no result row. They still count towards
+                ' progress.
+                If NzBoolean(drRow("PARTCREATE"), False) = False Then
 
                     drNewRow = dtResults.NewRow()
                     ' Lookups are cached while consecutive rows share a RepID, so the max year and
@@ -581,8 +581,8 @@ Partial Public Class clsProgramVAT
 
                 ' A partnership with no recorded year (MYear 0) uses the current TAX version. The
                 ' same rule picks the year for the partner's extra details.
-                sSQl4 = String.Format("SELECT * FROM [Partners] WHERE [RepID] = {0} AND [YEAR] = {1}",
-                                     drPerson("RepID"),
+                sSQl4 = String.Format("SELECT * FROM [Partners] WHERE [RepID] = '{0}' AND [YEAR] = {1}",
+                                     EscapeSingleQuotes(NzString(drPerson("RepID"), "")),
                                      IIf(drPerson("MYEAR") = 0, clsClientM.TAXVersion, drPerson("MYEAR")))
 
                 ' Get the partners of the partnership.
