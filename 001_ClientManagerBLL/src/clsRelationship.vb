@@ -114,8 +114,8 @@ Public Class clsRelationship
 #End Region
 #Region "Public Functions"
     ''' <summary>
-    ''' Zero throws InvalidConstraintException. False means no row was found or the read failed,
-    ''' since GetData swallows errors.
+    ''' Zero throws InvalidConstraintException. False means no row was found or the row could not
+    ''' be read; database errors propagate.
     ''' </summary>
     Public Function Load(ByVal pRefNo As Long) As Boolean
         Dim sResult As Boolean = False
@@ -174,8 +174,7 @@ Public Class clsRelationship
 #Region "Private Methods"
 
     ''' <summary>
-    ''' Any exception here yields False rather than propagating, whereas InsertData and UpdateData
-    ''' rethrow.
+    ''' Any exception here propagates, as in InsertData and UpdateData.
     ''' </summary>
     Private Function GetData([Sql] As String, ParamArray [Params]() As DbParameter) As Boolean
 
@@ -189,7 +188,7 @@ Public Class clsRelationship
                 sResult = RowToClass(dr)
             End If
         Catch ex As Exception
-            sResult = False
+            Throw
         End Try
 
         Return sResult
