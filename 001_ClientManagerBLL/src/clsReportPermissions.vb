@@ -283,12 +283,14 @@ Public Class clsReportPermissions
 
         sb.AppendFormat("SELECT * FROM Sys_ReportPermissions WHERE RefNo = {0}", pRefNo)
 
-        If getData(sb.ToString) Then
-            m_Dirty = False
-            Load = True
-        End If
-
-        m_Loading = False
+        Try
+            If getData(sb.ToString) Then
+                m_Dirty = False
+                Load = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
 
     End Function
     ''' <summary>
@@ -302,12 +304,14 @@ Public Class clsReportPermissions
 
         sb.AppendFormat("SELECT * FROM Sys_ReportPermissions WHERE GroupRefNo = {0}", pGroupRefNo)
 
-        If getData(sb.ToString) Then
-            m_Dirty = False
-            LoadByGroup = True
-        End If
-
-        m_Loading = False
+        Try
+            If getData(sb.ToString) Then
+                m_Dirty = False
+                LoadByGroup = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
     End Function
 
     ''' <summary>
