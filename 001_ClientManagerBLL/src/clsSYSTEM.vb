@@ -129,8 +129,9 @@ Public Class clsSYSTEM
         SQLStr = String.Format("UPDATE [Defaultlink] SET Individual = {0}, Company = {1} WHERE RefNo = {2}", m_UseAutoIndividualID, m_UseAutoBusinessID, m_DLRefNo)
 
         Try
-            ' m_Dirty is not cleared here, so a later Save writes the same values again.
+            ' m_Dirty is cleared after a successful write.
             Dac.ExecNonQuery(SQLStr)
+            m_Dirty = False
             result = True
         Catch ex As Exception
             result = False
