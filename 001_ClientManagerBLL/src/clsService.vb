@@ -148,10 +148,10 @@ Public Class clsService
 
     Public Property DateComplete As Date
         Get
-            Return m_sDateComplete.Value
+            Return m_sDateComplete.GetValueOrDefault()
         End Get
         Set(value As Date)
-            If m_sDateComplete <> value Then
+            If Not m_sDateComplete.HasValue OrElse m_sDateComplete.Value <> value Then
                 m_sDateComplete = value
                 If Not m_Loading Then m_Dirty = True
             End If
@@ -224,8 +224,8 @@ Public Class clsService
     Public Property Dirty As Boolean
         Get
             ' A pending change in the GUID links is copied into m_Dirty here and stays there
-            ' until a save or this setter clears it. InsertData and UpdateData test m_Dirty,
-            ' not this property.
+            ' until a save or this setter clears it. InsertData tests m_Dirty; UpdateData
+            ' tests this property.
             If m_OtherGUIDs.Dirty Then m_Dirty = True
             Return m_Dirty
         End Get
@@ -346,9 +346,8 @@ Public Class clsService
         ' RowToClassWithServiceItem can name them JobRefNo and so on.
         sb.Append("SELECT s.refno As jobrefno, clientno, s.servicerefno AS jobservicerefno, s.servicename AS jobservicename, s.year AS jobyear, s.fixedamount AS jobfixedamount, s.fixedcost AS jobfixedcost, scomplete, sstartdate,")
         ' Because of the inner join, a job whose ServiceRefno matches no ServiceItems row
-        ' loads nothing, and the call returns False. GUIDP11D is not selected, so that link
-        ' keeps its current value.
-        sb.Append("sdatecomplete, sid, s.warndays AS jobwarndays, cmflag, externalclientno, lanviria, GUIDTAX, GUIDCT, GUIDAp, GUIDpay, GUIDTrusts, GUIDAccountsPlus, sFrequency FROM Services s INNER JOIN ServiceItems si ON s.servicerefno = si.refno WHERE s.RefNo = @RefNo")
+        ' loads nothing, and the call returns False.
+        sb.Append("sdatecomplete, sid, s.warndays AS jobwarndays, cmflag, externalclientno, lanviria, GUIDTAX, GUIDCT, GUIDAp, GUIDpay, GUIDTrusts, GUIDP11D, GUIDAccountsPlus, sFrequency FROM Services s INNER JOIN ServiceItems si ON s.servicerefno = si.refno WHERE s.RefNo = @RefNo")
         SQL = sb.ToString
         If (getData2(SQL, Params)) Then
             m_Dirty = False
@@ -615,7 +614,7 @@ Public Class clsService
         Dim Params(21) As DbParameter
 
         ' Build the query SQL and Parameters
-        If m_Dirty = True Then
+        If Dirty = True Then
             sql.Append("UPDATE Services SET ")
 
             sql.Append("[ClientNo] = @ClientNo,")
