@@ -45,7 +45,7 @@ Public Class clsServiceManager
         If pType <> ServiceItemFor.Both Then
             mSql.Append("where ([TYPE] = ")
             mSql.Append(CLng(pType))
-            mSql.Append("OR [TYPE] = 2)")
+            mSql.Append(" OR [TYPE] = 2)")
         End If
         mSql.Append(" ORDER BY Lanviria, ServiceName")
         oTable = ExecuteDataTable(mSql.ToString)
@@ -121,9 +121,9 @@ Public Class clsServiceManager
             ' GROUP BY yields each item used by the client once, however many instances or years
             ' it has.
             mSql.AppendFormat("SELECT SS.ServiceRefNo FROM Services AS SS WHERE SS.ClientNo = {0} GROUP BY SS.ServiceRefNo)", pRefNo)
-            mSql.Append(" AND ")
+            If pType <> ServiceItemFor.Both Then mSql.Append(" AND ")
         Else
-            mSql.Append(" WHERE ")
+            If pType <> ServiceItemFor.Both Then mSql.Append(" WHERE ")
         End If
 
         If pType <> ServiceItemFor.Both Then
@@ -2061,6 +2061,7 @@ Public Class clsServiceManager
                         End If
 
                         FixedCost = GetFixedCost(lServiceRefNo)
+                        If FixedCost = -999 Then FixedCost = 0
 
                         If mServ Is Nothing Then
                             'insert a service instance here
@@ -2090,7 +2091,7 @@ Public Class clsServiceManager
                                     'Now we have the RefNo of the service.
                                     'So we need to create the jobstages for this instance of the service.
 
-                                    If bByPassDeadlines = False Then CreateDeadlineJobStagesForService(JobName, lClientRefNo, lServiceRefNo, .RefNo, Period, New clsOTHERGUIDs)
+                                    If bByPassDeadlines = False Then CreateDeadlineJobStagesForService(JobName, lClientRefNo, lServiceRefNo, .RefNo, Period, mClientGUIDs)
 
                                 Else
                                     mJobRefno = -1
@@ -2821,7 +2822,7 @@ Public Class clsServiceManager
                 mGUIDSFieldName = "GUIDPAY"
                 mGUIDNewFieldName = "GUIDASSPAY"
             Case "accounts plus"
-                mGUIDSFieldName = "GUIDAccountPlus"
+                mGUIDSFieldName = "GUIDAccountsPlus"
             Case "p11d"
                 mGUIDSFieldName = "GUIDP11D"
                 mGUIDNewFieldName = "GUIDASSP11D"
