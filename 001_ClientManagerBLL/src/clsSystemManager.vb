@@ -382,7 +382,7 @@ Public Class clsSystemManager
     ''' Looks up the first row from pCompanyRefno to pAssociatedRefNo with OfficerSideDescription.
     ''' Only when that row has both a RefNo and a Link_Ref_ID is anything deleted. Then every
     ''' LinkManagement row with cvofficerid = iOfficerID goes, not only the matched pair. No
-    ''' transaction is used and errors are swallowed.
+    ''' transaction is used; an error is logged and gives False.
     ''' </summary>
     Public Shared Function DeleteLink(ByVal pCompanyRefno As Long, ByVal pAssociatedRefNo As Long, ByVal OfficerSideDescription As String, ByVal iOfficerID As Integer) As Boolean
         Dim Rv As Boolean = False
@@ -409,10 +409,12 @@ Public Class clsSystemManager
                         Dim SQLDelete As String = "DELETE FROM [LinkManagement] WHERE [cvofficerid] = @RF3"
                         DeleteParams(0) = DAC_DAL.Dac.Parameter("@RF3", iOfficerID)
                         DAC_DAL.Dac.ExecNonQueryParam(SQLDelete, DeleteParams)
+                        Rv = True
                     End If
                 End If
             Catch ex As Exception
-
+                Rv = False
+                clsExceptionHandler.HandleException(ex, "clsSystemManager.DeleteLink")
             End Try
         End If
 
@@ -1134,7 +1136,9 @@ Public Class clsSystemManager
     Public Shared Function WordIsInstalled() As Boolean
         Dim Rv As Boolean = False
         ' Only checks that the Office key exists, not that Word itself is installed.
-        If My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Office", False) IsNot Nothing Then Rv = True
+        Using oKey As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Office", False)
+            If oKey IsNot Nothing Then Rv = True
+        End Using
         Return Rv
     End Function
     Public Shared Function SaveAsPDFUsingWord(ByVal pFilename As String, Optional ByVal DeleteOriginal As Boolean = False, Optional pMultiple As Boolean = False, Optional pCloseNow As Boolean = True) As String
@@ -1154,13 +1158,9 @@ Public Class clsSystemManager
             ' Word stays hidden while a batch is converted.
             oWordApp.visible = Not pMultiple
 
-            ' ".docx" does not end with ".doc", so the two checks cannot both match. Returns the
-            ' PDF path, or "" after showing the error.
-            If pFilename.EndsWith(".doc") Then
-                PDFFileName = pFilename.Replace(".doc", ".pdf")
-            ElseIf pFilename.EndsWith(".docx") Then
-                PDFFileName = pFilename.Replace(".docx", ".pdf")
-            End If
+            ' Only the extension is changed, whatever it is. Returns the PDF path, or "" after
+            ' showing the error.
+            PDFFileName = IO.Path.ChangeExtension(pFilename, ".pdf")
 
             oWordDoc.saveas(PDFFileName, 17)
             oWordDoc.close()
@@ -1175,6 +1175,18 @@ Public Class clsSystemManager
             RetVal = PDFFileName
         Catch ex As Exception
             RetVal = String.Empty
+            Try
+                If oWordDoc IsNot Nothing Then oWordDoc.close(False)
+            Catch
+            End Try
+            oWordDoc = Nothing
+            If pCloseNow AndAlso oWordApp IsNot Nothing Then
+                Try
+                    oWordApp.quit(False)
+                Catch
+                End Try
+                oWordApp = Nothing
+            End If
             MsgBox(ex.Message)
         End Try
 
