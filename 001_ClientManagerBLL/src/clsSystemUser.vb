@@ -509,6 +509,7 @@ Public Class clsSystemUser
     Public Sub New(oCrypt As clsEncryptor)
         MyBase.New()
         m_bDebugFlag = True
+        m_oEncryptor = oCrypt
 
     End Sub
 
@@ -531,6 +532,7 @@ Public Class clsSystemUser
     Sub New(ByVal pDatarow As DataRow, ByVal oCrpyt As clsEncryptor)
         MyBase.New()
         m_bDebugFlag = True
+        m_oEncryptor = oCrpyt
         If Not pDatarow Is Nothing Then
             If RowToClass(pDatarow) Then
                 m_Dirty = False
@@ -559,7 +561,7 @@ Public Class clsSystemUser
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -574,20 +576,22 @@ Public Class clsSystemUser
         Dim dr As DataRow
 
         m_Loading = True
-        sSQL.Append("SELECT SYS_USER.*, Sys_UserGroups.* ")
-        sSQL.Append("FROM SYS_USER ")
-        sSQL.Append("LEFT JOIN Sys_UserGroups ON SYS_USER.REFNO = Sys_UserGroups.UserRefNo ")
-        sSQL.AppendFormat("WHERE (((SYS_USER.REFNO)={0}))", RefNo)
-        dt = Dac.ExecDataReader(sSQL.ToString, False)
-        If dt.Rows.Count Then
-            dr = dt.Rows(0)
-            If RowToClass(dr) Then
-                bOK = True
-                m_Dirty = False
+        Try
+            sSQL.Append("SELECT SYS_USER.*, Sys_UserGroups.* ")
+            sSQL.Append("FROM SYS_USER ")
+            sSQL.Append("LEFT JOIN Sys_UserGroups ON SYS_USER.REFNO = Sys_UserGroups.UserRefNo ")
+            sSQL.AppendFormat("WHERE (((SYS_USER.REFNO)={0}))", RefNo)
+            dt = Dac.ExecDataReader(sSQL.ToString, False)
+            If dt.Rows.Count Then
+                dr = dt.Rows(0)
+                If RowToClass(dr) Then
+                    bOK = True
+                    m_Dirty = False
+                End If
             End If
-        End If
-
-        m_Loading = False
+        Finally
+            m_Loading = False
+        End Try
         Return bOK
     End Function
 
@@ -711,8 +715,8 @@ Public Class clsSystemUser
                 InsertUserGroup()
             End If
 
-            If m_UserGroupRefNo <> 0 Then
-                m_Group.Load(m_UserGroupRefNo)
+            If m_GroupRefno <> 0 Then
+                m_Group.Load(m_GroupRefno)
             End If
 
 
@@ -996,7 +1000,7 @@ Public Class clsSystemUser
             ' Continue with Save only if object has been changed by user
             If m_Dirty Then
 
-                Dim oParams(30) As DbParameter
+                Dim oParams(32) As DbParameter
 
                 sSQL.Append("UPDATE SYS_USER SET ")
 
@@ -1155,12 +1159,25 @@ Public Class clsSystemUser
                 sSQL.Append("[DayShift] = @DSHIFT, ")
                 oParams(28) = Dac.Parameter("@DSHIFT", m_DayShift)
 
-                sSQL.Append("[OpenspaceUsername] = @OSUser ")
+                sSQL.Append("[OpenspaceUsername] = @OSUser,")
                 oParams(29) = Dac.Parameter("@OSUser", m_OpenspaceUsername)
 
+                sSQL.Append("[Signature] = @Signature,")
+                If String.IsNullOrEmpty(m_Signature) Then
+                    oParams(30) = Dac.Parameter("@Signature", DBNull.Value)
+                Else
+                    oParams(30) = Dac.Parameter("@Signature", m_Signature)
+                End If
+
+                sSQL.Append("[SignatureName] = @SignatureName ")
+                If String.IsNullOrEmpty(m_SignatureName) Then
+                    oParams(31) = Dac.Parameter("@SignatureName", DBNull.Value)
+                Else
+                    oParams(31) = Dac.Parameter("@SignatureName", m_SignatureName)
+                End If
 
                 sSQL.Append("WHERE RefNo = @RefNo")
-                oParams(30) = Dac.Parameter("@RefNo", m_RefNo)
+                oParams(32) = Dac.Parameter("@RefNo", m_RefNo)
 
                 Dac.ExecNonQueryParam(sSQL.ToString, oParams)
 
