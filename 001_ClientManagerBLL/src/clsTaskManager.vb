@@ -154,7 +154,7 @@ Public Class clsTaskManager
                 sntFilter = "[DeadlineDate] is not null AND [TYPE] = 'deadline' AND [Approaching] <> 0 AND [Complete] = 0"
                 If Not ClsUser.sUserName.ToLower = "administrator" Then
                     sntFilter = sntFilter & String.Format(" AND ([LockedTo] Is Null OR [LockedTo] = '{0}')", _
-                        ClsUser.sUserCode)
+                        Replace(ClsUser.sUserCode, "'", "''"))
                 End If
                 sntFilter = sntFilter & String.Format(" AND ([Staff] {0})", _
                     ClsUser.DiariesInClauseName)
@@ -789,13 +789,13 @@ Public Class clsTaskManager
                             Select Case True
                                 Case DaysBetween = 1
                                     GetOccuranceDetails.Frequency = "Daily"
-                                Case MonthsBetween = 1
+                                Case MonthsBetween = 1 AndAlso DaysBetween > 14
                                     GetOccuranceDetails.Frequency = "Monthly"
                                 Case MonthsBetween = 2
                                     GetOccuranceDetails.Frequency = "Bi-Monthly"
                                 Case MonthsBetween = 3
                                     GetOccuranceDetails.Frequency = "Quarterly"
-                                Case YearsBetween > 0
+                                Case YearsBetween > 0 AndAlso DaysBetween > 14
                                     GetOccuranceDetails.Frequency = "Annually"
                                 Case Else
                                     ' DateDiff counts week boundaries crossed, so for a weekly
