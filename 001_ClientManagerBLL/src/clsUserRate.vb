@@ -204,11 +204,14 @@ Public Class clsUserRate
         SelectparamList(1) = Dac.Parameter("@WeekDay", pWeekDay)
         ' The values are passed as parameters, so the code text is never part of the SQL.
         SelectCommand = "SELECT * FROM UserRates WHERE [CODE] = @Code AND [WeekDay] = @WeekDay"
-        If getData(SelectCommand, SelectparamList) Then
-            m_Dirty = False
-            Load = True
-        End If
-        m_Loading = False
+        Try
+            If getData(SelectCommand, SelectparamList) Then
+                m_Dirty = False
+                Load = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
     End Function
 
     Public Function Load(ByVal pRefNo As Long) As Boolean
@@ -218,11 +221,14 @@ Public Class clsUserRate
         m_Loading = True
         SelectparamList(0) = Dac.Parameter("@RefNo", pRefNo)
         SelectCommand = "SELECT * FROM UserRates WHERE [RefNo] = @RefNo"
-        If getData(SelectCommand, SelectparamList) Then
-            m_Dirty = False
-            Load = True
-        End If
-        m_Loading = False
+        Try
+            If getData(SelectCommand, SelectparamList) Then
+                m_Dirty = False
+                Load = True
+            End If
+        Finally
+            m_Loading = False
+        End Try
     End Function
     Private Function getData(ByVal pSQL As String, ByVal ParamArray Par() As Data.Common.DbParameter) As Boolean
         Dim BO As Boolean = False
@@ -248,11 +254,13 @@ Public Class clsUserRate
             m_DefaultPattern = IIf(DR("DefaultPattern").Equals(DBNull.Value), String.Empty, DR("DefaultPattern"))
             m_Code = IIf(DR("CODE").Equals(DBNull.Value), String.Empty, DR("CODE"))
             m_WeekDay = IIf(DR("WeekDay").Equals(DBNull.Value), 0, DR("WeekDay"))
-            ' Hours are stored in the form HH:MM. Existing colons are removed and one is inserted
-            ' after two characters, so "0730" or "07:30" both become "07:30". NULL becomes
-            ' "00:00".
+            ' Hours are stored in the form HH:MM. A value with a colon is padded to two-digit
+            ' hours and minutes; otherwise a colon is inserted after two characters, so "0730" or
+            ' "07:30" both become "07:30". NULL becomes "00:00".
             If DR("HrsPerDay").Equals(DBNull.Value) OrElse DR("HrsPerDay").Equals(CStr("00:00")) Then
                 m_HrsPerDay = "00:00"
+            ElseIf DR("HrsPerDay").ToString.Contains(":") Then
+                m_HrsPerDay = DR("HrsPerDay").ToString.Split(":"c)(0).PadLeft(2, "0"c) & ":" & DR("HrsPerDay").ToString.Split(":"c)(1).PadRight(2, "0"c)
             ElseIf DR("HrsPerDay").ToString.Length >= 2 Then
                 m_HrsPerDay = DR("HrsPerDay").ToString.Replace(":", String.Empty).Insert(2, ":")
             Else
