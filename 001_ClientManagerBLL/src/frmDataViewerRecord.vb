@@ -60,6 +60,7 @@ Public Class frmDataViewerRecord
         ' Waiting on each event in turn avoids WaitHandle.WaitAll, which is limited to 64 handles
         ' and not allowed with several handles on an STA thread.
         mre.WaitOne()
+        mre.Close()
       Next
 
       ' So bind the list to the grid.
