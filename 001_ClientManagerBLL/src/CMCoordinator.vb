@@ -993,6 +993,7 @@ Public Class CMCoordinator
 		Dim oInvoice As Invoice
 		Dim alstInvoices As New List(Of Invoice)
 
+		Try
 		Do While idrReader.Read
 
 			oInvoice = New Invoice
@@ -1010,6 +1011,9 @@ Public Class CMCoordinator
 			alstInvoices.Add(oInvoice)
 
 		Loop
+		Finally
+			idrReader.Close()
+		End Try
 
 		Return alstInvoices
 
@@ -1022,7 +1026,7 @@ Public Class CMCoordinator
 		sbSql.Append("Select sum(InterimBill) as SumInterimBill, sum(TimesheetTotal) as SumTotalTimesheet from invoices where ")
 		sbSql.Append(" ClientRefno=" & refno & " AND FinalInvoice=false and InvoiceFinalID=0 and FinalInvoice=false")
 		Dim sSQL As String = sbSql.ToString
-		Dim iDataReader As IDataReader
+		Dim iDataReader As IDataReader = Nothing
 
 		Dim bResult As Boolean
 		' A SUM with no GROUP BY always returns one row, so this returns True even when there are
@@ -1040,6 +1044,8 @@ Public Class CMCoordinator
 
 		Catch ex As Exception
 			Throw ex
+		Finally
+			If iDataReader IsNot Nothing Then iDataReader.Close()
 		End Try
 		Return bResult
 

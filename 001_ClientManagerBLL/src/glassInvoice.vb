@@ -213,6 +213,7 @@ Public Class Invoices
         Dim temp As Invoice
         Dim aryInvoice As New List(Of Invoice)
         thisReader = DAC_DAL.Dac.ExecReader("Select Clientstore.Name,Clientstore.ClientID,Invoices.* from Invoices,Clientstore where InvoiceFinalID = 0 AND ClientStore.Refno = Invoices.ClientRefno and Invoices.ClientRefno = " & refno)
+        Try
         With thisReader
             While .Read
                 temp = New Invoice()
@@ -230,6 +231,9 @@ Public Class Invoices
             End While
 
         End With
+        Finally
+            thisReader.Close()
+        End Try
         Return aryInvoice
     End Function
 
@@ -238,8 +242,8 @@ Public Class Invoices
         'input:   sInput, Object to test. Must be an Object, a String, or any subtype of either. 
         'input:   bNoTrim, Boolean, indicating whether space characters should be trimmed from returned value. 
 
-        If sInput Is Nothing Then
-            'input is Nothing
+        If sInput Is Nothing OrElse IsDBNull(sInput) Then
+            'input is Nothing or DBNull
             Return ""
         Else
             If bNoTrim Then
@@ -268,7 +272,7 @@ Public Class Invoices
     Function GetInterimTotals(ByVal refno As Long) As Boolean
         Dim sbSQL As New StringBuilder
         Dim sSQL As String
-        Dim thisReader As IDataReader
+        Dim thisReader As IDataReader = Nothing
         'Run query to get the timesheet and invoice totals
         'Store the invoiceAmount and TimesheetTotal into the Invoices Object
 
@@ -289,6 +293,8 @@ Public Class Invoices
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            If thisReader IsNot Nothing Then thisReader.Close()
         End Try
     End Function
 End Class
