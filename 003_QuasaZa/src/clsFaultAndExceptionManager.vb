@@ -110,7 +110,7 @@ Public Class clsFaultAndExceptionManager
 
         '=================================================================================
         Dim lMessage As String
-        ' Only the two credential faults can suppress the box, and only when pSilent is True.
+        ' The two credential faults suppress the box only when pSilent is True; absorbed faults always do.
         Dim lErrorCodeCancelledInSilentMode As Boolean = False
 
         FaultHandler = True
@@ -160,6 +160,7 @@ Public Class clsFaultAndExceptionManager
 
                 ElseIf Fx.GetType.ToString.Contains("AttachUserFault") Then
                     'We allow this exception but ignore it. All the exception means is that the requested user already exists in the client profile.
+                    lErrorCodeCancelledInSilentMode = True
 
                 ElseIf Fx.GetType.ToString.Contains("CreateCompanyFault") Then
                     lMessage = "Unable to create company."
@@ -167,6 +168,7 @@ Public Class clsFaultAndExceptionManager
                 ElseIf Fx.GetType.ToString.Contains("DFFileSizeNotValid") Then
                     'Absorbing this message as we wish to allow zero byte files.
                     'We allow this fault so we can just ignore it.
+                    lErrorCodeCancelledInSilentMode = True
 
                 ElseIf Fx.GetType.ToString.Contains("DFNoUsersSetForClient") Then
                     lMessage = "There is no User set for this client." & vbCrLf & vbCrLf & _
