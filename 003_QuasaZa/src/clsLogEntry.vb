@@ -563,6 +563,7 @@ Public Class clsLogEntry
 				_ClientName = NzString(pRow("Name"), "")
 				_ClientID = NzString(pRow("ClientID"), "")
 				_Product = NzLong(pRow("Product"), 0)
+				_BRAROZOBatchID = NzString(pRow("BRAROZOBatchID"), "")
 				_BRAROZOClientCompanyGUID = NzString(pRow("BRAROZOClientCompanyGUID"), "")
 				_BRAROZOFileGUID = NzString(pRow("BRAROZOFileGUID"), "")
 				_FullPath = NzString(pRow("FullPath"), "")
