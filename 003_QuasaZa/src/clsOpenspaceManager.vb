@@ -22,6 +22,7 @@ Public Class clsOpenspaceManager
 
 
     Private Shared ObjWord As Object
+    Private Shared m_WordAttached As Boolean = False
     ''' <summary>
     ''' The partner identifier is sent with uploads, file status requests and login tokens.
     ''' </summary>
@@ -47,7 +48,7 @@ Public Class clsOpenspaceManager
 
 
                 'Convert file to PDF if not already
-                If pFileInfo.Filename.EndsWith(".doc") OrElse pFileInfo.Filename.EndsWith(".docx") Then
+                If pFileInfo.Filename.EndsWith(".doc", StringComparison.OrdinalIgnoreCase) OrElse pFileInfo.Filename.EndsWith(".docx", StringComparison.OrdinalIgnoreCase) Then
                     If Not pConvert Then
                         ' A Word file that is not being converted is never sent for e-approval.
                         pFileInfo.IsEApproval = False
@@ -203,7 +204,6 @@ Public Class clsOpenspaceManager
                 End If
 
                 'Release the hold that this DLL has on the OpenSpace service
-                lFileServiceClient.Close()
                 ' A faulted WCF channel throws on Close, so Abort is the only way to release it.
                 If (lFileServiceClient.State = CommunicationState.Faulted) Then
                     lFileServiceClient.Abort()
@@ -249,9 +249,9 @@ Public Class clsOpenspaceManager
 
         End Try
 
-        ' A VB array bound is the last index, not the length, so five entries give six slots; only
-        ' the first five are filled and the sixth stays Nothing.
-        Dim lResult(lDictionary.Count) As DFMetadata
+        ' A VB array bound is the last index, not the length, so the bound is one less than the
+        ' entry count.
+        Dim lResult(lDictionary.Count - 1) As DFMetadata
 
         Dim lIndex As Integer = 0
 
@@ -362,6 +362,9 @@ Public Class clsOpenspaceManager
         Catch lException As Exception
             clsFaultAndExceptionManager.ExceptionHandler(lException, 81, False)
 
+        Finally
+            CloseServiceClient(lFileServiceClient)
+
         End Try
 
         ' False covers no match, an ambiguous match, a null result and any fault.
@@ -443,6 +446,9 @@ Public Class clsOpenspaceManager
         Catch lException As Exception
             clsFaultAndExceptionManager.ExceptionHandler(lException, 91, False)
 
+        Finally
+            CloseServiceClient(lFileServiceClient)
+
         End Try
 
         Return lReturn
@@ -500,8 +506,10 @@ Public Class clsOpenspaceManager
 
         Dim lReturn As String = String.Empty
 
+        Dim lFileServiceClient As DFFileServiceClient = Nothing
+
         Try
-            Dim lFileServiceClient As New DFFileServiceClient("OpenspaceService1", _
+            lFileServiceClient = New DFFileServiceClient("OpenspaceService1", _
                                                               GetOpenspaceServiceURL())
 
 
@@ -567,6 +575,9 @@ Public Class clsOpenspaceManager
             lReturn = String.Empty
             clsFaultAndExceptionManager.ExceptionHandler(lException, 121, False)
 
+        Finally
+            CloseServiceClient(lFileServiceClient)
+
         End Try
 
         Return lReturn
@@ -593,7 +604,7 @@ Public Class clsOpenspaceManager
                     System.Threading.Thread.Sleep(100)
                 Catch ex As Exception
                     ' When CreateObject fails, a Word that is already running is attached instead.
-                    ' In the call that attaches this way, the closing block is skipped, so that
+                    ' While attached this way, the closing block is skipped in every call, so that
                     ' Word is neither quit nor released.
                     lFoundWord = True
                 End Try
@@ -606,6 +617,7 @@ Public Class clsOpenspaceManager
                     Catch ex As Exception
                     End Try
                 End If
+                m_WordAttached = lFoundWord
             End If
 
             If Not m_Cancelled Then
@@ -617,10 +629,10 @@ Public Class clsOpenspaceManager
 
                 ' ".docx" does not end with ".doc", so the second branch handles it. For example,
                 ' "Letter.docx" becomes "Letter.pdf".
-                If pFilename.EndsWith(".doc") Then
-                    lPDFFilename = pFilename.Replace(".doc", ".pdf")
-                ElseIf pFilename.EndsWith(".docx") Then
-                    lPDFFilename = pFilename.Replace(".docx", ".pdf")
+                If pFilename.EndsWith(".doc", StringComparison.OrdinalIgnoreCase) Then
+                    lPDFFilename = Path.ChangeExtension(pFilename, ".pdf")
+                ElseIf pFilename.EndsWith(".docx", StringComparison.OrdinalIgnoreCase) Then
+                    lPDFFilename = Path.ChangeExtension(pFilename, ".pdf")
                 End If
 
                 ' 17 is Word's wdFormatPDF save format. The PDF is written next to the source file
@@ -631,7 +643,7 @@ Public Class clsOpenspaceManager
             End If
 
             'INCIDENT 18369 for each document that is open in word close it regardless !!!
-            If Not lFoundWord AndAlso (pCloseNow Or m_Cancelled) Then
+            If Not m_WordAttached AndAlso (pCloseNow Or m_Cancelled) Then
                 For Each lDoc In ObjWord.documents
                     lDoc.close()
                     NAR(lDoc)
@@ -714,6 +726,9 @@ Public Class clsOpenspaceManager
         Catch lException As Exception
             clsFaultAndExceptionManager.ExceptionHandler(lException, 141, False)
             Return Nothing
+
+        Finally
+            CloseServiceClient(lFileServiceClient)
 
         End Try
 
@@ -805,7 +820,7 @@ Public Class clsOpenspaceManager
             clsFaultAndExceptionManager.ExceptionHandler(lException, 171, pSilent)
         Finally
             lLoginTokenRequest = Nothing
-            lFileServiceClient.Close()
+            CloseServiceClient(lFileServiceClient)
             lFileServiceClient = Nothing
         End Try
 
@@ -833,6 +848,19 @@ Public Class clsOpenspaceManager
         Return lReturn
     End Function
 
+    Private Shared Sub CloseServiceClient(ByVal pClient As DFFileServiceClient)
+        If pClient Is Nothing Then Return
+        Try
+            If pClient.State = CommunicationState.Faulted Then
+                pClient.Abort()
+            Else
+                pClient.Close()
+            End If
+        Catch
+            pClient.Abort()
+        End Try
+    End Sub
+
     Public Shared Function IsOpenSpaceAvailable() As Boolean
         ' The result starts as True, so an Open that leaves any state other than Opened still
         ' reports the portal as available. Only an exception gives False.
@@ -855,6 +883,7 @@ Public Class clsOpenspaceManager
         Catch lException As Exception
             lReturn = False
         Finally
+            CloseServiceClient(lFileServiceClient)
             lFileServiceClient = Nothing
         End Try
         Return lReturn
@@ -926,7 +955,7 @@ Public Class clsOpenspaceManager
             lClientList = GetOpenSpaceClientList(pPartnerUsername, pPartnerPassword)
             If Not lClientList Is Nothing Then
                 'check each client to see if the company name/id already exists on openspace
-                If Not lClientList.Find(Function(x) x.ClientName.ToLower = pCompanyName.ToLower AndAlso x.BrarozoVisibleId.ToLower = pCompanyID.ToLower) Is Nothing Then
+                If Not lClientList.Find(Function(x) String.Equals(x.ClientName, pCompanyName, StringComparison.CurrentCultureIgnoreCase) AndAlso String.Equals(x.BrarozoVisibleId, pCompanyID, StringComparison.CurrentCultureIgnoreCase)) Is Nothing Then
                     lReturn = True
                 End If
             End If
