@@ -152,7 +152,7 @@ Public Class frmAddClientToOpenspace
 
         Dim IsValidEntry As Boolean = True
 
-        If String.IsNullOrEmpty(tb_ClientName.Text) = True Then
+        If String.IsNullOrEmpty(tb_ClientName.Text.Trim) = True Then
             IsValidEntry = False
             ep_AddClient.SetError(tb_ClientName, "Please enter the client name")
         ElseIf clsOpenspaceManager.DetailsAlreadyUsedInPracticeManager(Me.tb_ClientName.Text) = True Then
@@ -160,12 +160,12 @@ Public Class frmAddClientToOpenspace
             ep_AddClient.SetError(tb_ClientName, "Already in use on another client")
         End If
 
-        If String.IsNullOrEmpty(tb_Forename.Text) = True Then
+        If String.IsNullOrEmpty(tb_Forename.Text.Trim) = True Then
             IsValidEntry = False
             ep_AddClient.SetError(tb_Forename, "Please enter the forename")
         End If
 
-        If String.IsNullOrEmpty(tb_Surname.Text) = True Then
+        If String.IsNullOrEmpty(tb_Surname.Text.Trim) = True Then
             IsValidEntry = False
             ep_AddClient.SetError(tb_Surname, "Please enter the surname")
         End If
