@@ -78,7 +78,7 @@ Public Class frmApproval
 
     Private Sub btn_OK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_OK.Click
         ' close the dialog
-        If m_UseGeneric = False Then
+        If m_UseGeneric = False AndAlso m_eApproval Then
             ' Only the tax and custom choices reach this check. With generic, ApprovalMessage
             ' stays empty, so callers must read UseGenericMessage.
             If tb_Message.Text.Length = 0 Then
