@@ -168,10 +168,10 @@ Public Class frmClientsOnOpenspace
             RefreshData()
 
             'Get the rowindex of the row that was added
-            grd_ClientList.Find(New GridEXFilterCondition(grd_ClientList.RootTable.Columns("ClientCompanyIdentifier"), Janus.Windows.GridEX.ConditionOperator.Equal, Dialog.ClientCompanyIdentifier), 0, 1)
+            Dim RowFound As Boolean = grd_ClientList.Find(New GridEXFilterCondition(grd_ClientList.RootTable.Columns("ClientCompanyIdentifier"), Janus.Windows.GridEX.ConditionOperator.Equal, Dialog.ClientCompanyIdentifier), 0, 1)
 
-            ' The local record is only updated when a current row exists after the search.
-            If grd_ClientList.CurrentRow IsNot Nothing Then
+            ' The local record is only updated when the search finds the new client's row.
+            If RowFound AndAlso grd_ClientList.CurrentRow IsNot Nothing Then
 
                 m_UseClientName = grd_ClientList.CurrentRow.Cells("ClientName").Value
 
@@ -200,6 +200,7 @@ Public Class frmClientsOnOpenspace
 
         End If
 
+        Dialog.Dispose()
         Dialog = Nothing
 
     End Sub
