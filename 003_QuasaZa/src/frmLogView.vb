@@ -118,6 +118,7 @@ Public Class frmLogView
             'Dont create a new one just loop
             m_JustLoop = True
         Else
+            m_JustLoop = False
             ' The lock opened here is closed in DoWork once GetFileStatus returns.
             clsSystemManager.OpenLock(m_Stream, eLockType.osr)
         End If
@@ -152,11 +153,14 @@ Public Class frmLogView
     End Sub
 
     Private Sub GetOrgList()
-        ' The snapshot is keyed by RefNo, so a client with RefNo 0 compares against every client's
-        ' entries.
+        ' A client with RefNo 0 compares against every client's entries.
         If (Not (Me.m_ClientDetail Is Nothing) AndAlso (Not (Me.m_ClientDetail.RefNo) = 0)) Then
             Me.m_MultiClient = False
-            Me.m_OrgList = clsLogManager.ReadAllEntries(CStr(Me.m_ClientDetail.RefNo))
+            If Not String.IsNullOrEmpty(Me.m_ClientDetail.ClientCompanyGUID) Then
+                Me.m_OrgList = clsLogManager.ReadAllEntries(Me.m_ClientDetail.ClientCompanyGUID)
+            Else
+                Me.m_OrgList = clsLogManager.ReadAllEntries()
+            End If
         Else
             Me.m_MultiClient = True
             Me.m_OrgList = clsLogManager.ReadAllEntries()
@@ -241,6 +245,9 @@ Public Class frmLogView
     End Sub
 
     Private Sub bwk_GetStaus_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwk_GetStaus.RunWorkerCompleted
+        If Not e.Error Is Nothing Then
+            MsgBox("The log could not be updated from BRAROZO OpenSpace. The entries shown are the last stored ones." & vbCrLf & e.Error.Message, MsgBoxStyle.Exclamation, "Update Log")
+        End If
         ' A False result from GetFileStatus closes the form without loading the grid.
         If Not m_NoClose Then
             Me.Close()
