@@ -56,6 +56,7 @@ Public Class frmOpenspaceUsername
             Me.tb_Username.Text = frmClients.ClientName
         End If
 
+        frmClients.Dispose()
         frmClients = Nothing
 
     End Sub
@@ -64,7 +65,7 @@ Public Class frmOpenspaceUsername
     Private Sub frmOpenspaceUsername_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If String.IsNullOrEmpty(Me.tb_Username.Text) Then
             ' The box starts empty, so the client list opens as the dialog loads.
-            Me.btn_Search.PerformClick()
+            btn_Search_Click(Me.btn_Search, EventArgs.Empty)
         End If
     End Sub
 End Class
