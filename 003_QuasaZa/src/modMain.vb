@@ -157,10 +157,11 @@ Module modMain
 
                                     ' Any result other than Cancel re-reads the partner details
                                     ' for the staff code. Proceed then follows m_CredentialsValid
-                                    ' from the test above.
+                                    ' from a new test of those details.
                                     If diagres <> Windows.Forms.DialogResult.Cancel Then
                                         GetPartnerDetails()
                                         ArgError = clsFaultAndExceptionManager.ReturnValue
+                                        m_CredentialsValid = clsOpenspaceManager.TestCredentials(m_PartnerUsername, m_PartnerPassword, m_Silent)
                                         Proceed = m_CredentialsValid
                                         m_HasPartnerDetail = Proceed
                                     Else
@@ -637,6 +638,7 @@ Module modMain
         Dim fileisthere As Boolean = False
         Dim linedata As String = String.Empty
         Dim thisstring As String
+        Dim streamIN As StreamReader = Nothing
         Try
             ' Check if file actually exists or not
             If File.Exists(m_Filename) Then
@@ -646,7 +648,6 @@ Module modMain
             End If
             ' If file exists
             If fileisthere = True Then
-                Dim streamIN As StreamReader
                 streamIN = New StreamReader(m_Filename)
                 ' Reads file to the end
                 Do While streamIN.Peek <> -1
@@ -681,6 +682,8 @@ Module modMain
             retList = Nothing
             m_ReturnValue = 13
             clsFaultAndExceptionManager.ExceptionHandler(ex, m_ReturnValue, False)
+        Finally
+            If Not streamIN Is Nothing Then streamIN.Close()
         End Try
 
         Return retList
@@ -694,9 +697,10 @@ Module modMain
         Dim currentRepID As String = String.Empty
         If Not pList Is Nothing Then
             ' This returns True only if every RepID equals the first. For example, A,A,A gives
-            ' True, while A,A,B gives False at index 2. A single item or Nothing gives False.
+            ' True, while A,A,B gives False at index 2. A single item, an empty list or Nothing
+            ' gives False.
             Select Case pList.Count - 1
-                Case 0
+                Case Is <= 0
                     retVal = False
                 Case Else
                     For i As Long = 0 To pList.Count - 1
@@ -735,6 +739,8 @@ Module modMain
                     If clsOpenspaceManager.Cancel Then Exit For
 
 
+                    doProcess = True
+
                     'Get the first Client record out of the List
                     With pFileList(i)
                         'Get the client for a VisibleID
@@ -769,7 +775,9 @@ Module modMain
                         End If
 
                         'Send the file
-                        clsOpenspaceManager.ProcessFile(pFileList(i), m_WebClient, m_PartnerUsername, m_PartnerPassword, m_Test, m_StaffCode, m_ConvertToPDF, last_client, True, BG)
+                        If doProcess Then
+                            clsOpenspaceManager.ProcessFile(pFileList(i), m_WebClient, m_PartnerUsername, m_PartnerPassword, m_Test, m_StaffCode, m_ConvertToPDF, last_client, True, BG)
+                        End If
                     End With
                 Next
             End If
