@@ -107,6 +107,7 @@ Public Class ConnectionClass
             Case 2
                 oReg = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Controls", True)
         End Select
+        If oReg IsNot Nothing Then oReg.Close()
 
         If Not sDBPath.EndsWith("\") Then sDBPath = sDBPath & "\"
         sConn = "Provider=Microsoft.Jet.OLEDB.4.0;Jet OLEDB:Database Password=" & sPwd & ";Data Source=" & sDBPath & sDBName
@@ -122,7 +123,9 @@ Public Class ConnectionClass
         pReg.Demand()
         sPwd = "DB_PASSWORD_PLACEHOLDER"
         sDBName = "Registrations.mdb"
-        sDBPath = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True).GetValue("DBPath", "").ToString
+        Using oKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True)
+            sDBPath = oKey.GetValue("DBPath", "").ToString
+        End Using
         If Not sDBPath.EndsWith("\") Then sDBPath = sDBPath & "\"
         sConn = "Provider=Microsoft.Jet.OLEDB.4.0;Jet OLEDB:Database Password=" & sPwd & ";Data Source=" & sDBPath & sDBName
         Return sConn
