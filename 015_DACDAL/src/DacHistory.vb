@@ -60,10 +60,10 @@ Public Class DacHistory
             Dim cn As OleDbConnection = CType(ConnectionClass.GetConnection(sProviderName, bHistory:=True), OleDbConnection)
             cn.Open()
             Dim com As New OleDbCommand(txt, cn)
-            Dim r As OleDbDataReader = com.ExecuteReader
+            Dim r As OleDbDataReader = com.ExecuteReader(CommandBehavior.CloseConnection)
             Return r
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
         Finally
 
         End Try
@@ -190,7 +190,7 @@ Public Class DacHistory
                 End Using
             End Using
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
         Return iNewID
     End Function
@@ -218,7 +218,7 @@ Public Class DacHistory
                 End Using
             End Using
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
         Return iNewID
     End Function
