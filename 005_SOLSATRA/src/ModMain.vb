@@ -111,13 +111,14 @@ Module ModMain
         Regkey.AddPathList(System.Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         ' Throws an exception if the current permissions do not allow write access to HKEY_CURRENT_USER\\SOFTWARE\\.
         Regkey.Demand()
-        Dim key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", True)
+        Using key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", False)
         If key2.GetValue("MTDTEST", "").ToString <> "TRUE" Then
             Return False
         Else
 
             Return True
         End If
+        End Using
 
     End Function
 
@@ -130,13 +131,14 @@ Module ModMain
         Regkey.AddPathList(System.Security.Permissions.RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         ' Throws an exception if the current permissions do not allow write access to HKEY_CURRENT_USER\\SOFTWARE\\.
         Regkey.Demand()
-        Dim key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", True)
+        Using key2 As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Tax 2019\\Config", False)
         If key2.GetValue("MTDTEST2", "").ToString <> "TRUE" Then
             Return False
         Else
 
             Return True
         End If
+        End Using
 
     End Function
     Sub GetAuthrisationcode(ByVal sScope As String)
@@ -219,6 +221,8 @@ Module ModMain
             encode = System.Text.Encoding.GetEncoding("utf-8")
             reader = New StreamReader(respStream, encode)
             sreply = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
             serializer = New JavaScriptSerializer()
             newTokeResponse = serializer.Deserialize(Of TokenResponse)(sreply)
             ' The receipt time is stamped locally because the token response carries no date.
@@ -226,10 +230,11 @@ Module ModMain
             Return newTokeResponse
         Catch ex As WebException
             If ex.Response IsNot Nothing Then
-                CType(ex.Response, HttpWebResponse).ToString()
+                ex.Response.Close()
             End If
+            MsgBox(ex.Message)
         Catch ex As Exception
-            MsgBox(ex.InnerException.ToString)
+            MsgBox(ex.ToString)
         End Try
         Return Nothing
     End Function
@@ -269,6 +274,8 @@ Module ModMain
             encode = System.Text.Encoding.GetEncoding("utf-8")
             reader = New StreamReader(respStream, encode)
             sreply = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
             serializer = New JavaScriptSerializer()
             newTokeResponse = serializer.Deserialize(Of TokenResponse)(sreply)
             newTokeResponse.Token_date = Now()
@@ -280,12 +287,14 @@ Module ModMain
                 Dim objEncoding As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
                 Dim objReader As New IO.StreamReader(objStream, objEncoding)
                 Dim sresult As String = objReader.ReadToEnd()
+                objReader.Close()
+                resp.Close()
                 sresult.ToString()
             End If
 
 
         Catch ex As Exception
-            MsgBox(ex.InnerException.ToString)
+            MsgBox(ex.ToString)
         End Try
     End Function
 
