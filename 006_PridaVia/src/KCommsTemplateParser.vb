@@ -95,29 +95,29 @@ Public Class KCommsTemplateParser
 				' letter has no blank lines. For example, with ADDRESS2 empty, ADDRESS3 goes to
 				' slot 4 and the postcode to slot 6.
 				Dim member As Integer = 3                   'Start of Address (Line 1 if required).
-				If Not String.IsNullOrEmpty(pRow("ADDRESS1")) Then 'This value can be null
+				If Not String.IsNullOrEmpty(pRow("ADDRESS1").ToString) Then 'This value can be null
 					fBookMarkValues(member) = pRow("ADDRESS1")
 					member += 1
 				End If
-				If Not String.IsNullOrEmpty(pRow("ADDRESS2")) Then 'This value can be null
+				If Not String.IsNullOrEmpty(pRow("ADDRESS2").ToString) Then 'This value can be null
 					fBookMarkValues(member) = pRow("ADDRESS2")
 					member += 1
 				End If
-				If Not String.IsNullOrEmpty(pRow("ADDRESS3")) Then 'This value can be null
+				If Not String.IsNullOrEmpty(pRow("ADDRESS3").ToString) Then 'This value can be null
 					fBookMarkValues(member) = pRow("ADDRESS3")
 					member += 1
 				End If
-				If Not String.IsNullOrEmpty(pRow("ADDRESS4")) Then 'This value can be null
+				If Not String.IsNullOrEmpty(pRow("ADDRESS4").ToString) Then 'This value can be null
 					fBookMarkValues(member) = pRow("ADDRESS4")
 					member += 1
 				End If
-				If Not String.IsNullOrEmpty(pRow("postcode")) Then 'This value can be null
+				If Not String.IsNullOrEmpty(pRow("postcode").ToString) Then 'This value can be null
 					fBookMarkValues(member) = pRow("postcode")
 					member += 1
 				End If
 
 				For n = member To 7
-					fBookMarkValues(member) = ""
+					fBookMarkValues(n) = ""
 				Next n
 
 				fBookMarkValues(9) = m_Company.ContactTitle
@@ -147,7 +147,7 @@ Public Class KCommsTemplateParser
 			End If
 
 		Catch ex As Exception
-			Throw New Exception("KCommsTemplateParser : setBookMarks()", ex.InnerException)
+			Throw New Exception("KCommsTemplateParser : setBookMarks()", ex)
 		End Try
 	End Sub
 
@@ -194,7 +194,7 @@ Public Class KCommsTemplateParser
 			' File.Copy does not overwrite, which is why a free name must be found first.
 			System.IO.File.Copy(m_TemplatePath, savePath)
 		Catch ex As Exception
-			Throw New Exception("Template Parser : ProcessBookMarks() - Copy Template", ex.InnerException)
+			Throw New Exception("Template Parser : ProcessBookMarks() - Copy Template", ex)
 		End Try
 
 		'' Open the document for writIng and fetch the header and body
@@ -210,7 +210,8 @@ Public Class KCommsTemplateParser
 			doc = docPtr.MainDocumentPart.Document
 			docBody = docPtr.MainDocumentPart.Document.Body
 		Catch ex As Exception
-			Throw New Exception("TemplateParser : ProcessBookMarks() - Opening Template", ex.InnerException)
+			If docPtr IsNot Nothing Then docPtr.Dispose()
+			Throw New Exception("TemplateParser : ProcessBookMarks() - Opening Template", ex)
 		End Try
 
 		Try
@@ -227,7 +228,8 @@ Public Class KCommsTemplateParser
 
 			returnName = savePath
 		Catch ex As Exception
-			Throw New Exception("Template Parser : ProcessBookMarks() - Main Process", ex.InnerException)
+			docPtr.Dispose()
+			Throw New Exception("Template Parser : ProcessBookMarks() - Main Process", ex)
 		End Try
 
 		Return returnName
@@ -267,7 +269,7 @@ Public Class KCommsTemplateParser
 			End If
 			Return fName
 		Catch ex As Exception
-			Throw New Exception("Template Parser : GetFieldName()", ex.InnerException)
+			Throw New Exception("Template Parser : GetFieldName()", ex)
 		End Try
 	End Function
 
@@ -345,6 +347,8 @@ Public Class KCommsTemplateParser
 				For Each field As SimpleField In para.Descendants(Of SimpleField)()
 					' simpleField Instruction text keeps the doc <bookmark> in the «» format
 					bName = GetFieldName(field)
+					original = Nothing
+					fRunParaProp = String.Empty
 					If fBookmarks.Contains(bName) Then				'If the bookmark list contains the name then replace the field value with the value
 						If Not String.IsNullOrEmpty(bName) Then
 							fValue = getFieldValue(bName)
@@ -391,12 +395,14 @@ Public Class KCommsTemplateParser
 							replacementPart.Append(New Text(""))
 						End If
 						' Replace that first run with our new one.
-						field.ReplaceChild(replacementPart, original)
+						If original IsNot Nothing Then
+							field.ReplaceChild(replacementPart, original)
+						End If
 					End If
 				Next
 			Next
 		Catch ex As Exception
-			Throw New Exception("Template Parser : replaceBookmarkFieldsWithValues()", ex.InnerException)
+			Throw New Exception("Template Parser : replaceBookmarkFieldsWithValues()", ex)
 		End Try
 	End Sub
 
@@ -410,7 +416,7 @@ Public Class KCommsTemplateParser
 			matchvalue = Array.IndexOf(fBookmarks, bmark)
 			fValue = fBookMarkValues(matchvalue)
 		Catch ex As Exception
-			Throw New Exception("Template Parser : getFieldValue()", ex.InnerException)
+			Throw New Exception("Template Parser : getFieldValue()", ex)
 
 		End Try
 
