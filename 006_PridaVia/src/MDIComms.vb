@@ -182,6 +182,10 @@ Public Class MDIComms
                 TemplateFrm.Dispose()
                 TemplateFrm = Nothing
             End If
+            If ProgressFrm IsNot Nothing Then
+                ProgressFrm.Dispose()
+                ProgressFrm = Nothing
+            End If
         End Try
     End Sub
 
