@@ -84,7 +84,7 @@ Public Class PayrollContext
     Public Function CheckDataPath(ByVal iloop As Integer) As Boolean
         Try
             Dac.ConnectionCheck()
-            Dac.ExecNonQuery("Update SYS_COMPANY set serial_no = ''")
+            Dac.ExecNonQuery("Update SYS_COMPANY set serial_no = serial_no")
             Return True
         Catch
             Return False
@@ -135,7 +135,7 @@ Public Class PayrollContext
             If .grdEmployees.RowCount <> 0 Then
                 For iloop As Integer = 0 To .grdEmployees.RowCount - 1
                     .grdEmployees.Row = iloop
-                    If iloop Mod StepSize = 0 And iloop < TotalCount Then
+                    If .grdEmployees.CurrentRow.Cells("SendSelect").Value = True AndAlso (countIterations + 1) Mod StepSize = 0 AndAlso m_Prb.pbBar.Value < TotalCount Then
                         m_Prb.pbBar.Value += 1
                     End If
 
