@@ -191,11 +191,12 @@ Public Class frmTemplateManager
                 Dim Childname As String = String.Empty
                 For Each folder In folders
                     Childname = Path.GetFileName(folder)
-                    ' On the master pass, a folder gets a node only if a node with that name
-                    ' already exists under the parent. On the company pass, every folder gets a
+                    ' On the master pass, a folder reuses a node with that name under the parent,
+                    ' or gets a new one if none exists. On the company pass, every folder gets a
                     ' new node.
                     If Iter = False Then
                         childNode = parentNode.Nodes.Item(Childname)
+                        If childNode Is Nothing Then childNode = parentNode.Nodes.Add(Childname, Childname)
                     Else
                         childNode = parentNode.Nodes.Add(Childname, Childname)
                     End If
@@ -267,13 +268,16 @@ Public Class frmTemplateManager
                         Try
                             filePermission.Demand()
                             Rename(CurrentName, NewName)
-                            ' Only this node's Tag is updated. Its child templates keep their old
-                            ' paths until the tree is rebuilt.
+                            ' This node's Tag and the paths of the nodes under it are updated to
+                            ' the new folder.
+                            RetagChildren(m_SelectedNode, CStr(m_SelectedNode.Tag), NewName)
                             m_SelectedNode.Tag = NewName
                             m_SelectedNode.EndEdit(False)
                         Catch fs As System.Security.SecurityException
+                            e.CancelEdit = True
                             MsgBox(fs.Message, MsgBoxStyle.OkOnly, "Security exception")
                         Catch ex As Exception
+                            e.CancelEdit = True
 
                             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "General Exception")
                         End Try
@@ -283,6 +287,15 @@ Public Class frmTemplateManager
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+    End Sub
+
+    Private Sub RetagChildren(ByVal node As TreeNode, ByVal oldPath As String, ByVal newPath As String)
+        For Each child As TreeNode In node.Nodes
+            If child.Tag IsNot Nothing AndAlso child.Tag.ToString.StartsWith(oldPath) Then
+                child.Tag = newPath & child.Tag.ToString.Substring(oldPath.Length)
+            End If
+            RetagChildren(child, oldPath, newPath)
+        Next
     End Sub
 
     Private Sub TreeView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseDown
@@ -296,14 +309,14 @@ Public Class frmTemplateManager
                 ' to a file path.
                 btn_Select.Enabled = m_SelectedNode.Tag.ToString.Contains(".")
 
-                ' The master test runs first, so a path containing both roots enables only Copy To
-                ' Company. A Tag containing a dot is taken to mean a template file.
-                If m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.MasterPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
-                    Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = False
-                    Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = True
-                ElseIf m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.SpecificPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
+                ' The company test runs first, so a path containing both roots enables only Copy To
+                ' Master. A Tag containing a dot is taken to mean a template file.
+                If m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.SpecificPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = True
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = False
+                ElseIf m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.MasterPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
+                    Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = False
+                    Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = True
                 Else
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = False
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = False
@@ -366,7 +379,7 @@ Public Class frmTemplateManager
         Try
             If Not m_SelectedNode.Parent Is Nothing Then
                 If Not m_SelectedNode.Tag.ToString.Contains(".") Then
-                    Dim filesNames() As String = Directory.GetFiles(rootDir & m_SelectedNode.Text)
+                    Dim filesNames() As String = Directory.GetFiles(m_SelectedNode.Tag.ToString)
 
                     If filesNames.Length > 0 Then
                         sMsg = "There are templates in the selected category " & m_SelectedNode.Text _
@@ -377,10 +390,10 @@ Public Class frmTemplateManager
                     Dim resp As MsgBoxResult = MsgBox(sMsg, MsgBoxStyle.YesNo Or MsgBoxStyle.Information, "Delete Category")
 
                     If resp <> MsgBoxResult.No Then
-                        If Directory.Exists(rootDir & m_SelectedNode.Text) Then
+                        If Directory.Exists(m_SelectedNode.Tag.ToString) Then
                             ' The delete is recursive, so templates inside the category are
                             ' removed too. Any answer other than No proceeds.
-                            Directory.Delete(rootDir & m_SelectedNode.Text, True)
+                            Directory.Delete(m_SelectedNode.Tag.ToString, True)
                         End If
 
                         TreeView1.Nodes.Clear()
@@ -492,9 +505,16 @@ Public Class frmTemplateManager
             Call SetRoot(True)
             TreeView1.ExpandAll()
 
+            If Not m_SelectedNode Is Nothing AndAlso m_SelectedNode.Name <> "" Then
+                m_SelectedNode = Array.Find(TreeView1.Nodes.Find(m_SelectedNode.Name, True), Function(n As TreeNode) Object.Equals(n.Tag, m_SelectedNode.Tag))
+            Else
+                m_SelectedNode = Nothing
+            End If
+
             If Not m_SelectedNode Is Nothing Then
                 TreeView1.SelectedNode = m_SelectedNode
             Else
+                m_SelectedNode = TreeView1.Nodes(0)
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
             End If
         Catch ex As Exception
@@ -561,7 +581,7 @@ Public Class frmTemplateManager
                 Exit Sub
             ElseIf draggedNode.Tag.ToString.Contains(".") = False Then
                 Exit Sub
-            ElseIf draggedNode.Tag.ToString.Contains(targetNode.Tag) Then
+            ElseIf String.Equals(Path.GetDirectoryName(draggedNode.Tag.ToString), CStr(targetNode.Tag), StringComparison.OrdinalIgnoreCase) Then
                 Exit Sub
             End If
 
@@ -654,7 +674,7 @@ Public Class frmTemplateManager
             ' "C:\Templates\Co1\Letters\a.docx" becomes "C:\Templates\Letters\a.docx".
             sDest = m_SelectedNode.Tag.ToString.Replace(my_TemplateHandler.SpecificPath, my_TemplateHandler.MasterPath)
             ' Collapses any doubled backslash where the two root strings meet.
-            sDest = sDest.Replace("\\", "\")
+            sDest = sDest.Substring(0, 1) & sDest.Substring(1).Replace("\\", "\")
         Else
             sDest = m_SelectedNode.Tag.ToString.Replace(my_TemplateHandler.MasterPath, my_TemplateHandler.SpecificPath)
         End If
