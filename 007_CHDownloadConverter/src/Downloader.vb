@@ -58,8 +58,8 @@ Public Class Downloader
     End Property
 
     ''' <summary>
-    ''' m_APIKey stays Nothing. Encoding it then throws, which the JSON fetchers report as
-    ''' "Exception" and the document methods let propagate.
+    ''' m_APIKey stays Nothing. Encoding it then throws, which GetString reports as "Exception"
+    ''' and the other methods let propagate.
     ''' </summary>
     Public Sub New()
         m_serializer = New JavaScriptSerializer()
@@ -161,7 +161,7 @@ Public Class Downloader
                     sURI = "https://api.companieshouse.gov.uk/company/" + sCoRegNo + "/insolvency"
 
                 Case DownloadType.SearchCompany
-                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + sCoRegNo
+                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + Uri.EscapeDataString(sCoRegNo)
                 Case DownloadType.SearchDisqOfficer
                     sURI = "https://api.companieshouse.gov.uk/search/disqualified-officers?q=" + sCoRegNo
                 Case DownloadType.SearchOfficer
@@ -236,7 +236,7 @@ Public Class Downloader
                     sURI = "https://api.companieshouse.gov.uk/company/" + sFind1 + "/insolvency"
 
                 Case DownloadType.SearchCompany
-                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + sFind1
+                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + Uri.EscapeDataString(sFind1)
                 Case DownloadType.SearchDisqOfficer
                     sURI = "https://api.companieshouse.gov.uk/search/disqualified-officers?q=" + sFind1
                 Case DownloadType.SearchOfficer
@@ -300,13 +300,13 @@ Public Class Downloader
                 responseContent = e.Message
             End If
 
-        Catch
-            responseContent = "Exception"
+        Catch ex As Exception
+            Throw
         End Try
         Return responseContent
     End Function
 
-    Public Function GetJSONStringFromCHWithStartIndex(ByVal eType As DownloadType, ByVal sFind1 As String, ByVal iIndex As Integer, Optional ByVal sFind2 As String = "") As String
+    Public Function GetJSONStringFromCHWithStartIndex(ByRef eType As DownloadType, ByVal sFind1 As String, ByVal iIndex As Integer, Optional ByVal sFind2 As String = "") As String
         Dim responseContent As String = ""
         Dim sURI As String = ""
         Try
@@ -333,7 +333,7 @@ Public Class Downloader
                     sURI = "https://api.companieshouse.gov.uk/company/" + sFind1 + "/insolvency"
 
                 Case DownloadType.SearchCompany
-                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + sFind1
+                    sURI = " https://api.companieshouse.gov.uk/search/companies?q=" + Uri.EscapeDataString(sFind1)
                 Case DownloadType.SearchDisqOfficer
                     sURI = "https://api.companieshouse.gov.uk/search/disqualified-officers?q=" + sFind1
                 Case DownloadType.SearchOfficer
@@ -382,8 +382,7 @@ Public Class Downloader
                 End Using
             End Using
         Catch e As WebException
-            ' eType is ByVal here, unlike GetJSONStringFromCompaniesHouse, so the caller keeps the
-            ' requested type after an error and deserializes the error body as that type.
+            ' eType is ByRef here, as in GetJSONStringFromCompaniesHouse, so the caller sees CHError.
             eType = DownloadType.CHError
             If (Not (e.Response) Is Nothing) Then
                 Using errorResponse As HttpWebResponse = DirectCast(e.Response, HttpWebResponse)
@@ -395,8 +394,8 @@ Public Class Downloader
                 responseContent = e.Message
             End If
 
-        Catch
-            responseContent = "Exception"
+        Catch ex As Exception
+            Throw
         End Try
         Return responseContent
     End Function
@@ -422,6 +421,7 @@ Public Class Downloader
             ' HttpWebRequest follows redirects by default, so ResponseUri is the last location and
             ' not sDocUrl.
             Process.Start(response.ResponseUri.AbsoluteUri)
+            response.Close()
         Catch ex As Exception
             Throw ex
         End Try
@@ -461,10 +461,9 @@ Public Class Downloader
             wClient = New WebClient()
             policy = New Cache.RequestCachePolicy(Cache.RequestCacheLevel.NoCacheNoStore)
             wClient.CachePolicy = policy
-            ' DownloadFileAsync returns before the file is written, so the path this function
-            ' returns may not exist yet. The download goes to the URI reached after redirects and
-            ' carries no Authorization header.
-            wClient.DownloadFileAsync(response.ResponseUri, sFilePath)
+            ' DownloadFile returns once the file is written, and a failure propagates. The download
+            ' goes to the URI reached after redirects and carries no Authorization header.
+            wClient.DownloadFile(response.ResponseUri, sFilePath)
             wClient.Dispose()
             If Not response Is Nothing Then
                 response.Close()
@@ -592,10 +591,12 @@ Public Class Downloader
             Case DownloadType.CorporatePSC, DownloadType.IndividualPSC, DownloadType.LegalPersonPSC, DownloadType.ListPSC, DownloadType.StatementPSC, DownloadType.ListStatementPSC, DownloadType.SuperSecurePSC
                 sPath = sPath + "pscdownload_" + sDate + "_" + sTime + ".txt"
             Case DownloadType.Insovency
-            ' Insovency, Charges and every type with no case here leave sPath as the folder
-            ' itself. Opening a writer on a folder path fails, and the exception propagates out of
-            ' GetObjectFromCH.
+                sPath = sPath + "insolvencydownload_" + sDate + "_" + sTime + ".txt"
+            ' Every type with no case of its own is saved under its type name.
             Case DownloadType.Charges
+                sPath = sPath + "chargesdownload_" + sDate + "_" + sTime + ".txt"
+            Case Else
+                sPath = sPath + eType.ToString().ToLower() + "download_" + sDate + "_" + sTime + ".txt"
         End Select
 
         iLastCR = 1
