@@ -169,7 +169,7 @@ Public Class CHDownload
             Return True
         End If
 
-        sRegNo.PadLeft(8, "0")
+        sRegNo = sRegNo.PadLeft(8, "0")
 
         If IsInteger(sRegNo.Substring(2)) = False Then
             Return False
@@ -821,9 +821,9 @@ Public Class CHDownload
             'Key variables that need to be extracted from the XML to create the in-memory object
             Dim oNewPSC As New DownloadedPSCBasic
             Dim lstForenames As New List(Of String)
-            Dim pscFOrename As String
-            Dim pscSurname As String
-            Dim pscTitle As String
+            Dim pscFOrename As String = Nothing
+            Dim pscSurname As String = Nothing
+            Dim pscTitle As String = Nothing
 
             For Each PSCChildNode As XmlNode In oPSC.ChildNodes
 
@@ -947,7 +947,7 @@ Public Class CHDownload
                     pscRet = PSCDetail.choice
                     DebugPSC.Add(DirectCast(pscRet, PSCNotificationDetail), PSCDetail)
                 Else
-                    Dim pscLvlStat As PSCLevelStatementType
+                    Dim pscLvlStat As PSCLevelStatementType = CType(PSCDetail.choice, PSCLevelStatementType)
                     DebugLevelStatements.Add(pscLvlStat, PSCDetail)
                 End If
             Next
