@@ -70,6 +70,8 @@ Public Class CHFiler_PSC
         If pFormName.ToLower() <> "eh04" AndAlso pFormName.ToLower() <> "ew04" Then
             If pChanges.ContainsKey("ListOfPSCs") Then
                 m_ListOfPSCData = DirectCast(pChanges("ListOfPSCs"), List(Of PSCData))
+            Else
+                m_ListOfPSCData = New List(Of PSCData)
             End If
             If Not m_JustCommit Then
                 Valid = PSCValidateCompanyHeader(pChanges)    ' Validate company data
@@ -107,6 +109,7 @@ ProcEnd:
             ' XmlTextWriter creates or overwrites the file at XFilepath. The file is closed below
             ' on every path that reaches here.
             m_XMLWriter = New XmlTextWriter(XFilepath, System.Text.Encoding.UTF8)    ' Instantiate and name xml file
+            Try
             With m_XMLWriter
                 .Formatting = Formatting.Indented
                 .Indentation = 4
@@ -294,7 +297,9 @@ ProcEnd:
                 CloseGovTalkMessage()    ' Close GovTalkMessage
                 m_XMLWriter.WriteEndDocument()
             End If
+            Finally
             m_XMLWriter.Close()    ' Close xml file
+            End Try
         End If
         m_XMLWriter = Nothing
         ' Any error counts here, including company number or LLP errors that
@@ -633,8 +638,8 @@ ProcEnd:
     ''' <summary>
     ''' Groups the PSCs into a fixed order: notifications, changes, cessations, statement
     ''' notifications, then withdrawals. Empty groups are left out, and with an empty list no PSCs
-    ''' element is written. m_ListOfPSCData must already be set; it is only assigned when the
-    ''' changes carry ListOfPSCs.
+    ''' element is written. m_ListOfPSCData must already be set; it is an empty list when the
+    ''' changes carry no ListOfPSCs.
     ''' </summary>
     Private Shared Function WriteConfirmationStatementPSCs(ByRef pWriteChangeLogs As List(Of PSCData)) As Boolean
         '
@@ -1224,8 +1229,8 @@ ProcEnd:
                         .WriteEndElement()
                     Else
                         .WriteStartElement("Corporate")
-                        ' A linked corporate uses the Name key, not LinkedName.
-                        .WriteElementString("CorporateName", CStr(m_Changes("Name")))
+                        ' A linked corporate uses the LinkedName key.
+                        .WriteElementString("CorporateName", CStr(m_Changes("LinkedName")))
                         .WriteEndElement()
                     End If
                     .WriteEndElement()
@@ -1917,7 +1922,7 @@ ProcEnd:
                 ' Non-empty PSC data stands as the change set. Otherwise the changes are found by
                 ' comparing the last entry with the current row. With no differences, the last
                 ' entry is reused for the log.
-                If PSC.Data IsNot Nothing And PSC.Data.Count > 0 Then
+                If PSC.Data IsNot Nothing AndAlso PSC.Data.Count > 0 Then
                     m_Changes = PSC.Data
                 Else
                     m_Changes = clsPSCChangeManager.ChangesDictionary(m_LastRow, PSC.PSCRow)
@@ -1926,7 +1931,7 @@ ProcEnd:
                     cData = New ClientManager_BLL.clsPSCChangeRow(m_LastRow)
                 Else
                     cData = New ClientManager_BLL.clsPSCChangeRow(PSC.PSCRow)
-                    If PSC.Data.ContainsKey("DateChanged") Then
+                    If PSC.Data IsNot Nothing AndAlso PSC.Data.ContainsKey("DateChanged") Then
                         ' A DateChanged that NzDate cannot read falls back to the review date.
                         cData.DateChanged = NzDate(PSC.Data("DateChanged"), CDate(m_ReviewDate))
                     End If
