@@ -212,7 +212,11 @@ Namespace CHFiler
                                 'Personal statement
                                 'Does the officer already exist?
                                 If TypeOf P.choice Is PSCLinkedStatement Then
-                                    LinkedStatementTable.Rows.Add(R)
+                                    If R.Table Is LinkedStatementTable Then
+                                        LinkedStatementTable.Rows.Add(R)
+                                    Else
+                                        LinkedStatementTable.ImportRow(R)
+                                    End If
                                 Else
                                     _Table.Rows.Add(R)
                                 End If
@@ -257,8 +261,8 @@ Namespace CHFiler
                                         Dim DOB As Date? = GlobalFunctions.NzDate(fr.Item("DateOfBirth"), Date.MinValue)
                                         If DOB IsNot Nothing AndAlso
                                             DOB <> Date.MinValue AndAlso
-                                            Month(fr.Item("DateOfBirth")) = dr.Item("DOBMonth") AndAlso
-                                            Year(fr.Item("DateOfBirth")) = dr.Item("DOBYear") AndAlso
+                                            Month(fr.Item("DateOfBirth")) = GlobalFunctions.NzLong(dr.Item("DOBMonth"), 0) AndAlso
+                                            Year(fr.Item("DateOfBirth")) = GlobalFunctions.NzLong(dr.Item("DOBYear"), 0) AndAlso
                                             fr.Item("Surname") = dr.Item("Surname") AndAlso
                                             fr.Item("Forename") = dr.Item("Forename") AndAlso
                                             GlobalFunctions.NzString(fr.Item("StatementType"), "") = String.Empty Then
@@ -300,7 +304,11 @@ Namespace CHFiler
         Public Shared Sub Refresh(Optional pCompanyKey As Long = 0)
 
             If pCompanyKey <> 0 Then _CompanyKey = pCompanyKey
-            ProcessXMLDownload()
+            If _Download Is Nothing OrElse TypeOf _Download Is CompanyData Then
+                ProcessXMLDownload()
+            Else
+                ProcessJSONDownload()
+            End If
         End Sub
 
         ''' <summary>
@@ -378,7 +386,7 @@ Namespace CHFiler
                 ' The thoroughfare is folded into the street line, e.g. "High Street" and "Mill
                 ' Lane" give "High Street Mill Lane".
                 If Not String.IsNullOrEmpty(Orig.Thoroughfare) Then
-                    If Orig.Street.Length > 0 Then
+                    If Not String.IsNullOrEmpty(Orig.Street) Then
                         Orig.Street = Orig.Street & " " & Orig.Thoroughfare
                     Else
                         Orig.Street = Orig.Thoroughfare
@@ -657,7 +665,7 @@ Namespace CHFiler
                                             End If
 
 
-                                            If RegNo = "0" Then RegNo = String.Empty
+                                            If RegNo.Trim("0"c) = String.Empty Then RegNo = String.Empty
                                             R.Item("RegisteredNumber") = RegNo
                                             R.Item("CountryOfResidence") = GlobalFunctions.NzString(.CountryOrState, "").Trim
                                         End With
@@ -976,7 +984,7 @@ Namespace CHFiler
                 dv.Table = _Table
                 ' Only linked, level and company rows set Statement, so null or empty selects the
                 ' PSC notification rows.
-                Dim filter As String = "(Statement Is Null OR Statement = '' OR Statement = 'Linked')"
+                Dim filter As String = "(Statement Is Null OR Statement = '' OR StatementType = 'Linked')"
                 dv.RowFilter = filter
                 TB = dv.ToTable
                 Return TB
@@ -1077,8 +1085,8 @@ Namespace CHFiler
         ''' <summary>
         ''' Tries longer and longer forename prefixes: "Mary Jane" tries "Mary" first, then "Mary
         ''' Jane", and stops at the first row found. The keys are written only on a match, so
-        ''' callers pass variables already set to zero. Returns False when an exception occurs or
-        ''' the lookup reports an error.
+        ''' callers pass variables already set to zero. Returns False when the lookup reports an
+        ''' error; exceptions are rethrown to the caller.
         ''' </summary>
         Public Shared Function Get_CV_Keys(pCompanyKey As Long, pForename As String, pSurname As String, pDOBMonth As Long, pDOBYear As Long, ByRef CVOfficerKey As Long, ByRef CVPersonKey As Long) As Boolean
             Dim BLL As New CVOfficersBLL
@@ -1107,6 +1115,7 @@ Namespace CHFiler
                 End If
             Catch ex As Exception
                 Err = True
+                Throw
             Finally
                 R = Nothing
             End Try
@@ -1712,6 +1721,7 @@ Namespace CHFiler
 
             If CHPSCs IsNot Nothing AndAlso CHPSCs.Rows.Count > 0 Then
                 For Each CHRow As DataRow In CHPSCs.Rows
+                    Name = False : Service = False : Country = False : PlaceOfReg = False : Regoffice = False : Nationality = False : Regno = False : LegalForm = False : GovLaw = False : ResAddress = False : Appointed = False : Resigned = False : Nature = False
                     'Get the current log before resetting
                     'Get the all logs
 
