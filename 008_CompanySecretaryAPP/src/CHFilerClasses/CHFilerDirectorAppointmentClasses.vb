@@ -101,8 +101,8 @@ Namespace CHFilerClasses
             End If
 
             If adx <> rightNOC Then
-                ' The downloaded suffix is passed first and the held one second.
-                m_lstDownloadDifference.Add(New ClientManager_BLL.DownloadDifference("Significant influence Trust/Firm", ClientManager_BLL.Utility.PSCFields.SignificantInfluenceTrustFirm, adx, rightNOC))
+                ' The held suffix is passed first and the downloaded one second.
+                m_lstDownloadDifference.Add(New ClientManager_BLL.DownloadDifference("Significant influence Trust/Firm", ClientManager_BLL.Utility.PSCFields.SignificantInfluenceTrustFirm, rightNOC, adx))
             End If
 
 
@@ -604,7 +604,7 @@ Namespace CHFilerClasses
                 'AFTER DOWNLOAD OF CONNECTED STATEMEMTS
                 'FOREANSM,FOREANAME2,FOREANAME3 etc the foreource,foreanme2,foreaname3 constiute the m_Foreanme and the m_ForenaneList. the first forename is added to the m_forenamelist also.
                 'NOT AFTER DOWNLOAD OF CONNECTED STATEMENTS
-                If Not String.IsNullOrEmpty(m_Forename) AndAlso Not m_lstForenames.Contains(m_Forename) Then sb.Append(m_Forename)
+                If Not String.IsNullOrEmpty(m_Forename) AndAlso (m_lstForenames Is Nothing OrElse Not m_lstForenames.Contains(m_Forename)) Then sb.Append(m_Forename)
 
                 ' Blank entries are skipped and the rest are joined by single spaces, so {"Anne",
                 ' "", "Mary"} gives "Anne Mary".
@@ -618,7 +618,7 @@ Namespace CHFilerClasses
                     Next
                     Return sb.ToString.Trim
                 Else
-                    Return System.String.Empty
+                    Return sb.ToString.Trim
                 End If
             End Get
         End Property
