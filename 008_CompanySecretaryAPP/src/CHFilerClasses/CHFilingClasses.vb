@@ -630,12 +630,12 @@ Namespace CHFilerClasses
                             End If
                         Case "PSCResidentialAddressTypeSameAsServiceAddress"
                             ' "true" is matched case-insensitively but "false" only exactly. When
-                            ' both sides say the same, the loop stops and the flag is set.
+                            ' both sides say "true", the loop stops and the flag is set.
                             If Item.ToString.ToLower = "true" And ServiceAddress.SameAsServiceAddress = True Then
                                 bolSameAsServiceAddress = True
                                 Exit For
                             ElseIf Item.ToString = "false" And ServiceAddress.SameAsServiceAddress = False Then
-                                bolSameAsServiceAddress = True
+                                bolSameAsServiceAddress = False
                             Else
                                 Me.m_lstDifferences.Add(New ClientManager_BLL.DownloadDifference("ResidentialAddressSameAsServiceAddresss", ClientManager_BLL.Utility.PSCFields.Same_As_ServiceAddress, ServiceAddress.SameAsServiceAddress.ToString, Item.ToString))
                             End If
@@ -657,8 +657,8 @@ Namespace CHFilerClasses
                     End Select
                 Next
 
-                ' Any agreement on SameAsServiceAddress discards every difference, including those
-                ' from address items checked earlier, and reports the address as the same.
+                ' Agreement that SameAsServiceAddress is true discards every difference, including
+                ' those from address items checked earlier, and reports the address as the same.
                 If bolSameAsServiceAddress = False Then
                     If Me.m_lstDifferences.Count = 0 Then
                         bolIsSame = True
@@ -856,8 +856,7 @@ Namespace CHFilerClasses
 
         ''' <summary>
         ''' Accepts obj text "ServiceAddress" or "ServiceAddressPSC", otherwise it returns False.
-        ''' The list is not cleared first, so differences build up across calls unless the
-        ''' flag-match path clears them.
+        ''' The list is cleared first, so it holds only this comparison's result.
         ''' </summary>
         Public Overloads Overrides Function Equals(ByVal obj As Object) As Boolean
 
@@ -867,6 +866,8 @@ Namespace CHFilerClasses
             Dim bolSameAsRegisteredOffice As Boolean = False
 
             If obj.ToString = "ServiceAddress" OrElse obj.ToString = "ServiceAddressPSC" Then
+
+                Me.m_lstDownloadDifferences.Clear()
 
                 Dim ServiceAddress As ClientManager_BLL.ServiceAddress
                 ServiceAddress = obj
@@ -888,15 +889,15 @@ Namespace CHFilerClasses
                         If strItemType.ToString = "true" And ServiceAddress.SameAsRegisteredOffice = True Then
                             bolSameAsRegisteredOffice = True
                         ElseIf strItemType.ToString = "false" And ServiceAddress.SameAsRegisteredOffice = False Then
-                            bolSameAsRegisteredOffice = True
+                            bolSameAsRegisteredOffice = False
                         Else
                             Me.m_lstDownloadDifferences.Add(New ClientManager_BLL.DownloadDifference("AddressSameAsRegisteredOffice", ClientManager_BLL.Utility.PSCFields.Same_As_Registered_Office_Address, ServiceAddress.SameAsRegisteredOffice.ToString, strItemType.ToString))
                         End If
                     End If
                 Next
 
-                ' Agreement on SameAsRegisteredOffice clears all recorded differences and reports
-                ' the address as the same.
+                ' Agreement that SameAsRegisteredOffice is true clears all recorded differences and
+                ' reports the address as the same.
                 If bolSameAsRegisteredOffice = False Then
                     If Me.m_lstDownloadDifferences.Count = 0 Then
                         bolIsSame = True
