@@ -485,6 +485,9 @@ Namespace CHFilerClasses
                     TypeOfCompany = Me.CompanyCategory.ToString
                 End If
                 RecSaved = CompanySecretary_APP.CHFilerClasses.CompanyType.Validate(ErrListInOut, TypeOfCompany)
+                If RecSaved = True Then
+                    PartlyFiled = True
+                End If
                 Dim _date As String = ""
                 ' An unset Date equals Nothing (Date.MinValue), so an absent made-up date reaches
                 ' the validator as an empty string rather than as 01/01/0001. ToShortDateString
