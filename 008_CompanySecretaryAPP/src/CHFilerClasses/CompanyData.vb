@@ -389,8 +389,10 @@ Public Class CompanyData
                 .RO_Premise = oRegisteredOfficeAddress.Premise
                 .RO_Street = oRegisteredOfficeAddress.Street
                 .RO_Thoroughfare = oRegisteredOfficeAddress.Thoroughfare
-                .RO_Premise = oRegisteredOfficeAddress.Street
-                .RO_Street = oRegisteredOfficeAddress.Thoroughfare
+                If .RO_Premise = "" Then
+                    .RO_Premise = oRegisteredOfficeAddress.Street
+                    .RO_Street = oRegisteredOfficeAddress.Thoroughfare
+                End If
             End If
 
             Dim SailAddress As New CHFilerClasses.UKAddressType
