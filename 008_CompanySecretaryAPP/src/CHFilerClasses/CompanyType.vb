@@ -7,7 +7,7 @@ Namespace CHFilerClasses
             Dim bolReturn As Boolean = False
             ' Enum.IsDefined with a string matches CompanyCategory member names exactly and is
             ' case-sensitive. Numeric text such as "1" does not match.
-            If Not [Enum].IsDefined(GetType(CompanyCategory), CompanyTypeIn) Then
+            If String.IsNullOrEmpty(CompanyTypeIn) OrElse Not [Enum].IsDefined(GetType(CompanyCategory), CompanyTypeIn) Then
                 If String.IsNullOrEmpty(CompanyTypeIn) Then CompanyTypeIn = "Empty! "
                 ErrListInOut.Add(New CompanySecretary_APP.General.CompSec_Errors() With {.ErrMessage = CompanyTypeIn & " Is not a recognised Companies House company category.", .ErrNo = 9999, .ErrSource = "Validate Company Category"})
                 bolReturn = True
