@@ -72,12 +72,12 @@ Public Class MemberReturnValidation
             End If
 
             If .PreviousNames IsNot Nothing Then
-                Dim PreviousName As New PreviousNameType
-                ' Only the first previous name is validated; later entries are not checked.
-                PreviousName = .PreviousNames(0)
-                If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
-                    Err = True
-                End If
+                ' Each previous name is validated.
+                For Each PreviousName As PreviousNameType In .PreviousNames
+                    If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
+                        Err = True
+                    End If
+                Next
             End If
 
             If .CountryOfResidence IsNot Nothing Then
