@@ -133,6 +133,8 @@ Namespace CHFilerClasses
 
                     End If
 
+                    Return functionReturnValue
+
                 ' The DirectCast below throws if obj's string tag is "PSCCorporateNote" but its
                 ' run-time type is not PSCCorporateNote.
                 Case "PSCCorporateNote"
@@ -164,10 +166,12 @@ Namespace CHFilerClasses
                                 Dim ourPSCCorporateEntityType As PSCCorporateEntityType
                                 ourPSCCorporateEntityType = ourPSCNotificationDetail.choice1
 
-                                ' The flag set here is replaced by the list-count check at the end
-                                ' of this method.
+                                ' The flag set here is combined with the list-count check at the end
+                                ' of this branch.
                                 If ourPSCCorporateEntityType.Equals(TheirPSCCorporateNote) Then
                                     functionReturnValue = True
+                                Else
+                                    m_lstDifferences.AddRange(ourPSCCorporateEntityType.DownloadDifferences)
                                 End If
 
 
@@ -177,6 +181,7 @@ Namespace CHFilerClasses
                         End If
                     End If
 
+                    Return functionReturnValue AndAlso m_lstDifferences.Count = 0
 
                 Case "PSCIndividualNote"
                     'Check to See if one is the same...
@@ -242,10 +247,10 @@ Namespace CHFilerClasses
 
             End Select
 
-            ' The result depends only on whether the difference list is empty, and replaces any
-            ' value set in the branches above. The "DownloadPSC" and "PSCStatementDetail" branches
-            ' do not clear the list, so their result reflects whatever an earlier note comparison
-            ' left in it.
+            ' For the branches that reach this point, the result depends only on whether the
+            ' difference list is empty, and replaces any value set above. The "PSCStatementDetail"
+            ' branch does not clear the list, so its result reflects whatever an earlier note
+            ' comparison left in it.
             If Me.DownloadDifferences.Count = 0 Then
                 functionReturnValue = True
             Else
