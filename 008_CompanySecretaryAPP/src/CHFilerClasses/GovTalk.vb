@@ -508,7 +508,7 @@ Public Class GetSubmissionStatus
     ''' <summary>
     ''' Returns the outcome as text: "True" on error and "False" otherwise. Both inputs are checked
     ''' before returning, so every fault lands in ErrListIn. An exception is shown in a message box,
-    ''' and the flag as it stood at that point is returned.
+    ''' and "True" is returned.
     ''' </summary>
     Public Function ByPresenterID_And_SubmissionNumber(ByRef ErrListIn As List(Of CompSec_Errors), ByVal PathIn As String, ByVal PresenterIDIn As String, ByVal SubmissionNumberIn As String) As String
         Dim CreateError As Boolean = False
@@ -542,6 +542,7 @@ Public Class GetSubmissionStatus
             CreateError = GovTalkMSG.Create_XML(ErrListIn, PathIn, "GetSubmissionStatus", xRoot, General.CustomerGlobal.SenderID_GeneralFiles, General.CustomerGlobal.Password_GeneralFiles, SubmissionNumberIn, "")
         Catch ex As Exception
             MsgBox(ex.Message)
+            CreateError = True
         End Try
         Return CreateError
     End Function
