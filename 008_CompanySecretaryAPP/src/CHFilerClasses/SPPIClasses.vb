@@ -56,7 +56,7 @@ Namespace CHFilerClasses
         Public Overrides Function Equals(ByVal obj As Object) As Boolean
 
             If obj.ToString = "PSCLinkedStatement" Then
-                Dim psc_ID As PSCIdentificationType = obj.choice
+                Dim psc_ID As Object = obj.choice
                 If Me.choice.Equals(psc_ID) Then
                     Return True
                 End If
@@ -249,6 +249,8 @@ Namespace CHFilerClasses
 
                         If Me.PSCCompanyIdentification.Equals(psc_note.GetCorporateId) Then
                             match_confirmed = True
+                        Else
+                            m_lstDifferences.AddRange(Me.PSCCompanyIdentification.DownloadDifferences)
                         End If
 
                     Else
@@ -295,6 +297,13 @@ Namespace CHFilerClasses
     ''' </summary>
     Public Class CorporatePSCIdentification
         Private m_lstDownloadDifferences As New List(Of DownloadDifference)
+
+        <XmlIgnore()> _
+        Public ReadOnly Property DownloadDifferences() As List(Of DownloadDifference)
+            Get
+                Return m_lstDownloadDifferences
+            End Get
+        End Property
 
         Public Property PSCPlaceRegistered() As String
         Public Property PSCRegistrationNumber() As String
