@@ -71,12 +71,12 @@ Public Class SecretaryReturnValidation
             End If
 
             If .PreviousNames IsNot Nothing Then
-                Dim PreviousName As New PreviousNameType
-                ' Only the first previous name is validated; later entries are not checked.
-                PreviousName = .PreviousNames(0)
-                If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
-                    Err = True
-                End If
+                ' Every previous name is validated.
+                For Each PreviousName As PreviousNameType In .PreviousNames
+                    If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
+                        Err = True
+                    End If
+                Next
             End If
 
 
