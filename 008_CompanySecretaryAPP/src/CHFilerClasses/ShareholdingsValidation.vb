@@ -50,7 +50,7 @@ Public Class ShareholdingsValidation
 
                     ' More than 10 joint holders adds the limit message and skips the name and
                     ' address checks for those holders. The transfers are still checked.
-                    If .Shareholders.Count > 10 Then
+                    If .Shareholders IsNot Nothing AndAlso .Shareholders.Count > 10 Then
                         Dim T As String = "Maximum joint shareholders per share class allowed by Companies House is 10, you have " + _
                                                     .Shareholders.Count.ToString + "  for Shareclass: " + .ShareClass.ToString
                         ErrListInOut.Add(New CompSec_Errors With {.ErrNo = "999", .ErrMessage = T})
