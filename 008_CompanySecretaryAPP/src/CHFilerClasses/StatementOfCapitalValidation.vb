@@ -39,6 +39,7 @@ Namespace CHFilerClasses
                     End If
 
                     If wStatementOfCapital.TotalAggregateNominalValue < 0 Then
+                        error_found = True
                         ErrListInOut.Add(New CompanySecretary_APP.General.CompSec_Errors() With {.ErrMessage = "Statement Of Capital-Total: Total Aggregate Nominal Value cannot be negative"})
                     End If
                     If numberHeldError = True Then
@@ -98,19 +99,21 @@ Namespace CHFilerClasses
                         error_found = True
                     End If
                     'would not have validated earlier if negative
-                    AR_General.TestNumberOfDigits(ErrListInOut, wStatementOfCapitalShares.AggregateNominalValue.ToString, 6, "FRACTION_DIGITS", "Statement Of CapitalShares:- Aggregate Nominal Value")
+                    If AR_General.TestNumberOfDigits(ErrListInOut, wStatementOfCapitalShares.AggregateNominalValue.ToString, 6, "FRACTION_DIGITS", "Statement Of CapitalShares:- Aggregate Nominal Value") = True Then
+                        error_found = True
+                    End If
 
                     If AR_General.TestNumberOfDigits(ErrListInOut, wStatementOfCapitalShares.NumShares, 11, "TOTAL_DIGITS", "Statement Of CapitalShares:- Number of Shares") = True Then
                         error_found = True
                     End If
 
-                    ' PrescribedParticulars must not be Nothing here, because Length on Nothing
-                    ' throws. The allowed length is 1 to 4000 characters.
-                    If wStatementOfCapitalShares.PrescribedParticulars.Length < 1 Then
+                    ' A Nothing PrescribedParticulars is reported as too short.
+                    ' The allowed length is 1 to 4000 characters.
+                    If wStatementOfCapitalShares.PrescribedParticulars Is Nothing OrElse wStatementOfCapitalShares.PrescribedParticulars.Length < 1 Then
                         error_found = True
                         ErrListInOut.Add(New General.CompSec_Errors() With {.ErrMessage = "Statement Of CapitalShares:  Prescribed Particulars must be at least 1 character in length"})
                     End If
-                    If wStatementOfCapitalShares.PrescribedParticulars.Length > 4000 Then
+                    If wStatementOfCapitalShares.PrescribedParticulars IsNot Nothing AndAlso wStatementOfCapitalShares.PrescribedParticulars.Length > 4000 Then
                         error_found = True
                         ErrListInOut.Add(New General.CompSec_Errors() With {.ErrMessage = "Statement Of CapitalShares:  Prescribed Particulars must not be greater than 4000 characters in length"})
                     End If
