@@ -180,17 +180,17 @@ Public Class UKAddressType
             NewUKAddress.PostTown = UKAddressIn.PostTown
             NewUKAddress.Country = UKAddressIn.Country
             'OPTIONAL
-            If String.IsNullOrEmpty(Street) = False Then _
+            If String.IsNullOrEmpty(.Street) = False Then _
             NewUKAddress.Street = UKAddressIn.Street
-            If String.IsNullOrEmpty(Thoroughfare) = False Then _
+            If String.IsNullOrEmpty(.Thoroughfare) = False Then _
                 NewUKAddress.Thoroughfare = UKAddressIn.Thoroughfare
-            If String.IsNullOrEmpty(County) = False Then _
+            If String.IsNullOrEmpty(.County) = False Then _
                 NewUKAddress.County = UKAddressIn.County
-            If String.IsNullOrEmpty(Postcode) = False Then _
+            If String.IsNullOrEmpty(.Postcode) = False Then _
                 NewUKAddress.Postcode = UKAddressIn.Postcode
-            If String.IsNullOrEmpty(CareofName) = False Then _
+            If String.IsNullOrEmpty(.CareofName) = False Then _
                 NewUKAddress.CareofName = UKAddressIn.CareofName
-            If String.IsNullOrEmpty(PoBox) = False Then _
+            If String.IsNullOrEmpty(.PoBox) = False Then _
                 NewUKAddress.PoBox = UKAddressIn.PoBox
 
         End With
