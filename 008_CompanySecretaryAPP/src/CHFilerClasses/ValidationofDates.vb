@@ -479,14 +479,13 @@ Public Class DirectorAppointmentValidation
                 IsInValid = True
             End If
 
-            ' Only the first previous name is passed on. Any later entries in PreviousNames are
-            ' not validated here.
+            ' Every entry in PreviousNames is passed on and validated in turn.
             If .PreviousNames IsNot Nothing Then
-                Dim oPreviousName As New PreviousNameType
-                oPreviousName = .PreviousNames(0)
-                If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                    IsInValid = True
-                End If
+                For Each oPreviousName As PreviousNameType In .PreviousNames
+                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
+                        IsInValid = True
+                    End If
+                Next
             End If
 
 
@@ -650,7 +649,7 @@ Public Class SecretaryAppointmentValidation
 
     ''' <summary>
     ''' No date of birth, residence, nationality, occupation or residential address is checked for a
-    ''' secretary. Only title, names, the first previous name and the service address are checked.
+    ''' secretary. Only title, names, each previous name and the service address are checked.
     ''' </summary>
     Public Function Validate_PersonType(ByRef ErrListInOut As List(Of General.CompSec_Errors), ByVal oPersonTypeIn As SecretaryAppointmentTypePerson) As Boolean
 
@@ -673,11 +672,11 @@ Public Class SecretaryAppointmentValidation
             End If
 
             If .PreviousNames IsNot Nothing Then
-                Dim oPreviousName As New PreviousNameType
-                oPreviousName = .PreviousNames(0)
-                If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                    IsInValid = True
-                End If
+                For Each oPreviousName As PreviousNameType In .PreviousNames
+                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
+                        IsInValid = True
+                    End If
+                Next
             End If
 
             If .ServiceAddress IsNot Nothing Then
@@ -827,13 +826,13 @@ Public Class MemberAppointmentValidation
                 IsInValid = True
             End If
 
-            ' As for directors, only the first previous name is validated.
+            ' As for directors, every previous name is validated.
             If .PreviousNames IsNot Nothing Then
-                Dim oPreviousName As New PreviousNameType
-                oPreviousName = .PreviousNames(0)
-                If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                    IsInValid = True
-                End If
+                For Each oPreviousName As PreviousNameType In .PreviousNames
+                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
+                        IsInValid = True
+                    End If
+                Next
             End If
 
             If .CountryOfResidence IsNot Nothing Then
