@@ -261,14 +261,15 @@ Namespace CHFormClasses
             End Try
 
             ' For ChangeOfName the header carries the previous name. If reading it fails, the
-            ' exception goes into the error list instead of being thrown, and "Unknown" stays as
-            ' the name.
+            ' exception goes into the error list instead of being thrown, and the batch is marked
+            ' as in error.
             CoName = "Unknown"
             If FormIdentifierIn = "ChangeOfName" Then
                 Try
                     CoName = These_ClientDetails(0).PrevName_Surname
                 Catch myerror As Exception
                     General.Helpers.LoadSysErrors(ErrListIn, myerror)
+                    AnyBatchErrorsIn = True
                 End Try
             Else
                 CoName = These_ClientDetails(0).NAME
@@ -577,7 +578,7 @@ Namespace CHFormClasses
 
             Dim Index As Integer = 0
 
-            Dim ThisDoc As CHFormClasses.FormSubmissionDocument = DocumentArrayIn(Index)
+            Dim ThisDoc As CHFormClasses.FormSubmissionDocument = If(DocumentArrayIn.Length > Index, DocumentArrayIn(Index), Nothing)
 
             Return AnyFieldErrors
 
