@@ -19,7 +19,7 @@ Namespace CHGovClasses
             Dim Err As Boolean = False
 
             Dim objRegExp As System.Text.RegularExpressions.Regex
-            objRegExp = New System.Text.RegularExpressions.Regex("^[A-Za-z0-9\.\-_]{1,64}@[A-Za-z0-9\.\-_]{1,64}$")
+            objRegExp = New System.Text.RegularExpressions.Regex("^(?=.{7,}$)[A-Za-z0-9\.\-_]{1,64}@[A-Za-z0-9\.\-_]{1,64}$")
 
             ' Returns at the first failure, so the format error and the length error never appear
             ' together.
