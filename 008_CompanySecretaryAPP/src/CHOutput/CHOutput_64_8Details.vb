@@ -261,6 +261,7 @@ Public Class CHOutput_64_8Details
                 sFileName = sXMLSubmitStatus
         End Select
         Dim oXML As New XmlTextWriter(sFileName, System.Text.Encoding.UTF8)
+        Try
         ' Use indenting for readability
         oXML.Formatting = Formatting.Indented
         oXML.Indentation = 4
@@ -291,7 +292,9 @@ Public Class CHOutput_64_8Details
         ' WriteEndDocument closes every element still open, which completes the bodies that leave
         ' IRenvelope and Body open.
         oXML.WriteEndDocument()
-        oXML.Close()
+        Finally
+            oXML.Close()
+        End Try
         Return "HMRC Request"
     End Function
 
@@ -448,9 +451,9 @@ Public Class CHOutput_64_8Details
                     If Postcode.Length = 0 And BasedAbroad = False Then
                         sErrorString.Append(sAdviceString & "Post Code")
                     End If
-                    ' Trusts, LLPs, partnerships and charitable trusts are not asked for a
-                    ' National Insurance Number.
-                    If ClientType.ToLower <> "trust" And ClientType.ToLower <> "llp" And ClientType.ToLower <> "partnership" And ClientType.ToLower <> "charitable trust" Then
+                    ' Trusts, LLPs, partnerships, unincorporated charities and charitable trusts
+                    ' are not asked for a National Insurance Number.
+                    If ClientType.ToLower <> "trust" And ClientType.ToLower <> "llp" And ClientType.ToLower <> "partnership" And ClientType.ToLower <> "charity unincorporated" And ClientType.ToLower <> "charitable trust" Then
 
                         iCount = sErrorString.Length
                         If NINO.Length = 0 Then
@@ -1278,6 +1281,14 @@ Public Class CHOutput_64_8Details
 
     Private Sub GenerateXMLBodyDeActivate(ByVal oXML As XmlWriter)
         Dim sTypeString As String = Type.ToString
+        Select Case Type
+            Case Utility.R64_8Types.R64_8_CT
+                sTypeString = "CT"
+            Case Utility.R64_8Types.R64_8_IT, Utility.R64_8Types.R64_8_PAYE
+                sTypeString = "PAYE"
+            Case Utility.R64_8Types.R64_8_SA
+                sTypeString = "SA"
+        End Select
         oXML.WriteStartElement("Body")
         oXML.WriteStartElement("IRenvelope")
         oXML.WriteStartAttribute("xmlns")
@@ -1304,8 +1315,7 @@ Public Class CHOutput_64_8Details
         oXML.WriteEndElement()
         oXML.WriteStartElement("AgentRequest")
         oXML.WriteStartElement("Remove")
-        ' The element name is the R64_8Types member name given by ToString, so renaming an enum
-        ' member changes the XML that is sent.
+        ' The element name matches the Add block: CT, SA, or PAYE for IT and PAYE clients.
         oXML.WriteStartElement(sTypeString)
         ' CT and SA clients are identified by UTR; IT and PAYE clients by tax office number and
         ' reference.
