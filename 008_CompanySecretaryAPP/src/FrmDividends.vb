@@ -411,10 +411,10 @@ Public Class FrmDividends
         Dim oMemb As New ClsMemberAllocation
         Dim blnAND As Boolean
 
-        If UiTabDividends.SelectedTab.Equals(fTabMinutes) Then
+        If UiTabDividends.SelectedTab.Equals(UiTabMinutes) Then
             Dim printDialog As New PrintDialog()
             If grdMins.RowCount > 0 Then
-                Dim docPath As String = grdMins.CurrentRow.Cells("location_of_document").Value
+                Dim docPath As String = grdMins.CurrentRow.Cells("location").Value
                 If printDialog.ShowDialog() = DialogResult.OK Then
                     bwkrPrint.RunWorkerAsync(docPath)
                 End If
