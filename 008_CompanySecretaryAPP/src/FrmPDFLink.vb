@@ -44,6 +44,7 @@ Public Class FrmPDFLink
             .ValueMember = "Refno"
             ' This selects "Other", which exists only after the AddItem above.
             .Value = 0
+            If Citem IsNot Nothing Then .Value = Citem.ServiceRefno
         End With
 
     End Sub
