@@ -247,7 +247,7 @@ Partial Public Class FrmPersonMaintain
         With UiLinks
           .TabPages("UIOfficer").TabVisible = False
           .TabPages("UIShares").TabVisible = False
-          .TabPages("tp_PartnershipMembers").TabVisible = False
+          .TabPages("tp_PartnershipMembers").TabVisible = (fEntityType = "Partnership" OrElse fEntityType = "Trust") AndAlso (General_SelectedClient.RefNo <> 0)
 
           ' The Companies House tab is never shown in the overseas view.
           .TabPages("UiCompaniesHouse").TabVisible = COSEC_License.Active AndAlso (PersonKey <> 0) AndAlso (bFiled Or _HasCSJob) AndAlso (Not bOverseas)
@@ -489,7 +489,7 @@ Partial Public Class FrmPersonMaintain
         PnlShareholder.SendToBack()
 
         PnlOfficerChanges.Visible = HasCSJob
-        pnlCharity.Visible = False
+        If PersonKey = 0 Then pnlCharity.Visible = False
         PnlOfficer.Visible = (OfficerKey <> 0)
         pnlBoth.Visible = False
         pnlCorpBoth.Visible = False
