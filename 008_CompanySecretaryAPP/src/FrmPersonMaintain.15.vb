@@ -55,7 +55,7 @@ Partial Public Class FrmPersonMaintain
                 If IsDate(tb_PSCEvent_datefiled.Text) Then
                     PSC_row.LLPMemberStat_DateFiled = tb_PSCEvent_datefiled.Text
                 Else
-                    PSC_row.SetLLPMemberStat_FiledNull()
+                    PSC_row.SetLLPMemberStat_DateFiledNull()
                 End If
 
                 PSC_row.Nationality_DataChanged = cb_Nationality_DataChangedPSC.Checked
@@ -121,7 +121,7 @@ Partial Public Class FrmPersonMaintain
                 If IsDate(tb_PSCEvent_datefiled.Text) Then
                     PSC_row.LLPMemberStat_DateFiled = tb_PSCEvent_datefiled.Text
                 Else
-                    PSC_row.SetLLPMemberStat_FiledNull()
+                    PSC_row.SetLLPMemberStat_DateFiledNull()
                 End If
             End If
 
