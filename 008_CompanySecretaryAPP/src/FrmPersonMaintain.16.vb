@@ -541,6 +541,7 @@ Partial Public Class FrmPersonMaintain
             bError = True
         End If
 
+        iTmp = New List(Of General.CompSec_Errors)
         ' AndAlso means Required runs only when the title is empty. It is called with an empty
         ' string only to add the Title message to iTmp.
         If (String.IsNullOrEmpty(MTitle.Value)) AndAlso
@@ -577,7 +578,7 @@ Partial Public Class FrmPersonMaintain
         'Checks for Gender and Title mis-match
         If Not bError Then
             If Not bTitle_Gender_Check(MTitle.Text, cboGender.Text) Then
-                If MsgBox("The title does not match the gender of the client!" + vbNewLine + "Do you want to continue saving?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Gender Mis-Match") <> MsgBoxResult.Yes Then
+                If MsgBox("The title does not match the gender of the client!" + vbNewLine + "Do you want to continue saving?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Gender Mis-Match") <> MsgBoxResult.Yes Then
                     OnlineMandatory.SetError(cboGender, "Gender * Gender and Title mis-match")
                     OnlineMandatory.SetError(MTitle, "Title * Gender and Title mis-match")
                     bError = True
@@ -796,6 +797,7 @@ Partial Public Class FrmPersonMaintain
             bError = True
         End If
 
+        iTmp = New List(Of General.CompSec_Errors)
         ' ---------- NAME --------------
         If General.Helpers.Required(iTmp, tb_Surname.Text, "Company Name *") <> False Then
             If Not (m_FirstSet) Then
