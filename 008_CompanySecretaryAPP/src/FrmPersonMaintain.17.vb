@@ -612,7 +612,7 @@ Partial Public Class FrmPersonMaintain
 
         Select Case SelectedIndex_In
             Case 3 'Alphanumeric
-                If Not General.Helpers.IsValidPattern(Text_In, "\S+.*") Then
+                If Not General.Helpers.IsValidPattern(Text_In, "^[a-zA-Z0-9]*$") Then
                     Message_Out = "Only alphanumeric charactres allowed for this authorisation item"
                 End If
                 ' Text_In is ByRef, so a property passed in, such as a control's Text, gets the
@@ -626,7 +626,7 @@ Partial Public Class FrmPersonMaintain
                 Text_In = Text_In.ToUpper
 
             Case 2, 4 'Number
-                If Not IsNumeric(Text_In) Then
+                If Not General.Helpers.IsValidPattern(Text_In, "^[0-9]*$") Then
                     Message_Out = "Only numbers are allowed for this Authorisation item"
                 End If
         End Select
