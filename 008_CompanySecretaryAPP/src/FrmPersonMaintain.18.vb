@@ -186,7 +186,7 @@ Partial Public Class FrmPersonMaintain
     Private Sub tb_Postcode_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles tb_Postcode.Validating
         If bedit Then
             AddressChanges(m_enAddrCheck)
-            bedit = True
+            bedit = False
         End If
     End Sub
 
@@ -296,7 +296,7 @@ Partial Public Class FrmPersonMaintain
     End Sub
 
     Private Sub tb_Add1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles tb_Premise.Validating
-        If bFiled Then
+        If bedit Then
             AddressChanges(m_enAddrCheck)
             bedit = False
         End If
