@@ -138,12 +138,12 @@ Partial Public Class FrmPersonMaintain
 
         If iLen = 9 Then
             ' Characters 3 to 8 must be numeric, and the prefix may not be ZZ.
-            If sNInum.Substring(0, 2) <> "ZZ" AndAlso IsNumeric(sNInum.Substring(2, 6)) Then
+            If sNInum.Substring(0, 2) <> "ZZ" AndAlso sNInum.Substring(2, 6).All(Function(c) c >= "0"c AndAlso c <= "9"c) Then
                 If bNIPrefixCheck(sNInum.Substring(0, 2)) = False OrElse bNISufixCheck(sNInum.Substring(sNInum.Length - 1, 1)) = False Then
                     bOK = False
                 End If
-                ' IsNumeric accepts a leading minus sign, so a hyphen anywhere in the number is
-                ' rejected here; InStr's position is nonzero when one is found.
+                ' A hyphen anywhere in the number is rejected here; InStr's position is nonzero
+                ' when one is found.
                 If InStr(1, sNInum, "-") Then
                     bOK = False
                 End If
@@ -424,7 +424,7 @@ Partial Public Class FrmPersonMaintain
                 If PMDebugNationality Then
                     If Not cOrgRow.Nationality.ToLower.Trim = cbo_Nationality.Text.ToLower.Trim Then bChanged = True
                 Else
-                    If Not cOrgRow.Nationality.ToLower = tb_Nationality.Text.ToLower.Trim Then bChanged = True
+                    If Not cOrgRow.Nationality.ToLower.Trim = tb_Nationality.Text.ToLower.Trim Then bChanged = True
                 End If
             End If
             ' bLoading is raised while the checkboxes are set, so any edit handler they trigger
