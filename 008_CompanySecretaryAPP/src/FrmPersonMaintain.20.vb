@@ -43,6 +43,8 @@ Partial Public Class FrmPersonMaintain
                     ' DownloadDifference objects that the Contains check at the end looks for.
                     If m_bindlstOfficerDDiffs IsNot Nothing Then
                         lstOfficerDDiffs = m_bindlstOfficerDDiffs.ToList()
+                    ElseIf m_lstOfficerDDiffs IsNot Nothing Then
+                        lstOfficerDDiffs = m_lstOfficerDDiffs
                     Else
                         lstOfficerDDiffs = New List(Of DownloadDifference)
                     End If
@@ -316,8 +318,15 @@ Partial Public Class FrmPersonMaintain
                                 End If
                             Else
 
-                                ' With no binding list yet, it is built from lstOfficerDDiffs
-                                ' instead of toggling.
+                                ' With no binding list yet, the same toggle is applied to
+                                ' lstOfficerDDiffs and the binding list is built from it.
+                                If lstOfficerDDiffs.Contains(officerDD) Then
+                                    officerDD.Dirty = True
+                                    lstOfficerDDiffs.Remove(officerDD)
+                                Else
+                                    officerDD.Dirty = False
+                                    lstOfficerDDiffs.Add(officerDD)
+                                End If
                                 PopulateOfficerDDiffBindingList(lstOfficerDDiffs)
 
                             End If
