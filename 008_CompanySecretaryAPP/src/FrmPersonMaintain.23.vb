@@ -56,6 +56,8 @@ Partial Public Class FrmPersonMaintain
         Catch ex As Exception
             MsgBox("OpenCommunication : " & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Error in Open Communication")
 
+        Finally
+            frmC.Dispose()
         End Try
 
     End Sub
@@ -106,7 +108,7 @@ Partial Public Class FrmPersonMaintain
     ''' <param name="sender">The source of the event.</param>
     ''' <param name="e">The <see cref="System.EventArgs" /> instance containing the event data.</param>
     Private Sub cboStatus_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStatus.Validated
-        ErrorProvider1.SetError(cboStatus, String.Empty)
+        If cboStatus.SelectedIndex >= 0 Then ErrorProvider1.SetError(cboStatus, String.Empty)
     End Sub
 
     ''' <summary>
@@ -127,7 +129,7 @@ Partial Public Class FrmPersonMaintain
     ''' <param name="sender">The source of the event.</param>
     ''' <param name="e">The <see cref="System.EventArgs" /> instance containing the event data.</param>
     Private Sub cboUType_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboUType.Validated
-        ErrorProvider1.SetError(cboUType, String.Empty)
+        If cboUType.SelectedIndex >= 0 Then ErrorProvider1.SetError(cboUType, String.Empty)
     End Sub
 #End Region
 
@@ -212,6 +214,7 @@ Partial Public Class FrmPersonMaintain
             .ShowDialog()
 
         End With
+        fPerson.Dispose()
         fPerson = Nothing
 
         ' Reloaded so that edits made in the child form show here.
@@ -569,6 +572,7 @@ Partial Public Class FrmPersonMaintain
                     frm.ClientOpenspaceUsername = Me.tb_OSUsername.Text
                     frm.Communication = cCommunication
                     frm.ShowDialog()
+                    frm.Dispose()
                     RefreshOpenspaceDetail()
                     ShowCommunicationDataGrid()
                 End With
@@ -610,6 +614,7 @@ Partial Public Class FrmPersonMaintain
             Case "uidocuments"
                 Dim PDFLink As New FrmPDFLink
                 PDFLink.ShowDialog()
+                PDFLink.Dispose()
                 ShowDocuments()
 
             Case Else
