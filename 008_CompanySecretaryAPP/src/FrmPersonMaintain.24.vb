@@ -344,7 +344,7 @@ Partial Class FrmPersonMaintain
 
     Private Sub LinkWebSite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkWebSite.LinkClicked
         If String.IsNullOrEmpty(tb_Website.Text) Then Exit Sub
-        If InStr(tb_Website.Text, "www") > 0 Then
+        If InStr(tb_Website.Text, "www") > 0 OrElse InStr(tb_Website.Text, "://") > 0 Then
             System.Diagnostics.Process.Start(tb_Website.Text)
         Else
             System.Diagnostics.Process.Start("www." & tb_Website.Text)
@@ -406,8 +406,8 @@ Partial Class FrmPersonMaintain
                         ' "a.pdf", "a.pdf" stays "a.pdf".
                         Dim strFileName2 As String = strFile.Substring(strFile.LastIndexOf("\") + 1)
                         Dim bArchive As Boolean = False
-                        ' EndsWith here is case-sensitive, so "X.PDF" is flagged as an archive.
-                        If Not strFile.EndsWith(".pdf") Then bArchive = True
+                        ' EndsWith here ignores case, so "X.PDF" is not flagged as an archive.
+                        If Not strFile.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) Then bArchive = True
                         oItem = New clsOpenspaceBatchItem(7, General_SelectedClient.RepID, strFileName2, strFile, ClsUser.sUserCode)
                         oItems.Add(oItem)
                         oItem = Nothing

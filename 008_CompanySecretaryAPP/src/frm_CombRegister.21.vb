@@ -173,7 +173,7 @@ Partial Public Class frm_CombRegister
 
     Private Sub linkWebsite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkWebsite.LinkClicked
         If Not String.IsNullOrEmpty(tb_Website.Text) Then
-            If InStr(tb_Website.Text, "www") > 0 Then
+            If InStr(tb_Website.Text, "www") > 0 OrElse InStr(tb_Website.Text, "://") > 0 Then
                 Diagnostics.Process.Start(tb_Website.Text)
             Else
                 Diagnostics.Process.Start("www." & tb_Website.Text)

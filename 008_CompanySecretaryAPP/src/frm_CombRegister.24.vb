@@ -92,9 +92,8 @@ Partial Public Class frm_CombRegister
                         ' path with no backslash is used whole.
                         Dim documentName = ext.Substring(ext.LastIndexOf("\") + 1)
                         Dim convert As Boolean = False
-                        ' The check is case-sensitive: only a lower-case ".pdf" ending skips
-                        ' conversion, so "a.PDF" is still converted.
-                        If Not ext.EndsWith(".pdf") Then
+                        ' The check ignores case, so "a.PDF" skips conversion as "a.pdf" does.
+                        If Not ext.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) Then
                             convert = True
                         End If
 
