@@ -149,7 +149,7 @@ Partial Public Class FrmPersonMaintain
             ' The UK-registration check runs when no person row is loaded, or when the stored
             ' VisibleToClientManager flag is null or False. A client already stored as visible is
             ' never blocked by this check.
-            If Not IsClientVisibleToPracticeManager() Then
+            If Not DoesPersonTableExist() OrElse IsClientVisibleToPracticeManager() Then
                 Dim sType As String = MapCompanyTypeToClientManager(CStr(cboEntityType.SelectedValue), False)
                 If cb_VisibleToClientManager.Checked = True AndAlso (sType.ToLower() = "company limited by shares" Or sType.ToLower() = "company limited by guarantee") And Not IsBritishRegistered() Then
                     MessageBox.Show("Only UK registered companies can be viewed as Paractice Manager clients. Change the Place Registered field value (to England and Wales, Scotland, Northern Ireland or Isle of Man), or this client can only be viewed as an officer. ", "Practice Manager Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
