@@ -617,12 +617,12 @@ Partial Public Class FrmPersonMaintain
                 cc_ConditionsFrom.MinDate = PSCDownload("Notified")
             End If
 
-            ' No change date gives today. A change date before today is replaced by the fixed date
-            ' below. A change date of today or later is used as it stands.
+            ' No change date gives today. A change date before the fixed date below is replaced
+            ' by it. Any later change date is used as it stands.
             If IsDBNull(PSCDownload("DateChanged")) Then
                 cc_ConditionsFrom.Text = Now.Date
                 cc_ConditionsFrom.Value = Now.Date
-            ElseIf PSCDownload("DateChanged") < Date.Today Then
+            ElseIf PSCDownload("DateChanged") < New Date(2016, 4, 6) Then
 
                 cc_ConditionsFrom.Text = New Date(2016, 4, 6)
                 cc_ConditionsFrom.Value = New Date(2016, 4, 6)
