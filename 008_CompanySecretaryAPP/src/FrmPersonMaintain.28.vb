@@ -81,7 +81,7 @@ Partial Public Class FrmPersonMaintain
                 If curPSCRow.IsPSCDateChangedNull Then
                     cc_ConditionsFrom.IsNullDate = True
                 Else
-                    If curPSCRow.PSCDateChanged < Today Then
+                    If curPSCRow.PSCDateChanged < New Date(2016, 4, 6) Then
                         cc_ConditionsFrom.Text = New Date(2016, 4, 6)
                         cc_ConditionsFrom.Value = New Date(2016, 4, 6)
                     Else
@@ -177,7 +177,7 @@ Partial Public Class FrmPersonMaintain
                     tbl = Nothing
                 End If
             ElseIf TypeOf pControl Is CheckBox Then
-                If Not String.IsNullOrEmpty(CType(pControl.tag, DataRow)("Statement")) Then
+                If Not String.IsNullOrEmpty(NzString(CType(pControl.tag, DataRow)("Statement"), "")) Then
                     m_SuperTipSettings.Text = CType(pControl.tag, DataRow)("Statement")
                     jst_PSCCon.SetSuperTip(pControl, m_SuperTipSettings)
                 End If
