@@ -47,7 +47,7 @@ Partial Public Class FrmPersonMaintain
             If Not (Me.PSCOrigin Is Nothing) And Me.tbl_Person.Rows.Count > 0 Then
                 'First we will have to test everything to see if the PSC conditions have changed
                 If Me.PSCOrigin.IsPSCCondition5Null Then
-                    If nPSCOrdinal < 0 Then
+                    If nPSCOrdinal <> 0 Then
                         bret = True
                         If FirstChange = 0 Then FirstChange = 5
                         bStatusChanged = True
@@ -567,6 +567,8 @@ Partial Public Class FrmPersonMaintain
             Else
                 Me.ErrorProvider1.SetError(sender, String.Empty)
             End If
+        Else
+            Me.ErrorProvider1.SetError(sender, String.Empty)
         End If
     End Sub
 
