@@ -190,7 +190,7 @@ Partial Public Class FrmPersonMaintain
                 tb_CountryOfRes_DateFiledPSC.Text = .CountryOfRes_DateFiled
             End If
             cb_Nature_DataChanged.Tag = String.Empty
-            If .IsOccupation_FiledNull Then
+            If .IsOccupation_DataChangedNull Then
                 cb_Nature_DataChanged.Checked = False
             Else
                 cb_Nature_DataChanged.Checked = .Occupation_DataChanged
@@ -231,7 +231,7 @@ Partial Public Class FrmPersonMaintain
             End If
 
 
-            cb_Appointed_DataChanged.Tag = String.Empty
+            cb_Appointed_DataChangedPSC.Tag = String.Empty
             If .IsAppointed_DataChangedNull Then
                 cb_Appointed_DataChangedPSC.Checked = False
             Else
@@ -341,15 +341,15 @@ Partial Public Class FrmPersonMaintain
                     SessionChanges.Add(cb_RegOffice_DataChangedPSC.Name)
                 End If
             End If
-            If .IsRegNo_DateFiledNull Then
-                tb_RegNo_DateFiledPSC.Text = String.Empty
+            If .IsRegOffice_DateFiledNull Then
+                tb_RegOffice_DateFiledPSC.Text = String.Empty
             Else
-                tb_RegNo_DateFiledPSC.Text = .RegNo_DateFiled
+                tb_RegOffice_DateFiledPSC.Text = .RegOffice_DateFiled
             End If
-            If .IsRegNo_FiledNull Then
-                cb_RegNo_FiledPSC.Checked = False
+            If .IsRegOffice_FiledNull Then
+                cb_RegOffice_FiledPSC.Checked = False
             Else
-                cb_RegNo_FiledPSC.Checked = .RegNo_Filed
+                cb_RegOffice_FiledPSC.Checked = .RegOffice_Filed
             End If
 
             If .IsPlaceOfReg_DataChangedNull Then
