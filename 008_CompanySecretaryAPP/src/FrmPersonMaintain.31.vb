@@ -38,10 +38,10 @@ Partial Public Class FrmPersonMaintain
                             ' The stored value is a reference number, so it is translated to an
                             ' ordinal before comparing it with the combo's SelectedValue. AndAlso
                             ' binds tighter than OrElse, so this reads as (null AndAlso selected
-                            ' <> 0) OrElse (translated <> selected). sender is late-bound, which
+                            ' <> 0) OrElse (not null AndAlso translated <> selected). sender is late-bound, which
                             ' needs Option Strict Off and a SelectedValue member at runtime.
                             If cOrgRow.IsPSCCondition2Null AndAlso sender.selectedvalue <> 0 _
-                                OrElse clsConditionManager.TranslateStatement_RefNoToOrdinal(CLng(cOrgRow.PSCCondition2)) <> sender.selectedvalue Then
+                                OrElse (Not cOrgRow.IsPSCCondition2Null AndAlso clsConditionManager.TranslateStatement_RefNoToOrdinal(CLng(cOrgRow.PSCCondition2)) <> sender.selectedvalue) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
@@ -71,7 +71,7 @@ Partial Public Class FrmPersonMaintain
 
                             ''here we will check for any relevant datachanged
                             If PSCOrigin.IsPSCCondition2Null AndAlso sender.selectedvalue <> 0 _
-                                OrElse clsConditionManager.TranslateStatement_RefNoToOrdinal(CLng(PSCOrigin.PSCCondition2)) <> sender.selectedvalue Then
+                                OrElse (Not PSCOrigin.IsPSCCondition2Null AndAlso clsConditionManager.TranslateStatement_RefNoToOrdinal(CLng(PSCOrigin.PSCCondition2)) <> sender.selectedvalue) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
@@ -107,8 +107,8 @@ Partial Public Class FrmPersonMaintain
 #Region "PSC Tab ... Ctrl3 Validating"
 
     ''' <summary>
-    ''' Same flow as cbo_Condition2_Validating, but the stored Boolean is compared with the
-    ''' late-bound Checked of sender.
+    ''' Same flow as cbo_Condition2_Validating, but the stored RefNo, ticked when not 0, is
+    ''' compared with the late-bound Checked of sender.
     ''' </summary>
     Private Sub cb_Condition3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cb_Condition3.Validating
 
@@ -124,7 +124,7 @@ Partial Public Class FrmPersonMaintain
                         If cOrgRow IsNot Nothing Then
 
                             If cOrgRow.IsPSCCondition3Null AndAlso sender.checked = True _
-                                OrElse cOrgRow.PSCCondition3 <> sender.checked Then
+                                OrElse (Not cOrgRow.IsPSCCondition3Null AndAlso CBool(cOrgRow.PSCCondition3) <> sender.checked) Then
 
 
                                 If bPSCFiled Then
@@ -150,7 +150,7 @@ Partial Public Class FrmPersonMaintain
                         If PSCOrigin IsNot Nothing Then
 
                             If PSCOrigin.IsPSCCondition3Null AndAlso sender.checked = True _
-                                OrElse PSCOrigin.PSCCondition3 = sender.checked Then
+                                OrElse (Not PSCOrigin.IsPSCCondition3Null AndAlso CBool(PSCOrigin.PSCCondition3) <> sender.checked) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
@@ -195,7 +195,7 @@ Partial Public Class FrmPersonMaintain
                         If cOrgRow IsNot Nothing Then
 
                             If cOrgRow.IsPSCCondition4Null AndAlso sender.checked = True _
-                                OrElse cOrgRow.PSCCondition4 = sender.checked Then
+                                OrElse (Not cOrgRow.IsPSCCondition4Null AndAlso CBool(cOrgRow.PSCCondition4) <> sender.checked) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
@@ -219,7 +219,7 @@ Partial Public Class FrmPersonMaintain
                         If PSCOrigin IsNot Nothing Then
 
                             If PSCOrigin.IsPSCCondition4Null AndAlso sender.checked = True _
-                                OrElse PSCOrigin.PSCCondition4 = sender.checked Then
+                                OrElse (Not PSCOrigin.IsPSCCondition4Null AndAlso CBool(PSCOrigin.PSCCondition4) <> sender.checked) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
@@ -407,7 +407,7 @@ Partial Public Class FrmPersonMaintain
 
 
                             If (PSCOrigin.IsPSCCondition5Null AndAlso fKValue <> 0) _
-                                                        OrElse PSCOrigin.PSCCondition5 <> fKValue Then
+                                                        OrElse (Not PSCOrigin.IsPSCCondition5Null AndAlso PSCOrigin.PSCCondition5 <> fKValue) Then
 
                                 If bPSCFiled Then
                                     cb_Nature_DataChanged.Checked = True
