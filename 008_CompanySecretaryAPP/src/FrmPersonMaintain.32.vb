@@ -38,7 +38,7 @@ Partial Public Class FrmPersonMaintain
                 Return "PSC Contacted Not Confirmed"
 
             Case "PSC_CONTACTED_BUT_NO_RESPONSE",
-                "PSC_CONTACTED BUT NO RESPONSE"
+                "PSC CONTACTED BUT NO RESPONSE"
                 Return "PSC Contacted But No Response"
 
             Case "PSC_EXISTS_BUT_NOT_IDENTIFIED",
