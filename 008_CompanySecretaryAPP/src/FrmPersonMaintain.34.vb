@@ -423,7 +423,7 @@ Partial Public Class FrmPersonMaintain
                             'add to download differences for review
                             Dim strOriginalAddress As String = (CollapseAddressToLine(" ", VbStrConv.ProperCase, dbAddress.Premise, dbAddress.Street, dbAddress.Town, dbAddress.County).Trim & " " & StrConv(dbAddress.Postcode, VbStrConv.Uppercase).Trim & " " & StrConv(cl.GetCountryFromCode(dbAddress.Country), VbStrConv.ProperCase).Trim).Trim
                             Dim strNewAddress As String = (CollapseAddressToLine(" ", VbStrConv.ProperCase, csAddress.Premise, csAddress.Street, csAddress.Town, csAddress.County).Trim & " " & StrConv(csAddress.Postcode, VbStrConv.Uppercase).Trim & " " & StrConv(cl.GetCountryFromCode(csAddress.Country), VbStrConv.ProperCase).Trim).Trim
-                            Dim df As AddressDownloadDifference = m_lstOfficerDDiffs.Find(Function(x) x.FieldName = Utility.PersonFields.PersosnOrganisationAddress.ToString)
+                            Dim df As AddressDownloadDifference = m_lstOfficerDDiffs.Find(Function(x) x.FieldName = Utility.OfficerFields.OfficerResidentialAddress.ToString)
                             If df Is Nothing Then
                                 df = New AddressDownloadDifference("Officer", "Residential Address", strOriginalAddress, strNewAddress, Utility.OfficerFields.OfficerResidentialAddress.ToString)
                                 m_lstOfficerDDiffs.Add(df)
