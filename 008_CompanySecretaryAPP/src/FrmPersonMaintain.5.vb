@@ -74,7 +74,7 @@ Partial Public Class FrmPersonMaintain
                 ' In this mode the stored nationality text is looked up among the dictionary
                 ' values and selected by its key, and the first match wins. An unmatched value is
                 ' put into the combo as free text, and a null leaves nothing selected.
-                If m_DicNats.Values.Contains(f.Nationality) Then
+                If Not f.IsNationalityNull AndAlso m_DicNats.Values.Contains(f.Nationality) Then
                     For Each kvp As KeyValuePair(Of Integer, String) In m_DicNats
                         If kvp.Value = f.Nationality Then
                             cbo_Nationality.SelectedValue = kvp.Key
@@ -770,7 +770,7 @@ Partial Public Class FrmPersonMaintain
                 tb_DeceasedDate.Visible = True
                 lnk_Dod.Visible = True
                 tb_DeceasedDate.Text = fDateOfDeath
-                tb_DeceasedDate.Tag = fDateOfDeath.ToString("dd/MM/yyyy")
+                tb_DeceasedDate.Tag = fDateOfDeath.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             Else
                 chkDeceased.Checked = False
                 tb_DeceasedDate.Visible = False
