@@ -95,7 +95,7 @@ Partial Public Class FrmPersonMaintain
                 cOrgRow.DateAppointed = Format(_pOfficer.OfficerAppointed, "dd/MM/yyyy")
                 bedit = True
             Else
-                DownloadView.Set_CHView(cc_PSCFrom, ToolTip1, "", , isNew, )
+                DownloadView.Set_CHView(cDateAppointed, ToolTip1, "", , isNew, )
             End If
 
             If pOfficer.HasOfficerResigned() AndAlso pOfficer.OfficerResigned <> Nothing Then
@@ -288,11 +288,11 @@ Partial Public Class FrmPersonMaintain
 
                 bedit = True
             Else
-                DownloadView.Set_CHView(cc_PSCFrom, ToolTip1, "", , isNew, )
+                DownloadView.Set_CHView(cDateAppointed, ToolTip1, "", , isNew, )
             End If
 
 
-            cOrgRow.DateAppointed = CStr(_pOfficer.OfficerAppointed)
+            cOrgRow.DateAppointed = If(_pOfficer.OfficerAppointed = Nothing, String.Empty, Format(_pOfficer.OfficerAppointed, "dd/MM/yyyy"))
 
             cOrgRow.Appointed_DateFiled = CStr(True)
             bedit = True
@@ -306,7 +306,7 @@ Partial Public Class FrmPersonMaintain
                 m_lstOfficerDDiffs.Add(New DownloadDifference("Officer", Utility.OfficerFields.Date_Left, cdateLeft.Text, CStr(If(_pOfficer.OfficerResigned = Nothing, String.Empty, _pOfficer.OfficerResigned.ToShortDateString))))
             End If
 
-            cOrgRow.DateLeft = CStr(_pOfficer.OfficerResigned)
+            cOrgRow.DateLeft = CStr(If(_pOfficer.OfficerResigned = Nothing, String.Empty, _pOfficer.OfficerResigned.ToShortDateString))
             bedit = True
 
 
