@@ -164,8 +164,8 @@ Partial Public Class FrmPersonMaintain
         End If
 
 
-        ' bLoading is restored from this saved value only at the end of the empty StatementType
-        ' branch. On every other path it stays as set here.
+        ' bLoading is restored from this saved value once the PSC fields have been set, on every
+        ' path.
         Dim currentSetting As Boolean = bLoading
         ' From here on, PSC fields count as new by OfficerKey. A new officer gets its conditions
         ' populated first, with bLoading True.
@@ -358,9 +358,9 @@ Partial Public Class FrmPersonMaintain
                         Else
                             Set_CHView(tb_Nationality, ToolTip1, NzString(PSCDownload("Nationality"), ""), False, isNew, 0, Nothing)
                         End If
-                        ' A missing date of birth is formatted from Date.MinValue rather than left
-                        ' blank, so it can still be logged as a difference.
-                        If Set_CHView(tb_Dob, ToolTip1, Format(NzDate(PSCDownload("DateOfBirth"), Date.MinValue), "dd/MM/yyyy"), False, isNew, 0, Nothing) Then
+                        ' A missing date of birth is set as blank, so it can still be logged as a
+                        ' difference.
+                        If Set_CHView(tb_Dob, ToolTip1, If(NzDate(PSCDownload("DateOfBirth"), Date.MinValue) = Date.MinValue, "", Format(NzDate(PSCDownload("DateOfBirth"), Date.MinValue), "dd/MM/yyyy")), False, isNew, 0, Nothing) Then
                             m_lstOfficerDDiffs.Add(New DownloadDifference("PSC", Utility.OfficerFields.DOB, tb_Dob.Text, Format(PSCDownload("DateOfBirth"), "dd/MM/yyyy"), 0))
                         End If
                     End If
@@ -372,6 +372,7 @@ Partial Public Class FrmPersonMaintain
                 Case "Statement"
             End Select
         End If
+        bLoading = currentSetting
     End Sub
 
 End Class
