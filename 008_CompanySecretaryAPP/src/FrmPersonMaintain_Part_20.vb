@@ -285,9 +285,9 @@ Partial Public Class FrmPersonMaintain
                     End If
 
                     If Not PSCRow Is Nothing AndAlso PSCKey <> 0 Then
-                        ' This tests the person row for a null address type but applies the PSC
+                        ' This tests the PSC row for a null address type and applies the PSC
                         ' row's value.
-                        If Not .IsOfficerAddressTypeNull Then
+                        If Not PSCRow.IsOfficerAddressTypeNull Then
                             ' We must have come from the PSC, 
                             ' If We have a PSC record set the Address radiobuttons that were made visible
                             ' back to invisible
