@@ -9,6 +9,11 @@ Public Class FrmPoller
             ' Only a missing Autotick counts as first run. Ticking here raises CheckedChanged,
             ' which adds the Run entry, so launch at startup is on by default.
             chkonstartup.Checked = True
+        Else
+            ' The Run entry, which the filing checker's own menu also sets, tells whether autostart is on.
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                chkonstartup.Checked = key IsNot Nothing AndAlso key.GetValue("KTRAYPOLLAPP") IsNot Nothing
+            End Using
         End If
 
     End Sub
@@ -48,12 +53,16 @@ Public Class FrmPoller
     End Sub
 
     Public Sub AddCurrentKey(ByVal name As String, ByVal path As String)
-        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True).SetValue(name, path)
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            key.SetValue(name, path)
+        End Using
     End Sub
 
     Public Sub RemoveCurrentKey(ByVal name As String)
         ' Passing False means a missing value is not an error.
-        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(name, False)
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            key.DeleteValue(name, False)
+        End Using
     End Sub
 
     Private Sub chknoshow_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chknoshow.CheckedChanged
@@ -74,6 +83,7 @@ Public Class FrmPoller
         Check1 = Check1 & "Lanviria Companies House Filing Checker.exe"
 
         ' Add and remove must use the same value name.
+        SaveSetting("CH FIler", "Controls", "Autotick", chkonstartup.Checked.ToString())
         If chkonstartup.CheckState = CheckState.Checked Then
             AddCurrentKey("KTRAYPOLLAPP", Check1)
         Else
