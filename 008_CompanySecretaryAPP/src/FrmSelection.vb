@@ -497,6 +497,8 @@ Public Class FrmSelection
         Catch ex As Exception
             General.Helpers.LoadSysErrors(LExceptions, ex)
             MsgBox("SYSTEM ERROR:  " & Mode.ToString & vbCrLf & vbCrLf & General.Helpers.DisplayErrors(LExceptions, vbCrLf))
+        Finally
+            formPerMaint.Dispose()
         End Try
 
     End Sub
@@ -698,8 +700,8 @@ Public Class FrmSelection
     ''' Rebinds the main grid to the rows of AllDt whose RefNo appears among the rows grdFilter
     ''' currently shows. Example: AllDt holds 1, 2, 3 and grdFilter shows 2, 3, 3; the join yields
     ''' 2, 3, 3 and Distinct, which compares the same AllDt row objects, leaves 2, 3. When grdFilter
-    ''' shows no rows, the main grid is unbound and empty. CopyToDataTable throws when grdFilter has
-    ''' rows but none of their RefNos is in AllDt.
+    ''' shows no rows, the main grid is unbound and empty. When grdFilter has rows but none of their
+    ''' RefNos is in AllDt, the main grid is bound to an empty copy of AllDt.
     ''' </summary>
     Private Sub ApplyMyFilter()
         ' This local hides the FilterDt field, which holds grdFilter's own data.
@@ -722,7 +724,13 @@ Public Class FrmSelection
             For Each Dcx In Me.grdFilter.GetRows
                 FilterDt.Rows.Add(New Object() {Dcx.Cells.Item("Refno").Value})
             Next Dcx
-            Dim myDataTable As DataTable = (From All In Me.AllDt Join Fil In FilterDt On All("RefNo") Equals Fil("RefNo") Select All).Distinct().CopyToDataTable
+            Dim myRows As IEnumerable(Of DataRow) = (From All In Me.AllDt Join Fil In FilterDt On All("RefNo") Equals Fil("RefNo") Select All).Distinct()
+            Dim myDataTable As DataTable
+            If myRows.Any() Then
+                myDataTable = myRows.CopyToDataTable
+            Else
+                myDataTable = Me.AllDt.Clone()
+            End If
             Me.GRDSelection.DataSource = myDataTable
         End If
         Me.GRDSelection.Refetch()
@@ -1533,6 +1541,8 @@ Public Class FrmSelection
                 m_arrClientIDs(npos) = checkedRow.Cells.Item("client id").Value.ToString
                 npos = npos + 1
             Next
+        Else
+            m_arrRefnos = Nothing
         End If
 
     End Sub
@@ -1581,6 +1591,7 @@ Public Class FrmSelection
                     blnResult = fClientManager.DeleteClientData(m_arrRefnos(lngRow), m_arrRepIDs(lngRow).ToString, m_arrTypes(lngRow).ToString, m_arrNames(lngRow).ToString, m_dtDeleteFrom, m_bDelClient)
                 End If
             Catch myEx As Exception
+                fClientManager.ErrorMessage &= m_arrClientIDs(lngRow) & ": " & myEx.Message & vbCrLf
             End Try
 
             ' Counts every row, whether it was deleted, failed or skipped after a cancel. The
@@ -1611,6 +1622,10 @@ Public Class FrmSelection
 
                 MessageBox.Show(fClientManager.DeleteCount.ToString & " client's historical data deleted.", "Client Data Delete", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
+            End If
+
+            If fClientManager.ErrorMessage.Length > 0 Then
+                MessageBox.Show(fClientManager.ErrorMessage, "Client Data Delete", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
             lbl_BulkDelete.Text = ""
