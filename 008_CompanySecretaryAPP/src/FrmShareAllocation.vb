@@ -462,7 +462,7 @@ Public Class FrmShareAllocation
             Else
                 .lLinkMemberNo = lMember
             End If
-            If bReverse = True Then
+            If bReverse = True AndAlso lMemberNo <> lMember Then
                 .lLinkMemberNo = lMember
             Else
                 Dim oRow As Janus.Windows.GridEX.GridEXRow = CType(mShareholders.DropDownList, Janus.Windows.GridEX.GridEX).GetRow(mShareholders.SelectedIndex)
@@ -729,8 +729,8 @@ Public Class FrmShareAllocation
         If Not dOrgDataClass Is Nothing Then
             With dOrgDataClass
                 ' One side of a transfer is stored negated while LoadData shows absolute values,
-                ' so share counts are compared without sign.
-                If Math.Abs(.NumberofShares) <> Math.Abs(txtNoofShares.Value) Then
+                ' so share counts are compared without sign, except allocations, shown as stored.
+                If (.lMethod = 0 AndAlso .NumberofShares <> txtNoofShares.Value) OrElse Math.Abs(.NumberofShares) <> Math.Abs(txtNoofShares.Value) Then
                     bChanges = True
                 ElseIf .ltype <> mShareType.Value Then
                     bChanges = True
