@@ -158,6 +158,8 @@ Public Class FrmUserLogin
     End Sub
 
     Private Sub MUser_ValueChanged(sender As Object, e As EventArgs) Handles MUser.ValueChanged
-        Dim sUserCode = dicUserCodeAndUserDetails(MUser.Value.ToString().Trim)
+        If MUser.Value Is Nothing Then Exit Sub
+        Dim sUserCode As stUserLogin = Nothing
+        dicUserCodeAndUserDetails.TryGetValue(MUser.Value.ToString().Trim, sUserCode)
     End Sub
 End Class
