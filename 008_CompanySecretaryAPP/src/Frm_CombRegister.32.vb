@@ -229,7 +229,7 @@ Partial Public Class frm_CombRegister
                         ' made-up-to date is replaced by the floor, and a later one is kept. VB
                         ' date literals are month/day/year. Indexing row 0 assumes the register
                         ' table has at least one row.
-                        If tbl_CombinedRegister(0).IsNext_AR_MadeUpToNull Or Not IsDate(tbl_CombinedRegister(0).Last_AR_MadeUpTo) Then
+                        If tbl_CombinedRegister(0).IsLast_AR_MadeUpToNull OrElse Not IsDate(tbl_CombinedRegister(0).Last_AR_MadeUpTo) Then
                             oDB("DateChanged") = Now.Date
                         Else
                             If CDate(tbl_CombinedRegister(0).Last_AR_MadeUpTo) < #4/6/2016# Then
