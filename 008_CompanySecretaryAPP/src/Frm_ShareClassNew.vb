@@ -209,6 +209,10 @@ Public Class Frm_ShareClassNew
         is_New = True
         ThisShareClass = New ClsShareList.ShareClass
 
+        'baseline takes the default combo values
+        dOrgDataClass.ShareType = CLng(Me.cboShare.SelectedValue)
+        dOrgDataClass.sCurrency = CStr(Me.MCombo.Value)
+
         'hide other tabs
         Me.UiTabAllocated.TabVisible = False
 
@@ -642,6 +646,16 @@ Public Class Frm_ShareClassNew
             'clicked on or chanaged
             '''''''''''''''''''''''''''''''
             General.DownloadView.Set_DD_CHView(CType(sender, Janus.Windows.GridEX.EditControls.MultiColumnCombo), ShareCapitalDownload.sCurrency, 1)
+
+            '''''''''''''''''''''''''''''''''''''
+            'add the diff item to grid
+            '''''''''''''''''''''''''''''''''''''
+            If _bindlstShareDDiffs IsNot Nothing Then
+                If Not _bindlstShareDDiffs.Contains(dd) Then
+                    _bindlstShareDDiffs.Add(dd)
+                End If
+                grdShareDownloadDiffs.Refetch()
+            End If
         End If
     End Sub
 
