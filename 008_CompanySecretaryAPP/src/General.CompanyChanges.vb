@@ -403,8 +403,8 @@ Partial Public Class General_ChangesFactory
       If Not .IsLLP_DesignatedMemberNull AndAlso .LLP_DesignatedMember = True Then
         sDesignated = "true"
       End If
-      ViewData_Fields_InOut.Add("LLP Designated Member", .LLP_DesignatedMember)
-      Crystal_WorkRow_InOut.LLP_DesignatedMemberInd = .LLP_DesignatedMember
+      ViewData_Fields_InOut.Add("LLP Designated Member", sDesignated = "true")
+      Crystal_WorkRow_InOut.LLP_DesignatedMemberInd = (sDesignated = "true")
 
     End With
 
@@ -557,7 +557,7 @@ Partial Public Class General_ChangesFactory
     End If
     If ViewData_Fields_InOut.TryGetValue("New Registration Number", vErrorCheck) = False Then
       ViewData_Fields_InOut.Add("New Registration Number", sRegistrationNumber)
-      Crystal_WorkRow_InOut.EEA_NewRegNo = tbl_ThisPerson(0).RegisteredNo
+      Crystal_WorkRow_InOut.EEA_NewRegNo = sRegistrationNumber
       ItemObject.RegistrationNumber = sRegistrationNumber
     End If
 
@@ -683,7 +683,7 @@ Partial Public Class General_ChangesFactory
     End Try
 
     If tbl_CVOfficers_Officer.Rows.Count < 1 Then
-      Return ""
+      Return dtDate
     End If
 
 
@@ -723,7 +723,7 @@ Partial Public Class General_ChangesFactory
     End Try
 
     If tbl_CVOfficers_Officer.Rows.Count < 1 Then
-      Return ""
+      Return dtDate
     End If
 
 
@@ -732,7 +732,7 @@ Partial Public Class General_ChangesFactory
         dtDate = .DateResigned
       End If
       ViewData_Fields_InOut.Add("Date Appointment Terminated", dtDate.ToShortDateString)
-      Crystal_WorkRow_InOut.Occupation = dtDate
+      Crystal_WorkRow_InOut.DateOfChange = dtDate
 
     End With
 
