@@ -3,9 +3,9 @@ Public Class companyNameString
 Public Shared Function Validate(ByRef ErrList As List(Of CompSec_Errors), ByVal StringIn As String, ByVal StringNameIn As String) As Boolean
     Dim ErrFound As Boolean = False
     ' The first three characters come from a set without *, #, %, + and extra =. Up to 157 more
-    ' follow, so a matched run is 3 to 160 characters long. Match looks for such a run anywhere in
-    ' StringIn.
-    Dim r As New System.Text.RegularExpressions.Regex("[-,.:; 0-9A-Z&@$£¥€'""«»‘’""=""?!/\\()\[\]{}<>]{3}[-,.:; 0-9A-Z&@$£¥€'""«»‘’""?!/\\()\[\]{}<>*=#%+]{0,157}") 'The complete list of code points that represent a company name
+    ' follow, so a matched run is 3 to 160 characters long. Match requires the whole of
+    ' StringIn to be such a run.
+    Dim r As New System.Text.RegularExpressions.Regex("^[-,.:; 0-9A-Z&@$£¥€'""«»‘’""=""?!/\\()\[\]{}<>]{3}[-,.:; 0-9A-Z&@$£¥€'""«»‘’""?!/\\()\[\]{}<>*=#%+]{0,157}\z") 'The complete list of code points that represent a company name
     If r.Match(StringIn).Success Then
         ErrFound = False
     Else
