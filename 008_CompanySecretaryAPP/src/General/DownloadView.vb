@@ -178,7 +178,7 @@ Namespace General
 
                     ' Value is compared with text through late binding, so equality depends on VB
                     ' converting between the numeric Value and FieldIn, not on the displayed Text.
-                    If cEditBox.Value = FieldIn Then
+                    If FieldIn <> "" AndAlso cEditBox.Value = FieldIn Then
                         cEditBox.BackColor = Color.White
                     Else
                         If IsNew_In = True Then
@@ -1527,7 +1527,7 @@ Namespace General
 
                                 If grdRow.Cells("cvofficerid").Value = olddetails.MatchedOfficerIndex Then
                                     bMatched = True
-                                    For Each CosecPSC As PSCs.IGridPSCOrStatement In lstDnlPSCs
+                                    For Each CosecPSC As PSCs.IGridPSCOrStatement In lstCosecPSCs
                                         If grdRow.RowIndex = CosecPSC.RowIndex Then
                                             Dim chBrk As CH_PSCDownload_Breakdown
                                             bMatched = True
@@ -1605,7 +1605,7 @@ Namespace General
                                     ' or contain the key, ignoring case. An empty key is contained
                                     ' in every string and so matches any surname; the forename
                                     ' check below works the same way.
-                                    If SurName.ToLower = Key.SurnameKey.ToLower OrElse SurName.ToLower.Contains(Key.SurnameKey.ToLower) Then
+                                    If SurName.ToLower = If(Key.SurnameKey, "").ToLower OrElse SurName.ToLower.Contains(If(Key.SurnameKey, "").ToLower) Then
                                         bSurnameMatched = True
                                     End If
                                     If ForeNames.ToLower = Key.ForeNameKey.ToLower OrElse ForeNames.ToLower.Contains(Key.ForeNameKey.ToLower) Then
