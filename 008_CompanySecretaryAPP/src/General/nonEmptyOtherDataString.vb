@@ -2,6 +2,7 @@ Namespace General
 Public Class nonEmptyOtherDataString
     Public Shared Function Validate(ByRef ErrList As List(Of CompSec_Errors), ByVal StringIn As String, ByVal StringNameIn As String) As Boolean
         Dim errFound As Boolean = False
+        If StringIn Is Nothing Then StringIn = String.Empty
         ' otherDataString accepts "" because its pattern uses *. The minimum-length and
         ' empty-string tests below are what reject blank input here.
         If otherDataString.Validate(ErrList, StringIn, StringNameIn) Then
