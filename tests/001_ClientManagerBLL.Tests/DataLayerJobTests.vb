@@ -146,4 +146,43 @@ Public Class DataLayerJobTests
         Assert.Equal(-1, shown.Rows.Cast(Of DataRow).Single()("Approaching"))
     End Sub
 
+    ' Issue 57: an OpenSpace password kept in the plain column (saved while encryption failed) is read, so a save keeps it.
+    <Fact>
+    Public Sub PlainOpenSpacePasswordIsRead()
+        Dac.ExecNonQuery("INSERT INTO Sys_ModulePermissions (Group_Ref_No, OpenSpacePassword) VALUES (5701, 'Secret57')")
+        Dim permissions As New clsModulePermissions
+        permissions.LoadByGroup(5701)
+        Assert.Equal("Secret57", permissions.OpenSpacePassword)
+    End Sub
+
+    ' Issue 57: a grade whose record number differs from its Grade_ID is in use when a user has that Grade_ID.
+    <Fact>
+    Public Sub GradeUsedByItsGradeIdIsInUse()
+        Dac.ExecNonQuery("INSERT INTO Grade (Ref_No, Grade_ID, Grade_Name) VALUES (5702, 5703, 'Partner 57')")
+        Dac.ExecNonQuery("INSERT INTO SYS_USER (RefNo, Code, grade_ID) VALUES (5704, 'GR57', 5703)")
+        Dim grade As New clsGrade
+        grade.Load(5702, Nothing)
+        Assert.True(clsOptionsManager.GradeIsUsed(grade))
+    End Sub
+
+    ' Issue 57: an appointment form for a person whose appointment was filed and then changed again clears the changed flag.
+    <Fact>
+    Public Sub RefiledAppointmentClearsItsChangedFlag()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5705, 'PSC57', 'Psc Ltd')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName, Appointed_Filed, Appointed_DataChanged) VALUES (5706, 5705, 5707, 9, 'Ann Lee', -1, -1)")
+        Assert.True(clsPSCChangeManager.UpdateTHIS_PSCs_ChangeFlags(5707, 5706, False, "PSC01", True, 0))
+        Assert.False(CBool(Dac.ExecScalar("SELECT Appointed_DataChanged FROM CVOfficers WHERE CVOfficerID = 5706")))
+    End Sub
+
+    ' Issue 57: a letter's Title field holds the client's title.
+    <Fact>
+    Public Sub MergedTitleIsTheClientsTitle()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], Title, Forename, Surname) VALUES (5708, 'TTL57', 'Ann Lee', 'Individual', 'Dr', 'Ann', 'Lee')")
+        Dim client As New clsClient
+        client.setCompanyDetails(5708)
+        Dim letter As New MailMergeDocument
+        Call New clsMailMerge().SetBookmarksClient(client, letter)
+        Assert.Equal("Dr", letter.BookmarkValues(56))
+    End Sub
+
 End Class
