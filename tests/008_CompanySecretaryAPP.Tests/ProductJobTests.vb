@@ -191,6 +191,29 @@ Public Class ProductJobTests
         Assert.EndsWith("Monthly", clsServiceManager.GetServicesForClient(m_Client).Single().Year)
     End Sub
 
+    ' Issue 57: on a new payroll data folder, with no company count in its Company.ini yet, the job registers the
+    ' company as the first.
+    <Fact>
+    Public Sub PayrollJobRegistersTheFirstCompanyOfANewPayrollFolder()
+        Licence(OtherProduct.Payroll)
+        Const INIPATH As String = "\LANVIRIA PAYROLL.INI"
+        Dim oldIni As String = If(File.Exists(INIPATH), File.ReadAllText(INIPATH), Nothing)
+        Dim payroll As String = Path.Combine(m_Products, "Payroll")
+        Directory.CreateDirectory(payroll)
+        File.WriteAllText(INIPATH, "[Controls]" & vbCrLf & "DataPath=" & payroll.Replace("/", "\") & vbCrLf)
+        Try
+            Using register As New frm_CombRegister
+                ClientJobTests.WithDialog(Of frmPayroll)(Sub(d)
+                                                             d.cb_Monthly.Checked = True
+                                                             d.btn_Save.PerformClick()
+                                                         End Sub, Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("Payroll", True)))
+            End Using
+        Finally
+            If oldIni Is Nothing Then File.Delete(INIPATH) Else File.WriteAllText(INIPATH, oldIni)
+        End Try
+        Assert.Contains("Company1=Alpha Ltd", File.ReadAllLines(Path.Combine(payroll, "Company.ini")))
+    End Sub
+
     ' Move: a practice job moved from the register to a duplicate of the client (backed up, as asked) belongs to the
     ' duplicate.
     <Fact>
