@@ -149,40 +149,58 @@ Public Class DataLayerJobTests
     ' Issue 57: an OpenSpace password kept in the plain column (saved while encryption failed) is read, so a save keeps it.
     <Fact>
     Public Sub PlainOpenSpacePasswordIsRead()
-        Dac.ExecNonQuery("INSERT INTO Sys_ModulePermissions (Group_Ref_No, OpenSpacePassword) VALUES (5701, 'Secret57')")
+        Dac.ExecNonQuery("INSERT INTO Sys_ModulePermissions (Group_Ref_No, OpenSpacePassword) VALUES (5801, 'Secret57')")
         Dim permissions As New clsModulePermissions
-        permissions.LoadByGroup(5701)
+        permissions.LoadByGroup(5801)
         Assert.Equal("Secret57", permissions.OpenSpacePassword)
     End Sub
 
     ' Issue 57: a grade whose record number differs from its Grade_ID is in use when a user has that Grade_ID.
     <Fact>
     Public Sub GradeUsedByItsGradeIdIsInUse()
-        Dac.ExecNonQuery("INSERT INTO Grade (Ref_No, Grade_ID, Grade_Name) VALUES (5702, 5703, 'Partner 57')")
-        Dac.ExecNonQuery("INSERT INTO SYS_USER (RefNo, Code, grade_ID) VALUES (5704, 'GR57', 5703)")
+        Dac.ExecNonQuery("INSERT INTO Grade (Ref_No, Grade_ID, Grade_Name) VALUES (5802, 5803, 'Partner 57')")
+        Dac.ExecNonQuery("INSERT INTO SYS_USER (RefNo, Code, grade_ID) VALUES (5804, 'GR57', 5803)")
         Dim grade As New clsGrade
-        grade.Load(5702, Nothing)
+        grade.Load(5802, Nothing)
         Assert.True(clsOptionsManager.GradeIsUsed(grade))
     End Sub
 
     ' Issue 57: an appointment form for a person whose appointment was filed and then changed again clears the changed flag.
     <Fact>
     Public Sub RefiledAppointmentClearsItsChangedFlag()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5705, 'PSC57', 'Psc Ltd')")
-        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName, Appointed_Filed, Appointed_DataChanged) VALUES (5706, 5705, 5707, 9, 'Ann Lee', -1, -1)")
-        Assert.True(clsPSCChangeManager.UpdateTHIS_PSCs_ChangeFlags(5707, 5706, False, "PSC01", True, 0))
-        Assert.False(CBool(Dac.ExecScalar("SELECT Appointed_DataChanged FROM CVOfficers WHERE CVOfficerID = 5706")))
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5805, 'PSC57', 'Psc Ltd')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName, Appointed_Filed, Appointed_DataChanged) VALUES (5806, 5805, 5807, 9, 'Ann Lee', -1, -1)")
+        Assert.True(clsPSCChangeManager.UpdateTHIS_PSCs_ChangeFlags(5807, 5806, False, "PSC01", True, 0))
+        Assert.False(CBool(Dac.ExecScalar("SELECT Appointed_DataChanged FROM CVOfficers WHERE CVOfficerID = 5806")))
     End Sub
 
     ' Issue 57: a letter's Title field holds the client's title.
     <Fact>
     Public Sub MergedTitleIsTheClientsTitle()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], Title, Forename, Surname) VALUES (5708, 'TTL57', 'Ann Lee', 'Individual', 'Dr', 'Ann', 'Lee')")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], Title, Forename, Surname) VALUES (5808, 'TTL57', 'Ann Lee', 'Individual', 'Dr', 'Ann', 'Lee')")
         Dim client As New clsClient
-        client.setCompanyDetails(5708)
+        client.setCompanyDetails(5808)
         Dim letter As New MailMergeDocument
         Call New clsMailMerge().SetBookmarksClient(client, letter)
         Assert.Equal("Dr", letter.BookmarkValues(56))
+    End Sub
+
+    ' Issue 57: the job lists by a client's kind read, and a job whose item has no fixed cost is added with none.
+    <Fact>
+    Public Sub JobListByKindReadsAndANonFixedJobHasNoFixedAmount()
+        Assert.Contains("CT600", clsServiceManager.GetServiceItemList(ServiceItemFor.Companies).Select(Function(x) x.ServiceName))
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], GUIDCT) VALUES (5809, 'CT57', 'Fee Ltd', 'Company Limited by Shares', 'CT-GUID-57')")
+        Dim lJob As Long = clsServiceManager.AddLanviriaService("CT600", "CT-GUID-57", "31/03/2026")
+        Assert.Equal(0.0, New clsService(lJob).FixedAmount)
+    End Sub
+
+    ' Issue 57: a user's edited signature is saved.
+    <Fact>
+    Public Sub UsersSignatureIsSaved()
+        Dim user As New clsSystemUser("ADMINISTRATOR")
+        user.Signature = "Ann Lee, Partner"
+        Assert.True(user.Save())
+        Assert.Equal("Ann Lee, Partner", New clsSystemUser("ADMINISTRATOR").Signature)
     End Sub
 
 End Class
