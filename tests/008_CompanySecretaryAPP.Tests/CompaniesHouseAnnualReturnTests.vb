@@ -45,4 +45,14 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(#06/01/2017#, CDate(FirstValue("SELECT MAX(Next_AR_MadeUpTo) FROM CLIENTSTORE")))
     End Sub
 
+    ' Issue 57: a director of the return is checked on every previous name, so a later one too long is reported.
+    <Fact>
+    Public Sub ReturnDirectorsLaterPreviousNameIsChecked()
+        Dim director As New CHFilerClasses.DirectorPersonType With {.Forename = "Anne", .Surname = "Smith", .DOB = #03/04/1970#,
+            .PreviousNames = {New CHFilerClasses.PreviousNameType With {.Surname = "Jones"}, New CHFilerClasses.PreviousNameType With {.Surname = New String("X"c, 51)}}}
+        Dim errors As New List(Of General.CompSec_Errors)
+        Assert.True(New CHFilerClasses.DirectorReturnValidation(New CHFilerClasses.DirectorReturnType With {.Item = director}).Validate(errors))
+        Assert.Contains(errors, Function(e) e.ErrMessage.Contains("Previous Surname"))
+    End Sub
+
 End Class

@@ -57,4 +57,13 @@ Public Class CompaniesHouseReplyTests
         Assert.Equal(PSCLevelStatementType.PSC_DETAILS_NOT_CONFIRMED, company.PSCs.PSC(0).choice)
     End Sub
 
+    ' Issue 57: each PSC-level statement of a download is listed with its own text, two of them as two entries.
+    <Fact>
+    Public Sub LevelStatementsAreListedEach()
+        Dim listed As List(Of DownloadedPSC) = New CHDownload("07000001").GetPSCDownloadsWithLinkedStatements({
+            New PSCDetail1 With {.choice = PSCLevelStatementType.PSC_EXISTS_BUT_NOT_IDENTIFIED},
+            New PSCDetail1 With {.choice = PSCLevelStatementType.PSC_CONTACTED_BUT_NO_RESPONSE}})
+        Assert.Equal({"PSC_EXISTS_BUT_NOT_IDENTIFIED", "PSC_CONTACTED_BUT_NO_RESPONSE"}, listed.Select(Function(p) p.Status))
+    End Sub
+
 End Class
