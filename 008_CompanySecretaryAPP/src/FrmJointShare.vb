@@ -228,10 +228,12 @@ Public Class FrmJointShare
                             Else
                                 Dim iMemberNo As Integer = grd_JointShareHolders.CurrentRow.Cells("member_no").Value 'GET THE MEMBER_NO IE. OFFICER LINKED TO THIS JOINT ENTITY
                                 Dim LL As List(Of ClientManager_BLL.JointShareHolder) = grd_JointShareHolders.DataSource
+                                iSelectedRefno = grd_JointShareHolders.CurrentRow.Cells("RefNo").Value
                                 ' Rows not yet stored all have RefNo 0, so Surname narrows the
                                 ' match. Two unsaved rows with the same surname are removed
                                 ' together.
                                 LL.RemoveAll(Function(f) f.RefNo() = grd_JointShareHolders.CurrentRow.Cells("Refno").Value And f.Surname() = grd_JointShareHolders.CurrentRow.Cells("Surname").Value)
+                                grd_JointShareHolders.Refetch()
 
                                 ' Only rows already in the database (RefNo not 0) are queued for
                                 ' deletion. An unsaved row just drops out of the list and is never
@@ -251,8 +253,8 @@ Public Class FrmJointShare
                                     iSelectedRefno = grd_JointShareHolders.GetRow(0).Cells("RefNo").Value
                                 Else
                                     btn_RemoveJointName.Enabled = False
+                                    iSelectedRefno = 0
                                 End If
-                                grd_JointShareHolders.Refetch()
                             End If
                         End If
                     Else
@@ -262,7 +264,9 @@ Public Class FrmJointShare
                             Else
                                 Dim iMemberNo As Integer = grd_JointShareHolders.CurrentRow.Cells("member_no").Value 'GET THE MEMBER_NO IE. OFFICER LINKED TO THIS JOINT ENTITY
                                 Dim LL As List(Of ClientManager_BLL.JointShareHolder) = grd_JointShareHolders.DataSource
+                                iSelectedRefno = grd_JointShareHolders.CurrentRow.Cells("RefNo").Value
                                 LL.RemoveAll(Function(f) f.RefNo() = grd_JointShareHolders.CurrentRow.Cells("Refno").Value And f.Surname() = grd_JointShareHolders.CurrentRow.Cells("Surname").Value)
+                                grd_JointShareHolders.Refetch()
 
                                 If iSelectedRefno <> 0 Then
                                     lstDeleteList.Add(iSelectedRefno)
@@ -274,8 +278,8 @@ Public Class FrmJointShare
                                     iSelectedRefno = grd_JointShareHolders.GetRow(0).Cells("RefNo").Value
                                 Else
                                     btn_RemoveJointName.Enabled = False
+                                    iSelectedRefno = 0
                                 End If
-                                grd_JointShareHolders.Refetch()
                             End If
                         End If
                     End If
