@@ -178,4 +178,23 @@ Public Class RegisterLlpTests
         Assert.True(joint)
     End Sub
 
+    ' Joint holders (issue 57): with the fields cleared after the first stored holder was made current, Delete twice,
+    ' answered Yes, takes both stored holders out, and they are gone from the database when the dialog closes.
+    <Fact>
+    Public Sub JointHoldersDeletedAfterClearAreGoneWhenTheDialogCloses()
+        For Each name As String In {"'Anne', 'Jones'", "'Bill', 'Brown'"}
+            Dac.ExecNonQuery("INSERT INTO coJointShareHoldingNames (Company_No, Member_No, Forename, Surname, Corporate, FK_RefNo) VALUES (1, 2, " & name & ", 0, 0)")
+        Next
+        Using f As New FrmJointShare With {.CompanyID = 1, .OfficerKey = 2}
+            RegisterJobTests.Driving(RegisterJobTests.Replies("Delete", "Yes"), Sub() f.ShowDialog(),
+                                     RegisterJobTests.InForm(Of FrmJointShare)(Sub(d)
+                                                                                   d.btn_ClearJointName.PerformClick()
+                                                                                   d.btn_RemoveJointName.PerformClick()
+                                                                                   d.btn_RemoveJointName.PerformClick()
+                                                                                   d.btn_Close.PerformClick()
+                                                                               End Sub))
+        End Using
+        Assert.Equal(0, CInt(Dac.ExecuteDataTable("SELECT COUNT(*) FROM coJointShareHoldingNames", Nothing).Rows(0)(0)))
+    End Sub
+
 End Class
