@@ -197,4 +197,14 @@ Public Class RegisterLlpTests
         Assert.Equal(0, CInt(Dac.ExecuteDataTable("SELECT COUNT(*) FROM coJointShareHoldingNames", Nothing).Rows(0)(0)))
     End Sub
 
+    ' Transfers (issue 57): the transferring holder's lot of -20 is linked to the holder the shares went to, as that
+    ' holder's lot of 20 is linked to him.
+    <Fact>
+    Public Sub TransferredLotIsLinkedToTheOtherHolder()
+        TransferShowsOnBothHolders()
+        Dim lots As DataTable = Dac.ExecuteDataTable("SELECT Member_No, lLinkedmember FROM CoShareAllotment WHERE Method = 1 ORDER BY NumberofShares", Nothing)
+        Assert.Equal(lots.Rows(1)("Member_No"), lots.Rows(0)("lLinkedmember"))
+        Assert.Equal(lots.Rows(0)("Member_No"), lots.Rows(1)("lLinkedmember"))
+    End Sub
+
 End Class
