@@ -43,6 +43,19 @@ Public Class DownloaderTests
             Assert.IsType(Of CHError)(answer)
         End Using
     End Sub
+    ' Issue 57: a refused page of the filing history (a wrong key) is an error, not an empty history.
+    <Fact>
+    Public Sub ARefusedFilingHistoryPageBecomesCHError()
+        NewJsonFolder()
+        Using server As New LocalHttpServer(Function(target) Json("{""error"":""Invalid Authorization"",""type"":""ch:service""}", 401))
+            SaveSetting("CM+", "Controls", "CHApiUrl", server.BaseUrl)
+            Try
+                Assert.IsType(Of CHError)(New Downloader("key").GetObjectFromCompaniesHouseWithStartingIndex(Downloader.DownloadType.FilingHistory, "01234567", 25))
+            Finally
+                DeleteSetting("CM+", "Controls", "CHApiUrl")
+            End Try
+        End Using
+    End Sub
     ' The PSCs of a company come from the API at the address CM+\Controls\CHApiUrl names.
     <Fact>
     Public Sub PersonsWithSignificantControlComeFromTheApi()
