@@ -86,6 +86,18 @@ Public Class FormJobTests
         Assert.Equal({"Bell & Co", "G7", "BE1"}, oRow.ItemArray.Select(Function(v) CStr(v)))
     End Sub
 
+    ''' <summary>Issue 57: an entry read back, changed and saved again keeps its batch id.</summary>
+    <Fact>
+    Public Sub AResavedEntryKeepsItsBatchId()
+        Dac.ExecNonQueryParam("INSERT INTO OpenspaceClientDetail (ClientCompanyGUID, [Name], ClientID) VALUES (@G, @N, @C)",
+                              {Dac.Parameter("@G", "G5"), Dac.Parameter("@N", "Dee Ltd"), Dac.Parameter("@C", "DE1")})
+        Dac.ExecNonQueryParam("INSERT INTO OpenspaceLog (ClientCompanyGUID, BRAROZOFileGUID, BRAROZOBatchID) VALUES (@G, @F, @B)",
+                              {Dac.Parameter("@G", "G5"), Dac.Parameter("@F", "F5"), Dac.Parameter("@B", "B5")})
+        Dim oEntry As New clsLogEntry("F5") With {.Description = "Accounts 2025"}
+        oEntry.Save()
+        Assert.Equal("B5", Dac.ExecuteFirstDataRow("SELECT BRAROZOBatchID FROM OpenspaceLog WHERE BRAROZOFileGUID = @F", New Common.DbParameter() {Dac.Parameter("@F", "F5")})(0))
+    End Sub
+
     ''' <summary>
     ''' One file sent in test mode (-t True -s npw), as Main sends it without the please-wait form:
     ''' the file is only logged, with empty portal GUIDs.
