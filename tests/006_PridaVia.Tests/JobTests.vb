@@ -51,6 +51,16 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' Issue 57: starting the program leaves the payroll company's serial number as it is.
+    <Fact>
+    Public Sub StartingKeepsTheCompanysSerialNumber()
+        Using payroll As New PayrollCompany()
+            payroll.Exec("UPDATE SYS_COMPANY SET serial_no = 'PAY-1234'")
+            payroll.StartProgram()
+            Assert.Equal("PAY-1234", payroll.Scalar("SELECT serial_no FROM SYS_COMPANY"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SelectAllTicksEveryEmployeeAndDeselectAllNone()
         Using payroll As New PayrollCompany(refno:=2)
