@@ -40,4 +40,24 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.False(again)
     End Sub
 
+    ' Issue 57: a de-activation names the authorisation to remove as the Add block does: PAYE for an income tax client.
+    <Fact>
+    Public Sub IncomeTaxDeActivationRemovesThePayeAuthorisation()
+        Dim request As New CHOutput.CHOutput_64_8Details(ClientManager_BLL.Utility.R64_8Types.R64_8_IT, ClientManager_BLL.Utility.SubmissionType.DeActivate, 57)
+        request.TaxNumber = "123"
+        request.TaxRef = "A57"
+        request.SubmissionStage = ClientManager_BLL.Utility.SubmissionStage.Submit
+        request.SetDictionary()
+        request.GenerateRequest()
+        Dim sent As XDocument = XDocument.Load(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "SendSubmissionRequest_57.xml"))
+        Assert.Equal("PAYE", sent.Descendants().First(Function(x) x.Name.LocalName = "Remove").Elements().First().Name.LocalName)
+    End Sub
+
+    ' Issue 57: the schema asks at least seven characters of the sender's e-mail address.
+    <Fact>
+    Public Sub EmailAddressShorterThanSevenCharactersIsRefused()
+        Assert.True(CHGovClasses.EmailAddress.Validate(New List(Of General.CompSec_Errors), "a@b.co"))
+        Assert.False(CHGovClasses.EmailAddress.Validate(New List(Of General.CompSec_Errors), "ab@c.co"))
+    End Sub
+
 End Class
