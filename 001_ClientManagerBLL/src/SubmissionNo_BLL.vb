@@ -33,15 +33,14 @@ Public Class SubmissionNo_BLL
         Catch ex As Exception
             Throw ex
         End Try
-        ' An empty table is seeded with AA and 1. The returned object keeps ID 0 because the new
-        ' identity value is not read back.
+        ' An empty table is seeded with AA and 1, and the returned object takes the new row's ID.
         If dt.Rows.Count > 0 Then
             drw = dt(0)
             oSubmissionNo_BO = ConvertRowToClass(drw)
         Else
             oSubmissionNo_BO.PrefixChars = "AA"
             oSubmissionNo_BO.SubmissionNo = 1
-            Dim IOk As Integer = bo_InsertSubNo(oSubmissionNo_BO)
+            oSubmissionNo_BO.ID = bo_InsertSubNo(oSubmissionNo_BO)
         End If
         Return oSubmissionNo_BO
 
@@ -152,7 +151,6 @@ Public Class SubmissionNo_BLL
         Dim qrystr As New Text.StringBuilder
         Dim oSubmissionNo_BO As New SubmissionNo_BO
         oSubmissionNo_BO = bo_GetCurrentSubNoRecord()
-        If oSubmissionNo_BO.ID = 0 Then oSubmissionNo_BO = bo_GetCurrentSubNoRecord()
 
         Dim IUsedNumber As Long = 0
         IUsedNumber = oSubmissionNo_BO.SubmissionNo
@@ -176,7 +174,6 @@ Public Class SubmissionNo_BLL
     ''' </summary>
     Public Function bo_ResetSubmissionNumber(ByVal oData As SubmissionNo_BO) As Integer
         Dim retVal As Integer = 0
-        If oData.ID = 0 Then oData.ID = bo_GetCurrentSubNoRecord().ID
         retVal = bo_Update_SubNo(oData, oData.ID)
         Return retVal
     End Function
