@@ -71,13 +71,8 @@ Public Class MemberReturnValidation
                 Err = True
             End If
 
-            If .PreviousNames IsNot Nothing Then
-                ' Each previous name is validated.
-                For Each PreviousName As PreviousNameType In .PreviousNames
-                    If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
-                        Err = True
-                    End If
-                Next
+            If PersonValidation.PreviousNames(ErrListInOut, .PreviousNames) Then
+                Err = True
             End If
 
             If .CountryOfResidence IsNot Nothing Then

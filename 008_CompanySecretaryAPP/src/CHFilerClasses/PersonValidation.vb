@@ -342,6 +342,19 @@ Namespace CHFilerClasses
 
       Return RetVal
     End Function
+    ''' <summary>
+    ''' Validates every previous name in the list (none when it is Nothing); True when any has an error.
+    ''' </summary>
+    Public Shared Function PreviousNames(ByRef ErrListInOut As List(Of CompSec_Errors), _
+                                         ByVal PreviousNamesIn As PreviousNameType()) As Boolean
+      PreviousNames = False
+      If PreviousNamesIn Is Nothing Then Return False
+      For Each PreviousName As PreviousNameType In PreviousNamesIn
+        If PreviousNameType(ErrListInOut, PreviousName) Then
+          PreviousNames = True
+        End If
+      Next
+    End Function
     Public Shared Function PreviousNameType(ByRef ErrListInOut As List(Of CompSec_Errors), _
                                               ByVal NewNameDetailsTypeIn As PreviousNameType) As Boolean
       PreviousNameType = False

@@ -70,13 +70,8 @@ Public Class SecretaryReturnValidation
                 Err = True
             End If
 
-            If .PreviousNames IsNot Nothing Then
-                ' Every previous name is validated.
-                For Each PreviousName As PreviousNameType In .PreviousNames
-                    If PersonValidation.PreviousNameType(ErrListInOut, PreviousName) = True Then
-                        Err = True
-                    End If
-                Next
+            If PersonValidation.PreviousNames(ErrListInOut, .PreviousNames) Then
+                Err = True
             End If
 
 

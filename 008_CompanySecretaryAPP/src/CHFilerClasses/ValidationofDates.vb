@@ -480,12 +480,8 @@ Public Class DirectorAppointmentValidation
             End If
 
             ' Every entry in PreviousNames is passed on and validated in turn.
-            If .PreviousNames IsNot Nothing Then
-                For Each oPreviousName As PreviousNameType In .PreviousNames
-                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                        IsInValid = True
-                    End If
-                Next
+            If PersonValidation.PreviousNames(ErrListInOut, .PreviousNames) Then
+                IsInValid = True
             End If
 
 
@@ -671,12 +667,8 @@ Public Class SecretaryAppointmentValidation
                 IsInValid = True
             End If
 
-            If .PreviousNames IsNot Nothing Then
-                For Each oPreviousName As PreviousNameType In .PreviousNames
-                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                        IsInValid = True
-                    End If
-                Next
+            If PersonValidation.PreviousNames(ErrListInOut, .PreviousNames) Then
+                IsInValid = True
             End If
 
             If .ServiceAddress IsNot Nothing Then
@@ -827,12 +819,8 @@ Public Class MemberAppointmentValidation
             End If
 
             ' As for directors, every previous name is validated.
-            If .PreviousNames IsNot Nothing Then
-                For Each oPreviousName As PreviousNameType In .PreviousNames
-                    If PersonValidation.PreviousNameType(ErrListInOut, oPreviousName) = True Then
-                        IsInValid = True
-                    End If
-                Next
+            If PersonValidation.PreviousNames(ErrListInOut, .PreviousNames) Then
+                IsInValid = True
             End If
 
             If .CountryOfResidence IsNot Nothing Then
