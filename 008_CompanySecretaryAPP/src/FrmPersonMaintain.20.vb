@@ -306,30 +306,18 @@ Partial Public Class FrmPersonMaintain
                         ' This is the toggle. A difference already in the binding list is removed
                         ' and marked Dirty. One that is not there, including one just created, is
                         ' added with Dirty False. A second double-click on the same field
-                        ' therefore undoes the first.
+                        ' therefore undoes the first. With no binding list yet, the toggle is
+                        ' applied to lstOfficerDDiffs and the binding list is built from it.
                         If officerDD IsNot Nothing Then
-                            If m_bindlstOfficerDDiffs IsNot Nothing Then
-                                If m_bindlstOfficerDDiffs.Contains(officerDD) Then
-                                    officerDD.Dirty = True
-                                    m_bindlstOfficerDDiffs.Remove(officerDD)
-                                Else
-                                    officerDD.Dirty = False
-                                    m_bindlstOfficerDDiffs.Add(officerDD)
-                                End If
+                            Dim toggledDDiffs As IList(Of DownloadDifference) = If(m_bindlstOfficerDDiffs, CType(lstOfficerDDiffs, IList(Of DownloadDifference)))
+                            If toggledDDiffs.Contains(officerDD) Then
+                                officerDD.Dirty = True
+                                toggledDDiffs.Remove(officerDD)
                             Else
-
-                                ' With no binding list yet, the same toggle is applied to
-                                ' lstOfficerDDiffs and the binding list is built from it.
-                                If lstOfficerDDiffs.Contains(officerDD) Then
-                                    officerDD.Dirty = True
-                                    lstOfficerDDiffs.Remove(officerDD)
-                                Else
-                                    officerDD.Dirty = False
-                                    lstOfficerDDiffs.Add(officerDD)
-                                End If
-                                PopulateOfficerDDiffBindingList(lstOfficerDDiffs)
-
+                                officerDD.Dirty = False
+                                toggledDDiffs.Add(officerDD)
                             End If
+                            If m_bindlstOfficerDDiffs Is Nothing Then PopulateOfficerDDiffBindingList(lstOfficerDDiffs)
                             ' The control is recoloured after the list changes, and the grid is
                             ' refreshed last.
                             General.DownloadView.Set_CHView(sender, ToolTip1)
