@@ -12,15 +12,21 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
 {
     public class InstallerConfigTests
     {
-        [Fact]
-        public void TheSavedConfigHandsTheInstallerItsFoldersCustomerPihcNodeAndReport()
+        /// <summary>The active install's user config file, with the health check's MEF parts composed from its two assemblies.</summary>
+        private static ILanviriaUserConfigFile ComposedUserConfig(out IMasterModel master)
         {
             var catalog = new AggregateCatalog(
                 new AssemblyCatalog(typeof(LanviriaUserConfigFile).Assembly),
                 new AssemblyCatalog(typeof(IGenHealthCheckModel).Assembly));
-            var master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
+            master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
             master.HealthModel.InstallerInfo = new LanviriaCurrentInstallerInfo { RawConfigDoc = new XElement(XPIHCNames.NODE_PIHC_CONFIG) };
-            var userConfig = (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+            return (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+        }
+
+        [Fact]
+        public void TheSavedConfigHandsTheInstallerItsFoldersCustomerPihcNodeAndReport()
+        {
+            var userConfig = ComposedUserConfig(out var master);
             userConfig.InstallDir = @"C:\Lanviria";
             userConfig.DataDir = @"C:\Lanviria\Lanviria Data";
             userConfig.CustomerReference = "ACME-0042";
@@ -42,12 +48,7 @@ namespace Brarozo.GenHealthCheck.Lanviria.Tests
         [Fact]
         public void TheConfigIsSavedWithNoDataFolderChosen()
         {
-            var catalog = new AggregateCatalog(
-                new AssemblyCatalog(typeof(LanviriaUserConfigFile).Assembly),
-                new AssemblyCatalog(typeof(IGenHealthCheckModel).Assembly));
-            var master = new CompositionContainer(catalog).GetExportedValue<IMasterModel>();
-            master.HealthModel.InstallerInfo = new LanviriaCurrentInstallerInfo { RawConfigDoc = new XElement(XPIHCNames.NODE_PIHC_CONFIG) };
-            var userConfig = (ILanviriaUserConfigFile)master.HealthModel.ActiveInstall.UserConfigFile;
+            var userConfig = ComposedUserConfig(out var master);
             userConfig.InstallDir = @"C:\Lanviria";
             var file = Path.Combine(Path.GetTempPath(), "t016-" + Guid.NewGuid().ToString("N"), "InstallerConfig.xml");
 
