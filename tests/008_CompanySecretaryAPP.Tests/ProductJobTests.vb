@@ -166,11 +166,35 @@ Public Class ProductJobTests
     <Fact>
     Public Sub PayrollJobAddsTheCompanyToThePayrollProduct()
         Licence(OtherProduct.Payroll)
-        Const INIPATH As String = "\LANVIRIA PAYROLL.INI"
-        Dim oldIni As String = If(File.Exists(INIPATH), File.ReadAllText(INIPATH), Nothing)
         Dim payroll As String = Path.Combine(m_Products, "Payroll")
         Directory.CreateDirectory(payroll)
         File.WriteAllText(Path.Combine(payroll, "Company.ini"), "[Companies]" & vbCrLf & "NoCompanies=0" & vbCrLf)
+        Dim firstPay As Date = StartMonthlyPayrollJob(payroll)
+        Dim guid As String = ClientGuid("GUIDPAY")
+        Assert.Equal({"[Companies]", "NoCompanies=1", "Company1=Alpha Ltd", "[Alpha Ltd]", "REPID=" & guid, "MONT=" & firstPay.ToString("dd/MM/yyyy")},
+                     File.ReadAllLines(Path.Combine(payroll, "Company.ini")))
+        Assert.Equal(firstPay, CDate(Dac.ExecuteDataTable("SELECT MontDate FROM PayrollLink WHERE GUIDPAY = '" & guid & "'", Nothing).Rows(0)(0)))
+        Assert.EndsWith("Monthly", clsServiceManager.GetServicesForClient(m_Client).Single().Year)
+    End Sub
+
+    ' Issue 57: on a new payroll data folder, with no company count in its Company.ini yet, the job registers the
+    ' company as the first.
+    <Fact>
+    Public Sub PayrollJobRegistersTheFirstCompanyOfANewPayrollFolder()
+        Licence(OtherProduct.Payroll)
+        Dim payroll As String = Path.Combine(m_Products, "Payroll")
+        Directory.CreateDirectory(payroll)
+        StartMonthlyPayrollJob(payroll)
+        Assert.Contains("Company1=Alpha Ltd", File.ReadAllLines(Path.Combine(payroll, "Company.ini")))
+    End Sub
+
+    ''' <summary>
+    ''' Starts a monthly payroll job for the client with %WINDIR%\LANVIRIA PAYROLL.INI naming the folder payroll as the
+    ''' payroll product's data folder (the file is put back afterwards), and gives the first pay date the dialog held.
+    ''' </summary>
+    Private Function StartMonthlyPayrollJob(payroll As String) As Date
+        Const INIPATH As String = "\LANVIRIA PAYROLL.INI"
+        Dim oldIni As String = If(File.Exists(INIPATH), File.ReadAllText(INIPATH), Nothing)
         File.WriteAllText(INIPATH, "[Controls]" & vbCrLf & "DataPath=" & payroll.Replace("/", "\") & vbCrLf)
         Dim firstPay As Date
         Try
@@ -184,35 +208,8 @@ Public Class ProductJobTests
         Finally
             If oldIni Is Nothing Then File.Delete(INIPATH) Else File.WriteAllText(INIPATH, oldIni)
         End Try
-        Dim guid As String = ClientGuid("GUIDPAY")
-        Assert.Equal({"[Companies]", "NoCompanies=1", "Company1=Alpha Ltd", "[Alpha Ltd]", "REPID=" & guid, "MONT=" & firstPay.ToString("dd/MM/yyyy")},
-                     File.ReadAllLines(Path.Combine(payroll, "Company.ini")))
-        Assert.Equal(firstPay, CDate(Dac.ExecuteDataTable("SELECT MontDate FROM PayrollLink WHERE GUIDPAY = '" & guid & "'", Nothing).Rows(0)(0)))
-        Assert.EndsWith("Monthly", clsServiceManager.GetServicesForClient(m_Client).Single().Year)
-    End Sub
-
-    ' Issue 57: on a new payroll data folder, with no company count in its Company.ini yet, the job registers the
-    ' company as the first.
-    <Fact>
-    Public Sub PayrollJobRegistersTheFirstCompanyOfANewPayrollFolder()
-        Licence(OtherProduct.Payroll)
-        Const INIPATH As String = "\LANVIRIA PAYROLL.INI"
-        Dim oldIni As String = If(File.Exists(INIPATH), File.ReadAllText(INIPATH), Nothing)
-        Dim payroll As String = Path.Combine(m_Products, "Payroll")
-        Directory.CreateDirectory(payroll)
-        File.WriteAllText(INIPATH, "[Controls]" & vbCrLf & "DataPath=" & payroll.Replace("/", "\") & vbCrLf)
-        Try
-            Using register As New frm_CombRegister
-                ClientJobTests.WithDialog(Of frmPayroll)(Sub(d)
-                                                             d.cb_Monthly.Checked = True
-                                                             d.btn_Save.PerformClick()
-                                                         End Sub, Sub() modServices.AddService(register, Nothing, clsServiceManager.GetServiceItem("Payroll", True)))
-            End Using
-        Finally
-            If oldIni Is Nothing Then File.Delete(INIPATH) Else File.WriteAllText(INIPATH, oldIni)
-        End Try
-        Assert.Contains("Company1=Alpha Ltd", File.ReadAllLines(Path.Combine(payroll, "Company.ini")))
-    End Sub
+        Return firstPay
+    End Function
 
     ' Move: a practice job moved from the register to a duplicate of the client (backed up, as asked) belongs to the
     ' duplicate.
