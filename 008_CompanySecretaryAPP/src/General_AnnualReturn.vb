@@ -1365,7 +1365,7 @@ Public Class General_AnnualReturn
                                         ' numeric throws here, and the handler below reports
                                         ' it.
                                         pSharesHoldings(mi_SharesInc).NumberHeld = CStr(CLng(pSharesHoldings(mi_SharesInc).NumberHeld) + CLng(pThisHolding.NumberHeld))
-                                        If pThisHolding.Transfers IsNot Nothing Then
+                                        If pThisHolding.Transfers IsNot Nothing AndAlso Not TransfersAlreadyHeld(pSharesHoldings(mi_SharesInc).Transfers, pThisHolding.Transfers) Then
                                             If pThisHolding.Transfers.Length > 0 Then
                                                 mi_XferInc = pSharesHoldings(mi_SharesInc).Transfers.Length
                                                 ' Grows the kept holding's transfer array to take
@@ -1393,6 +1393,26 @@ Public Class General_AnnualReturn
                 MsgBox("CollapseShareHoldingByNameAndClass Transfers: -" & vbCrLf & ex.Message)
             End Try
         End If
+    End Function
+
+    ''' <summary>
+    ''' Returns True when every incoming transfer already appears in the held list, matched on
+    ''' date and number of shares.
+    ''' </summary>
+    Private Function TransfersAlreadyHeld(ByVal pHeld() As AnnualReturnShareholdingsTransfers, ByVal pIncoming() As AnnualReturnShareholdingsTransfers) As Boolean
+        If pHeld Is Nothing Then Return False
+        For Each this_In As AnnualReturnShareholdingsTransfers In pIncoming
+            If this_In Is Nothing Then Continue For
+            Dim bFound As Boolean = False
+            For Each this_Held As AnnualReturnShareholdingsTransfers In pHeld
+                If this_Held IsNot Nothing AndAlso this_Held.DateOfTransfer = this_In.DateOfTransfer AndAlso this_Held.NumberSharesTransferred = this_In.NumberSharesTransferred Then
+                    bFound = True
+                    Exit For
+                End If
+            Next
+            If Not bFound Then Return False
+        Next
+        Return True
     End Function
 
     ''' <summary>
@@ -1577,7 +1597,7 @@ Public Class General_AnnualReturn
         Dim sf As ClientManager_BLL.SharedFunctions = ClientManager_BLL.SharedFunctions.getInstance
         For j As Integer = 0 To sSplit.Count - 1
             If sf.dString_Size_By_Font(sSplit(j), "Arial", 10) > pMaxLen Then
-                iCount += ((sf.dString_Size_By_Font(sSplit(j), "Arial", 10) / pMaxLen) - 1)
+                iCount += (Math.Floor(sf.dString_Size_By_Font(sSplit(j), "Arial", 10) / pMaxLen) - 1)
                 If sf.dString_Size_By_Font(sSplit(j), "Arial", 10) Mod pMaxLen > 0 Then
                     iCount += 1
                 End If
@@ -1908,11 +1928,10 @@ Public Class General_AnnualReturn
                                                         Return True
                                                     End Function).OrderBy(Function(theShareholder) theShareholder.ShareholderName).ToList
         Catch ex As Exception
-
+            Throw
         End Try
 
-        ' If the load throws, ls_Shareholders keeps its previous value, an empty list on a new
-        ' instance, so a failed load reads as no changes.
+        ' A failed load is passed on to the caller rather than read as no changes.
         If ls_Shareholders.Count > 0 Then Return True Else Return False
 
     End Function
@@ -2105,23 +2124,23 @@ Public Class General_AnnualReturn
                             HoldingsMatch = False
                             Exit For
                         End If
-                        If Holding1.Shareholders(x).Address.County = Holding2.Shareholders(x).Address.County Then
+                        If Holding1.Shareholders(x).Address.County <> Holding2.Shareholders(x).Address.County Then
                             HoldingsMatch = False
                             Exit For
                         End If
-                        If Holding1.Shareholders(x).Address.Postcode = Holding2.Shareholders(x).Address.Postcode Then
+                        If Holding1.Shareholders(x).Address.Postcode <> Holding2.Shareholders(x).Address.Postcode Then
                             HoldingsMatch = False
                             Exit For
                         End If
-                        If Holding1.Shareholders(x).Address.PostTown = Holding2.Shareholders(x).Address.PostTown Then
+                        If Holding1.Shareholders(x).Address.PostTown <> Holding2.Shareholders(x).Address.PostTown Then
                             HoldingsMatch = False
                             Exit For
                         End If
-                        If Holding1.Shareholders(x).Address.Premise = Holding2.Shareholders(x).Address.Premise Then
+                        If Holding1.Shareholders(x).Address.Premise <> Holding2.Shareholders(x).Address.Premise Then
                             HoldingsMatch = False
                             Exit For
                         End If
-                        If Holding1.Shareholders(x).Address.Street = Holding2.Shareholders(x).Address.Street Then
+                        If Holding1.Shareholders(x).Address.Street <> Holding2.Shareholders(x).Address.Street Then
                             HoldingsMatch = False
                             Exit For
                         End If
@@ -2171,6 +2190,7 @@ Public Class General_AnnualReturn
                 ToHolding.Shareholders(x).Address.PostTown = Holding.Shareholders(x).Address.PostTown
                 ToHolding.Shareholders(x).Address.Premise = Holding.Shareholders(x).Address.Premise
                 ToHolding.Shareholders(x).Address.Street = Holding.Shareholders(x).Address.Street
+                ToHolding.Shareholders(x).Address.Item = Holding.Shareholders(x).Address.Item
             End If
         Next
         ToHolding.ShareClass = Holding.ShareClass
