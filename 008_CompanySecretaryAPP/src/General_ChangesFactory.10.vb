@@ -308,7 +308,7 @@ Partial Public Class General_ChangesFactory
             ' This block runs when there is no registry row, or when the registry row has a
             ' nonzero PersonKey and either the status differs or the PSC event box is ticked. Once
             ' inside, a filing is always needed unless the status case below clears it.
-            If pCH_PSCData Is Nothing OrElse (pCH_PSCData("PersonKey") <> 0 AndAlso (GlobalFunctions.NzLong(pOur_PSCData("Status") <> GlobalFunctions.NzLong(pCH_PSCData("Status"), 0), 0) <> 0 OrElse chTicked.PSCEvent)) Then
+            If pCH_PSCData Is Nothing OrElse (pCH_PSCData("PersonKey") <> 0 AndAlso (GlobalFunctions.NzLong(pOur_PSCData("Status"), 0) <> GlobalFunctions.NzLong(pCH_PSCData("Status"), 0) OrElse chTicked.PSCEvent)) Then
 
                 .Add("ChangesAsWell", bChangesNeeded)
                 bChangesNeeded = True
@@ -328,7 +328,7 @@ Partial Public Class General_ChangesFactory
                     ' the 60/61 path here adds the registry's WithdrawalReason.
                     Case 57
 
-                        Select Case GlobalFunctions.NzLong(pCH_PSCData("Status"), 0)
+                        Select Case If(pCH_PSCData Is Nothing, 0L, GlobalFunctions.NzLong(pCH_PSCData("Status"), 0))
                             Case 56
                                 .Add("Statement", clsConditionManager.GetCHShortStatement(50, True))
                                 .Add("StatementType", "Statement")
@@ -355,11 +355,11 @@ Partial Public Class General_ChangesFactory
                                 .Add("Statement", clsConditionManager.GetCHShortStatement(52, True))
                                 .Add("StatementType", "Statement")
                                 .Add("WithdrawalReason", GlobalFunctions.NzString(pCH_PSCData("WithdrawalReason"), ""))
-                            ' Clearing the flag here also cancels any field changes found earlier,
-                            ' so the function returns False. ChangesAsWell has already been stored
+                            ' No statement is needed here, so the flag falls back to the field
+                            ' changes found earlier. ChangesAsWell has already been stored
                             ' with the earlier value, so that value is kept.
                             Case 57, 0
-                                bChangesNeeded = False
+                                bChangesNeeded = CBool(.Item("ChangesAsWell"))
                             Case Else
 
                         End Select
