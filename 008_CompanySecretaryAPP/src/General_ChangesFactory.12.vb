@@ -254,6 +254,7 @@ Partial Public Class General_ChangesFactory
     If dtPSC IsNot Nothing Then
       For Each PSCRow As DataRow In dtPSC.Rows
         changecease = True
+        IsStatementChanged = False
         pdt = GetPSCForm(ClientManager_BLL.GlobalFunctions.NzLong(PSCRow("PersonKey"), 0), ClientManager_BLL.GlobalFunctions.NzLong(PSCRow("OfficerKey"), 0), WorkOrgDifferent)
         PSCChanges = ClientManager_BLL.clsPSCChangeManager.PSCGetFiledFlags(ClientManager_BLL.GlobalFunctions.NzLong(PSCRow.Item("PersonKey"), 0), ClientManager_BLL.GlobalFunctions.NzLong(PSCRow.Item("OfficerKey"), 0))
         sChanges = New Dictionary(Of String, Object)
