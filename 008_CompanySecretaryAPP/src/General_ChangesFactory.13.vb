@@ -123,7 +123,7 @@ Partial Public Class General_ChangesFactory
             CHFilerType = PSCDataType.StatementNotification
         End If
         ' An empty change set adds no form.
-        If Not dicChanges Is Nothing And dicChanges.Count > 0 Then
+        If Not dicChanges Is Nothing AndAlso dicChanges.Count > 0 Then
 
             Dim mCHData As New PSCData With {.CompanyKey = lCoRefno, _
                                              .OfficerKey = PSCrow("OfficerKey"), _
