@@ -394,9 +394,9 @@ Partial Public Class General_ChangesFactory
             Dim NumberOfColumnChangeInRegOfOffToDoDataTable As Integer = 0
 
             If ModeIn = "EDIT-MODE" Then
-                ' In edit mode any column change counts toward this total, not only a company name
-                ' change, so a non-name change still builds the name filing.
-                NumberOfColumnChangeInRegOfOffToDoDataTable = ColumnChangesIn.Count
+                ' In edit mode only company name changes count toward this total, so a non-name
+                ' change does not build the name filing.
+                NumberOfColumnChangeInRegOfOffToDoDataTable = ColumnChangesIn.FindAll(Function(ColumnChanges) ColumnChanges.ColumName = "CompanyName").Count
             ElseIf ModeIn = "REPORT-MODE" Then
                 ' Report mode always counts as one change, so the filing is always built from the
                 ' names passed in.
@@ -454,8 +454,8 @@ Partial Public Class General_ChangesFactory
 
                 End With
             Else
-                ' The warning appears only when an edit-mode change list is empty or when ModeIn
-                ' is neither known mode.
+                ' The warning appears only when an edit-mode change list holds no company name
+                ' change or when ModeIn is neither known mode.
                 MsgBox("Warning: There are no Record changes to send to Companies House")
             End If
 
