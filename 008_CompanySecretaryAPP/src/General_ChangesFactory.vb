@@ -98,7 +98,7 @@ Partial Public Class General_ChangesFactory
 
             ' Display keys are the column captions. Dictionary.Add throws if the caller's
             ' dictionary already holds one of them.
-            If tbl_In(0).IsCountryNull = True Or tbl_In(0).Country = String.Empty Then
+            If tbl_In(0).IsCountryNull = True OrElse tbl_In(0).Country = String.Empty Then
                 .Add(tbl_In.CountryColumn.Caption, CHFilerClasses.UKAddressTypeCountry.UNDEF)
             Else
                 .Add(tbl_In.CountryColumn.Caption, get_CountryText(tbl_In(0).Country))
@@ -110,7 +110,7 @@ Partial Public Class General_ChangesFactory
             .Street = tbl_In(0).Street
             .CareofName = tbl_In(0).CareOfName
 
-            If tbl_In(0).IsCountryNull = True Or tbl_In(0).Country = String.Empty Then
+            If tbl_In(0).IsCountryNull = True OrElse tbl_In(0).Country = String.Empty Then
                 .Country = CHFilerClasses.UKAddressTypeCountry.UNDEF
             ElseIf tbl_In(0).Country = "Undefined" Then
                 .Country = CHFilerClasses.UKAddressTypeCountry.UNDEF
@@ -142,7 +142,7 @@ Partial Public Class General_ChangesFactory
 
             .CareOfName = CStr(tbl_In(0).CareOfName)
 
-            If tbl_In(0).IsCountryNull = True Or tbl_In(0).Country = String.Empty Then
+            If tbl_In(0).IsCountryNull = True OrElse tbl_In(0).Country = String.Empty Then
                 .Country = CStr(CHFilerClasses.UKAddressTypeCountry.UNDEF)
             ElseIf tbl_In(0).Country = "Undefined" Then
                 .Country = CStr(CHFilerClasses.UKAddressTypeCountry.UNDEF)
@@ -434,7 +434,7 @@ Partial Public Class General_ChangesFactory
             If iCount > 0 Then
 
                 If StateIn = True Then
-                    ' Index 0 takes the element chosen by StateIn, which is Nothing at this point.
+                    ' Index 0 takes the move indicator chosen by StateIn. Nothing gives the enum's only value, true.
                     ' Register entries are written from index 1.
                     oRecordChangeOfLocation_InOut.Items = {AD03_Details}
                 Else
