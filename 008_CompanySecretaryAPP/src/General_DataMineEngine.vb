@@ -428,6 +428,7 @@ Public Class General_DataMineEngine
                     k += 1
                 End If
             Next
+            ReDim Preserve vColumns(k - 1)
 
             oDmFld.Data = dvSource.ToTable(False, _
                     vColumns)
@@ -493,7 +494,7 @@ Public Class General_DataMineEngine
             'Find key for merge
             '-----------------------------------
             Select Case lstTablesForeignKeyUsed.Find(Function(x) Left(x, 9) = "Services_")
-                Case Is <> "CVDirectors"
+                Case "CVDirectors"
                     sJoiningCol = Field.Table.PrimaryKey
                 Case Is <> ""
                     sJoiningCol = Field.Table.PrimaryKey
@@ -571,7 +572,7 @@ Public Class General_DataMineEngine
                 ' Select filter; any other type is written as a whole number.
                 If dtRet.Columns(JoiningColumnName).DataType = GetType(System.String) Then
                     s = NzString(dr(JoiningColumnName))
-                    sMatching = JoiningColumnName & " = '" & s & "'"
+                    sMatching = JoiningColumnName & " = '" & s.Replace("'", "''") & "'"
                 Else
                     lg = NzLong(dr(JoiningColumnName))
                     sMatching = JoiningColumnName & " = " & lg.ToString
@@ -755,6 +756,7 @@ Public Class General_DataMineEngine
             ' This must be set before any AddField call below, and it is cleared only after the
             ' filters are applied.
             bQueryLoading = True
+            Try
 
             LoadGridSettings(QueryPath)
 
@@ -798,7 +800,9 @@ Public Class General_DataMineEngine
             End If
 
 
-            bQueryLoading = False
+            Finally
+                bQueryLoading = False
+            End Try
 
             bOK = True
         End If
@@ -814,6 +818,7 @@ Public Class General_DataMineEngine
         ' The file must exist. There is no existence check here as there is in LoadGridSettings,
         ' and StreamReader throws when the file is missing.
         sRead = New System.IO.StreamReader(sfile)
+        Try
         Dim sLine As String
         Dim bBuilding As Boolean
         Dim iStart, iEnd As Integer
@@ -883,8 +888,10 @@ Public Class General_DataMineEngine
                 oFilter = Nothing
             End If
         Loop
-        sRead.Close()
-        sRead.Dispose()
+        Finally
+            sRead.Close()
+            sRead.Dispose()
+        End Try
     End Function
 
     Private Sub PopulateGridFilter(ByVal lst As List(Of FilterCondition))
