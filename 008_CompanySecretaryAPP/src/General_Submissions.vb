@@ -28,11 +28,12 @@ Public Class General_Submissions
         Dim GtMessage_TypeSubmitted As Type = GetType(CHGovClasses.GovTalkMessage)
 
         ' The same file is read twice, once as the GovTalk envelope and once as the form body. A
-        ' failed read only sets the flag, and processing carries on.
+        ' failed read sets the flag, and processing carries on unless the form header is missing.
         If Helpers.ReadIn_XmlFile(ErrList_InOut, PathIn, GtMessage_TypeSubmitted, GtMessageSubmitted) = True Then UnhandledErrors = True
         Dim FrmMessage As New CHFormClasses.FormSubmission
         Dim FormType As Type = GetType(CHFormClasses.FormSubmission)
         If Helpers.ReadIn_XmlFile(ErrList_InOut, PathIn, FormType, FrmMessage) = True Then UnhandledErrors = True
+        If FrmMessage Is Nothing OrElse FrmMessage.FormHeader Is Nothing Then Return True
 
         ' The acknowledgement is expected in a file whose path is built from PathIn and
         ' CH_Postfix.
@@ -271,10 +272,9 @@ Public Class General_Submissions
                                                RejectionStr, _
                                                FilePath_ChAcknowledgement)
 
-            ' ErrList_InOut is ByRef, so this replaces the caller's list with one built from the
-            ' response. Entries added earlier in this call, including insert failures, no longer
-            ' reach the caller.
-            ErrList_InOut = Helpers.BuildErrorList(ResponseMessage)
+            ' The errors built from the response are added to the caller's list, after entries
+            ' added earlier in this call, including insert failures.
+            ErrList_InOut.AddRange(Helpers.BuildErrorList(ResponseMessage))
 
             UnhandledErrors = True
         End If
@@ -312,7 +312,7 @@ Public Class General_Submissions
                                                          FormName, _
                                                          SubmissionNo_In)
             Status = "CS_ERROR"
-            UnhandledErrors = UpdateHeaderStatusAndPolling(ErrList_InOut, Status, ClientId.ToString, FormName)
+            If UpdateHeaderStatusAndPolling(ErrList_InOut, Status, ClientId.ToString, FormName) = True Then UnhandledErrors = True
             Return UnhandledErrors
         End If
 
@@ -481,10 +481,9 @@ Public Class General_Submissions
             End If
 
             If ErrStructureFound Or ConsistencyErrDetailsFound Then
-                ' As in LogNewFormSubmission, the caller's list is replaced here by errors built
-                ' from the response. Any entries added above, such as rejects or failed inserts,
-                ' are dropped.
-                ErrList_InOut = Helpers.BuildErrorList(GtMessageSubmitted)
+                ' As in LogNewFormSubmission, the errors built from the response are added to the
+                ' caller's list, after entries added above, such as rejects or failed inserts.
+                ErrList_InOut.AddRange(Helpers.BuildErrorList(GtMessageSubmitted))
 
                 UnhandledErrors = True
             End If
@@ -527,7 +526,7 @@ Public Class General_Submissions
         Dim OSTATUSERRORS As New ClientManager_BLL.eLog_RejectionsBLL
 
         'Create a Rejection Log Blob
-        If SubmissionStatusIn.Status(0).Rejections.Reject Is Nothing Then
+        If SubmissionStatusIn.Status(0).Rejections Is Nothing OrElse SubmissionStatusIn.Status(0).Rejections.Reject Is Nothing Then
             Return False
         End If
 
@@ -672,18 +671,17 @@ Public Class General_Submissions
             StringBuilding.Append(" ")
             StringBuilding.Append(ErrorToLog.RaisedBy)
             StringBuilding.Append(vbCrLf)
-            ' Each error needs at least one Text and one Location entry, since indexing an empty
-            ' array here throws outside any try.
-            StringBuilding.Append(ErrorToLog.Text(0))
+            ' A missing Text or Location entry is treated as empty.
+            StringBuilding.Append(FirstOrEmpty(ErrorToLog.Text))
             StringBuilding.Append(vbCrLf)
             StringBuilding.Append(ErrorToLog.Type.ToString())
             If Not String.IsNullOrEmpty(InstanceNumberStr) Then
                 StringBuilding.Append(vbCrLf)
                 StringBuilding.Append(InstanceNumberStr)
             End If
-            If Not String.IsNullOrEmpty(ErrorToLog.Location(0)) Then
+            If Not String.IsNullOrEmpty(FirstOrEmpty(ErrorToLog.Location)) Then
                 StringBuilding.Append(vbCrLf)
-                StringBuilding.Append(ErrorToLog.Location(0))
+                StringBuilding.Append(FirstOrEmpty(ErrorToLog.Location))
             End If
 
             Try
@@ -692,10 +690,10 @@ Public Class General_Submissions
                 If OStatusErrors.Insert(ErrorId_Inconsistent_Guid.ToString, DetailsGuiIdIn.ToString, _
                                         ErrorToLog.Number, _
                                         ErrorToLog.RaisedBy, _
-                                        ErrorToLog.Text(0), _
+                                        FirstOrEmpty(ErrorToLog.Text), _
                                         ErrorToLog.Type.ToString(), _
                                         InstanceNumberStr, _
-                                        ErrorToLog.Location(0)) Then UnhandledErrors = True
+                                        FirstOrEmpty(ErrorToLog.Location)) Then UnhandledErrors = True
             Catch ex As Exception
                 UnhandledErrors = True
                 ErrList_InOut.Add(New CompSec_Errors With {.FriendlyErrMessage = OtherThingsStr & " Can't Create Log CH Error Detail Record", _
@@ -772,6 +770,11 @@ Public Class General_Submissions
         Return StatusText
     End Function
 
+    Private Function FirstOrEmpty(ByVal ValuesIn As String()) As String
+        If ValuesIn Is Nothing OrElse ValuesIn.Length = 0 Then Return ""
+        Return ValuesIn(0)
+    End Function
+
     ''' <summary>
     ''' Writes a CS_ERROR details row under the given header id, then one error row per entry in
     ''' ErrList_InOut under that details row. Returns True if any insert failed.
@@ -817,7 +820,7 @@ Public Class General_Submissions
                                                        .ErrType = 2})
         End Try
 
-        For Each ErrorToLog As CompSec_Errors In ErrList_InOut
+        For Each ErrorToLog As CompSec_Errors In ErrList_InOut.ToArray()
             Try
                 ErrorId_Inconsistent_Guid = Guid.NewGuid
                 ' Reuses the registry error table. ErrSource goes where RaisedBy goes,
