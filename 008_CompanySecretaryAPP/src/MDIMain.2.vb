@@ -83,6 +83,7 @@ Partial Public Class MDIMain
             ' Any successful response means on. GetResponse throws WebException on error statuses,
             ' which returns False.
             response = request.GetResponse()
+            response.Close()
 
             bSwitchOn = True
 
@@ -105,9 +106,10 @@ Partial Public Class MDIMain
             response = request.GetResponse()
 
             ' A WebException only shows its status and leaves the result False.
-            If response.ResponseUri <> request.RequestUri Then
-                bSwitchOn = True  ' The uri was redirected , the file does not exist
+            If response.ResponseUri = request.RequestUri Then
+                bSwitchOn = True  ' The uri was not redirected , the file exists
             End If
+            response.Close()
 
         Catch wex As System.Net.WebException
             MsgBox(wex.Status)
@@ -270,15 +272,15 @@ Partial Public Class MDIMain
         cls.Fix_OfficerNo_In_ShareAllotments()
         cls.DeleteOrphanedShareAllotment()
 
-        ' The checkpoint is saved before the link updates run. The updates are given the previous
+        ' The checkpoint is saved after the link updates run. The updates are given the previous
         ' checkpoint read above, so they cover only references added since the last run.
         If lMaxRefNo > lLastRefNo Then
-
-            cls.UpdateLastCheckedRefNo(lMaxRefNo)
 
             cls.UpdateLinkManagementWithOfficerID(lLastRefNo)
 
             cls.UpdateLinkManagementWithOfficerIDForPartnerships(lLastRefNo)
+
+            cls.UpdateLastCheckedRefNo(lMaxRefNo)
 
         End If
 
@@ -420,7 +422,7 @@ Partial Public Class MDIMain
         ' The path is upper-cased, any "\CM+" segment is removed and doubled separators are
         ' collapsed. For example, "c:\data\cm+\" becomes "C:\DATA\".
         sDataPath = Replace(Replace(UCase(sDataPath), "\CM+", ""), "\\", "\")
-        If Strings.Left(sDataPath, 1) = "\" Then sDataPath = sDataPath & "\"
+        If Strings.Left(sDataPath, 1) = "\" Then sDataPath = "\" & sDataPath
 
         If Not Directory.Exists(sDataPath & "\CHFiler") Then
             Try
