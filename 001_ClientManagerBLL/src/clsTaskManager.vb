@@ -105,9 +105,9 @@ Public Class clsTaskManager
         If Not pDatatable Is Nothing AndAlso pDatatable.Rows.Count > 0 Then
             ' DataView filter date literals inside # are read month first, so the date is
             ' formatted MM/dd/yyyy. This is not the user's locale.
-            sntFilter = "((SnoozeTime <= #" & Format(sngDate, "MM/dd/yyyy 23:59:59") & "#) OR " & _
-                "(SnoozeTime <= #" & Format(sngDate, "MM/dd/yyyy 00:00:00") & "# AND " & _
-                    "EndTime >= #" & Format(sngDate, "MM/dd/yyyy 23:59:59") & "#)) " & _
+            sntFilter = "((SnoozeTime <= #" & sngDate.ToString("MM/dd/yyyy 23:59:59", System.Globalization.CultureInfo.InvariantCulture) & "#) OR " & _
+                "(SnoozeTime <= #" & sngDate.ToString("MM/dd/yyyy 00:00:00", System.Globalization.CultureInfo.InvariantCulture) & "# AND " & _
+                    "EndTime >= #" & sngDate.ToString("MM/dd/yyyy 23:59:59", System.Globalization.CultureInfo.InvariantCulture) & "#)) " & _
                 "AND Staff = '" & ClsUser.sUserName.Replace("'", "''") & "' AND Complete = 0"
             sntSort = "[SnoozeTime] DESC"
             Try

@@ -672,7 +672,7 @@ Partial Public Class MDIMain
                 If (frmShowClient Is Nothing = False) Then
                     frmShowClient.Text = "Clients"
                 End If
-            Case "rbtTasks"
+            Case "rbt_Tasks"
                 If (frmShowTasks Is Nothing = False) Then
                     frmShowTasks.Text = "Tasks"
                 End If

@@ -14,7 +14,7 @@ Partial Public Class MDIMain
         Select Case m_LastSelectedTab
             Case "rbtTimesheets" : If (frmShowTimesheets IsNot Nothing) Then frmShowTimesheets.Text = ""
             Case "rbtClients" : If (frmShowClient IsNot Nothing) Then frmShowClient.Text = ""
-            Case "rbtTasks" : If (frmShowTasks IsNot Nothing) Then frmShowTasks.Text = ""
+            Case "rbt_Tasks" : If (frmShowTasks IsNot Nothing) Then frmShowTasks.Text = ""
             Case "rbtBilling" : If (frmShowBillings IsNot Nothing) Then frmShowBillings.Text = ""
             Case "ribTab_Reports" : If (frmShowReports IsNot Nothing) Then frmShowReports.Text = ""
             Case "rtabCommunications" : If (frmShowCommunications IsNot Nothing) Then frmShowCommunications.Text = ""
@@ -193,6 +193,8 @@ Partial Public Class MDIMain
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Practice Manager Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Close()
+                Exit Sub
             End Try
             SetFormForLoggedInUser(True, False)
         ElseIf m_UpdateSignal Then
@@ -392,7 +394,7 @@ Partial Public Class MDIMain
                 ' DataTable.Select reads date literals between # signs as month/day/year whatever
                 ' the culture. Both bounds are inclusive, so the count covers 00:00:00 to 23:59:59
                 ' of today.
-                pSelectClause = "Deadlinedate >= #" & Format(Date.Today, "MM/dd/yyyy 00:00:00") & "# AND  DeadlineDate <= #" & Format(Date.Today, "MM/dd/yyyy 23:59:59") & "#"
+                pSelectClause = "Deadlinedate >= #" & Date.Today.ToString("MM/dd/yyyy 00:00:00", System.Globalization.CultureInfo.InvariantCulture) & "# AND  DeadlineDate <= #" & Date.Today.ToString("MM/dd/yyyy 23:59:59", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 pTodayCount = dtToday.Select(pSelectClause).Count
                 If (pTodayCount > 0) Then
                     pnl_Today.Text = String.Format("Today's Reminders ({0})", pTodayCount)
