@@ -86,7 +86,9 @@ Partial Public Class MDIMain
                 m_ReminderForm.BringToFront()
 
                 If bOpen = False Then
-                    m_ReminderForm.ShowDialog()
+                    Dim frmReminder As ReminderForm = m_ReminderForm
+                    frmReminder.ShowDialog()
+                    frmReminder.Dispose()
                 End If
                 m_ReminderForm = Nothing
             End If
@@ -112,7 +114,7 @@ Partial Public Class MDIMain
                         If NzString(Row("Staff"), "") = ClientManager_BLL.ClsUser.sUserName Then
                             ' ''if the user is me
                             Dim dteSnoozetime As Nullable(Of Date) = NzDate(Row("Snoozetime"), #12:00:00 AM#)
-                            Dim dteToday As Date = CDate(Format(Date.Today, "dd/MM/yyyy 23:59:59"))
+                            Dim dteToday As Date = Date.Today.Add(New TimeSpan(23, 59, 59))
                             Dim bShowSnoozedTask As Boolean? = Nothing
 
                             ' '' Check whether the task has been snoozed
@@ -173,7 +175,7 @@ Partial Public Class MDIMain
                                                 m_SyncSignal = False
                                             End If
                                         Else
-                                            If IsDBNull(Row("DeletedTimeStamp")) Then
+                                            If Not IsDBNull(Row("DeletedTimeStamp")) Then
                                                 dtToday.Rows.Remove(rExistingRow)
                                             End If
 
@@ -236,8 +238,9 @@ Partial Public Class MDIMain
     ' This is where you fetch the data to be synchronised - in this case, all tasks modified since the last read
     Private Sub SyncWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SyncWorker.DoWork
         Dim dteLastRead As Date = m_TasksLastRead
-        m_TasksLastRead = Date.Now
+        Dim dteReadTime As Date = Date.Now
         m_MergeSet = clsTaskManager.GetTaskSyncSet(dteLastRead)
+        m_TasksLastRead = dteReadTime
     End Sub
 
     'merge the changes that have been applied to the mergeset on the server
@@ -700,7 +703,11 @@ Partial Public Class MDIMain
 
         Dim sArrays() As String
 
-        sArrays = Split(webService.GetBuildNumbers, "|")
+        Try
+            sArrays = Split(webService.GetBuildNumbers, "|")
+        Finally
+            CloseWebService(webService)
+        End Try
         sx = Split(sArrays(0).ToString.ToLower, "^")
         rx = Split(sArrays(1), "^")
 
@@ -713,6 +720,13 @@ Partial Public Class MDIMain
         Next
         Return lBuildNumber
     End Function
+    Private Sub CloseWebService(ByVal webService As CheckForUpdate.Service1SoapClient)
+        If webService.State = CommunicationState.Faulted Then
+            webService.Abort()
+        Else
+            webService.Close()
+        End If
+    End Sub
     Private Function GetWebRegistrationDetails(ByVal iProduct As Int16, ByVal sExpireDate As String) As Boolean
         Try
             Dim webService As New CheckForUpdate.Service1SoapClient("Service1Soap", _
