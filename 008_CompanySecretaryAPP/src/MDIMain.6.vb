@@ -85,7 +85,7 @@ Partial Public Class MDIMain
 
     Public Function WriteRegString2(sReg As String, sValue As String, sSub As String, oType As RegistryValueKind, Optional bCheck As Boolean = False) As String
         Dim sReturn As String = String.Empty
-        Dim objRegistryKey As RegistryKey
+        Dim objRegistryKey As RegistryKey = Nothing
         Dim oRP As New RegistryPermission(RegistryPermissionAccess.Read, "HKEY_CURRENT_USER\\SOFTWARE\\")
         Try
             oRP.AddPathList(RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
@@ -105,7 +105,11 @@ Partial Public Class MDIMain
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.InnerException)
+            MsgBox(ex.Message)
+        Finally
+            If Not objRegistryKey Is Nothing Then
+                objRegistryKey.Close()
+            End If
         End Try
 
         Return sReturn
@@ -433,7 +437,9 @@ Partial Public Class MDIMain
             ReminderTimer.Enabled = False
             If COSEC_License.Active = True OrElse CM_License.Active = True Then
                 If m_ReminderForm.Initialised = True OrElse AnyRemindersInToday() Then
-                    m_ReminderForm.ShowDialog()
+                    Dim frmReminder As ReminderForm = m_ReminderForm
+                    frmReminder.ShowDialog()
+                    frmReminder.Dispose()
                     m_ReminderForm = Nothing ' 19/08/2010 W-000519
                 Else
                     m_ReminderForm = Nothing ' 19/08/2010 W-000519
