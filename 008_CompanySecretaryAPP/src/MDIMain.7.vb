@@ -84,7 +84,7 @@ Partial Public Class MDIMain
         '========================================Now Tries to open the Lanviria Default exported file mapping before customisation.
         Dim s As String = GetSetting("Tax " & clsClientM.TAXVersion.ToString, "Paths", "OrgFile", "").Trim
         If s.Length > 0 Then
-            If Microsoft.VisualBasic.Right(s, s.Length - 1) <> "\" Then
+            If Microsoft.VisualBasic.Right(s, 1) <> "\" Then
                 s &= "\LanviriaDefaultImportMapping.txt"
             Else
                 s &= "LanviriaDefaultImportMapping.txt"
@@ -188,6 +188,7 @@ Partial Public Class MDIMain
                     lineCtr += 1
                 End While
             End With
+            r.Close()
         End If
     End Sub
     Private Sub btn_ImportLanviria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ImportLanviria.Click
@@ -239,7 +240,7 @@ Partial Public Class MDIMain
         SYNC_ENABLED(False)
         Dim s As String = GetSetting("Tax " & clsClientM.TAXVersion.ToString, "Paths", "OrgFile", "").Trim
         If s.Length > 0 Then
-            If Microsoft.VisualBasic.Right(s, s.Length - 1) <> "\" Then
+            If Microsoft.VisualBasic.Right(s, 1) <> "\" Then
                 s &= "\BRAROZODefaultImportMapping.txt"
             Else
                 s &= "BRAROZODefaultImportMapping.txt"
