@@ -55,7 +55,7 @@ Module ModGlobal
                 ' A missing value yields "", which the trailing-backslash step turns into "\".
                 sReturn = rk.GetValue(sReg, "").ToString
             Else
-                sReturn = Application.StartupPath & sReg
+                sReturn = Application.StartupPath & "\" & sReg
             End If
             If Not sReturn.EndsWith("\") Then
                 sReturn = sReturn & "\"
@@ -88,7 +88,7 @@ Module ModGlobal
             End If
 
         Catch ex As Exception
-            MsgBox(ex.InnerException)
+            MsgBox(ex.Message)
         End Try
 
         Return sReturn
@@ -103,6 +103,7 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\Compac", True)
         If rk IsNot Nothing Then
             sLocation = rk.GetValue("InstallLocation", "").ToString
+            rk.Close()
         Else
             bReturn = False
         End If
@@ -115,6 +116,8 @@ Module ModGlobal
                     If My.Computer.FileSystem.FileExists(IO.Path.Combine(sLocation, "Compacw.exe")) Then
 
                         bReturn = True
+                    Else
+                        bReturn = False
                     End If
                 Catch ex As Exception
                     bReturn = False
@@ -144,7 +147,7 @@ Module ModGlobal
 
             End If
         Catch ex As Exception
-            MsgBox(ex.InnerException)
+            MsgBox(ex.Message)
         End Try
 
         Return sReturn
@@ -162,6 +165,7 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("exePath", "").ToString
+            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
@@ -178,6 +182,7 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("dataPath", "").ToString
+            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
@@ -194,6 +199,7 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("ReportPath", "").ToString
+            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
