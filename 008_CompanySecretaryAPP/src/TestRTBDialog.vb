@@ -13,6 +13,7 @@ Public Class TestRTBDialog
     Private Sub btn_ReadJSONFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ReadJSONFile.Click
 
         Dim ofd As New OpenFileDialog
+        Try
 
         ' Start folder comes from the VB application settings for "CM+", section Paths, key JSON.
         Dim Path_RetrieveFile As String = GetSetting("CM+", "Paths", "JSON", "")
@@ -30,7 +31,11 @@ Public Class TestRTBDialog
 
         End If
 
-        ofd.Dispose()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            ofd.Dispose()
+        End Try
 
     End Sub
 
