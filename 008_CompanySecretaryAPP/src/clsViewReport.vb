@@ -55,6 +55,11 @@ Public Class clsViewReport
 
             MessageBox.Show(ex.Message.ToString, "Crystal Report", MessageBoxButtons.OK)
 
+        Finally
+
+            rptFile.Close()
+            rptFile.Dispose()
+
         End Try
     End Sub
 
@@ -68,7 +73,7 @@ Public Class clsViewReport
 
         Dim oConnInfo As New CrystalDecisions.Shared.ConnectionInfo
         Dim oTblLogin As New CrystalDecisions.Shared.TableLogOnInfo
-        Dim defInstance As New ReportDocument
+        Dim defInstance As ReportDocument = Nothing
 
         Try
 
@@ -110,6 +115,13 @@ Public Class clsViewReport
         Catch ex As Exception
 
             MessageBox.Show(ex.Message.ToString, "Crystal Report", MessageBoxButtons.OK)
+
+        Finally
+
+            If Not defInstance Is Nothing Then
+                defInstance.Close()
+                defInstance.Dispose()
+            End If
 
         End Try
 
@@ -230,6 +242,8 @@ Public Class clsViewReport
 
         Dim rptFile As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
+        Try
+
         Dim sRptFileFullPath As String = String.Empty
 
         Dim oTblLogin As New CrystalDecisions.Shared.TableLogOnInfo
@@ -287,6 +301,13 @@ Public Class clsViewReport
             End If
 
         End If
+
+        Finally
+
+            rptFile.Close()
+            rptFile.Dispose()
+
+        End Try
 
     End Sub
 
@@ -488,6 +509,7 @@ Public Class clsViewReport
                     aProcess.WaitForExit()
                     System.Windows.Forms.Application.DoEvents()
                 End If
+                aProcess.Dispose()
             End If
 
         Catch ex As Exception
