@@ -300,7 +300,7 @@ Partial Public Class frmCommunicationsCommunicator
 
         InitButtonBar()
         InitFonts()
-        RadioType(m_Communication.Type)
+        If m_Communication IsNot Nothing Then RadioType(m_Communication.Type)
         RadioAligment(HorizontalAlignment.Left)
 
         GetEmailsForSelected(False, False)
@@ -396,7 +396,7 @@ Partial Public Class frmCommunicationsCommunicator
                     ' Names are cut at the first dot, so "Work.htm" and "Work.txt" both give
                     ' "Work", and the Contains check keeps one entry.
                     Dim nPosition = InStr(FileName, ".")
-                    FileName = Microsoft.VisualBasic.Left(FileName, nPosition - 1)
+                    If nPosition > 0 Then FileName = Microsoft.VisualBasic.Left(FileName, nPosition - 1)
                     If cbo_Signature.Items.Contains(FileName) = False Then
                         cbo_Signature.Items.Add(FileName)
                     End If
