@@ -141,12 +141,14 @@ Partial Public Class frmCommunicationsCommunicator
 
         ' The style is rebuilt from all three buttons, not from the selection's current style. So
         ' the whole selection gets the same combined style.
-        rtb_Memo.SelectionFont = New Font(rtb_Memo.SelectionFont.FontFamily.Name, rtb_Memo.SelectionFont.Size, SetFontStyle())
+        Dim CurrentFont As Font = If(rtb_Memo.SelectionFont, rtb_Memo.Font)
+        rtb_Memo.SelectionFont = New Font(CurrentFont.FontFamily.Name, CurrentFont.Size, SetFontStyle())
         rtb_Memo.Focus()
     End Sub
 
     Private Sub cbo_Font_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_Font.SelectedIndexChanged
-        rtb_Memo.SelectionFont = New Font(cbo_Font.Text, rtb_Memo.SelectionFont.Size, rtb_Memo.SelectionFont.Style)
+        Dim CurrentFont As Font = If(rtb_Memo.SelectionFont, rtb_Memo.Font)
+        rtb_Memo.SelectionFont = New Font(cbo_Font.Text, CurrentFont.Size, CurrentFont.Style)
         rtb_Memo.Focus()
     End Sub
     Private Sub fp_Font_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -155,7 +157,8 @@ Partial Public Class frmCommunicationsCommunicator
     End Sub
     Private Sub cbo_FontSize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_FontSize.SelectedIndexChanged
         ' The size box text must convert to a Single for CSng to succeed.
-        rtb_Memo.SelectionFont = New Font(rtb_Memo.SelectionFont.FontFamily.Name, CSng(cbo_FontSize.Text), rtb_Memo.SelectionFont.Style)
+        Dim CurrentFont As Font = If(rtb_Memo.SelectionFont, rtb_Memo.Font)
+        rtb_Memo.SelectionFont = New Font(CurrentFont.FontFamily.Name, CSng(cbo_FontSize.Text), CurrentFont.Style)
         rtb_Memo.Focus()
     End Sub
     Private Sub rtb_Memo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rtb_Memo.Click
@@ -334,6 +337,7 @@ Partial Public Class frmCommunicationsCommunicator
 
         End With
         ct.close()
+        ct.Dispose()
         Application.DoEvents()
 
     End Function
