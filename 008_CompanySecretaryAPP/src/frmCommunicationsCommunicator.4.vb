@@ -36,6 +36,7 @@ Partial Public Class frmCommunicationsCommunicator
                 m_ClientIDs.Clear()
                 m_SelectedExtra.Clear()
                 m_SelectedNoEmail.Clear()
+                m_SelectedNoSalutation.Clear()
                 m_ClientIDs = .SelectedClientRefNos
                 m_SelectedExtra = .SelectClientsExtra
 
@@ -296,15 +297,15 @@ Partial Public Class frmCommunicationsCommunicator
         End If
         If Not String.IsNullOrEmpty(ClientName) Then
             If Not String.IsNullOrEmpty(tempName) Then
-                tempName = tempName & " - " & m_ClientName
+                tempName = tempName & " - " & ClientName
             Else
-                tempName = m_ClientName
+                tempName = ClientName
             End If
         End If
 
         tempName = tempName & " - " & Format(Now, "yyyy-MM-dd")
 
-        Return OutputFileName
+        Return tempName
     End Function
     Public Sub GetEmailsForSelected(Optional ByVal pRemoveNoEmails As Boolean = False, Optional ByVal pRemoveNoSalutations As Boolean = False)
 
@@ -453,12 +454,12 @@ Partial Public Class frmCommunicationsCommunicator
             ' m_Client_No. The client is added to m_SelectedExtra even when no contact row exists.
             If m_SelectedExtra.Count = 0 Then
                 Dim thisClient As stcSelectedClients
+                cbo_EmailAddress.Items.Clear()
                 oCt = oContactBll.GetBy_ClientNo(m_Client_No)
                 If oCt.Rows.Count > 0 Then
                     Dim contact As ds_ClientManager.ContactRow
                     contact = DirectCast(oCt.Rows(0), ds_ClientManager.ContactRow)
 
-                    cbo_EmailAddress.Items.Clear()
                     thisClient = New stcSelectedClients
                     thisClient.Refno = m_Client_No
                     thisClient.ClientID = m_ClientID
@@ -679,6 +680,7 @@ Partial Public Class frmCommunicationsCommunicator
             End If
         End With
 
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -690,6 +692,7 @@ Partial Public Class frmCommunicationsCommunicator
         frm.ShowDialog()
 
         System.Windows.Forms.Application.DoEvents()
+        frm.Dispose()
 
         ' The attachment button is refreshed after the dialog closes, since attachments may have
         ' been added or removed there.
