@@ -259,12 +259,14 @@ Public Class frmCommunicationsErrors
 
          frm.ShowDialog()
          frm.Dispose()
+         rpt.Close()
 
          Me.Cursor = Cursors.Default
 
       End If
 
 
+      rpt.Dispose()
       rpt = Nothing
       dt = Nothing
       frm = Nothing
