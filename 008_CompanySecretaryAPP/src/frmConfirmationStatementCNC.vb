@@ -179,6 +179,7 @@ Public Class frmConfirmationStatementCNC
       Me.cb_IncludeSOC.Enabled = False
       Me.cb_FullyPaid.Checked = False
       Me.cb_IncludeSOC.Checked = False
+      Me.IncludeSOC = False
     Else
       Me.cb_FullyPaid.Enabled = True
       Me.cb_FullyPaid.Checked = m_FullyPaid
