@@ -126,6 +126,8 @@ Public Class frmConfirmationStatementSetup
                 Me.cb_IncludeSOC.Enabled = Not Me.m_IncludeSOC
             End If
 
+        Else
+            Me.m_Date_Of_CS = cc_DateOfCS.Value
         End If
 
         Me.m_Loading = False
@@ -159,8 +161,8 @@ Public Class frmConfirmationStatementSetup
     End Sub
 
     ''' <summary>
-    ''' Only an error icon is set, and e.Cancel is never set. Focus can still leave, and OK still
-    ''' closes with the date out of range.
+    ''' Only an error icon is set, and e.Cancel is never set, so focus can still leave. OK reads
+    ''' the error text and keeps the dialog open while the date is out of range.
     ''' </summary>
     Private Sub cc_DateOfCS_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cc_DateOfCS.Validating
         If cc_DateOfCS.Value > Date.Today Then
@@ -171,7 +173,7 @@ Public Class frmConfirmationStatementSetup
     End Sub
 
     Private Sub btn_OK_Click(sender As Object, e As EventArgs) Handles btn_OK.Click
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        If String.IsNullOrEmpty(ep_CSSetup.GetError(cc_DateOfCS)) Then Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btn_PreviewCNC_Click(sender As Object, e As EventArgs) Handles btn_PreviewCNC.Click

@@ -64,6 +64,19 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(Date.Today.AddYears(1), CDate(FirstValue("SELECT Next_AR_MadeUpTo FROM CLIENTSTORE")))
     End Sub
 
+    ' The Confirmation Statement's set-up, its date moved past today, stays open on OK.
+    <Fact>
+    Public Sub ConfirmationStatementSetUpRefusesAFutureDate()
+        Using f As New frmConfirmationStatementSetup
+            f.Show()
+            f.cc_DateOfCS.Focus()
+            f.cc_DateOfCS.Value = Date.Today.AddDays(1)
+            f.btn_OK.Focus()
+            f.btn_OK.PerformClick()
+            Assert.NotEqual(DialogResult.OK, f.DialogResult)
+        End Using
+    End Sub
+
     ''' <summary>Files the register's Confirmation Statement as the user sets it up, with its check and confirm report as PDF.</summary>
     Private Function FileConfirmationStatement() As List(Of String)
         Return FileUnderPscRules(
