@@ -194,7 +194,7 @@ Public Class frmDataMine
                 intLastPos = InStrRev(Folder, "\", -1, CompareMethod.Binary)
                 ' Takes the text after the last "\", the folder's own name, as the category shown
                 ' in the list.
-                strLeadingText = Mid(Folder, intLastPos + 1, Folder.Length - (Folder.Length - intLastPos))
+                strLeadingText = Mid(Folder, intLastPos + 1, Folder.Length - intLastPos)
                 ' A duplicate name is shown with its parent folder, e.g. "A\Tax" for "C:\Q\A\Tax"
                 ' when "Tax" is already listed. The item's value is still the full path.
                 If fsc.cbo_Categories.Items.Contains(strLeadingText) Then
@@ -767,7 +767,7 @@ Public Class frmDataMine
 
         Dim Selected As New List(Of stcSelectedClients)
 
-        For Each grdRow As GridEXRow In grd_Output.GetRows
+        For Each grdRow As GridEXRow In grd_Output.GetDataRows
             ' Each output row's companykey is looked up in the clientstore source table, to read
             ' contact details the output may not show.
             If grdRow.DataRow("companykey") Is Nothing = False Then
@@ -968,6 +968,7 @@ Public Class frmDataMine
         If SelectedNode Is Nothing = False Then
             If TypeOf (SelectedNode.Tag) Is DataMineField Then
                 Dim DataMineField As DataMineField = SelectedNode.Tag
+                bSaved = False
                 DMEngine.RemoveField(DataMineField)
                 m_bGridChange = True
             End If
@@ -1071,20 +1072,18 @@ Public Class frmDataMine
         Dim IsInFilter As Boolean = False
 
         If Not fc_DataMine Is Nothing Then
-            If Not fc_DataMine.Column Is Nothing Then
-                If fc_DataMine.Column.Key = Field.FieldName Then
-                    IsInFilter = True
-                Else
-                    'Check if composite and if any child fields have conditions.
-                    If fc_DataMine.IsComposite Then
-                        For Each fc_Condition As GridEXFilterCondition In fe_DataMine.FilterCondition.Conditions
-                            IsInFilter = IsFieldInFilterCondition(fc_Condition, Field)
+            If Not fc_DataMine.Column Is Nothing AndAlso fc_DataMine.Column.Key = Field.FieldName Then
+                IsInFilter = True
+            Else
+                'Check if composite and if any child fields have conditions.
+                If fc_DataMine.IsComposite Then
+                    For Each fc_Condition As GridEXFilterCondition In fe_DataMine.FilterCondition.Conditions
+                        IsInFilter = IsFieldInFilterCondition(fc_Condition, Field)
 
-                            If IsInFilter = True Then
-                                Exit For
-                            End If
-                        Next
-                    End If
+                        If IsInFilter = True Then
+                            Exit For
+                        End If
+                    Next
                 End If
             End If
         End If
@@ -1471,12 +1470,14 @@ Public Class frmDataMine
 
                         'Clear the StringBuilder.
                         sb.Clear()
-                        ' The key joins the cell values with no separator and skips nulls. So "ab"
-                        ' + "c" and "a" + "bc" both give "abc", and the second of those rows is
-                        ' dropped.
+                        ' Each cell value is prefixed with its length and a null is marked with
+                        ' "~", so rows with different values never give the same key.
                         For Each col As Janus.Windows.GridEX.GridEXColumn In distinctGridEXColumns
                             If Not IsDBNull(r.Cells.Item(col.Key).Value) Then
-                                sb.Append(r.Cells.Item(col.Key).Value)
+                                Dim sValue As String = Convert.ToString(r.Cells.Item(col.Key).Value)
+                                sb.Append(sValue.Length).Append(":").Append(sValue)
+                            Else
+                                sb.Append("~")
                             End If
                         Next
 

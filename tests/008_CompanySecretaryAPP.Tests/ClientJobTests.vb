@@ -228,6 +228,21 @@ Public Class ClientJobTests
         Assert.Equal({"Client ID", "Client Name", "Client Type"}, shown)
     End Sub
 
+    ' Issue 59: with Distinct on, two clients whose shown values run together alike ("AB" and "C Ltd", "A" and
+    ' "BC Ltd") are both kept in the output.
+    <Fact>
+    Public Sub DistinctOutputKeepsClientsWhoseValuesRunTogetherAlike()
+        AddClient("AB", "C Ltd")
+        AddClient("A", "BC Ltd")
+        Dim shown As Integer
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       d.btn_Distinct.InvokeOnClick()
+                                       shown = d.grd_Output.GetRows().Length
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal(2, shown)
+    End Sub
+
     ' E-mail to several clients (issue 37, item 6): the data-mining output e-mailed opens the communicator with a
     ' client list whose rows show each client's ID and name.
     <Fact>
