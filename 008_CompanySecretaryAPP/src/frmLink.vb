@@ -229,6 +229,7 @@ Public Class frmLink
 
     Private Function Valid() As Boolean
         Dim Rtn As Boolean = True
+        ClearErrors()
         ' Every check runs, rather than stopping at the first failure, so all errors are shown at
         ' once.
         If m_ClientRefNo = 0 Then
