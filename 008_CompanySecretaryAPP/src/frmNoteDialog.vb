@@ -45,6 +45,8 @@ Public Class frmNoteDialog
                     ' Cancel keeps the form open with the edits in place.
                     e.Cancel = True
                     Return
+                Case MsgBoxResult.Yes
+                    Me.DialogResult = Windows.Forms.DialogResult.OK
                 Case MsgBoxResult.No
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     ' On No, Note goes back to the last value set or saved.

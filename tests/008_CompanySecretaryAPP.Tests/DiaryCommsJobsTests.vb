@@ -394,6 +394,21 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
+    ' Jobs (issue 59): a note typed in a stage's note dialog, closed with Close and Yes to saving it, is the stage's note.
+    <Fact>
+    Public Sub StagesNoteClosedWithYesToSavingIsKept()
+        Using f As frmServiceWorkflow = VatJobWorkflow()
+            Dim note As Integer = f.grd_Stages.Controls.OfType(Of DataGridView).First().Columns("NoteButton").Index
+            GridClicks.ClickCell(f.grd_Stages, 0, note, {&H201, &H202})
+            ClientJobTests.WithDialog(Of frmNoteDialog)(Sub(d)
+                                                            d.tb_Note.Text = "Books promised for Friday"
+                                                            Answering("Yes", AddressOf d.btn_Close.PerformClick)
+                                                        End Sub,
+                                                        Sub() GridClicks.ClickCell(f.grd_Stages, 0, note, {&H201, &H202}, 8))
+            Assert.Equal("Books promised for Friday", CStr(f.grd_Stages.GetRow(0).Cells("Note").Value))
+        End Using
+    End Sub
+
     ' Jobs (issue 40 item 1): Days typed into a stage of the job's workflow and left with Tab move on to the stage's next
     ' cell, the form still open; the code recalculates the later dates from the edited stage, so days typed into the last
     ' stage, then into the one before, put the last stage that many days after it, and it is saved so.
