@@ -178,6 +178,7 @@ Public Class frmOfficerSelection
                         oMinuteDocxExport.Dispose()
                     Else
                         Me.DialogResult = Windows.Forms.DialogResult.Cancel
+                        oMinuteDocxExport.Dispose()
                     End If
                     dEvent.Dispose()
                 Else
