@@ -20,7 +20,7 @@ Partial Public Class frmOptions
         ' requested, not when it finished. CStr(Now) uses the current culture's date format.
         SaveSetting("CM+", "Controls", "LastChecked", CStr(Now))
         lblChecked.Text = "Last checked : " & CStr(Now)
-        MDIMain.UpdateCheck.RunWorkerAsync()
+        If Not MDIMain.UpdateCheck.IsBusy Then MDIMain.UpdateCheck.RunWorkerAsync()
     End Sub
     Private Sub nud_Client_i_Seed_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nud_Client_i_Seed.ValueChanged
         ' While the text box is being rewritten, this guard stops a second ValueChanged from
@@ -42,10 +42,20 @@ Partial Public Class frmOptions
     Private Sub tb_Client_b_SeedFormat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_Client_b_SeedFormat.Leave
         ' CLng throws on text that is not numeric. Setting Value outside the control's Minimum and
         ' Maximum throws ArgumentOutOfRangeException.
-        nud_Client_b_Seed.Value = CLng(tb_Client_b_SeedFormat.Text)
+        Try
+            nud_Client_b_Seed.Value = CLng(tb_Client_b_SeedFormat.Text)
+        Catch ex As InvalidCastException
+        Catch ex As OverflowException
+        Catch ex As ArgumentOutOfRangeException
+        End Try
     End Sub
     Private Sub tb_Client_i_SeedFormat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_Client_i_SeedFormat.Leave
-        nud_Client_i_Seed.Value = CLng(tb_Client_i_SeedFormat.Text)
+        Try
+            nud_Client_i_Seed.Value = CLng(tb_Client_i_SeedFormat.Text)
+        Catch ex As InvalidCastException
+        Catch ex As OverflowException
+        Catch ex As ArgumentOutOfRangeException
+        End Try
     End Sub
 
     Private Sub FormToPresenter()
