@@ -152,6 +152,7 @@ Public Class frmPSCStatement
     ' Valid() : Is data entry valid?
     Private Function Valid() As Boolean
         Valid = True
+        ep_PSCStatements.Clear()
 
         ' Values of 0 or less mean no statement has been picked.
         If cbo_Statement.SelectedValue <= 0 Then
@@ -224,15 +225,17 @@ Public Class frmPSCStatement
             ' its original value, and that alone should not save.
             If m_Dirty AndAlso Changed() Then
                 ' Save, prompting user if requested
-                FormToClass()
-
                 ' SaveData reads the fields rather than the controls, so FormToClass must run
                 ' before it.
                 If pPrompt Then
                     CheckSave = MsgBox("Would you like to save your changes?", CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "PSC Statement")
-                    If CheckSave = MsgBoxResult.Yes Then Call SaveData()
+                    If CheckSave = MsgBoxResult.Yes Then
+                        FormToClass()
+                        If Not SaveData() Then CheckSave = MsgBoxResult.Cancel
+                    End If
                 Else
-                    Call SaveData()
+                    FormToClass()
+                    If Not SaveData() Then CheckSave = MsgBoxResult.Cancel
                 End If
             End If
         Else
@@ -292,8 +295,8 @@ Public Class frmPSCStatement
 
             SaveData = po_hist.Save
 
-            ' An exception skips this, so the form stays dirty and the close prompt appears again.
-            m_Dirty = False
+            ' A failed save or an exception leaves the form dirty.
+            If SaveData Then m_Dirty = False
         Catch ex As Exception
             SaveData = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, "PSC Statement")
