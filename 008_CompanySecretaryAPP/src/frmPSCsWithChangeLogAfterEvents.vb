@@ -165,7 +165,7 @@ Public Class frmPSCsWithChangeLogAfterEvents
 
         SetUpListOfPSCs = False
 
-        m_ListOfPSCData.Clear()
+        m_ListOfPSCData = New List(Of CHFiler.PSCData)
 
         If Me.m_FormActions IsNot Nothing Then
             ' Only the first form action is read. The list found there is held by reference, so
@@ -531,8 +531,9 @@ Public Class frmPSCsWithChangeLogAfterEvents
                 If MsgBox("If you delete this PSC register entry Companies House will not be made aware of the content." & vbCrLf & vbCrLf &
                        "You should only delete a PSC register entry if you are certain it is a simple correction or mistake." & vbCrLf & vbCrLf &
                        "Would you like to continue?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Change Log Delete Event") = MsgBoxResult.Yes Then
-                    ' CLng throws if the entry has no RefNo.
-                    If ClientManager_BLL.clsPSCChangeManager.DeleteChangeLogEntry(CLng(pp.PSCRow("RefNo"))) Then
+                    ' An entry with no stored RefNo is not deleted.
+                    If GlobalFunctions.NzLong(pp.PSCRow("RefNo"), 0) <> 0 AndAlso
+                        ClientManager_BLL.clsPSCChangeManager.DeleteChangeLogEntry(CLng(pp.PSCRow("RefNo"))) Then
                         rval = Windows.Forms.DialogResult.Yes
                         RaiseEvent ChangeLogChanged()
                     End If
