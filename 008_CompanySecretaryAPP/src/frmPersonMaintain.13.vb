@@ -519,6 +519,7 @@ Partial Public Class FrmPersonMaintain
         With Me.GrdAllocated.RootTable.Columns(sColName)
             .HasValueList = True
             With .ValueList
+                .Clear()
                 For Each VrTbl In tblshareClass.Rows
                     ' use ref_no as the value and class as the text to show the class rather than refnos in the grid
                     .Add(VrTbl("Ref_no"), CStr(VrTbl("class")))
