@@ -453,6 +453,8 @@ Partial Public Class FrmPersonMaintain
 
 
                                 End Select
+                            Else
+                                bHasDateComplete = True
                             End If
 
                             If bHasDateComplete Then

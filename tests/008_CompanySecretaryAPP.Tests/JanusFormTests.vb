@@ -227,6 +227,33 @@ Public Class JanusFormTests
         Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
     End Sub
 
+    ' Issue 59: a job whose stages are all complete, ticked complete in an individual's Jobs grid, asks nothing about
+    ' its stages and is saved as complete.
+    <Fact>
+    Public Sub JobWithItsStagesCompleteTickedInTheJobsGridIsSaved()
+        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        Using main As New MDIMain
+            main.LoadDetails()
+        End Using
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (20, 'Bookkeeping', 0)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 20, '2024', #2024-04-06#, 0)")
+        Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, -1)")
+        General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
+        Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
+            f.Show()
+            f.UiLinks.SelectedTab = f.UiServices
+            GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
+            Dim complete As Integer = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First().Columns("sComplete").Index
+            ' Only the period end is asked, and not taken.
+            Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grd_JobsAndServices, 1, complete, {&H201, &H202}), "MessageBox"))
+        End Using
+        Dim saved As DataRow = Dac.ExecuteFirstDataRow("SELECT sComplete, sDateComplete FROM Services WHERE RefNo = 3", Nothing)
+        Assert.True(CBool(saved("sComplete")))
+        Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
+    End Sub
+
 #Region "frmTimesheetGridView"
 
     ''' <summary>
