@@ -454,6 +454,8 @@ Partial Public Class FrmPersonMaintain
                 ' Rebuilt so the add menus reflect the services the client now uses.
                 CreateServicesContextMenuAndSetToGrid()
             End If
+        Else
+            newEntity.Dispose()
         End If
     End Sub
 
