@@ -137,6 +137,7 @@ Partial Public Class FrmPersonMaintain
             Me.tb_ContactFax2.Text = holdingValues.tb_Fax2.Text
             Me.tb_Mobile2.Text = holdingValues.tb_Mobile2.Text
 
+            If UiTab1.TabPages(2).TabVisible Then
             Me.tb_Premise3.Text = holdingValues.tb_Premise3.Text
             Me.tb_Street3.Text = holdingValues.tb_Street3.Text
             Me.tb_Town3.Text = holdingValues.tb_PostTown3.Text
@@ -149,6 +150,7 @@ Partial Public Class FrmPersonMaintain
             Me.tb_EmailAddress3.Text = holdingValues.tb_Email3.Text
             Me.tb_ContactFax3.Text = holdingValues.tb_Fax3.Text
             Me.tb_Mobile3.Text = holdingValues.tb_Mobile3.Text
+            End If
         End If
         ' A form shown with ShowDialog is not disposed when it closes, so it is released here once
         ' its values have been read.

@@ -137,6 +137,7 @@ Partial Public Class frm_CombRegister
         If ans = Windows.Forms.DialogResult.OK Then
             ' Copy-back mirrors the crossed mapping used to fill the dialog: dialog section 3
             ' returns to tab 1, section 2 to tab 2, and section 1 to tab 3.
+            If UiTabAddress3.TabVisible Then
             tb_Premise.Text = f.tb_Premise3.Text
             tb_Street.Text = f.tb_Street3.Text
             tb_PostTown.Text = f.tb_PostTown3.Text
@@ -149,6 +150,7 @@ Partial Public Class frm_CombRegister
             tb_ContactEmail.Text = f.tb_Email3.Text
             tb_ContactFax.Text = f.tb_Fax3.Text
             tb_Mobile.Text = f.tb_Mobile3.Text
+            End If
 
             tb_Premise2.Text = f.tb_Premise2.Text
             tb_Street2.Text = f.tb_Street2.Text

@@ -254,6 +254,24 @@ Public Class JanusFormTests
         Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
     End Sub
 
+    ' Issue 59: an unincorporated charity's form hides its third address; OK in the all-addresses dialog keeps it.
+    <Fact>
+    Public Sub AllAddressesOkKeepsTheHiddenThirdAddress()
+        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        Using main As New MDIMain
+            main.LoadDetails()
+        End Using
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'Helping Hands', 'Charity Unincorporated', 'ADMINISTRATOR', 'Active')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [3Address1]) VALUES (7, '1 High Street')")
+        General_SelectedClient.Update_Client(7, "Helping Hands", "", "Charity Unincorporated")
+        Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Charity Unincorporated", .IsHuman = False, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
+            f.Show()
+            Assert.False(f.tp_Address3.TabVisible)
+            ClientJobTests.WithDialog(Of frmAllAddresses)(Sub(d) d.OK_Button.PerformClick(), AddressOf f.rbtn_AllAddresses.InvokeOnClick)
+            Assert.Equal("1 High Street", f.tb_Premise3.Text)
+        End Using
+    End Sub
+
 #Region "frmTimesheetGridView"
 
     ''' <summary>
