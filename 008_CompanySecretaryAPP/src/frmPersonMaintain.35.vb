@@ -404,7 +404,12 @@ Partial Public Class FrmPersonMaintain
                     dd.Dirty = True
                 End If
 
-                If m_bindlstOfficerDDiffs.Contains(dd) Then
+                If m_bindlstOfficerDDiffs Is Nothing Then
+                    dd.Dirty = False
+                    m_lstOfficerDDiffs.Add(dd)
+                    PopulateOfficerDDiffBindingList(m_lstOfficerDDiffs)
+                    UpdateServiceOffice()
+                ElseIf m_bindlstOfficerDDiffs.Contains(dd) Then
                     dd.Dirty = True
                     m_bindlstOfficerDDiffs.Remove(dd)
                     ClearServiceOffice()
