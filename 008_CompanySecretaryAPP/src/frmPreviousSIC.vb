@@ -113,8 +113,12 @@ Public Class frmPreviousSIC
 
             If Save = MsgBoxResult.Yes Then
 
-                SaveData()
-                ReadData()
+                If SaveData() Then
+                    ReadData()
+                    PopulateControls()
+                Else
+                    Save = MsgBoxResult.Cancel
+                End If
 
             End If
 
