@@ -46,6 +46,7 @@ Public Class frmReplacement
     End Sub
 
     Private Sub btn_Replace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Replace.Click
+        If cbo_Users.Value Is Nothing Then Exit Sub
         m_ReplacementCode = cbo_Users.Value.ToString
         m_ReplacementName = cbo_Users.Text
         Me.Close()
