@@ -453,8 +453,6 @@ Partial Public Class frmReports
 
     Private Sub bt_ClearClients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ClearClients.Click
 
-        UpdateReportView()
-
         Try
             ' The count shown is the number of rows ClearPrintTableForUser reports as removed.
             MessageBox.Show(fClientManager.ClearPrintTableForUser().ToString & " records cleared from the reports client data table.", "Reports Client Data", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -464,6 +462,8 @@ Partial Public Class frmReports
             fLstClientNosSelected.Clear()
 
             tb_Clients.Text = fLstClientNosSelected.Count.ToString & " clients selected."
+
+            UpdateReportView()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
