@@ -225,7 +225,7 @@ Partial Public Class frmReports
         criteriaLayoutPanel.SetRow(pnlClientSelect, 2)
         criteriaLayoutPanel.SetRow(staffLayoutPanel, 3)
         criteriaLayoutPanel.SetRowSpan(staffLayoutPanel, 2)
-        criteriaLayoutPanel.SetRow(taskTypeLayoutPanel, 4)
+        criteriaLayoutPanel.SetRow(taskTypeLayoutPanel, 5)
         criteriaLayoutPanel.SetRowSpan(taskTypeLayoutPanel, 1)
 
       Case ReportName.TimesheetCharge
