@@ -259,7 +259,7 @@ Partial Public Class frmReports
             End If
         Else
             If sReportBoxFormula.Length > 0 Then
-                sbFormula.Append(" and " & sReportBoxFormula)
+                sbFormula.Append(sReportBoxFormula)
                 If sDateSheetFormula.Length > 0 Then
                     sbFormula.Append(" and " & sDateSheetFormula)
                     If sReportFormula.Length > 0 Then
@@ -282,7 +282,7 @@ Partial Public Class frmReports
                 End If
             Else
                 If sDateSheetFormula.Length > 0 Then
-                    sbFormula.Append(" and " & sDateSheetFormula)
+                    sbFormula.Append(sDateSheetFormula)
                     If sReportFormula.Length > 0 Then
                         sbFormula.Append(" and " & sReportFormula)
                         If sReportTableFormula.Length > 0 Then
@@ -291,13 +291,13 @@ Partial Public Class frmReports
                     End If
                 Else
                     If sReportFormula.Length > 0 Then
-                        sbFormula.Append(" and " & sReportFormula)
+                        sbFormula.Append(sReportFormula)
                         If sReportTableFormula.Length > 0 Then
                             sbFormula.Append(" and " & sReportTableFormula)
                         End If
                     Else
                         If sReportTableFormula.Length > 0 Then
-                            sbFormula.Append(" and " & sReportTableFormula)
+                            sbFormula.Append(sReportTableFormula)
                         End If
                     End If
                 End If
@@ -363,6 +363,10 @@ Partial Public Class frmReports
             sbFormula.Append(sStaffFormula)
             If sDateSheetFormula.Length > 0 Then
                 sbFormula.Append(" and " & sDateSheetFormula)
+                If sReportFormula.Length > 0 Then
+                    sbFormula.Append(" and " & sReportFormula)
+                End If
+            Else
                 If sReportFormula.Length > 0 Then
                     sbFormula.Append(" and " & sReportFormula)
                 End If
@@ -631,7 +635,7 @@ Partial Public Class frmReports
                         End If
                     Else
                         If strDateFormula.Length > 0 Then
-                            sbFormula.Append(strDateFormula)
+                            sbFormula.Append(" and " & strDateFormula)
                         End If
                     End If
                 Else
@@ -940,6 +944,7 @@ Partial Public Class frmReports
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                e.Cancel = True
             End Try
         Else
             lstPrintTableClients.AddRange(fLstClientNosSelected)
@@ -964,6 +969,14 @@ Partial Public Class frmReports
 
         pbarClients.Value = 0
         lbl_PrintTable.Text = "Clients processed"
+
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            Exit Sub
+        End If
+        If e.Cancelled Then
+            Exit Sub
+        End If
 
         ' fReportDocument, fFormula and eView must already be set when the worker is started.
         ' Nothing is shown or printed while no report is chosen.
