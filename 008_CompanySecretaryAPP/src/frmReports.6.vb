@@ -66,6 +66,10 @@ Partial Public Class frmReports
     ''' </summary>
     Private Sub bwkrInvoiceListing_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
         pbarClients.Value = 0
+        If e.Error IsNot Nothing Then
+            lbl_PrintTable.Text = "Invoice processing failed: " & e.Error.Message
+            Exit Sub
+        End If
         lbl_PrintTable.Text = "Invoices processed"
         ' With no report selected, the worker's completion shows nothing.
         If Not fSelectedReport = ReportName.None Then
@@ -523,7 +527,9 @@ Partial Public Class frmReports
     ''' </summary>
     Private Sub tvReports_Leave(sender As Object, e As EventArgs) Handles tvReports.Leave
         'change colour for highlight
-        tvReports.SelectedNode.BackColor = Color.Gold
+        If tvReports.SelectedNode IsNot Nothing Then
+            tvReports.SelectedNode.BackColor = Color.Gold
+        End If
     End Sub
 
     ''' <summary>
