@@ -249,6 +249,11 @@ Partial Public Class frmSAIL
         RowIn.RegisterOfMembers_Ind = cb_RegOfMembers.CheckState
         RowIn.RegisterOfSecretaries_Ind = cb_RegOfSecs.CheckState
         RowIn.RecordsOfResolutions_Ind = cb_Resolutions.CheckState
+        RowIn.ReportToMembers_Ind = cb_ReportToMembers_Ind.CheckState
+        RowIn.RegisterOfInterests_Ind = cb_RegisterOfInterests_Ind.CheckState
+        RowIn.RegisterOfPSCs_CH_Ind = cb_RegOfPSCs_CH_Ind.Checked
+        RowIn.RegisterOfPSCs_CH_EH = cb_RegOfPSCs_CH_EH.Checked
+        RowIn.RegisterOfPSCs_CH_EW = cb_RegOfPSCs_CH_EW.Checked
 
         'AD03 
         With RowIn
@@ -585,7 +590,7 @@ Partial Public Class frmSAIL
         cb_RegOfDirectors_AD04.Click, cb_RegOfDirectors_AD03.Click, cb_RegOfDirectors.Click, _
         cb_RegOfMembers_AD04.Click, cb_RegOfMembers_AD03.Click, cb_RegOfMembers.Click, _
         cb_RegOfPSCs_AD04.Click, cb_RegOfPSCs_AD03.Click, cb_RegOfPSCs.Click, _
-        cb_RegOfHistoricMembers.Click, _
+        cb_RegOfHistoricMembers_AD04.Click, cb_RegOfHistoricMembers_AD03.Click, cb_RegOfHistoricMembers.Click, _
         cb_RegOfHistoricPSCs_AD04.Click, cb_RegOfHistoricPSCs_AD03.Click, cb_RegOfHistoricPSCs.Click, _
         cb_RegOfPSCs_CH_EW.Click, cb_RegOfPSCs_CH_EH.Click, cb_RegOfPSCs_CH_Ind.Click, _
         cb_ReportToMembers_Ind.Click, cb_RegisterOfInterests_Ind.Click
