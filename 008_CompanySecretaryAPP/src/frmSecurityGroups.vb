@@ -126,7 +126,7 @@ Public Class frmSecurityGroups
                     UpdateDisplay()
                 End If
             Else
-                MsgBox("You cannot delete " & delGroup.Name & ", it is in use.", MsgBoxStyle.Information + MsgBoxStyle.OkCancel, Me.Text)
+                MsgBox("You cannot delete " & delGroup.Name & ", it is in use.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
             End If
         End If
     End Sub
