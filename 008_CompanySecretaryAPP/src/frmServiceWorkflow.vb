@@ -87,14 +87,14 @@ Public Class frmServiceWorkflow
     Private Sub frmServiceWorkflow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If m_Service Is Nothing Then
             Me.Close()
+            Return
         End If
+        PopulateCombos()
         InitForm()
     End Sub
 
     Private Sub InitForm()
         grd_Stages.RootTable.Columns("DeadlineDate").DefaultValue = Date.Today
-
-        PopulateCombos()
 
         m_Task = clsTaskManager.GetInstanceOf("Event")
 
@@ -139,6 +139,9 @@ Public Class frmServiceWorkflow
         m_ServiceItem.Load(m_Service.ServiceRefNo)
         m_DefJobStages = clsServiceManager.GetDefaultJobStages(m_ServiceItem)
         If m_DefJobStages.Count > 0 Then
+            ' The stages are sorted by Ordinal before recalculating, because the recalculation
+            ' chains each stage from the one before it, starting at index 0.
+            m_DefJobStages.Sort(Function(x As clsDefaultJobStage, y As clsDefaultJobStage) x.Ordinal.CompareTo(y.Ordinal))
             ' The first deadline comes from InitialStartDate if one was given. Otherwise payroll
             ' uses its period date for the frequency, and any other service uses the start date
             ' plus Days. A payroll frequency not listed here leaves the default deadline as it is.
@@ -159,12 +162,9 @@ Public Class frmServiceWorkflow
                     End Select
                 Else
                     ' For example, Days 5 and a start of 1 Mar give a deadline of 6 Mar.
-                    m_DefJobStages(0).DeadlineDate = DateAdd(DateInterval.Day, m_DefJobStages(0).Days, cc_Start.Value)
+                    m_DefJobStages(0).DeadlineDate = DateAdd(DateInterval.Day, m_DefJobStages(0).Days, m_Service.StartDate)
                 End If
             End If
-            ' The stages are sorted by Ordinal before recalculating, because the recalculation
-            ' chains each stage from the one before it, starting at index 0.
-            m_DefJobStages.Sort(Function(x As clsDefaultJobStage, y As clsDefaultJobStage) x.Ordinal.CompareTo(y.Ordinal))
             clsServiceManager.RecalculateDefaultStagesDatesAndDays(0, m_DefJobStages)
             Try
                 m_JobStages = clsServiceManager.TransformDefaultJobStageToJobStage(m_Service.ClientNo, m_Service, m_DefJobStages)
@@ -412,13 +412,13 @@ Public Class frmServiceWorkflow
                         If Not thisTask Is Nothing Then
                             thisTask.Staff = stage.Staff
                             thisTask.Deadline = stage.Deadline
-                            thisTask.DeadlineDate = stage.DeadlineDate
                             ' The task keeps its span in whole days and its end time of day, moved
                             ' onto the new deadline. For example, a deadline of 3 Mar 09:00 and an
                             ' end of 5 Mar 17:30 give a span of 2 days (TimeSpan.Days drops the
                             ' 8.5 hours). A new stage date of 10 Mar at midnight then gives an end
                             ' of 12 Mar 17:30.
                             thisTask.EndTime = stage.DeadlineDate.AddDays(thisTask.EndTime.Subtract(thisTask.DeadlineDate).Days).Add(thisTask.EndTime.TimeOfDay)
+                            thisTask.DeadlineDate = stage.DeadlineDate
                             thisTask.Complete = stage.Complete
                             If stage.Complete Then
                                 thisTask.DateComplete = stage.DateComplete
@@ -919,8 +919,8 @@ Public Class frmServiceWorkflow
             If blnAllComplete AndAlso clsServiceManager.PeriodEndPayroll(m_Service, m_JobStages) Then
                 RecalculateDatesAndDays(0)
             End If
-        ElseIf blnAllComplete AndAlso Not cb_Complete.Checked Then
-            blnAllComplete = True
+        ElseIf blnAllComplete AndAlso cb_Complete.Checked Then
+            blnAllComplete = False
 
         End If
         ' When this flag is set, a save is forced on Save, Close and Print, even with no other
@@ -1077,6 +1077,8 @@ Public Class frmServiceWorkflow
 
             strFormula = "{JobStages.ServiceRefNo} = " & m_Service.RefNo.ToString
             ViewReport(oReport, strFormula)
+            oReport.Close()
+            oReport.Dispose()
         End If
     End Sub
 
@@ -1114,6 +1116,7 @@ Public Class frmServiceWorkflow
         oReport.RecordSelectionFormula = sFormula
         frmViewer.crviewer.ReportSource = oReport
         frmViewer.ShowDialog()
+        frmViewer.Dispose()
     End Sub
 
 
