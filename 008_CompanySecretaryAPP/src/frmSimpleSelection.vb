@@ -82,7 +82,7 @@ Public Class frmSimpleSelection
             ' Only record rows are taken. Other row types leave SelectedRow unchanged and keep the
             ' form open.
             If grdRecord.CurrentRow.RowType = Janus.Windows.GridEX.RowType.Record Then
-                drSelected = dtDatasource.AsEnumerable(grdRecord.CurrentRow.RowIndex)
+                drSelected = DirectCast(grdRecord.CurrentRow.DataRow, DataRowView).Row
                 Me.Close()
             End If
         End If

@@ -86,6 +86,29 @@ Public Class JobsMoveTests
         Assert.Equal("Bookkeeping", clsServiceManager.GetServicesForClient(m_Duplicate).Single().Name)
     End Sub
 
+    ' Issue 59: with two duplicates, the list sorted by Client ID from the last down, the duplicate on its first row
+    ' (C003) is the one the job moves to.
+    <Fact>
+    Public Sub JobsGridMoveTakesTheDuplicateChosenInTheSortedList()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], Forename, Surname, [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, REPID, VATNo) VALUES ('C003', 'John Smith', 'John', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'GUID-C003', '123456789')")
+        Dim third As Long = CLng(Dac.ExecScalar("SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'C003'"))
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (" & third & ")")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria) VALUES ('Bookkeeping', 0)")
+        clsServiceManager.AddNonLanviriaService(m_Client, "GUID-C001", "2026", clsServiceManager.GetServiceItem("Bookkeeping", False))
+        Dim pick = Sub(d As frmSimpleSelection)
+                       Dim id As Integer = d.grdRecord.Controls.OfType(Of DataGridView).First().Columns("CLIENTID").Index
+                       GridClicks.ClickCell(d.grdRecord, -1, id, {&H201, &H202})
+                       GridClicks.ClickCell(d.grdRecord, -1, id, {&H201, &H202})
+                       GridClicks.ClickCell(d.grdRecord, 0, id, {&H201, &H202})
+                       d.btn_Select.PerformClick()
+                   End Sub
+        Using f As FrmPersonMaintain = JobsTab()
+            JanusFormTests.CloseDialogs(Of frmSimpleSelection)(Sub() DiaryCommsJobsTests.Answering("OK", Sub() ClickButton(f, "Move")), "", pick)
+        End Using
+        Assert.Empty(clsServiceManager.GetServicesForClient(m_Duplicate))
+        Assert.Equal("Bookkeeping", clsServiceManager.GetServicesForClient(third).Single().Name)
+    End Sub
+
     ' Launch (the Jobs grid): the SA100 job row's Launch button starts the Tax product, found where its registry
     ' value says, for the client's return (the user code and the client's Tax GUID).
     <Fact>
