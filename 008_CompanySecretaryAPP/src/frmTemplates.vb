@@ -104,6 +104,7 @@ Public Class frmTemplates
 
     Try
       Dim lParentDir As String = m_SelectedNode.Tag
+      Dim lParentPath As String = If(lParentDir.EndsWith(".docx"), m_SelectedNode.Parent, m_SelectedNode).FullPath
       If lParentDir.EndsWith(".docx") Then
         lParentDir = IO.Path.GetDirectoryName(lParentDir)
       End If
@@ -126,7 +127,7 @@ Public Class frmTemplates
         tv_Templates.ExpandAll()
 
         'Select folder added.
-        m_SelectedNode = tv_Templates.Nodes.Item(0).Nodes.Item(lFolderName)
+        m_SelectedNode = Array.Find(tv_Templates.Nodes.Find(lFolderName, True), Function(n As TreeNode) n.Parent.FullPath = lParentPath)
 
         If m_SelectedNode IsNot Nothing Then
           m_Labeledit = m_SelectedNode.Text
@@ -153,10 +154,10 @@ Public Class frmTemplates
   Private Sub DeleteCategory()
     Try
 
-      ' A Tag with a dot is treated as a file. Only dot-free folder paths below the root can be
+      ' Only existing folder paths below the root can be
       ' deleted.
-      If m_SelectedNode.Parent IsNot Nothing AndAlso Not m_SelectedNode.Tag.ToString.Contains(".") Then    'If not top node.
-        Dim lFiles() As String = IO.Directory.GetFiles(m_SelectedNode.Tag)
+      If m_SelectedNode.Parent IsNot Nothing AndAlso IO.Directory.Exists(CStr(m_SelectedNode.Tag)) Then    'If not top node.
+        Dim lFiles() As String = IO.Directory.GetFiles(m_SelectedNode.Tag, "*", IO.SearchOption.AllDirectories)
         Dim lMsg As String = String.Empty
 
         If lFiles.Length > 0 Then
@@ -377,11 +378,14 @@ Public Class frmTemplates
               ' Tag must follow the rename, or later delete, edit and drag operations would use
               ' the old path.
               m_SelectedNode.Tag = lFileDestination
+              UpdateChildTags(m_SelectedNode)
 
             Catch lSecurityEx As SecurityException
+              e.CancelEdit = True
               MsgBox(lSecurityEx.Message, MsgBoxStyle.OkOnly, "Security exception")
 
             Catch ex As Exception
+              e.CancelEdit = True
               MsgBox(ex.Message, MsgBoxStyle.OkOnly, "General Exception")
             End Try
           End If
@@ -393,6 +397,13 @@ Public Class frmTemplates
     End Try
   End Sub
 
+  Private Sub UpdateChildTags(ByVal pNode As TreeNode)
+    For Each lChild As TreeNode In pNode.Nodes
+      If lChild.Tag IsNot Nothing Then lChild.Tag = IO.Path.Combine(CStr(pNode.Tag), lChild.Name)
+      UpdateChildTags(lChild)
+    Next
+  End Sub
+
   Private Sub tv_Templates_MouseDown(sender As Object, e As MouseEventArgs) Handles tv_Templates.MouseDown
     m_SelectedNode = tv_Templates.GetNodeAt(e.X, e.Y)
 
@@ -400,9 +411,9 @@ Public Class frmTemplates
       'Save current node text before renaming.
       m_Labeledit = m_SelectedNode.Text
 
-      ' The root is matched by its Name "Categories". It also uses image 0, so it must be tested
+      ' The root is matched by having no parent. It also uses image 0, so it must be tested
       ' before the folder test.
-      If m_SelectedNode.Name.ToLower = "categories" Then
+      If m_SelectedNode.Parent Is Nothing Then
         grp_Categories.Visible = True
         grp_Template.Visible = False
         btn_Select.Enabled = False
@@ -457,7 +468,7 @@ Public Class frmTemplates
 
       lParentDir = m_SelectedNode.Tag
 
-      If lParentDir.Contains(".") Then
+      If m_SelectedNode.ImageIndex <> 0 Then
         lParentDir = IO.Path.GetDirectoryName(lParentDir)
       End If
 
@@ -530,7 +541,7 @@ Public Class frmTemplates
       If m_SelectedNode.Parent IsNot Nothing Then    'If not top node.
         lParentDir = m_SelectedNode.Tag.ToString
 
-        If lParentDir.Contains(".") Then
+        If m_SelectedNode.ImageIndex <> 0 Then
           lParentDir = IO.Path.GetDirectoryName(lParentDir)
         End If
 
@@ -679,9 +690,9 @@ Public Class frmTemplates
       Dim lDestinationNode As TreeNode = tv_Templates.GetNodeAt(lClientPoint)
       Dim lSourceNode As TreeNode = DirectCast(e.Data.GetData(GetType(TreeNode)), TreeNode)
 
-      ' The source path containing the destination path means the drop target is the folder the
+      ' The destination lying above the source in the tree means the drop target is the folder the
       ' file already sits in, or one of its ancestors, so the drop is ignored.
-      If lSourceNode Is Nothing OrElse lDestinationNode Is Nothing OrElse Not lSourceNode.Tag.ToString.Contains(".") OrElse lSourceNode.Tag.ToString.Contains(lDestinationNode.Tag) Then Exit Sub
+      If lSourceNode Is Nothing OrElse lDestinationNode Is Nothing OrElse Not lSourceNode.Tag.ToString.Contains(".") OrElse ContainsNode(lDestinationNode, lSourceNode) Then Exit Sub
 
       ' The target must be a folder below the root, not the source itself, not inside the source,
       ' and must not already hold a file of the same name.
