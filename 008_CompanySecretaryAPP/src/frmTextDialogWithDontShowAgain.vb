@@ -90,7 +90,7 @@ Public Class frmTextDialogWithDontShowAgain
 
                 ' run process
                 procDisplayDocument = New ProcessStartInfo()
-                Dim printProcess As New Process
+                Using printProcess As New Process
 
                 procDisplayDocument.FileName = "write.exe"
                 ' /p --> /Print
@@ -102,6 +102,7 @@ Public Class frmTextDialogWithDontShowAgain
                 printProcess.Start()
                 ' Waits at most 2000 ms, then returns whether or not printing has finished.
                 printProcess.WaitForExit(2000)
+                End Using
 
             End If
 
