@@ -62,13 +62,21 @@ Partial Public Class frmTimesheetGridView
 
         'Save User Pref Layout
         Dim newpath As String
+        Dim savedLists As New Dictionary(Of GridEXColumn, List(Of KeyValuePair(Of Object, String)))
         Try
             Dim sLayoutFile As String = ClsUser.sUserCode & "_timesheetlayout" & fLayoutNumber.ToString() & ".gxl"
             If Utility.CheckPathExists(sReadDataPath) = True Then
                 ' Value lists are emptied before saving so the layout file holds no list entries.
-                ' The live grid's lists stay empty afterwards.
+                ' The live grid's lists are refilled afterwards.
                 For Each tColumn As GridEXColumn In grdTimesheets.RootTable.Columns
-                    If (tColumn.HasValueList = True) Then tColumn.ValueList.Clear()
+                    If (tColumn.HasValueList = True) Then
+                        Dim listItems As New List(Of KeyValuePair(Of Object, String))
+                        For Each vItem As GridEXValueListItem In tColumn.ValueList
+                            listItems.Add(New KeyValuePair(Of Object, String)(vItem.Value, vItem.Text))
+                        Next
+                        savedLists(tColumn) = listItems
+                        tColumn.ValueList.Clear()
+                    End If
                 Next
                 newpath = Utility.SetFilePath(sReadDataPath, sLayoutFile)
                 ' FileMode.Create replaces any earlier layout file for this user and layout
@@ -80,6 +88,12 @@ Partial Public Class frmTimesheetGridView
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Layout Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            For Each entry As KeyValuePair(Of GridEXColumn, List(Of KeyValuePair(Of Object, String))) In savedLists
+                For Each listItem As KeyValuePair(Of Object, String) In entry.Value
+                    entry.Key.ValueList.Add(listItem.Key, listItem.Value)
+                Next
+            Next
         End Try
     End Sub
 
