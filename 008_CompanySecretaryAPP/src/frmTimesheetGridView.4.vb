@@ -332,7 +332,7 @@ Partial Public Class frmTimesheetGridView
             fLstTimesheets = CType(grdTimesheets.DataSource, List(Of Timesheet))
             For Each tmr As Timesheet In fLstTimesheets
                 'data within range and correct staff member
-                If tmr.DateSheet >= calStartDate.Value And tmr.DateSheet <= calEndDate.Value AndAlso tmr.StaffCode = cboStaff.ComboBox.SelectedValue Then
+                If tmr.DateSheet >= calStartDate.Value.Date And tmr.DateSheet <= calEndDate.Value.Date AndAlso tmr.StaffCode = cboStaff.ComboBox.SelectedValue Then
                     'data that is not billed and needs updating
                     If tmr.Billed = False And tmr.Passed = Not bStatus Then
                         tmr.Passed = bStatus
@@ -396,7 +396,7 @@ Partial Public Class frmTimesheetGridView
 
     Public Sub LoadLayout2()
         Dim sLayoutPath As String
-        Dim fsLayout As FileStream
+        Dim fsLayout As FileStream = Nothing
         Try
             If CheckPathExists(sReadDataPath) Then
                 ' Per-user layout file, for example user code ABC with layout number 3 gives
@@ -417,6 +417,7 @@ Partial Public Class frmTimesheetGridView
                 fsLayout.Close()
             End If
         Catch ex As Exception
+            If fsLayout IsNot Nothing Then fsLayout.Close()
             ' Any failure while loading the user file falls back to the default file. A failure in
             ' this fallback is not caught here.
             If CheckPathExists(sReadDataPath) Then
@@ -436,7 +437,7 @@ Partial Public Class frmTimesheetGridView
     Public Sub LoadLayout()
 
         Dim sLayoutPath As String
-        Dim fsLayout As FileStream
+        Dim fsLayout As FileStream = Nothing
         Dim layoutfile As String
         ' This method uses a different naming pattern from LoadLayout2, for example
         ' "timesheetlayout1_ABC.gxl".
@@ -487,6 +488,7 @@ Partial Public Class frmTimesheetGridView
 
             'current layout file is corrupted or doesn't load. Delete if it exists.
 
+            If fsLayout IsNot Nothing Then fsLayout.Close()
             System.IO.File.Delete(sLayoutPath)
 
             ' This default file name carries no layout number.
@@ -591,6 +593,7 @@ Partial Public Class frmTimesheetGridView
         Else
             bResult = Nothing
         End If
+        clientSelection.Dispose()
         Return bResult
     End Function
 
