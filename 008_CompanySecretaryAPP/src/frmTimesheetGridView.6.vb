@@ -314,6 +314,8 @@ Partial Public Class frmTimesheetGridView
         ' "1230" and then "12:30", and "" gives "00:00".
         If sTimeCol = scolstarttime OrElse sTimeCol = scolendtime Then
 
+            If nID = 1 Then new_string = "0" & new_string
+
             For j As Integer = 0 To 3 'four digits
 
                 If j <= new_string.Length - 1 Then
@@ -411,7 +413,7 @@ Partial Public Class frmTimesheetGridView
                 Case 1
 
                     sHours = Mid(sIn, 1, ncolon)
-                    sHours = sHours & "0"
+                    sHours = "0" & sHours
 
                     If sIn.Length >= ncolon + 2 Then
                         sMins = Mid(sIn, ncolon + 2, sIn.Length - 1)
@@ -447,7 +449,7 @@ Partial Public Class frmTimesheetGridView
 
         Dim sFile As String = String.Empty
         frmSaveTimesheets.Filter = "Excel xls|*.xls"
-        frmSaveTimesheets.ShowDialog()
+        If frmSaveTimesheets.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         sFile = frmSaveTimesheets.FileName
 
         If Not String.IsNullOrEmpty(sFile) Then
@@ -456,6 +458,7 @@ Partial Public Class frmTimesheetGridView
             ' directly, and the file is replaced if it exists.
             Dim file As StreamWriter = New StreamWriter(sFile)
 
+            Try
             With GridEXExporter1
 
                 .GridEX = grdTimesheets
@@ -474,8 +477,9 @@ Partial Public Class frmTimesheetGridView
 
                 .Export(file.BaseStream)
             End With
-
-            file.Close()
+            Finally
+                file.Close()
+            End Try
 
             MsgBox("Export to " & sFile & " complete.", MsgBoxStyle.Information, "Task To Excel Export")
 
@@ -541,7 +545,7 @@ Partial Public Class frmTimesheetGridView
 
                 fView = ViewType.Custom
                 pnlSummary.Show()
-                GetWeeklyTimesheets()
+                GetCustomTimesheets()
 
         End Select
 
@@ -657,8 +661,11 @@ Partial Public Class frmTimesheetGridView
 
             Dim sFile As String = ClientManager_BLL.Utility.SetFilePath(sReadDataPath, sLayoutName)
             Dim fs As FileStream = New FileStream(sFile, FileMode.Create)
-            grdTimesheets.SaveLayoutFile(fs)
-            fs.Close()
+            Try
+                grdTimesheets.SaveLayoutFile(fs)
+            Finally
+                fs.Close()
+            End Try
 
             ' The flag is only cleared when the data path exists, so a failed check leaves the
             ' layout marked as changed.
@@ -672,7 +679,7 @@ Partial Public Class frmTimesheetGridView
 
         'Prints the currently filtered data in the grid
 
-        Dim oRPTDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim oRPTDoc As CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim oTblInfo As New TableLogOnInfo
         Dim oConInfo As New ConnectionInfo
 
@@ -724,11 +731,14 @@ Partial Public Class frmTimesheetGridView
             ' The default cursor is restored before the modal viewer opens.
             Cursor.Current = Cursors.Default
             MForm.ShowDialog()
-            MForm.Dispose()
 
         Catch ex As Exception
 
             MessageBox.Show(ex.Message, "Report Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            MForm.Dispose()
+            oRPTDoc.Close()
+            oRPTDoc.Dispose()
         End Try
 
     End Sub
