@@ -324,8 +324,10 @@ Partial Public Class frmTimesheetGridView
 
             End Select
 
-            bOK = False
+        End If
 
+        If vm > 0 Then
+            bOK = False
         End If
 
         Return bOK
@@ -434,6 +436,7 @@ Partial Public Class frmTimesheetGridView
 
                             Catch ex As Exception
                                 MessageBox.Show(ex.Message, "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                bOK = False
                             End Try
                         End If
                     End If
@@ -611,13 +614,14 @@ Partial Public Class frmTimesheetGridView
                             sday = Month(DateEnd).ToString
                         End If
 
-                        Dim sDateString2 As String = sDate & "/" & sday & "/" & sYear
+                        Dim sDateString2 As String = sDate & "/" & sday & "/" & Year(DateEnd).ToString
 
-                        Dim dtNewDate2 As Date = Convert.ToDateTime(sDateString2)
+                        Dim dtNewDate2 As Date
+                        If IsDate(sDateString2) Then dtNewDate2 = Convert.ToDateTime(sDateString2)
 
-                        ' Both ends are excluded, so a date equal to DateStart or DateEnd falls
-                        ' back to the first date string.
-                        If dtNewDate2 > DateStart And dtNewDate2 < DateEnd Then
+                        ' Both ends are included, so only a date outside the week falls back to
+                        ' the first date string.
+                        If IsDate(sDateString2) AndAlso dtNewDate2 >= DateStart AndAlso dtNewDate2 <= DateEnd Then
                             grdTimesheets.SetValue(sdatesheet, sDateString2)
                         Else
                             grdTimesheets.SetValue(sdatesheet, sDateString)
