@@ -14,9 +14,10 @@ Partial Public Class frmTimesheetGridView
                 sAbsolutepath = ClientManager_BLL.Utility.SetFilePath(sReadDataPath, sFilename)
                 ' Only the folder is checked. A missing layout file throws on Open and ends up in
                 ' the message box.
-                Dim fStream As New System.IO.FileStream(sAbsolutepath, IO.FileMode.Open)
-                grdTimesheets.LoadLayoutFile(fStream)
-                fStream.Close()
+                Using fStream As New System.IO.FileStream(sAbsolutepath, IO.FileMode.Open)
+                    grdTimesheets.LoadLayoutFile(fStream)
+                    fStream.Close()
+                End Using
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -186,8 +187,10 @@ Partial Public Class frmTimesheetGridView
 
         Try
             fstream = New System.IO.FileStream(sLayoutFilename, IO.FileMode.Open)
-            grdTimesheets.LoadLayoutFile(fstream)
-            fstream.Close()
+            Using fstream
+                grdTimesheets.LoadLayoutFile(fstream)
+                fstream.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
