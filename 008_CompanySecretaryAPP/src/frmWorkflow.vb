@@ -54,15 +54,15 @@ Private m_InitialStartDate As Date
             ' get the default workflow stages for the service that is currently being scheduled
             m_DefaultStages = clsServiceManager.GetDefaultJobStages(m_Service.ServiceRefNo)
             If m_DefaultStages.Count > 0 Then
+                ' Row index must equal list index in ordinal order, because the move, validate,
+                ' delete and add code index m_DefaultStages by grid row.
+                m_DefaultStages.Sort(Function(x, y) x.Ordinal.CompareTo(y.Ordinal))
                 ' set the date for the initial workflow stage
                 If Me.m_InitialStartDate = CDate("01/01/0001") Then
                     m_DefaultStages(0).DeadlineDate = Date.Today
                 Else
                     m_DefaultStages(0).DeadlineDate = Me.m_InitialStartDate
                 End If
-                ' Row index must equal list index in ordinal order, because the move, validate,
-                ' delete and add code index m_DefaultStages by grid row.
-                m_DefaultStages.Sort(Function(x, y) x.Ordinal.CompareTo(y.Ordinal))
             End If
         End If
         ' the deadlines & days deadline from workflow stage are calculated from the initial start date
