@@ -265,6 +265,7 @@ Partial Public Class frm_Client
                     End If
 
 
+                    oClientTypeDialog.Dispose()
                     oClientTypeDialog = Nothing
                 End If
 
