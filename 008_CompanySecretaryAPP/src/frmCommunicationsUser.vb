@@ -603,8 +603,7 @@ Public Class frmCommunicationsUser
 
         Try
             sfd_COMMS.Filter = "Excel xls|*.xls"
-            sfd_COMMS.ShowDialog()
-            sFileName = sfd_COMMS.FileName
+            If sfd_COMMS.ShowDialog() = Windows.Forms.DialogResult.OK Then sFileName = sfd_COMMS.FileName
             If Not String.IsNullOrEmpty(sFileName) Then
                 oSW = New StreamWriter(sFileName)
                 With grd_export

@@ -48,9 +48,8 @@ Partial Public Class frm_Client
 		Try
 
 			sfd_Client.Filter = "Excel xls|*.xls"
-			' The dialog result is not checked. Only an empty file name skips the export.
-			sfd_Client.ShowDialog()
-			strFilePath = sfd_Client.FileName
+			' A cancelled dialog or an empty file name skips the export.
+			If sfd_Client.ShowDialog() = Windows.Forms.DialogResult.OK Then strFilePath = sfd_Client.FileName
 
 			If Not String.IsNullOrEmpty(strFilePath) Then
 
@@ -323,7 +322,7 @@ Partial Public Class frm_Client
                 ' Columns without a caption are not offered in the menu.
                 If Not String.IsNullOrEmpty(objColumn.Caption) Then
                     Dim NewDDColumn As New Janus.Windows.Ribbon.DropDownCommand
-                    NewDDColumn.Name = "ddcol_" & NewDDColumn.Key
+                    NewDDColumn.Name = "ddcol_" & objColumn.Key
                     NewDDColumn.Key = objColumn.Key
                     NewDDColumn.Text = objColumn.Caption
                     If objColumn.Visible = True Then
@@ -620,8 +619,7 @@ Partial Public Class frm_Client
 
 		Try
 			sfd_Client.Filter = "Excel xls|*.xls"
-			sfd_Client.ShowDialog()
-			strFilePath = sfd_Client.FileName
+			If sfd_Client.ShowDialog() = Windows.Forms.DialogResult.OK Then strFilePath = sfd_Client.FileName
 
 			If Not String.IsNullOrEmpty(strFilePath) Then
 
