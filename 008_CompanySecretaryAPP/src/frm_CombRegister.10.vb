@@ -21,8 +21,8 @@ Partial Public Class frm_CombRegister
     ''' <summary>
     ''' ColumnChanges is ByRef. When it is Nothing, it is computed from the form input and handed
     ''' back to the caller. The function returns False on date inconsistency, validation failure, a
-    ''' blocked duplicate or a cancelled prompt. Otherwise it returns True, even if an exception was
-    ''' caught during the update.
+    ''' blocked duplicate, a cancelled prompt or an exception caught during the update. Otherwise it
+    ''' returns True.
     ''' </summary>
     Private Function SaveData(ByRef ColumnChanges As List(Of CompanySecretary_APP.General.ColumnChanges), Optional ByVal isavecm As Integer = 0) As Boolean
         Validate()
@@ -587,13 +587,14 @@ Partial Public Class frm_CombRegister
                 End If
             End If
         Catch ex As Exception
-            ' Errors are only reported here. Execution continues to SaveFiledDataChanges and the
-            ' function still returns True.
+            ' Errors are reported here and the function returns False, so the caller does not
+            ' treat the save as complete.
             MsgBox("Error: " & ex.Message & vbNewLine & vbNewLine & ex.ToString)
             MsgBox("SYSTEM ERROR:  Update Combined Register: " & vbNewLine & vbNewLine & General.Helpers.DisplayErrors(myerrors, vbNewLine))
+            Return False
         End Try
 
-        ' This runs even when an error was caught above.
+        ' This runs only when no error was caught above.
         SaveFiledDataChanges()
 
         Try
@@ -608,7 +609,7 @@ Partial Public Class frm_CombRegister
             bt_eLogs.Visible = False
         End Try
 
-        ' This runs on every save that got past validation, whatever happened in the filing steps.
+        ' This runs on every save that got past validation and finished the filing steps without an error.
         ClientManager_BLL.clsPSCChangeManager.UpdatePSCChangeLogForCorporateOfficer(CInt(General_SelectedClient.RefNo))
 
         Return True
