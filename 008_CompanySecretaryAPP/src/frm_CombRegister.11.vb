@@ -382,7 +382,7 @@ Partial Public Class frm_CombRegister
                         Else
                             .PrevName_Surname = tbl_CombinedRegister_Orig(0).CompanyName
                         End If
-                        If tbl_CombinedRegister(0).IsPreviousCompanyNameNull Then
+                        If tbl_CombinedRegister_Orig(0).IsCompanyNameNull Then
                             Me.tbl_CombinedRegister(0).PreviousCompanyName = ""
                         Else
                             Me.tbl_CombinedRegister(0).PreviousCompanyName = tbl_CombinedRegister_Orig(0).CompanyName
