@@ -397,10 +397,10 @@ Partial Public Class frm_CombRegister
         ClientDaySelected = AccountingRefDate.Day
         ClientMonthSelected = AccountingRefDate.Month
 
-        ' Positions 1-2 are read as the day and 4-5 as the month. These must agree with CDate's
-        ' culture-based reading of the same text, or the warning appears.
-        Dim bol_Formatted As String = Mid(tb_NextAccountsMadeUpTo.Text, 1, 2)
-        Dim Mon_Formatted As String = Mid(tb_NextAccountsMadeUpTo.Text, 4, 2)
+        ' Positions 1-2 of the year-end box are read as the day and 4-5 as the month. These must
+        ' agree with CDate's culture-based reading of the next-accounts date, or the warning appears.
+        Dim bol_Formatted As String = Mid(tb_YearEndDate.Text, 1, 2)
+        Dim Mon_Formatted As String = Mid(tb_YearEndDate.Text, 4, 2)
 
         Dim bol_num As Integer = 0
         Dim mon_num As Integer = 0
@@ -422,7 +422,7 @@ Partial Public Class frm_CombRegister
         Else
             If ClientDaySelected <> bol_num Or ClientMonthSelected <> mon_num Then
 
-                Dim s As String = Mid(tb_NextAccountsMadeUpTo.Text, 1, 2).ToString & "/" & Mid(tb_NextAccountsMadeUpTo.Text, 4, 2).ToString
+                Dim s As String = Mid(tb_YearEndDate.Text, 1, 2).ToString & "/" & Mid(tb_YearEndDate.Text, 4, 2).ToString
                 msg_ = "The Accounting Reference Date of " & s & " is inconsistent with the 'Next A/C's made up to' date: " & AccountingRefDate_Formatted & _
                             vbNewLine & vbNewLine & "Do you want to re-edit the date values?"
             End If

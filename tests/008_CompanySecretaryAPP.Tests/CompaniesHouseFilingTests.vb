@@ -328,7 +328,7 @@ Public Class CompaniesHouseFilingTests
         Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #03/31/2027#")
         Dim dates As String = ""
         Dim seen As List(Of String) = FileFromTheRegister("bt_eFile",
-            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_NextAccountsMadeUpTo, "30/06/2027"}}),
+            Editing(Function(f) New Dictionary(Of TextBoxBase, String) From {{f.tb_YearEndDate, "30/06"}, {f.tb_NextAccountsMadeUpTo, "30/06/2027"}}),
             Step_(Of frm_ACRefDateChangeOptions)(Sub(f)
                                                      dates = f.tb_OldDate.Text & " " & f.tb_NewDate.Text
                                                      f.bt_Continue.PerformClick()

@@ -57,6 +57,7 @@ Partial Public Class CompaniesHouseFilingTests
         AddCompany()
         ' As Companies House holds it, so that the check before the statement finds the accounts date the same.
         Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #04/30/2025#")
+        Dac.ExecNonQuery("UPDATE ClientCompanyFields SET YearEnd = #04/30/2025#")
         Dim seen As List(Of String) = FileConfirmationStatement()
         Assert.Equal("CS01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
@@ -96,6 +97,7 @@ Partial Public Class CompaniesHouseFilingTests
     Public Sub LlpConfirmationStatementIsFiledAndApplied()
         AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
         Dac.ExecNonQuery("UPDATE CLIENTSTORE SET Next_ACS_MadeUpTo = #03/31/2025#")
+        Dac.ExecNonQuery("UPDATE ClientCompanyFields SET YearEnd = #03/31/2025#")
         Dim seen As List(Of String) = FileConfirmationStatement()
         Assert.Equal("CS01", seen(0))
         Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), HeldCompany("OC300001").Element(Xmlgw + "MadeUpDate").Value)

@@ -346,6 +346,23 @@ Public Class RegisterJobTests
         Assert.Equal({"Christmas Card List", "Newsletter", "Quarterly Newsletter"}, shown)
     End Sub
 
+    ' Dates: a new company saved with a year end that the next accounts' made-up-to date does not agree with is
+    ' queried, and the user goes back to the dates.
+    <Fact>
+    Public Sub YearEndNotAgreeingWithNextAccountsIsQueriedOnSave()
+        Dim asked As List(Of String) = Driving(Replies("re-edit", "Yes"), Sub() m_List.dd_CreateCoShares.InvokeOnClick(),
+                                               InForm(Of frm_CombRegister)(Sub(f)
+                                                                               f.tb_CompanyName.Text = "EXAMPLE TRADING LIMITED"
+                                                                               f.tb_Premise.Text = "2 Low Road"
+                                                                               f.tb_PostTown.Text = "York"
+                                                                               f.tb_YearEndDate.Text = "31/03"
+                                                                               f.tb_NextAccountsMadeUpTo.Text = "31/12/2027"
+                                                                               f.rbtn_Save.InvokeOnClick()
+                                                                               f.Close()
+                                                                           End Sub))
+        Assert.Contains(asked, Function(x) x.StartsWith("The Accounting Reference Date of 31/03 is inconsistent"))
+    End Sub
+
     ' Shares: ordinary shares allotted to a shareholder added through the register show on the holder's Shares tab.
     <Fact>
     Public Sub AllotmentShowsOnTheHolder()
