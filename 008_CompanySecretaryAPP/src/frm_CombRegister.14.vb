@@ -329,6 +329,7 @@ Partial Public Class frm_CombRegister
 
             e.Cancel = True
             ErrorProvider1.SetError(MCompanyType, "Client Type is required")
+            Exit Sub
         End If
         Dim tbl_CVOfficers As ds_ClientManager.CVOfficersDataTable
         Try
