@@ -504,9 +504,9 @@ Partial Class frm_CombRegister
     ''' Image 17 comes from FormattingRow when the download comparison returns red.
     ''' </summary>
     Private Sub GrdOfficers_FetchCellToolTipText(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.FetchCellToolTipTextEventArgs) Handles GrdOfficers.FetchCellToolTipText
-        If sender.currentrow IsNot Nothing Then
-            If sender.currentrow.RowType = 0 Then
-                If sender.CurrentRow.Cells("OutStatus").ImageIndex = 17 Then
+        If e.Cell IsNot Nothing AndAlso e.Cell.Row IsNot Nothing Then
+            If e.Cell.Row.RowType = 0 Then
+                If e.Cell.Row.Cells("OutStatus").ImageIndex = 17 Then
                     e.ToolTipText = "This officer is not on this company record at Companies House."
                 Else
                     e.ToolTipText = ""
