@@ -77,7 +77,7 @@ Partial Public Class frm_CombRegister
                     End If
                     If sender.Equals(tb_Next_AR_MadeUpTo) Then
                         oOP = m_lstCompanyDownloadDiffs.Find(Function(x As DownloadDifference) x.FieldName = Utility.CompanyFields.NextAnnualReturnMadeUpTo.ToString())
-                        If oOP Is Nothing Then
+                        If oOP Is Nothing AndAlso IsDate(oCHDownload.oAR_CH_CompanyDetails.ReturnsNextDueDate) Then
                             ' The next-made-up-to value is derived rather than downloaded: step
                             ' back nine months from the registry due date, then take
                             ' GetLastDateOfTheMonth of that date. AddMonths clamps the day, so a
