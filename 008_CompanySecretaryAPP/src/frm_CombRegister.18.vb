@@ -559,6 +559,7 @@ SkipChecks:
             SetChangedIcon(False)
             ChangeAction.SetError(cb_RegOfficeAddressChange, "")
             cb_RegOfficeAddressChange.Checked = False
+            updateUnfiledStatus()
         End If
     End Sub
 
@@ -709,6 +710,9 @@ SkipChecks:
                         pDlg = New frmFilePassword
                         If pDlg.ShowDialog = DialogResult.OK Then
                             sPass = pDlg.tb_Password.Text
+                        Else
+                            pDlg.Dispose()
+                            Exit Sub
                         End If
                         pDlg.Dispose()
                     End If
@@ -729,7 +733,11 @@ SkipChecks:
 
                 End Try
             Else
-                BackgroundWorker1.RunWorkerAsync(fDocPath)
+                Try
+                    BackgroundWorker1.RunWorkerAsync(fDocPath)
+                Catch ex As InvalidOperationException
+                    MessageBox.Show(ex.Message)
+                End Try
 
             End If
         Else
