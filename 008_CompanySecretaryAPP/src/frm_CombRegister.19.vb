@@ -266,6 +266,8 @@ Partial Public Class frm_CombRegister
             ' be restored.
             MsgBox("OpenCommunication : " & vbNewLine & ex.Message, _
                    vbOKOnly, "Error in Open Communication")
+        Finally
+            fComm.Dispose()
         End Try
     End Sub
 
