@@ -561,6 +561,7 @@ Exit_Sub:
             End If
             MDIMain.SYNC()
         Else
+            frmNewJob.Dispose()
             Exit Sub
         End If
     End Sub
