@@ -42,8 +42,8 @@ Partial Public Class frm_CombRegister
 
                         If Not co.Complete Then
 
-                            ' Completion is saved further down only when bComplete gets set by one
-                            ' of these dialog choices.
+                            ' Completion is saved further down only when bComplete gets set, either
+                            ' directly when all stages are complete or by one of these dialog choices.
                             If (Not clsServiceManager.AllJobStagesComplete(co)) Then
 
                                 Dim frmA As New frmCoSecFilingDialog
@@ -86,6 +86,8 @@ Partial Public Class frm_CombRegister
                                         bComplete = False
                                 End Select
 
+                            Else
+                                bComplete = True
                             End If
 
                             If bComplete Then
@@ -662,6 +664,7 @@ Partial Public Class frm_CombRegister
         End If
 
         If CheckSave(1) = False Then
+            m_ConfirmationStatementSignal = False
             Exit Sub
         End If
 

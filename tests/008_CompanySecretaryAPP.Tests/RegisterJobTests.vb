@@ -476,6 +476,35 @@ Public Class RegisterJobTests
         Assert.Equal(Date.Today, CDate(started))
     End Sub
 
+    ' Jobs: a job with no open stage, ticked complete on the register's Jobs tab (no period end taken), is saved as
+    ' complete today.
+    <Fact>
+    Public Sub JobWithNoOpenStageTickedCompleteIsSaved()
+        AddCompany("EXAMPLE TRADING LIMITED", Sub(f)
+                                              End Sub)
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (ServiceName, Lanviria) VALUES ('Bookkeeping', 0)")
+        Dim item As clsServiceItem = clsServiceManager.GetServiceItem("Bookkeeping", False)
+        Dim company As DataRow = Dac.ExecuteFirstDataRow("SELECT Refno, REPID FROM CLIENTSTORE WHERE [Name] = 'EXAMPLE TRADING LIMITED'", Nothing)
+        clsServiceManager.AddNonLanviriaService(CLng(company("Refno")), CStr(company("REPID")), "2026", item)
+        Dim licence As stuLicense = CM_License
+        CM_License = TestLicence(7)
+        Try
+            OpeningCompany(InForm(Of frm_CombRegister)(Sub(f)
+                                                           ShowTab(f, f.tp_Jobs)
+                                                           Dim view As DataGridView = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First()
+                                                           Dim job As Integer = Array.FindIndex(f.grd_JobsAndServices.GetRows(), Function(r) CStr(r.Cells("ServiceName").Value) = "Bookkeeping")
+                                                           GridClicks.ClickCell(f.grd_JobsAndServices, job, -1, {&H201, &H202})
+                                                           GridClicks.ClickCell(f.grd_JobsAndServices, job + 1, view.Columns("sComplete").Index, {&H201, &H202})
+                                                           f.bt_Close.InvokeOnClick()
+                                                       End Sub))
+        Finally
+            CM_License = licence
+        End Try
+        Dim saved As DataRow = Dac.ExecuteFirstDataRow("SELECT sComplete, sDateComplete FROM Services WHERE ServiceName = 'Bookkeeping'", Nothing)
+        Assert.True(CBool(saved("sComplete")))
+        Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
+    End Sub
+
     ' Links: the button of a link on the company's Links tab closes the register and opens the linked client.
     <Fact>
     Public Sub LinkButtonOpensTheLinkedClient()
