@@ -102,7 +102,11 @@ Partial Public Class frm_CombRegister
                         fDocPath = grd_Minutes.CurrentRow.Cells("location").Value
                         ' The minutes file is opened on the background worker only when it exists
                         ' on disk. Otherwise the user is told and nothing else happens.
-                        If File.Exists(fDocPath) Then BackgroundWorker1.RunWorkerAsync(fDocPath) Else MessageBox.Show("The file does not exist", "Minutes Log", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If Not File.Exists(fDocPath) Then
+                            MessageBox.Show("The file does not exist", "Minutes Log", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        ElseIf Not BackgroundWorker1.IsBusy Then
+                            BackgroundWorker1.RunWorkerAsync(fDocPath)
+                        End If
                     End If
 
                 Case "tp_communications" : OpenCommunication()
@@ -263,8 +267,6 @@ Partial Public Class frm_CombRegister
                         ' through the Officers tab.
                         If objCVOfficers.getOfficerType(iOfficerNo) = 5 Then 'this is a shareholder
                             ScontactID = gr.Cells("OfficerRefNo").Value 'ContactID
-
-                            iOfficerNo = gr.Cells("Officer_No").Value 'OfficerID
 
                             ' Any share transaction for this member blocks removal, even after a
                             ' reallocation leaves a balance of zero.
