@@ -130,7 +130,11 @@ Partial Public Class frm_CombRegister
                 If IO.File.Exists(stitchedShareCertificate) Then
                     ' BackgroundWorker1 is also started by the template button. RunWorkerAsync
                     ' throws InvalidOperationException while the worker is still busy.
-                    BackgroundWorker1.RunWorkerAsync(stitchedShareCertificate)
+                    If BackgroundWorker1.IsBusy Then
+                        MessageBox.Show("Another document is still being processed. The combined certificate was saved to " & stitchedShareCertificate, "Share Certificates", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Else
+                        BackgroundWorker1.RunWorkerAsync(stitchedShareCertificate)
+                    End If
                     If Not m_dicFilesGDPR.ContainsKey(stitchedShareCertificate) Then m_dicFilesGDPR.Add(stitchedShareCertificate, IO.File.GetLastWriteTime(stitchedShareCertificate))
                 Else
                     MessageBox.Show("The file does not exist", "Share Certificates", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -315,11 +319,6 @@ Partial Public Class frm_CombRegister
 
                     tb_RegisteredNo.Top = 8
                     lb_RegNo.Top = tb_RegisteredNo.Top + 3
-
-                    ' These run after the captions set above, so this branch ends up showing
-                    ' Started and Ceased.
-                    lb_DateOfIncorporation.Text = "Started"
-                    lb_DissolvedDate.Text = "Ceased"
             End Select
 
         End If
@@ -581,6 +580,8 @@ Partial Public Class frm_CombRegister
         If failed Then
             lblShareCertificatesWarn.Text = "Practice Manager was unable to retrieve some of the information on the share certificates for this client. If this problem persists please call support!"
             lblShareCertificatesWarn.Visible = True
+        Else
+            lblShareCertificatesWarn.Visible = False
         End If
     End Sub
 
