@@ -71,8 +71,8 @@ Partial Public Class frm_CombRegister
     End Sub
 
     ''' <summary>
-    ''' The day, month and year are joined as a string and parsed by CDate under the current
-    ''' culture. For any date in February of a leap year the day part is 29.
+    ''' The date is built directly from the year, month and last day of the month. For any date
+    ''' in February of a leap year the day part is 29.
     ''' </summary>
     Public Function GetLastDateOfTheMonth(ByVal dt1 As Date) As Date
         Dim intYear, intMonth, intDay As Integer
@@ -80,7 +80,7 @@ Partial Public Class frm_CombRegister
         intYear = DateAndTime.Year(dt1)
         intMonth = DateAndTime.Month(dt1)
         intDay = System.DateTime.DaysInMonth(intYear, DateAndTime.Month(dt1))
-        Return CDate((CStr(intDay) & "/" & CStr(intMonth) & "/" & CStr(intYear)))
+        Return New Date(intYear, intMonth, intDay)
     End Function
 
 #End Region
@@ -431,7 +431,7 @@ Partial Public Class frm_CombRegister
                 controlIn.DropDownList.KeepRowSettings = True
             End If
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
 
     End Sub
