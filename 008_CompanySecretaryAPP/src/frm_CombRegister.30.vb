@@ -29,9 +29,9 @@ Partial Public Class frm_CombRegister
                 Select Case sKey(iPosn)
                     Case "Mr", "Mrs", "Miss", "Dame", "Dr", "Lord", "Lady", "Prof", "Rev", "Sir"
                         Dim title As String = sKey(iPosn)
-                        ' Replace removes every occurrence of the title text, not only the first
-                        ' word.
-                        This_Name_Key = sFullName.Replace(sKey(iPosn), "")
+                        ' Only the leading title word is removed, not the same text inside other
+                        ' words.
+                        This_Name_Key = sFullName.Substring(title.Length)
                         This_Name_Key = Trim(This_Name_Key).ToLower
                         Exit For
                     Case Else
@@ -113,8 +113,8 @@ Partial Public Class frm_CombRegister
             End If
             If cc.GetType.ToString = "Janus.Windows.GridEX.EditControls.MultiColumnCombo" Then
                 Dim mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo = cc
-                ' A combo holding "UNDEF" counts as filled in, so the panel is not blank.
-                If mcc.Value = "UNDEF" Then
+                ' A combo holding a value other than "UNDEF" counts as filled in, so the panel is not blank.
+                If mcc.Value IsNot Nothing AndAlso mcc.Value.ToString <> "UNDEF" Then
                     bb = False
                     Exit For
                 End If
@@ -156,6 +156,7 @@ Partial Public Class frm_CombRegister
                     frm.grdTest.RetrieveStructure()
                     frm.ShowDialog()
                 End If
+                frm.Dispose()
             End If
 
 
@@ -213,6 +214,7 @@ Partial Public Class frm_CombRegister
                     Exit For
                 End If
             Next
+            If oCHDownload Is Nothing OrElse cosec_selected Is Nothing Then Exit Sub
             For Each bk_item As CHDownloadBreakdown In oCHDownload.DownloadBreakdownList
                 ' Only breakdowns for existing officers are searched, and the first one tied to
                 ' the selected officer is shown.
@@ -352,7 +354,7 @@ Partial Public Class frm_CombRegister
                 ' When a corporate officer is not found by name, the search is retried with its
                 ' stored registered number as the surname key.
                 If (FindOfficer Is Nothing OrElse FindOfficer.Officer_CVOfficerID = Nothing) Then
-                    If IsCorp Then
+                    If IsCorp AndAlso oldtblOfficer.Rows.Count > 0 Then
                         Surname = ClientManager_BLL.GlobalFunctions.NzString(oldtblOfficer.Rows(0).Item("RegisteredNo"), "")
                         If Not String.IsNullOrEmpty(Surname) Then
                             FindOfficer = Loader.Return_SingleOfficerByKeys(Surname, forename, Corp_regNo, DateOfBirth, oCHDownload.ls_Officers)
@@ -432,7 +434,7 @@ Partial Public Class frm_CombRegister
             '**** pscevent flags module level variable
             .Add("pscevent_datachanged", GetType(Boolean))
             .Add("pscevent_filed", GetType(Boolean))
-            .Add("pscevent_datefiled", GetType(Boolean))
+            .Add("pscevent_datefiled", GetType(Date))
         End With
         Dim dr As DataRow = Origin_Company_Changes.NewRow()
         dr.Item("coname_cosec_change") = False
