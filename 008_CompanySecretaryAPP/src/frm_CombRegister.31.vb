@@ -15,9 +15,9 @@ Partial Public Class frm_CombRegister
 
     ''' <summary>
     ''' Each checked difference is written into its matching control on the Company tab, and the row
-    ''' is marked Dirty. Any runtime error jumps to Error_Handler, which exits silently. Rows
-    ''' handled before the error stay applied and removed, and the refetch and panel close are
-    ''' skipped.
+    ''' is marked Dirty. Any runtime error jumps to Error_Handler, which clears bUpdate, refetches
+    ''' the grid, closes the panel and shows the error. Rows handled before the error stay applied
+    ''' and removed.
     ''' </summary>
     Private Sub btn_UpdateCompanyChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_UpdateCompanyChanges.Click
         On Error GoTo Error_Handler
@@ -63,7 +63,7 @@ Partial Public Class frm_CombRegister
                     dd.Dirty = True
                 Case CompanyFields.AddressBlock.ToString
                     ' bUpdate is True only while download values are written into the controls. An
-                    ' error in between exits through Error_Handler and leaves it True.
+                    ' error in between exits through Error_Handler, which clears it.
                     bUpdate = True
                     SetAddressBlockView()
                     bUpdate = False
@@ -176,9 +176,14 @@ Partial Public Class frm_CombRegister
         'refresh bc grid??
         DDiffBindListRefetch()
         OpenAndCloseDownloadPanel(False)
+        Exit Sub
 
-' Normal completion also falls through to this label and exits without a message.
+' Only a runtime error reaches this label.
 Error_Handler:
+        bUpdate = False
+        DDiffBindListRefetch()
+        OpenAndCloseDownloadPanel(False)
+        MessageBox.Show(Err.Description)
         Exit Sub
 
     End Sub
@@ -245,7 +250,7 @@ Error_Handler:
         For Each dd As DownloadDifference In lst
             blst.Add(dd)
         Next
-        grd.DataSource = m_blstCompanyDownloadDiffs
+        grd.DataSource = blst
         grd.CheckAllRecords()
         grd.ColumnAutoResize = True
 
