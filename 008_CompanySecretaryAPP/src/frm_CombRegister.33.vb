@@ -351,6 +351,7 @@ Partial Public Class frm_CombRegister
         tb_PostTown.ReadOnly = (tb_PostTown.BackColor = Color.Khaki)
         tb_County.ReadOnly = (tb_County.BackColor = Color.Khaki)
         tb_PostCode.ReadOnly = (tb_PostCode.BackColor = Color.Khaki)
+        MCountryCombo.ReadOnly = (MCountryCombo.BackColor = Color.Khaki)
 
     End Sub
     Private Sub SetStatusLabelText(ByVal sText As String, Optional ByVal Append As Boolean = False, Optional ByVal Seperator As String = " ", Optional ByVal TheColor As Color = Nothing)
