@@ -339,7 +339,7 @@ Partial Public Class frm_CombRegister
                     lsSuggestedShareholders = oARLD.AmalgamateShareholders(lsCHShareholders, lsCosecShareHolders, iAutoMatched, iManAssigned, iUnassigned, iNewRecords)
 
 
-                    If lsSuggestedShareholders IsNot Nothing And lsSuggestedShareholders.Count > 0 Then
+                    If lsSuggestedShareholders IsNot Nothing AndAlso lsSuggestedShareholders.Count > 0 Then
                         lsFinalShareholders = lsSuggestedShareholders.ToList()  'To remove an all matched shareholder record, take a copy to remove from the displayed items 
                         ' The comparison ignores case. When there are no suggestions, the grid
                         ' keeps whatever it showed before.
