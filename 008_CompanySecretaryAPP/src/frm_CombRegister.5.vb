@@ -742,7 +742,7 @@ Partial Public Class frm_CombRegister
 
                     If MyCompanyDetails.SICCodes.SicText(1) = Nothing Then
                         tb_SIC2.Text = ""
-                        tb_SIC2.Text = ""
+                        tb_SIC2_DESC.Text = ""
                     Else
                         tb_SIC2.Text = MyCompanyDetails.SICCodes.SicText(1)
                         oSICBLL.SIC_CodeExists(tb_SIC2.Text, tb_SIC2_DESC.Text)
@@ -753,7 +753,7 @@ Partial Public Class frm_CombRegister
 
                     If MyCompanyDetails.SICCodes.SicText(2) = Nothing Then
                         tb_SIC3.Text = ""
-                        tb_SIC3.Text = ""
+                        tb_SIC3_DESC.Text = ""
                     Else
                         tb_SIC3.Text = MyCompanyDetails.SICCodes.SicText(2)
                         oSICBLL.SIC_CodeExists(tb_SIC3.Text, tb_SIC3_DESC.Text)
@@ -763,7 +763,7 @@ Partial Public Class frm_CombRegister
 
                     If MyCompanyDetails.SICCodes.SicText(3) = Nothing Then
                         tb_SIC4.Text = ""
-                        tb_SIC4.Text = ""
+                        tb_SIC4_DESC.Text = ""
                     Else
                         tb_SIC4.Text = MyCompanyDetails.SICCodes.SicText(3)
                         oSICBLL.SIC_CodeExists(tb_SIC4.Text, tb_SIC4_DESC.Text)
