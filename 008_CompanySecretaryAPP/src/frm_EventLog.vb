@@ -126,8 +126,8 @@ Public Class frm_EventLog
                     Dim _P1 As Process = Process.Start(_Location)
                     ' This blocks the form until the viewer process exits, so the status line only
                     ' updates after that.
-                    _P1.WaitForExit()
-                    If _P1.HasExited Then
+                    If _P1 IsNot Nothing Then _P1.WaitForExit()
+                    If _P1 Is Nothing OrElse _P1.HasExited Then
                         UpdateStatus("Viewed PDF At: " & Now.ToString)
                     End If
                 ElseIf _Type = "XML" Then
@@ -145,8 +145,8 @@ Public Class frm_EventLog
                         _Transform.Load(_XSLFull)
                         _Transform.Transform(_Location, _Target)
                         Dim _P2 As Process = Process.Start(_Target)
-                        _P2.WaitForExit()
-                        If _P2.HasExited Then
+                        If _P2 IsNot Nothing Then _P2.WaitForExit()
+                        If _P2 Is Nothing OrElse _P2.HasExited Then
                             Try
                                 MsgBox("Viewed XML At: " & Now.ToString)
                                 UpdateStatus("Viewed XML At: " & Now.ToString)
@@ -157,8 +157,8 @@ Public Class frm_EventLog
                         End If
                     Else
                         Dim _P1 As Process = Process.Start(_Location)
-                        _P1.WaitForExit()
-                        If _P1.HasExited Then
+                        If _P1 IsNot Nothing Then _P1.WaitForExit()
+                        If _P1 Is Nothing OrElse _P1.HasExited Then
                             Try
                                 UpdateStatus("Viewed XML At: " & Now.ToString)
                             Catch ex As Exception
