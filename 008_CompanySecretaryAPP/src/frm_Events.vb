@@ -16,7 +16,7 @@ Public Class frm_Events
     Private Function Checkstartdate() As Boolean
         ' Only an end before the start is rejected. Equal dates pass, so a single day is a valid
         ' range.
-        If dtEnd.Value < dtStart.Value Then
+        If dtEnd.Value.Date < dtStart.Value.Date Then
             ErrorProvider1.SetError(dtEnd, "Invalid Date Range")
             Return False
         End If
