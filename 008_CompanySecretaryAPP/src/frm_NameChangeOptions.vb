@@ -78,7 +78,7 @@ Public Class frm_NameChangeOptions
         Me.AutoValidate = Windows.Forms.AutoValidate.Disable
         ErrorProvider1.Clear()
         Me.AutoValidate = Windows.Forms.AutoValidate.EnableAllowFocusChange
-        ' Callers read DoContinue after the form closes. Only Cancel sets it back to False.
+        ' Callers read DoContinue after the form closes. Only Cancel or a close by the system sets it back to False.
         DoContinue = True
 
         ' In report mode the NM04 choice is fixed by NM04_PreSelected and cannot be changed.
@@ -167,11 +167,14 @@ Public Class frm_NameChangeOptions
         tb_ResolutionDate.Text = General.Helpers.Invoke_DatePicker("Resolution Meeting Date", tb_ResolutionDate.Text)
     End Sub
     Private Sub frm_ACRefDateChangeOptions_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is refused unless Continue or Cancel has set Response first. The form has no
+        ' A user close is refused unless Continue or Cancel has set Response first. The form has no
         ' control box.
-        If Not Response Then
+        If Not Response AndAlso e.CloseReason = Windows.Forms.CloseReason.UserClosing Then
             MsgBox("Please click 'Continue' or 'Cancel'", MsgBoxStyle.Exclamation)
             e.Cancel = True
+        ElseIf Not Response Then
+            ' Closed by the system or the application: the caller reads it as Cancel.
+            DoContinue = False
         End If
     End Sub
 #End Region
