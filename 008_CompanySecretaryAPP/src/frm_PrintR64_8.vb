@@ -45,9 +45,10 @@ Public Class frm_PrintR64_8
         Dim voClientReport As New clsViewReport
         voClientReport.GenerateReportToView("r64-8withdata.rpt", sCriteria)
       Catch ex As Exception
-        ' A failure in Save or in the report is only shown as a message. bCanClose is still set,
-        ' so the dialog closes with OK.
+        ' A failure in Save or in the report is shown as a message and the dialog stays open,
+        ' so the caller does not get OK.
         MessageBox.Show(ex.Message)
+        Exit Sub
       End Try
 
 
