@@ -116,11 +116,11 @@ Public Class frm_ResetSubmissionNo
         If Me.tb_SubmissionNo.Text.Length < 1 Then
             e.Cancel = True
             Me.ErrorProvider1.SetError(Me.tb_SubmissionNo, "A minimum of 1 numeric digit is required")
-
+            Exit Sub
         End If
 
-        ' Pads a short number, e.g. "7" becomes "0007". This runs even when the check above has
-        ' failed.
+        ' Pads a short number, e.g. "7" becomes "0007". This runs only when the check above has
+        ' passed.
         Me.tb_SubmissionNo.Text = Me.tb_SubmissionNo.Text.PadLeft(4, CType("0", Char))
 
     End Sub

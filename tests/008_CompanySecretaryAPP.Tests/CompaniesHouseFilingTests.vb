@@ -350,6 +350,21 @@ Public Class CompaniesHouseFilingTests
         Assert.True(f.IsDisposed)
     End Sub
 
+    ' Options > Reset Submission Number: with the number emptied, Save pressed twice is refused and the number stays.
+    <Fact>
+    Public Sub ResetSubmissionNumberRefusesAnEmptiedNumber()
+        Dim f As New frm_ResetSubmissionNo
+        f.Show()
+        f.tb_SubmissionNo.Focus()
+        f.tb_SubmissionNo.Text = ""
+        DiaryCommsJobsTests.Answering("OK", Sub()
+                                                f.bt_Save.PerformClick()
+                                                f.bt_Save.PerformClick()
+                                            End Sub)
+        f.bt_Close.PerformClick()
+        Assert.Equal(1, New SubmissionNo_BLL().bo_GetCurrentSubNoRecord.SubmissionNo)
+    End Sub
+
     ''' <summary>Saves the company under a new name, its resolution date given in the name change options, and files the NM01 offered with the button named.</summary>
     Private Function FileNewName(button As String) As List(Of String)
         AddCompany()
