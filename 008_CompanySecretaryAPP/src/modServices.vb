@@ -296,6 +296,7 @@ Module modServices
                                 newfrm.Task = pTask
                                 newfrm.Defer = Not pStartServiceNow
                                 newfrm.ShowDialog()
+                                newfrm.Dispose()
                                 newfrm = Nothing
                             End If
                         ElseIf sItem.Lanviria AndAlso sItem.ServiceName.ToLower = "payroll" Then
@@ -318,6 +319,7 @@ Module modServices
                                 frmWorkflow.Service = svc
                                 frmWorkflow.InitialStartDate = Date.Today
                                 frmWorkflow.ShowDialog()
+                                frmWorkflow.Dispose()
                             End If
                         End If
                     End If
@@ -539,11 +541,11 @@ Module modServices
                             MsgBox("Move multiple jobs process has errored. Please contact Lanviria.", MsgBoxStyle.Critical, "Move Job")
                         End If
 
-                        ' Reset again for the success path, which shows no message.
-                        Application.DoEvents()
-                        MDIMain.Cursor = Cursors.Default
-                        Application.UseWaitCursor = False
                     End If
+                    ' Reset again for the success path, which shows no message.
+                    Application.DoEvents()
+                    MDIMain.Cursor = Cursors.Default
+                    Application.UseWaitCursor = False
                 Else
                     Application.UseWaitCursor = True
                     MDIMain.Cursor = Cursors.WaitCursor

@@ -64,6 +64,21 @@ Public Class JobsMoveTests
         Assert.Equal("Quarter return", clsServiceManager.GetServiceJobStagesForClient(movedJob).Single().Deadline)
     End Sub
 
+    ' Move with time but no jobs: the client has a timesheet entry and no job; the move, answered, moves nothing and
+    ' gives the cursor back (the wait cursor stayed on).
+    <Fact>
+    Public Sub MoveOfAClientWithTimeButNoJobsGivesTheCursorBack()
+        Dac.ExecNonQuery("INSERT INTO timesheetbuildup (ClientNo, clientid, staff, jobcode, totaltime) VALUES (" & m_Client & ", 'C001', 'ADMINISTRATOR', 'Bookkeeping', '01:00')")
+        Dim moved As Boolean
+        Try
+            DiaryCommsJobsTests.Answering("OK", Sub() moved = modServices.MoveService(m_Client, "John Smith", m_Duplicate, "John Smith", 0, True))
+            Assert.False(moved)
+            Assert.False(Application.UseWaitCursor)
+        Finally
+            Application.UseWaitCursor = False
+        End Try
+    End Sub
+
     ' Move (the Jobs grid): with a duplicate of the client, the job row's Move button, the duplicate chosen (the list
     ' shows each duplicate's ID, name, type, reg. no. and UTR: issue 37 item 3) and the questions answered, moves the
     ' job to the duplicate.
