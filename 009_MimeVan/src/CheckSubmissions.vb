@@ -128,6 +128,8 @@ Public Class CheckSubmissions
             End If
         Catch ex As Exception
             sResponse = ex.Message
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If ConOlE IsNot Nothing Then ConOlE.Close()
         End Try
         If iAccept <> 0 Then
             bResult = True
@@ -140,10 +142,13 @@ Public Class CheckSubmissions
         End If
         If iCoSAccept <> 0 Then
             bResult = True
+            If sReturnText <> "" Then
+                sReturnText = sReturnText & vbNewLine
+            End If
             If iCoSAccept > 1 Then
-                sReturnText = iCoSAccept & " Submissions have been set to Accepted"
+                sReturnText = sReturnText & iCoSAccept & " Submissions have been set to Accepted"
             Else
-                sReturnText = "A submission has been Accepted"
+                sReturnText = sReturnText & "A submission has been Accepted"
             End If
 
         End If
@@ -419,6 +424,9 @@ Public Class CheckSubmissions
 
         Catch ex As Exception
             Dim sTmp As String = ex.Message
+            sResponse = sTmp
+        Finally
+            If ConOlEHistory IsNot Nothing Then ConOlEHistory.Close()
         End Try
     End Function
     ''' <summary>
@@ -448,6 +456,7 @@ Public Class CheckSubmissions
             Return iReturn
         Catch ex As Exception
             sResponse = ex.Message
+            If ConOlEHistory IsNot Nothing Then ConOlEHistory.Close()
         End Try
     End Function
     Sub UpdateTransactionNo(Ino As Int64, ConOlEHistory As OleDbConnection)
@@ -685,8 +694,8 @@ Public Class CheckSubmissions
                     cmdupdate.Parameters.AddWithValue("@SubType", If(sHMRCstatus, ""))
                     cmdupdate.Parameters.AddWithValue("@LatestComment", If(sExaminerComment, ""))
                     cmdupdate.Parameters.AddWithValue("@Log", "Check ID " & sTransactionID & """" & sTmp)
-                    cmdupdate.Parameters.AddWithValue("@RegNoPadded", Replace(Replace(sCmpnyNumber, "SC", ""), "NI", "").PadLeft(8, "0"))
-                    cmdupdate.Parameters.AddWithValue("@RegNo", Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""))
+                    cmdupdate.Parameters.AddWithValue("@RegNoPadded", If(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), "").PadLeft(8, "0"))
+                    cmdupdate.Parameters.AddWithValue("@RegNo", If(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), ""))
                 Else
                     ' Company secretarial rows also drop OC and NC and accept the number as
                     ' received. The parameters must follow the ? order.
@@ -695,9 +704,9 @@ Public Class CheckSubmissions
                     cmdupdate.Parameters.AddWithValue("@LatestComment", If(sExaminerComment, ""))
                     cmdupdate.Parameters.AddWithValue("@Log", "Check ID " & sTransactionID & """" & sTmp)
                     cmdupdate.Parameters.AddWithValue("@CoSecSubNo", If(sSubmissionNo, ""))
-                    cmdupdate.Parameters.AddWithValue("@RegNoPadded", Replace(Replace(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), "OC", ""), "NC", "").PadLeft(8, "0"))
-                    cmdupdate.Parameters.AddWithValue("@RegNo", Replace(Replace(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), "OC", ""), "NC", ""))
-                    cmdupdate.Parameters.AddWithValue("@RegNoFull", sCmpnyNumber)
+                    cmdupdate.Parameters.AddWithValue("@RegNoPadded", If(Replace(Replace(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), "OC", ""), "NC", ""), "").PadLeft(8, "0"))
+                    cmdupdate.Parameters.AddWithValue("@RegNo", If(Replace(Replace(Replace(Replace(sCmpnyNumber, "SC", ""), "NI", ""), "OC", ""), "NC", ""), ""))
+                    cmdupdate.Parameters.AddWithValue("@RegNoFull", If(sCmpnyNumber, ""))
                 End If
                 cmdupdate.CommandText = sSqlText
                 cmdupdate.ExecuteNonQuery()
@@ -749,8 +758,7 @@ Public Class CheckSubmissions
 
     ''' <summary>
     ''' Writes a GetSubmissionStatus envelope to Submit_&lt;stem&gt;_&lt;ddMMyyyy&gt;.XML in the
-    ''' DBPATH folder, replacing any file of that name. Failures are swallowed and Nothing is
-    ''' returned, which makes the load in SubmitCH fail.
+    ''' DBPATH folder, replacing any file of that name. Failures are rethrown.
     ''' </summary>
     Function GenerateSubmissionStatus(ByVal dictParam As Dictionary(Of String, String), ByVal dictParamDouble As Dictionary(Of String, Double), strfilename As String, ByVal bcosec As Boolean)
         Dim xmlWriter As Xml.XmlTextWriter
@@ -884,7 +892,7 @@ Public Class CheckSubmissions
             xmlWriter = Nothing
             Return strfilename
         Catch ex As Exception
-
+            Throw
         End Try
 
 
