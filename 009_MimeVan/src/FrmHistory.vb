@@ -23,7 +23,7 @@ Public Class FrmHistory
         ' Uppercases the path, drops a "\CM+" segment and collapses doubled backslashes, so
         ' "C:\Data\CM+\" becomes "C:\DATA\".
         s = Replace(Replace(UCase(s), "\CM+", ""), "\\", "\")
-        If Microsoft.VisualBasic.Left(s, 1) = "\" Then s = s & "\"
+        If Microsoft.VisualBasic.Left(s, 1) = "\" Then s = "\" & s
         ChkHidenon.Checked = True
 
         Try
