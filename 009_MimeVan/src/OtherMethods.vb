@@ -14,6 +14,7 @@ Module OtherMethods
         ' is missing.
         regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         regKey.SetValue(name, path)
+        regKey.Close()
     End Sub
 
     Public Sub RemoveCurrentKey(ByVal name As String)
@@ -22,6 +23,7 @@ Module OtherMethods
         regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         ' With False, removing a name that is not there does nothing.
         regKey.DeleteValue(name, False)
+        regKey.Close()
     End Sub
 
     Sub ShowDialog()
