@@ -74,6 +74,7 @@ Public Class WebClientProgressForm
 
         Else
             BtnDetails.Visible = False
+            isBusy = IStatus.isNothing
             MessageBox.Show("Download Not Complete: " & e.Error.Message)
 
         End If
@@ -144,7 +145,7 @@ Public Class WebClientProgressForm
             Process.Start()
             Process.Close()
         Catch ex As Exception
-            Console.WriteLine("Could not start process " & ProcessPath & "  " & ex.Message.ToString())
+            MessageBox.Show("Could not start process " & ProcessPath & "  " & ex.Message.ToString())
 
         End Try
     End Sub
@@ -180,6 +181,7 @@ Public Class WebClientProgressForm
         Try
             File.Copy(sOrgFile, sNewFile)
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub ShowDownloadLocation(ByVal bvisible As Boolean)
