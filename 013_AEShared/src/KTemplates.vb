@@ -55,13 +55,12 @@ Public Class PayrollTemplatesContext
 
         Dim sPath As String = GetGeneralDataPath()
         Try
-            ' With no data path in the INI nothing is written, yet True is still returned.
+            ' With no data path in the INI nothing is written and False is returned.
             If sPath <> "" Then
                 Dim oIni As New INIFile(sPath & "Company.ini")
                 oIni.WriteString(m_Company.CompanyName, "SpecificTemplatePath", SpecificPath)
+                WriteSpecificTemplatePath = True
             End If
-
-            WriteSpecificTemplatePath = True
         Catch ex As Exception
             Throw ex
         End Try
@@ -124,6 +123,7 @@ Public Class PayrollTemplatesContext
     Public Overrides Function Save() As Boolean
         Save = False
         Dim Result As Boolean = WriteOutputPath()
+        Save = Result
     End Function
 
     Protected Overrides Function GetMasterTemplatePath() As String
