@@ -95,6 +95,9 @@ Public Class ConnectionClass
                         sOLEDConnection = GetconnectionOLEString()
                     End If
                     bcheckHistory = False
+                    If sOLEDConnection.Contains("Mode=12") Then
+                        sOLEDConnection = sOLEDConnection.Replace("Mode=12", "")
+                    End If
                     GetConnectionString = sOLEDConnection
             End Select
         Else
@@ -117,9 +120,8 @@ Public Class ConnectionClass
                     If sOLEDConnection = "" OrElse bcheckHistory = True Then
                         sOLEDConnection = GetconnectionOLEString(_password)
                     Else
-                        ' An empty password is contained in any string, so it never forces a
-                        ' rebuild.
-                        If Not sOLEDConnection.Contains(_password) Then
+                        ' An empty password never forces a rebuild.
+                        If _password <> "" AndAlso Not sOLEDConnection.Contains("Database Password=" & _password & ";Data Source=") Then
                             sOLEDConnection = GetconnectionOLEString(_password)
                         End If
                     End If
@@ -163,7 +165,10 @@ Public Class ConnectionClass
 
         ' Throws if the key is missing, since OpenSubKey then returns Nothing. A missing value
         ' gives "", which becomes "\" and points at the current drive's root.
-        Dim DataLoc As String = CStr(Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True).GetValue("DataPath", ""))
+        Dim DataLoc As String
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
+            DataLoc = CStr(key.GetValue("DataPath", ""))
+        End Using
         ' Example: "C:\Data" becomes "C:\Data\ClientDB09A.mdb".
         If Not DataLoc.EndsWith("\") Then DataLoc += "\"
         D2 = D1 + DataLoc + fName
@@ -178,7 +183,10 @@ Public Class ConnectionClass
         RegPerm.AddPathList(RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         RegPerm.Demand()
 
-        Dim DataLoc As String = CStr(Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True).GetValue("DataPath", ""))
+        Dim DataLoc As String
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
+            DataLoc = CStr(key.GetValue("DataPath", ""))
+        End Using
         If Not DataLoc.EndsWith("\") Then DataLoc += "\"
         Return D1 + DataLoc + fName
 
@@ -193,7 +201,10 @@ Public Class ConnectionClass
         RegPerm.AddPathList(RegistryPermissionAccess.AllAccess, "HKEY_CURRENT_USER\\SOFTWARE\\")
         RegPerm.Demand()
 
-        Dim DataLoc As String = CStr(Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True).GetValue("DBPath", ""))
+        Dim DataLoc As String
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CH FILER\\Paths", True)
+            DataLoc = CStr(key.GetValue("DBPath", ""))
+        End Using
         If Not DataLoc.EndsWith("\") Then DataLoc += "\"
         D2 = D1 + DataLoc + fName
         Return D2
