@@ -90,6 +90,7 @@ Public Class Dac
         'Are we running SQLServer or Access. Read Our Registry
         SQLKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
         ' Any non-empty value selects SQL Server. A missing value reads as "" and selects Access.
+        If SQLKey Is Nothing Then Return False
         Setting = CType(SQLKey.GetValue("SQL", ""), String)
         If Not Setting = "" Then
             Return True
@@ -208,6 +209,8 @@ Public Class Dac
 
             Catch ex As Exception
                 iRetryCount += 1
+                If Not conn Is Nothing Then conn.Dispose()
+                dt = New DataTable
 
                 ' The provider's message text is compared exactly. An error with any other wording
                 ' falls through to the rethrow below.
@@ -235,7 +238,7 @@ Public Class Dac
     End Function
     ''' <summary>
     ''' This always uses SqlBulkCopy, whatever sProviderName holds. It maps only the columns whose
-    ''' names also appear in dNewTable, and it returns 0 whether or not the copy worked.
+    ''' names also appear in dNewTable, and it returns 0 when the copy works.
     ''' </summary>
     Public Shared Function ExecBulkcopy(ByVal dDataTable As DataTable, ByVal dNewTable As DataTable, ByVal stablename As String) As Integer
         Dim iResult As Integer = 0
@@ -274,8 +277,9 @@ Public Class Dac
             Try
                 bulkCopy.WriteToServer(dDataTable)
             Catch ex As Exception
-                ' Write errors only go to the console and are not rethrown.
+                ' Write errors go to the console and are then rethrown.
                 Console.WriteLine(ex.Message)
+                Throw
             End Try
 
         End Using
@@ -450,7 +454,7 @@ Public Class Dac
             End Using
         Catch ex As Exception
             MsgBox(ex.Message)
-
+            Throw
         End Try
         ' A Long identity above Integer.MaxValue overflows in this conversion.
         Return CType(iResult, Integer)
@@ -492,7 +496,7 @@ Public Class Dac
     ''' error, the message is shown and Nothing is returned.
     ''' </summary>
     Public Shared Function ExecReader(ByVal txt As String) As DbDataReader
-        Dim objConn As DbConnection
+        Dim objConn As DbConnection = Nothing
         Dim objRs As DbDataReader
         Try
             objConn = ConnectionClass.GetConnection(sProviderName, m_Password, False, False)
@@ -502,6 +506,7 @@ Public Class Dac
             cmd.Connection = objConn
             objRs = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
+            If Not objConn Is Nothing Then objConn.Close()
             MsgBox(ex.ToString)
         End Try
         Return objRs
