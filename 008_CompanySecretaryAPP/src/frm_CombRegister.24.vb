@@ -34,10 +34,12 @@ Partial Public Class frm_CombRegister
                             m_ZipFilePassword = clsEncryptor.DecryptRijndael(GrdDocuments.CurrentRow.Cells("DocFilePassword").Value)
                         Else
                             Dim tmpForm As New frmFilePassword
-                            ' If the dialog is cancelled, the password stays Nothing and is still
-                            ' passed to the extraction.
+                            ' If the dialog is cancelled, the document is not opened.
                             If tmpForm.ShowDialog() = DialogResult.OK Then
                                 m_ZipFilePassword = tmpForm.tb_Password.Text
+                            Else
+                                tmpForm.Dispose()
+                                Exit Sub
                             End If
                             tmpForm.Dispose()
                         End If
