@@ -195,23 +195,8 @@ Public Class JanusFormTests
     ' completed when asked, reaches the job's bound Subs row, and the form saves the job as complete.
     <Fact>
     Public Sub JobTickedCompleteInTheJobsGridIsSaved()
-        ' The data folder as the start makes it: errors the form logs go to LOGS.mdb.
-        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
-        Using main As New MDIMain
-            main.LoadDetails()
-        End Using
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
-        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (20, 'Bookkeeping', 0)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 20, '2024', #2024-04-06#, 0)")
-        Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, 0)")
-        General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
-        Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
-            f.Show()
-            f.UiLinks.SelectedTab = f.UiServices
-            ' A click on the job's row header opens its Subs rows; then its Complete box is ticked, the stages
-            ' completed (Yes) and no period end taken.
-            GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
+        Using f As FrmPersonMaintain = IndividualsJobsGrid(0)
+            ' Its Complete box is ticked, the stages completed (Yes) and no period end taken.
             Dim view As DataGridView = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First()
             Assert.Equal({"ICON", "ServiceName", "Year", "periodend", "Launch", "sStartDate", "sComplete", "sDateComplete"},
                          view.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Select(Function(c) c.Name))
@@ -231,20 +216,7 @@ Public Class JanusFormTests
     ' its stages and is saved as complete.
     <Fact>
     Public Sub JobWithItsStagesCompleteTickedInTheJobsGridIsSaved()
-        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
-        Using main As New MDIMain
-            main.LoadDetails()
-        End Using
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
-        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
-        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (20, 'Bookkeeping', 0)")
-        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 20, '2024', #2024-04-06#, 0)")
-        Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, -1)")
-        General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
-        Using f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
-            f.Show()
-            f.UiLinks.SelectedTab = f.UiServices
-            GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
+        Using f As FrmPersonMaintain = IndividualsJobsGrid(-1)
             Dim complete As Integer = f.grd_JobsAndServices.Controls.OfType(Of DataGridView).First().Columns("sComplete").Index
             ' Only the period end is asked, and not taken.
             Assert.Equal(1, CloseDialogs(Of Form)(Sub() GridClicks.ClickCell(f.grd_JobsAndServices, 1, complete, {&H201, &H202}), "MessageBox"))
@@ -253,6 +225,29 @@ Public Class JanusFormTests
         Assert.True(CBool(saved("sComplete")))
         Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
     End Sub
+
+    ''' <summary>
+    ''' The data folder as the start makes it (errors the form logs go to LOGS.mdb), an individual with one job whose one
+    ''' stage is complete as given, and the individual's form shown at its Jobs grid, the job's Subs rows opened by a click
+    ''' on its row header.
+    ''' </summary>
+    Private Shared Function IndividualsJobsGrid(stageComplete As Integer) As FrmPersonMaintain
+        SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
+        Using main As New MDIMain
+            main.LoadDetails()
+        End Using
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], Surname, [TYPE], AssignedTo, [Status]) VALUES (7, 'C007', 'John Smith', 'Smith', 'Individual', 'ADMINISTRATOR', 'Active')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (7)")
+        Dac.ExecNonQuery("INSERT INTO ServiceItems (Refno, ServiceName, Lanviria) VALUES (20, 'Bookkeeping', 0)")
+        Dac.ExecNonQuery("INSERT INTO Services (RefNo, ClientNo, ServiceName, ServiceRefno, [Year], sStartDate, sComplete) VALUES (3, 7, 'Bookkeeping', 20, '2024', #2024-04-06#, 0)")
+        Dac.ExecNonQuery("INSERT INTO JobStages (ClientNo, ServiceRefno, Deadline, DeadlineDate, Complete) VALUES (7, 3, 'Prepare the books', #2024-05-01#, " & stageComplete & ")")
+        General_SelectedClient.Update_Client(7, "John Smith", "", "Individual")
+        Dim f As New FrmPersonMaintain With {.RefNoIn = 7, .EntityType = "Individual", .IsHuman = True, .MyMode = FrmPersonMaintain.Modes.ALLROLES}
+        f.Show()
+        f.UiLinks.SelectedTab = f.UiServices
+        GridClicks.ClickCell(f.grd_JobsAndServices, 0, -1, {&H201, &H202})
+        Return f
+    End Function
 
     ' Issue 59: an unincorporated charity's form hides its third address; OK in the all-addresses dialog keeps it.
     <Fact>

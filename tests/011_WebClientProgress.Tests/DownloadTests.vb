@@ -14,6 +14,18 @@ Public Class DownloadTests
         GetType(WebClientProgressForm).GetField("sfilename", flags).SetValue(form, name)
     End Sub
 
+    ''' <summary>A started timer that closes each message box the form shows, as a user would.</summary>
+    Private Shared Function MessageBoxCloser() As Timer
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If open.GetType().Name.Contains("MessageBox") Then open.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
     <Fact>
     Public Sub DownloadsTheUpdateIntoDataPathUpdateWithItsProgressShown()
         Dim root = Path.Combine(Path.GetTempPath(), "t011-" & Guid.NewGuid().ToString("N"))
@@ -27,13 +39,7 @@ Public Class DownloadTests
             Environment.SetEnvironmentVariable("TEMP", Path.Combine(root, "temp"))
             SaveSetting("CM+", "controls", "Datapath", dataPath)
             ' The form tells "Download Complete" in a message box; close each box as a user would.
-            Dim closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub()
-                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            If open.GetType().Name.Contains("MessageBox") Then open.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
+            Dim closer As Timer = MessageBoxCloser()
             Dim form As New WebClientProgressForm()
             GiveCommandLine(form, 1, "Setup")
             form.Show()
@@ -67,13 +73,7 @@ Public Class DownloadTests
             Net.WebRequest.DefaultWebProxy = New ProxyOfTheEnvironment()
             Environment.SetEnvironmentVariable("TEMP", Path.Combine(root, "temp"))
             SaveSetting("CM+", "controls", "Datapath", dataPath)
-            Dim closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub()
-                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            If open.GetType().Name.Contains("MessageBox") Then open.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
+            Dim closer As Timer = MessageBoxCloser()
             Dim form As New WebClientProgressForm()
             GiveCommandLine(form, 2, "Setup")
             form.Show()
