@@ -165,7 +165,6 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("exePath", "").ToString
-            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
@@ -182,7 +181,6 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("dataPath", "").ToString
-            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
@@ -199,7 +197,6 @@ Module ModGlobal
         Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Paths", True)
         If rk IsNot Nothing Then
             sReturn = rk.GetValue("ReportPath", "").ToString
-            rk.Close()
         Else
             sReturn = Application.StartupPath
         End If
