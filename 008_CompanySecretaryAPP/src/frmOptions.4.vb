@@ -40,18 +40,16 @@ Partial Public Class frmOptions
         End If
     End Sub
     Private Sub tb_Client_b_SeedFormat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_Client_b_SeedFormat.Leave
-        ' CLng throws on text that is not numeric. Setting Value outside the control's Minimum and
-        ' Maximum throws ArgumentOutOfRangeException.
-        Try
-            nud_Client_b_Seed.Value = CLng(tb_Client_b_SeedFormat.Text)
-        Catch ex As InvalidCastException
-        Catch ex As OverflowException
-        Catch ex As ArgumentOutOfRangeException
-        End Try
+        SetSeedFromText(nud_Client_b_Seed, tb_Client_b_SeedFormat.Text)
     End Sub
     Private Sub tb_Client_i_SeedFormat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tb_Client_i_SeedFormat.Leave
+        SetSeedFromText(nud_Client_i_Seed, tb_Client_i_SeedFormat.Text)
+    End Sub
+    Private Sub SetSeedFromText(ByVal nudSeed As NumericUpDown, ByVal sText As String)
+        ' CLng throws on text that is not numeric. Setting Value outside the control's Minimum and
+        ' Maximum throws ArgumentOutOfRangeException. Either leaves the seed as it was.
         Try
-            nud_Client_i_Seed.Value = CLng(tb_Client_i_SeedFormat.Text)
+            nudSeed.Value = CLng(sText)
         Catch ex As InvalidCastException
         Catch ex As OverflowException
         Catch ex As ArgumentOutOfRangeException

@@ -229,11 +229,8 @@ Public Class frmPSCStatement
                 ' before it.
                 If pPrompt Then
                     CheckSave = MsgBox("Would you like to save your changes?", CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), "PSC Statement")
-                    If CheckSave = MsgBoxResult.Yes Then
-                        FormToClass()
-                        If Not SaveData() Then CheckSave = MsgBoxResult.Cancel
-                    End If
-                Else
+                End If
+                If CheckSave = MsgBoxResult.Yes Then
                     FormToClass()
                     If Not SaveData() Then CheckSave = MsgBoxResult.Cancel
                 End If

@@ -104,9 +104,10 @@ Public Class frmTemplates
 
     Try
       Dim lParentDir As String = m_SelectedNode.Tag
-      Dim lParentPath As String = If(lParentDir.EndsWith(".docx"), m_SelectedNode.Parent, m_SelectedNode).FullPath
+      Dim lParentPath As String = m_SelectedNode.FullPath
       If lParentDir.EndsWith(".docx") Then
         lParentDir = IO.Path.GetDirectoryName(lParentDir)
+        lParentPath = m_SelectedNode.Parent.FullPath
       End If
 
       If Not lParentDir.EndsWith("\") Then lParentDir &= "\"

@@ -62,7 +62,7 @@ Partial Public Class frmTimesheetGridView
 
         'Save User Pref Layout
         Dim newpath As String
-        Dim savedLists As New Dictionary(Of GridEXColumn, List(Of KeyValuePair(Of Object, String)))
+        Dim savedLists As New Dictionary(Of GridEXColumn, List(Of GridEXValueListItem))
         Try
             Dim sLayoutFile As String = ClsUser.sUserCode & "_timesheetlayout" & fLayoutNumber.ToString() & ".gxl"
             If Utility.CheckPathExists(sReadDataPath) = True Then
@@ -70,11 +70,7 @@ Partial Public Class frmTimesheetGridView
                 ' The live grid's lists are refilled afterwards.
                 For Each tColumn As GridEXColumn In grdTimesheets.RootTable.Columns
                     If (tColumn.HasValueList = True) Then
-                        Dim listItems As New List(Of KeyValuePair(Of Object, String))
-                        For Each vItem As GridEXValueListItem In tColumn.ValueList
-                            listItems.Add(New KeyValuePair(Of Object, String)(vItem.Value, vItem.Text))
-                        Next
-                        savedLists(tColumn) = listItems
+                        savedLists(tColumn) = tColumn.ValueList.Cast(Of GridEXValueListItem)().ToList()
                         tColumn.ValueList.Clear()
                     End If
                 Next
@@ -89,9 +85,9 @@ Partial Public Class frmTimesheetGridView
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Layout Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            For Each entry As KeyValuePair(Of GridEXColumn, List(Of KeyValuePair(Of Object, String))) In savedLists
-                For Each listItem As KeyValuePair(Of Object, String) In entry.Value
-                    entry.Key.ValueList.Add(listItem.Key, listItem.Value)
+            For Each entry As KeyValuePair(Of GridEXColumn, List(Of GridEXValueListItem)) In savedLists
+                For Each listItem As GridEXValueListItem In entry.Value
+                    entry.Key.ValueList.Add(listItem.Value, listItem.Text)
                 Next
             Next
         End Try

@@ -95,9 +95,7 @@ Public Class ConnectionClass
                         sOLEDConnection = GetconnectionOLEString()
                     End If
                     bcheckHistory = False
-                    If sOLEDConnection.Contains("Mode=12") Then
-                        sOLEDConnection = sOLEDConnection.Replace("Mode=12", "")
-                    End If
+                    sOLEDConnection = sOLEDConnection.Replace("Mode=12", "")
                     GetConnectionString = sOLEDConnection
             End Select
         Else
