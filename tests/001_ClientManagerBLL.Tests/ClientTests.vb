@@ -2,7 +2,7 @@ Imports ClientManager_BLL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: client jobs (64-8 tasks, history, communications), on the run's database made from the schema (DataFolder).
+''' Client jobs (64-8 tasks, history, communications), on the run's database made from the schema (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
 Public Class ClientTests

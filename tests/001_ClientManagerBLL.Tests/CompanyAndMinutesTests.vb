@@ -3,7 +3,7 @@ Imports ClientManager_BLL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: a company's officers, contact flags, dividends and addresses as the register and the minutes read
+''' A company's officers, contact flags, dividends and addresses as the register and the minutes read
 ''' and write them, on the run's database made from the schema (DataFolder).
 ''' </summary>
 <Collection("Data folder")>

@@ -3,7 +3,7 @@ Imports ClientManager_BLL.ImportStuff
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 18: the business layer's jobs that rest on the Access engine's reading of their SQL and on the rows a new
+''' The business layer's jobs that rest on the Access engine's reading of their SQL and on the rows a new
 ''' database ships with, on the run's database made from the schema (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
@@ -71,7 +71,7 @@ Public Class DataLayerJobTests
         Assert.Equal("CT600", clsServiceManager.GetServiceItemListUsedByClient(1802).Single().ServiceName)
     End Sub
 
-    ' Issue 29 item 6: a client's linked document is listed with its file's icon, and the Documents tab has no warning to
+    ' A client's linked document is listed with its file's icon, and the Documents tab has no warning to
     ' give.
     <Fact>
     Public Sub LinkedDocumentIsListedWithItsIcon()
@@ -146,7 +146,7 @@ Public Class DataLayerJobTests
         Assert.Equal(-1, shown.Rows.Cast(Of DataRow).Single()("Approaching"))
     End Sub
 
-    ' Issue 57: an OpenSpace password kept in the plain column (saved while encryption failed) is read, so a save keeps it.
+    ' An OpenSpace password kept in the plain column (saved while encryption failed) is read, so a save keeps it.
     <Fact>
     Public Sub PlainOpenSpacePasswordIsRead()
         Dac.ExecNonQuery("INSERT INTO Sys_ModulePermissions (Group_Ref_No, OpenSpacePassword) VALUES (5801, 'Secret57')")
@@ -155,7 +155,7 @@ Public Class DataLayerJobTests
         Assert.Equal("Secret57", permissions.OpenSpacePassword)
     End Sub
 
-    ' Issue 57: a grade whose record number differs from its Grade_ID is in use when a user has that Grade_ID.
+    ' A grade whose record number differs from its Grade_ID is in use when a user has that Grade_ID.
     <Fact>
     Public Sub GradeUsedByItsGradeIdIsInUse()
         Dac.ExecNonQuery("INSERT INTO Grade (Ref_No, Grade_ID, Grade_Name) VALUES (5802, 5803, 'Partner 57')")
@@ -165,7 +165,7 @@ Public Class DataLayerJobTests
         Assert.True(clsOptionsManager.GradeIsUsed(grade))
     End Sub
 
-    ' Issue 57: an appointment form for a person whose appointment was filed and then changed again clears the changed flag.
+    ' An appointment form for a person whose appointment was filed and then changed again clears the changed flag.
     <Fact>
     Public Sub RefiledAppointmentClearsItsChangedFlag()
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5805, 'PSC57', 'Psc Ltd')")
@@ -174,7 +174,7 @@ Public Class DataLayerJobTests
         Assert.False(CBool(Dac.ExecScalar("SELECT Appointed_DataChanged FROM CVOfficers WHERE CVOfficerID = 5806")))
     End Sub
 
-    ' Issue 57: a letter's Title field holds the client's title.
+    ' A letter's Title field holds the client's title.
     <Fact>
     Public Sub MergedTitleIsTheClientsTitle()
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], Title, Forename, Surname) VALUES (5808, 'TTL57', 'Ann Lee', 'Individual', 'Dr', 'Ann', 'Lee')")
@@ -185,7 +185,7 @@ Public Class DataLayerJobTests
         Assert.Equal("Dr", letter.BookmarkValues(56))
     End Sub
 
-    ' Issue 57: the job lists by a client's kind read, and a job whose item has no fixed cost is added with none.
+    ' The job lists by a client's kind read, and a job whose item has no fixed cost is added with none.
     <Fact>
     Public Sub JobListByKindReadsAndANonFixedJobHasNoFixedAmount()
         Assert.Contains("CT600", clsServiceManager.GetServiceItemList(ServiceItemFor.Companies).Select(Function(x) x.ServiceName))
@@ -194,7 +194,7 @@ Public Class DataLayerJobTests
         Assert.Equal(0.0, New clsService(lJob).FixedAmount)
     End Sub
 
-    ' Issue 57: a user's edited signature is saved.
+    ' A user's edited signature is saved.
     <Fact>
     Public Sub UsersSignatureIsSaved()
         Dim user As New clsSystemUser("ADMINISTRATOR")

@@ -3,7 +3,7 @@ Imports ClientManager_BLL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: the practice's export files as the program writes them from the data folder's database.
+''' The practice's export files as the program writes them from the data folder's database.
 ''' </summary>
 <Collection("Data folder")>
 Public Class ExporterTests

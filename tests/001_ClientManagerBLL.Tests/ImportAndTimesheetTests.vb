@@ -3,7 +3,7 @@ Imports ClientManager_BLL.ImportStuff
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: jobs of the business layer (client import, the timesheet
+''' Jobs of the business layer (client import, the timesheet
 ''' summary of a past year, submission numbers, payroll periods), on the run's database made from
 ''' the schema (DataFolder).
 ''' </summary>

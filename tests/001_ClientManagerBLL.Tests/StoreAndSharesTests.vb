@@ -3,7 +3,7 @@ Imports ClientManager_DAL
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 55: the client store's and the share register's jobs, on the run's database made from the schema
+''' The client store's and the share register's jobs, on the run's database made from the schema
 ''' (DataFolder).
 ''' </summary>
 <Collection("Data folder")>
