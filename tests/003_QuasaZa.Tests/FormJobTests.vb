@@ -86,7 +86,7 @@ Public Class FormJobTests
         Assert.Equal({"Bell & Co", "G7", "BE1"}, oRow.ItemArray.Select(Function(v) CStr(v)))
     End Sub
 
-    ''' <summary>Issue 57: an entry read back, changed and saved again keeps its batch id.</summary>
+    ''' <summary>An entry read back, changed and saved again keeps its batch id.</summary>
     <Fact>
     Public Sub AResavedEntryKeepsItsBatchId()
         Dac.ExecNonQueryParam("INSERT INTO OpenspaceClientDetail (ClientCompanyGUID, [Name], ClientID) VALUES (@G, @N, @C)",

@@ -51,7 +51,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' Issue 57: starting the program leaves the payroll company's serial number as it is.
+    ' Starting the program leaves the payroll company's serial number as it is.
     <Fact>
     Public Sub StartingKeepsTheCompanysSerialNumber()
         Using payroll As New PayrollCompany()
@@ -87,7 +87,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    ' Issue 6: the employee is ticked as a user does it, by a click on his Send box in the grid bound to the employees.
+    ' The employee is ticked as a user does it, by a click on his Send box in the grid bound to the employees.
     <Fact>
     Public Sub GeneratesAFilledLetterForEachTickedEmployeeAndTracesIt()
         Using payroll As New PayrollCompany()

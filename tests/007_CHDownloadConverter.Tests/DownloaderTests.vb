@@ -43,7 +43,7 @@ Public Class DownloaderTests
             Assert.IsType(Of CHError)(answer)
         End Using
     End Sub
-    ' Issue 57: a refused page of the filing history (a wrong key) is an error, not an empty history.
+    ' A refused page of the filing history (a wrong key) is an error, not an empty history.
     <Fact>
     Public Sub ARefusedFilingHistoryPageBecomesCHError()
         NewJsonFolder()
