@@ -2,7 +2,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' J39: the company secretarial add-job dialog, as modServices.AddService opens it for a company, adds the
+''' The company secretarial add-job dialog, as modServices.AddService opens it for a company, adds the
 ''' client's Cosec job at the made-up-to date it shows.
 ''' </summary>
 Public Class AddJobFormTests

@@ -6,7 +6,7 @@ Imports DAC_DAL
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' The client jobs of the Clients tab (issue 11) as ADMINISTRATOR runs them from frm_Client's ribbon, on the
+''' The client jobs of the Clients tab as ADMINISTRATOR runs them from frm_Client's ribbon, on the
 ''' database of StartAndDiaryTests.
 ''' </summary>
 Public Class ClientJobTests
@@ -78,7 +78,7 @@ Public Class ClientJobTests
         Return m_List.dg_Clients.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
     End Function
 
-    ' J19: Add > Individual opens FrmPersonMaintain; Save stores the client with its home address, which the list
+    ' Add > Individual opens FrmPersonMaintain; Save stores the client with its home address, which the list
     ' then shows.
     <Fact>
     Public Sub AddIndividualSavesTheClientAndItsAddress()
@@ -99,7 +99,7 @@ Public Class ClientJobTests
         Assert.Contains("Mr John Smith", ClientNames())
     End Sub
 
-    ' J20: Add > Company limited by shares opens frm_CombRegister; Save creates the company, which the list shows.
+    ' Add > Company limited by shares opens frm_CombRegister; Save creates the company, which the list shows.
     <Fact>
     Public Sub AddCompanyCreatesTheCompanyRecord()
         WithDialog(Of frm_CombRegister)(Sub(f)
@@ -114,7 +114,7 @@ Public Class ClientJobTests
         Assert.Contains("EXAMPLE TRADING LIMITED", ClientNames())
     End Sub
 
-    ' J22: a client picked by a click on its row's header goes with Delete on the Clients tab, answered Yes, with its
+    ' A client picked by a click on its row's header goes with Delete on the Clients tab, answered Yes, with its
     ' contact; the other client stays.
     <Fact>
     Public Sub DeleteRemovesThePickedClient()
@@ -127,7 +127,7 @@ Public Class ClientJobTests
         Assert.Equal({"Alpha Ltd"}, ClientNames())
     End Sub
 
-    ' J23: Delete > Multiple Client Delete lists the clients in FrmSelection; Delete Client there deletes the ticked ones.
+    ' Delete > Multiple Client Delete lists the clients in FrmSelection; Delete Client there deletes the ticked ones.
     <Fact>
     Public Sub BulkDeleteRemovesTheTickedClients()
         AddClient("C001", "Alpha Ltd")
@@ -156,7 +156,7 @@ Public Class ClientJobTests
         Assert.Equal({"Beta Ltd"}, ClientNames())
     End Sub
 
-    ' Issue 37 item 2: Advanced in the client selection offers the filter table's fields; a filter on the client's type
+    ' Advanced in the client selection offers the filter table's fields; a filter on the client's type
     ' and its job's name, each line added as the user adds it, leaves only the clients that match both.
     <Fact>
     Public Sub AdvancedFilterSelectsTheClientsOfTheTypeAndJob()
@@ -180,7 +180,7 @@ Public Class ClientJobTests
         Assert.Equal({"Alpha Ltd"}, shown)
     End Sub
 
-    ' J16: a client opened from the list is the first in File > History, and its button there opens it again.
+    ' A client opened from the list is the first in File > History, and its button there opens it again.
     <Fact>
     Public Sub RecentClientReopensFromTheHistory()
         Dim history As String = GetSetting("Cosec", "History", "ADMINISTRATOR_ClientHistory", Nothing)
@@ -215,7 +215,7 @@ Public Class ClientJobTests
         Return grid.Controls.OfType(Of DataGridView).First().Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).ToArray()
     End Function
 
-    ' Data mining (issue 37, item 5): a new query's output shows the columns of its default fields only, not every
+    ' Data mining: a new query's output shows the columns of its default fields only, not every
     ' field of its table.
     <Fact>
     Public Sub DataMiningOutputShowsOnlyTheQuerysFields()
@@ -228,7 +228,7 @@ Public Class ClientJobTests
         Assert.Equal({"Client ID", "Client Name", "Client Type"}, shown)
     End Sub
 
-    ' Issue 59: with Distinct on, two clients whose shown values run together alike ("AB" and "C Ltd", "A" and
+    ' With Distinct on, two clients whose shown values run together alike ("AB" and "C Ltd", "A" and
     ' "BC Ltd") are both kept in the output.
     <Fact>
     Public Sub DistinctOutputKeepsClientsWhoseValuesRunTogetherAlike()
@@ -243,7 +243,7 @@ Public Class ClientJobTests
         Assert.Equal(2, shown)
     End Sub
 
-    ' E-mail to several clients (issue 37, item 6): the data-mining output e-mailed opens the communicator with a
+    ' E-mail to several clients: the data-mining output e-mailed opens the communicator with a
     ' client list whose rows show each client's ID and name.
     <Fact>
     Public Sub EmailToTheMinedClientsListsEachClientsIdAndName()

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports CompanySecretary_APP
 
-' The annual return (issue 24 item 7), offered by the register for a made-up date before 30 June 2016, filed as the
+' The annual return, offered by the register for a made-up date before 30 June 2016, filed as the
 ' other Companies House filing jobs are, against the gateway stand-in.
 Partial Public Class CompaniesHouseFilingTests
 
@@ -45,7 +45,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(#06/01/2017#, CDate(FirstValue("SELECT MAX(Next_AR_MadeUpTo) FROM CLIENTSTORE")))
     End Sub
 
-    ' Issue 57: a director of the return is checked on every previous name, so a later one too long is reported.
+    ' A director of the return is checked on every previous name, so a later one too long is reported.
     <Fact>
     Public Sub ReturnDirectorsLaterPreviousNameIsChecked()
         Dim director As New CHFilerClasses.DirectorPersonType With {.Forename = "Anne", .Surname = "Smith", .DOB = #03/04/1970#,

@@ -4,7 +4,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The register's Companies House data check (issue 24): download, compare and apply, against the gateway stand-in
+''' The register's Companies House data check: download, compare and apply, against the gateway stand-in
 ''' and on the database of CompaniesHouseFilingTests, whose set-up and dialog steps these tests share.
 ''' </summary>
 Partial Public Class CompaniesHouseFilingTests
@@ -45,7 +45,7 @@ Partial Public Class CompaniesHouseFilingTests
                                           End Sub)
     End Function
 
-    ' J5: Data Check downloads the company from the gateway, lists what differs from the register (the company's
+    ' Data Check downloads the company from the gateway, lists what differs from the register (the company's
     ' fields, its officers and shareholders), and Update then Save write the company's differences into the register.
     <Fact>
     Public Sub DataCheckDownloadsComparesAndApplies()
@@ -70,7 +70,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
     End Sub
 
-    ' Issue 35: a new company limited by shares, downloaded by Data Check and saved for the first time, is offered
+    ' A new company limited by shares, downloaded by Data Check and saved for the first time, is offered
     ' the Company Secretarial job.
     <Fact>
     Public Sub DownloadedCompanyIsOfferedTheJobOnItsFirstSave()
@@ -86,7 +86,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("Do you want to add a Company Secretarial service to this client record?", asked)
     End Sub
 
-    ' J5 with no internet: a data check that can't reach the internet says so and leaves download mode, so a job added
+    ' With no internet, a data check that can't reach the internet says so and leaves download mode, so a job added
     ' next on the Jobs tab (VAT, with its licence in this test's database) and started is listed.
     <Fact>
     Public Sub JobIsAddedAfterADataCheckWithNoInternet()
@@ -131,7 +131,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM CVOfficers c INNER JOIN CLIENTSTORE p ON c.OfficerRefno = p.Refno WHERE c.OfficerTypeID = 9 AND p.CLIENTID = 'SMI01'")))
     End Sub
 
-    ' Issue 52 item 4: a company whose register holds a PSC statement (no PSCs, "PSC Exists But Not Identified" chosen
+    ' A company whose register holds a PSC statement (no PSCs, "PSC Exists But Not Identified" chosen
     ' and saved in the register): its first Data Check shows no system error and lists the company's differences.
     <Fact>
     Public Sub DataCheckOfACompanyWithAPscStatementShowsItsDifferences()
@@ -159,7 +159,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("02/04/2012", differences)
     End Sub
 
-    ' J9: 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
+    ' 64-8 > Print Form keeps the form's details for the client and shows the 64-8 report.
     <Fact>
     Public Sub PrintFormKeepsTheDetailsAndShowsTheReport()
         AddCompany()
@@ -297,7 +297,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("12 Park Lane", FirstValue("SELECT n.[1Address1] FROM Contact n INNER JOIN CLIENTSTORE p ON n.Clientno = p.Refno WHERE p.Surname = 'Smith'"))
     End Sub
 
-    ' Issues 46 and 52: Mary Jones, the register's secretary appointed 01/01/2013 where Companies House holds 02/04/2012:
+    ' Mary Jones, the register's secretary appointed 01/01/2013 where Companies House holds 02/04/2012:
     ' View Officer lists the appointment date once, under its label, ticked with the rest; Update straight away applies it to
     ' the Officer tab's date, and Save keeps it.
     <Fact>
@@ -342,7 +342,7 @@ Partial Public Class CompaniesHouseFilingTests
         Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, OfficerAddressType) SELECT c.Refno, p.Refno, 1, 'Mary Jones', 0, 'REG' FROM CLIENTSTORE c, CLIENTSTORE p WHERE c.[Name] = 'EXAMPLE TRADING LIMITED' AND p.CLIENTID = 'JON01'")
     End Sub
 
-    ' Issue 49: the new officer from Add Officer, saved, given a resignation date on his Officer tab and saved again, lists
+    ' The new officer from Add Officer, saved, given a resignation date on his Officer tab and saved again, lists
     ' it against Companies House's (none) under its label, ticked; Update applies Companies House's to the Date resigned
     ' box and removes the row.
     <Fact>
@@ -365,7 +365,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.DoesNotContain("2026", resigned)
     End Sub
 
-    ' Issue 52: Clare Black, appointed the LLP's member not designated (its LLAP01 accepted), then designated in the
+    ' Clare Black, appointed the LLP's member not designated (its LLAP01 accepted), then designated in the
     ' register and not filed; View Member lists her designated indicator against Companies House's (false), ticked;
     ' Update unticks the box, and Save stores her as not designated.
     <Fact>
@@ -404,7 +404,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.False(CBool(FirstValue("SELECT LLP_DesignatedMember FROM CVOfficers")))
     End Sub
 
-    ' Issue 49: Mary Jones, the register's secretary with no appointment date, has no stored date of birth (Companies
+    ' Mary Jones, the register's secretary with no appointment date, has no stored date of birth (Companies
     ' House gives none for a secretary); the data check lists her after John Smith, whom the register lacks, and View
     ' Officer opens her person form with her differences (closed unsaved).
     <Fact>
@@ -424,7 +424,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("Appointed Date:  > 02/04/2012", listed)
     End Sub
 
-    ' Issue 52: Mary Jones, the register's secretary, holds the appointment date Companies House holds (02/04/2012) and
+    ' Mary Jones, the register's secretary, holds the appointment date Companies House holds (02/04/2012) and
     ' another title (Ms; Companies House's Mrs); View Officer opens her person form, whose Officer tab has not been shown,
     ' and lists the title but no appointment date row (closed unsaved).
     <Fact>

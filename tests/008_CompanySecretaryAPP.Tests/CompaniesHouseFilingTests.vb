@@ -8,7 +8,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The Companies House filing jobs (issue 24) as ADMINISTRATOR runs them from a company's register, against the
+''' The Companies House filing jobs as ADMINISTRATOR runs them from a company's register, against the
 ''' gateway stand-in (stubs/CHGateway) that the test starts with its own copy of the companies, on the database of
 ''' StartAndDiaryTests with a Company Secretarial licence row and the stand-in's presenter in the options.
 ''' </summary>
@@ -270,7 +270,7 @@ Public Class CompaniesHouseFilingTests
         Return Dac.ExecuteDataTable(sql, Nothing).Rows(0)(0)
     End Function
 
-    ' J2: a new registered office saved in the register is offered as AD01; e-filed, the gateway accepts it and
+    ' A new registered office saved in the register is offered as AD01; e-filed, the gateway accepts it and
     ' changes the company's registered office, the status poll records it as accepted, and its PDF is kept.
     <Fact>
     Public Sub RegisteredOfficeChangeIsFiledAcceptedAndApplied()
@@ -289,7 +289,7 @@ Public Class CompaniesHouseFilingTests
         Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "AD01*.pdf"))
     End Sub
 
-    ' J4: a director appointed from the register's Officers tab is offered as AP01; the gateway rejects it, as she is
+    ' A director appointed from the register's Officers tab is offered as AP01; the gateway rejects it, as she is
     ' appointed before the company was incorporated: the rejection is shown with its reason and kept in the e-log.
     <Fact>
     Public Sub OfficerAppointedBeforeIncorporationIsRejectedWithItsReason()
@@ -320,7 +320,7 @@ Public Class CompaniesHouseFilingTests
         Assert.DoesNotContain("Black", HeldCompany().Element(Xmlgw + "Officers").Value)
     End Sub
 
-    ' J2: the next accounts' date moved on the Dates tab is offered as AA01 through its options dialog, which comes
+    ' The next accounts' date moved on the Dates tab is offered as AA01 through its options dialog, which comes
     ' with both dates; e-filed, the gateway accepts it and takes the company's new accounting reference date.
     <Fact>
     Public Sub AccountingReferenceDateChangeIsFiledAndApplied()
@@ -376,7 +376,7 @@ Public Class CompaniesHouseFilingTests
                                             End Sub))
     End Function
 
-    ' J2: a new company name saved in the register is offered as NM01 through the name change options (its resolution
+    ' A new company name saved in the register is offered as NM01 through the name change options (its resolution
     ' date); e-filed, the gateway accepts it and the company takes the name.
     <Fact>
     Public Sub ChangeOfNameIsFiledAndApplied()
@@ -386,7 +386,7 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("EXAMPLE TRADING UK LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
-    ' J2 by post: the new name's NM01 filed with File PDF by Post is kept as its paper form, with the new name, and
+    ' By post: the new name's NM01 filed with File PDF by Post is kept as its paper form, with the new name, and
     ' nothing goes to the gateway; with no error box, it is marked filed, as the register keeps the name change filed.
     <Fact>
     Public Sub ChangeOfNameFiledByPostIsKeptAsItsPaperForm()
@@ -401,7 +401,7 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("EXAMPLE TRADING LIMITED", HeldCompany().Element(Xmlgw + "CompanyName").Value)
     End Sub
 
-    ' J2 twice over: a new name and a new registered office saved together are offered as NM01 and AD01, both e-filed to
+    ' A new name and a new registered office saved together are offered as NM01 and AD01, both e-filed to
     ' the one gateway in turn (each reply given back, so that the later requests find a connection), and both applied.
     <Fact>
     Public Sub NameAndRegisteredOfficeChangedTogetherAreBothFiledAndApplied()

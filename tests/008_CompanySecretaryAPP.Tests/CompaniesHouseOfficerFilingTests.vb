@@ -3,7 +3,7 @@ Imports ClientManager_BLL
 Imports CompanySecretary_APP
 
 ''' <summary>
-''' The officer filings of issue 24 (a director's details changed, a director terminated) as ADMINISTRATOR files them
+''' The officer filings (a director's details changed, a director terminated) as ADMINISTRATOR files them
 ''' from the company's register, on the database, licence and gateway stand-in that CompaniesHouseFilingTests sets up.
 ''' </summary>
 Public Class CompaniesHouseOfficerFilingTests
@@ -56,7 +56,7 @@ Public Class CompaniesHouseOfficerFilingTests
                                                                   End Sub))
     End Function
 
-    ' J4: the director's residential town changed in the register is offered as CH01; e-filed, the gateway accepts it
+    ' The director's residential town changed in the register is offered as CH01; e-filed, the gateway accepts it
     ' and the officer it holds has the new address.
     <Fact>
     Public Sub DirectorsChangedDetailsAreFiledAndApplied()
@@ -71,7 +71,7 @@ Public Class CompaniesHouseOfficerFilingTests
         Assert.Contains("Beverley", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
     End Sub
 
-    ' J4: the director's leaving date entered in the register is offered as TM01; e-filed, the gateway accepts it and
+    ' The director's leaving date entered in the register is offered as TM01; e-filed, the gateway accepts it and
     ' she is no longer among the officers it holds.
     <Fact>
     Public Sub DirectorTerminatedIsFiledAndRemoved()
@@ -87,7 +87,7 @@ Public Class CompaniesHouseOfficerFilingTests
         Assert.DoesNotContain("Black", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "Officers").Value)
     End Sub
 
-    ' J3: an inspection address (SAIL) entered from the register's SAIL Address and saved with its AD02 ticked is
+    ' An inspection address (SAIL) entered from the register's SAIL Address and saved with its AD02 ticked is
     ' offered as AD02; e-filed, the gateway accepts it and holds the company's new inspection address, and the SAIL
     ' screen closes the filing screen with no error.
     <Fact>
@@ -114,7 +114,7 @@ Public Class CompaniesHouseOfficerFilingTests
         Assert.Equal("Hull", m_Filing.HeldCompany().Element(CompaniesHouseFilingTests.Xmlgw + "SailAddress").Element(CompaniesHouseFilingTests.Xmlgw + "PostTown").Value)
     End Sub
 
-    ' J3: the SAIL screen of a company with no SAIL, opened from the register, closes with Close clicked from its empty address.
+    ' The SAIL screen of a company with no SAIL, opened from the register, closes with Close clicked from its empty address.
     <Fact>
     Public Sub SailScreenClosesFromAnEmptyAddress()
         m_Filing.AddCompany()

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports CompanySecretary_APP
 Imports DAC_DAL
 
-' The PSC notification and the confirmation statement (issue 24 item 7), filed from the register as the other
+' The PSC notification and the confirmation statement, filed from the register as the other
 ' Companies House filing jobs are, against the gateway stand-in.
 Partial Public Class CompaniesHouseFilingTests
 
@@ -91,7 +91,7 @@ Partial Public Class CompaniesHouseFilingTests
                                                     End Sub))
     End Function
 
-    ' Issue 35: an LLP's confirmation statement, its number sent as its digits with the prefix as the company's type,
+    ' An LLP's confirmation statement, its number sent as its digits with the prefix as the company's type,
     ' is accepted by the gateway, which takes the made-up date.
     <Fact>
     Public Sub LlpConfirmationStatementIsFiledAndApplied()

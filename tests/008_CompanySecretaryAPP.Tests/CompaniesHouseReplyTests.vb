@@ -22,7 +22,7 @@ Public Class CompaniesHouseReplyTests
         End Try
     End Function
 
-    ' J8: an accepted submission is the status whose value is 0 (LogGetStatusSubmission).
+    ' An accepted submission is the status whose value is 0 (LogGetStatusSubmission).
     <Fact>
     Public Sub StatusReplyAcceptIsTheAcceptedValue()
         Dim reply As String =
@@ -36,7 +36,7 @@ Public Class CompaniesHouseReplyTests
         Assert.Equal(0, CInt(status.Status(0).StatusCode))
     End Sub
 
-    ' J1: the detailed download of an LLP with a SAIL record, a Welsh registered office and a PSC.
+    ' The detailed download of an LLP with a SAIL record, a Welsh registered office and a PSC.
     <Fact>
     Public Sub CompanyDataReplyGivesTheDownloadValues()
         Dim reply As String =
@@ -57,7 +57,7 @@ Public Class CompaniesHouseReplyTests
         Assert.Equal(PSCLevelStatementType.PSC_DETAILS_NOT_CONFIRMED, company.PSCs.PSC(0).choice)
     End Sub
 
-    ' Issue 57: each PSC-level statement of a download is listed with its own text, two of them as two entries.
+    ' Each PSC-level statement of a download is listed with its own text, two of them as two entries.
     <Fact>
     Public Sub LevelStatementsAreListedEach()
         Dim listed As List(Of DownloadedPSC) = New CHDownload("07000001").GetPSCDownloadsWithLinkedStatements({

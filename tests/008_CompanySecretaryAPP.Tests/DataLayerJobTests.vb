@@ -4,7 +4,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 18: jobs of the main program's forms that rest on the Access engine's reading of their SQL and on the rows
+''' Jobs of the main program's forms that rest on the Access engine's reading of their SQL and on the rows
 ''' a new database ships with, on the database of StartAndDiaryTests.
 ''' </summary>
 Public Class DataLayerJobTests

@@ -5,7 +5,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 21: communications, the diary, links and jobs as ADMINISTRATOR runs them from the program's forms, on the
+''' Communications, the diary, links and jobs as ADMINISTRATOR runs them from the program's forms, on the
 ''' database of StartAndDiaryTests (made from the shipped schema) with one company client, C001.
 ''' </summary>
 Public Class DiaryCommsJobsTests
@@ -48,7 +48,7 @@ Public Class DiaryCommsJobsTests
         Return New frmCommunicationsCommunicator With {.Communicator = New clsCommunicationCommunicator, .ClientID = "C001", .Client_No = m_Client, .Communication = comm}
     End Function
 
-    ' Communications (items 1, 2): a letter saved from the client's tab is listed on the Communications tab with its
+    ' Communications: a letter saved from the client's tab is listed on the Communications tab with its
     ' Open status; one added there with no client chosen shows the code's own error on Save and is not stored.
     <Fact>
     Public Sub LetterForTheClientIsListedAndOneWithNoClientIsRefused()
@@ -73,7 +73,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM COMMUNICATIONS")))
     End Sub
 
-    ' Communications (items 4, 5): an email sent to the client (through the Outlook stand-in) keeps its subject type on
+    ' Communications: an email sent to the client (through the Outlook stand-in) keeps its subject type on
     ' the form and when saved again for its reminder, and the reminder's frmTask shows the email's subject.
     <Fact>
     Public Sub SentEmailKeepsItsSubjectTypeAndItsReminderShowsTheSubject()
@@ -104,7 +104,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("Year end", Dac.ExecuteDataTable("SELECT Deadline FROM Deadlines", Nothing).Rows(0)(0))
     End Sub
 
-    ' Diary (item 7): a task deleted in the Diary tab, answered Yes, is gone when the diary reads its tasks again; the
+    ' Diary: a task deleted in the Diary tab, answered Yes, is gone when the diary reads its tasks again; the
     ' Today panel's job reminders can't be deleted there either.
     <Fact>
     Public Sub TaskDeletedInTheDiaryStaysDeleted()
@@ -134,7 +134,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Diary (item 8): an unscheduled job opened from the side panel (frmTaskUnassigned) and given a date is in the
+    ' Diary: an unscheduled job opened from the side panel (frmTaskUnassigned) and given a date is in the
     ' diary at that date.
     <Fact>
     Public Sub UnscheduledJobTakesTheDateGiven()
@@ -154,7 +154,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("In Progress", saved("Status"))
     End Sub
 
-    ' Links (item 10): with no relationships set, the register's Add on the Links tab shows the code's own "You have no
+    ' Links: with no relationships set, the register's Add on the Links tab shows the code's own "You have no
     ' relationships set"; with them, frmLink links the client with another, both ways round.
     <Fact>
     Public Sub LinkNeedsARelationshipAndIsStoredBothWays()
@@ -193,7 +193,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal({"Company", "Director"}, Dac.ExecuteDataTable("SELECT DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
 
-    ' Links (item 10) from the person form: with no relationships set, Add on its Links tab shows the code's own "You
+    ' Links from the person form: with no relationships set, Add on its Links tab shows the code's own "You
     ' have no relationships set" and opens no link form.
     <Fact>
     Public Sub PersonsLinkNeedsARelationship()
@@ -216,7 +216,7 @@ Public Class DiaryCommsJobsTests
         Assert.Single(asked)
     End Sub
 
-    ' Jobs (item 13): Options > Jobs and Workflow asks for the user's grade; a grade added in the grades list and chosen
+    ' Jobs: Options > Jobs and Workflow asks for the user's grade; a grade added in the grades list and chosen
     ' for the user in Options > Staff opens it once the user has logged in again, and the users are read with it.
     <Fact>
     Public Sub StaffMemberGivenAGradeOpensJobsAndWorkflow()
@@ -257,7 +257,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal("Partner", users.Single(Function(u) u.Refno = ClsUser.SystemUser.RefNo).Grade.GradeName)
     End Sub
 
-    ' Jobs (item 13 and the practice's own jobs of item 12; issue 34 item 3): a job added in Options > Jobs and Workflow
+    ' Jobs: a job added in Options > Jobs and Workflow
     ' gets its default workflow in frmWorkflow, two stages named, typed, timed and staffed in its grid; given to the client
     ' from the register's menu and started now, the job has those stages.
     <Fact>
@@ -294,7 +294,7 @@ Public Class DiaryCommsJobsTests
         Assert.Equal({2L, 5L}, clsServiceManager.GetDefaultJobStages(job.ServiceRefNo).Select(Function(x) x.Days))
     End Sub
 
-    ' Jobs (issue 30): a stage added to the client's VAT job in the job's workflow takes the name typed in the stage grid
+    ' Jobs: a stage added to the client's VAT job in the job's workflow takes the name typed in the stage grid
     ' and is saved under it.
     <Fact>
     Public Sub StageAddedToAJobIsRenamedInItsWorkflow()
@@ -347,7 +347,7 @@ Public Class DiaryCommsJobsTests
         JanusFormTests.PressKey(f.grd_Stages, Keys.Enter)
     End Sub
 
-    ' Jobs (issue 34 item 1): a click on a stage's Staff cell (as on its Days or Date cell) makes it the current cell, and
+    ' Jobs: a click on a stage's Staff cell (as on its Days or Date cell) makes it the current cell, and
     ' the staff member picked there is saved with the stage and its diary task.
     <Fact>
     Public Sub StagesStaffCellReachedByAClickIsSaved()
@@ -363,7 +363,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Jobs (issue 40 item 3): a stage's Staff is picked from the users who can view the client and its Status from In
+    ' Jobs: a stage's Staff is picked from the users who can view the client and its Status from In
     ' Progress and Complete; Complete saves the stage complete today, with the staff picked.
     <Fact>
     Public Sub StagesStaffAndStatusPickedFromTheirListsAreSaved()
@@ -380,7 +380,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Jobs (issue 34 item 2): a stage ticked complete in the job's workflow is saved complete today, and its diary task with it.
+    ' Jobs: a stage ticked complete in the job's workflow is saved complete today, and its diary task with it.
     <Fact>
     Public Sub StageTickedCompleteIsSavedWithTodaysDate()
         Using f As frmServiceWorkflow = VatJobWorkflow()
@@ -394,7 +394,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Jobs (issue 59): a note typed in a stage's note dialog, closed with Close and Yes to saving it, is the stage's note.
+    ' Jobs: a note typed in a stage's note dialog, closed with Close and Yes to saving it, is the stage's note.
     <Fact>
     Public Sub StagesNoteClosedWithYesToSavingIsKept()
         Using f As frmServiceWorkflow = VatJobWorkflow()
@@ -409,7 +409,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Jobs (issue 40 item 1): Days typed into a stage of the job's workflow and left with Tab move on to the stage's next
+    ' Jobs: Days typed into a stage of the job's workflow and left with Tab move on to the stage's next
     ' cell, the form still open; the code recalculates the later dates from the edited stage, so days typed into the last
     ' stage, then into the one before, put the last stage that many days after it, and it is saved so.
     <Fact>
@@ -429,7 +429,7 @@ Public Class DiaryCommsJobsTests
         End Using
     End Sub
 
-    ' Jobs (item 12, a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
+    ' Jobs (a product job): VAT, which the trial does not cover, is refused with the code's own message; with a
     ' VAT licence in this test's database, the job added from the register's menu and started has the VAT stages.
     <Fact>
     Public Sub VatJobNeedsItsLicenceAndStartsWithItsStages()

@@ -2,12 +2,12 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The register's HMRC 64-8 electronic authorisation (issue 24 item 9), against the HMRC part of the gateway stand-in
+''' The register's HMRC 64-8 electronic authorisation, against the HMRC part of the gateway stand-in
 ''' and on the database of CompaniesHouseFilingTests, whose set-up and dialog steps it shares.
 ''' </summary>
 Partial Public Class CompaniesHouseFilingTests
 
-    ' J9: 64-8 > Corporation Tax > Authorise sends the company's UTR, number and postcode with the agent's Government
+    ' 64-8 > Corporation Tax > Authorise sends the company's UTR, number and postcode with the agent's Government
     ' Gateway log-in of the options; HMRC acknowledges, answers the poll with the request's ID, the submission window
     ' shows that answer, and the request is kept for the client as submitted: the register offers it no more.
     <Fact>
@@ -40,7 +40,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.False(again)
     End Sub
 
-    ' Issue 57: a de-activation names the authorisation to remove as the Add block does: PAYE for an income tax client.
+    ' A de-activation names the authorisation to remove as the Add block does: PAYE for an income tax client.
     <Fact>
     Public Sub IncomeTaxDeActivationRemovesThePayeAuthorisation()
         Dim request As New CHOutput.CHOutput_64_8Details(ClientManager_BLL.Utility.R64_8Types.R64_8_IT, ClientManager_BLL.Utility.SubmissionType.DeActivate, 57)
@@ -53,7 +53,7 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal("PAYE", sent.Descendants().First(Function(x) x.Name.LocalName = "Remove").Elements().First().Name.LocalName)
     End Sub
 
-    ' Issue 57: the schema asks at least seven characters of the sender's e-mail address.
+    ' The schema asks at least seven characters of the sender's e-mail address.
     <Fact>
     Public Sub EmailAddressShorterThanSevenCharactersIsRefused()
         Assert.True(CHGovClasses.EmailAddress.Validate(New List(Of General.CompSec_Errors), "a@b.co"))

@@ -6,7 +6,7 @@ Imports DAC_DAL
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Import from the other Lanviria products (issue 22 item 3) as ADMINISTRATOR runs it from File > Support Tools >
+''' Import from the other Lanviria products as ADMINISTRATOR runs it from File > Support Tools >
 ''' Lanviria Products, on the data folder and client list of ClientJobTests: the Tax product's pstax2019.mdb in the
 ''' folder Tax 2019\Paths\taxData names, beside the Accounts Production and Corporation Tax databases whose
 ''' connections the program's start checks (clsClientM.SetUpDatabases), each made from its schema as the start makes it.
@@ -62,7 +62,7 @@ Public Class ImportJobTests
         Assert.Equal("SA100", clsServiceManager.GetServiceItemListUsedByClient(CLng(client("Refno"))).Single().ServiceName)
     End Sub
 
-    ' Issue 29 item 7: File > Support Tools, CSV formats, Lanviria and Cloud Tax each import a file of two clients with
+    ' File > Support Tools, CSV formats, Lanviria and Cloud Tax each import a file of two clients with
     ' the default mapping the start puts in the Tax product's organisation folder (Tax 2019\Paths\OrgFile).
     <Fact>
     Public Sub LanviriaAndCloudTaxFilesImportWithTheirDefaultMappings()

@@ -53,7 +53,7 @@ Public Class JanusFormTests
         GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
     End Sub
 
-    ' Issue 6: the client list shows the clients it reads, and a double-click on a row opens that row's client
+    ' The client list shows the clients it reads, and a double-click on a row opens that row's client
     ' (a client with no type first asks for one).
     <Fact>
     Public Sub ClientListShowsItsClientsAndADoubleClickOpensTheRowsClient()
@@ -95,7 +95,7 @@ Public Class JanusFormTests
         Return main.Ribbon1.Controls.OfType(Of ToolStrip).Single(Function(s) s.Name = strip).Items.Cast(Of ToolStripItem).ToList()
     End Function
 
-    ' Issue 7: the Reports tab of MDIMain shows frmReports as its MDI child; the child's ribbon commands join the tab,
+    ' The Reports tab of MDIMain shows frmReports as its MDI child; the child's ribbon commands join the tab,
     ' a click on one runs the child's handler, and they leave when another tab hides the child.
     <Fact>
     Public Sub ReportsRibbonMergesIntoMDIMainWhileTheChildIsOpen()
@@ -132,7 +132,7 @@ Public Class JanusFormTests
         General_SelectedClient.RefNo = 9
     End Sub
 
-    ' Issue 7: a saved dividend opens on its Dividend tab; moving to Members (which lists those holding shares at the
+    ' A saved dividend opens on its Dividend tab; moving to Members (which lists those holding shares at the
     ' dividend's date) runs the form's handler, which shows Print, and moving back hides it.
     <Fact>
     Public Sub DividendTabChangeRunsTheFormsHandler()
@@ -147,7 +147,7 @@ Public Class JanusFormTests
         End Using
     End Sub
 
-    ' Issue 6: a final bill for a client (its ID typed, then Enter) starts with all the client's unbilled time ticked
+    ' A final bill for a client (its ID typed, then Enter) starts with all the client's unbilled time ticked
     ' as WIP; a click that unticks one row's selector box leaves the grid's checked rows in the WIP total.
     <Fact>
     Public Sub UntickedWIPRowLeavesTheFinalBillsTotal()
@@ -174,7 +174,7 @@ Public Class JanusFormTests
         End Using
     End Sub
 
-    ' Issue 6: in a saved dividend's Members grid (bound to the members' allocations), a click on Ann Smith's waiver box
+    ' In a saved dividend's Members grid (bound to the members' allocations), a click on Ann Smith's waiver box
     ' reaches her bound allocation, and Save stores her allocation with the waiver.
     <Fact>
     Public Sub WaiverTickedInTheMembersGridIsSavedWithTheAllocation()
@@ -190,7 +190,7 @@ Public Class JanusFormTests
         Assert.True(CBool(Dac.ExecScalar("SELECT Waiver FROM MemberAllocation WHERE DividendID = 3 AND OfficerID = 4")))
     End Sub
 
-    ' Issue 6: on a new database the start writes the program's trial codes, under which an individual's Jobs grid
+    ' On a new database the start writes the program's trial codes, under which an individual's Jobs grid
     ' (a DataSet's Main jobs with their Subs rows) shows a job's Complete box; a click on it, the job's open stage
     ' completed when asked, reaches the job's bound Subs row, and the form saves the job as complete.
     <Fact>
@@ -212,7 +212,7 @@ Public Class JanusFormTests
         Assert.Equal(Date.Today, CDate(saved("sDateComplete")))
     End Sub
 
-    ' Issue 59: a job whose stages are all complete, ticked complete in an individual's Jobs grid, asks nothing about
+    ' A job whose stages are all complete, ticked complete in an individual's Jobs grid, asks nothing about
     ' its stages and is saved as complete.
     <Fact>
     Public Sub JobWithItsStagesCompleteTickedInTheJobsGridIsSaved()
@@ -249,7 +249,7 @@ Public Class JanusFormTests
         Return f
     End Function
 
-    ' Issue 59: an unincorporated charity's form hides its third address; OK in the all-addresses dialog keeps it.
+    ' An unincorporated charity's form hides its third address; OK in the all-addresses dialog keeps it.
     <Fact>
     Public Sub AllAddressesOkKeepsTheHiddenThirdAddress()
         SchemaDatabase.Make(IO.Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
@@ -292,7 +292,7 @@ Public Class JanusFormTests
         Return f
     End Function
 
-    ' Issue 19: Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed: a
+    ' Add gives the timesheet grid a new row, and nothing is checked or saved until the entry is committed: a
     ' click on its Client ID shows the cell's button and leaves the row pending, its cell still taking a typed ID; the
     ' client picked with the button commits it as an entry of its own, and the billed entry above is unchanged.
     <Fact>
@@ -344,7 +344,7 @@ Public Class JanusFormTests
         Application.DoEvents()
     End Sub
 
-    ' Issue 19: Return in a timesheet cell reaches the form's key handler first, as in the grid: a time typed as 0:45 in
+    ' Return in a timesheet cell reaches the form's key handler first, as in the grid: a time typed as 0:45 in
     ' an entry is made 00:45 by the form's time check while the entry stays current, and is saved when its row is left.
     <Fact>
     Public Sub TimesheetTimeEnteredWithReturnIsCheckedByTheForm()
@@ -358,7 +358,7 @@ Public Class JanusFormTests
         Assert.Equal("00:45:00", CStr(Dac.ExecuteFirstDataRow("SELECT totaltime FROM TimesheetBuildup WHERE refno = 2", Nothing)(0)))
     End Sub
 
-    ' Issue 19: an edited timesheet entry is committed once, when its row is left: a date outside the week is refused
+    ' An edited timesheet entry is committed once, when its row is left: a date outside the week is refused
     ' (the row stays current, with its date as it was), then units typed in are saved with the job's fixed amount.
     <Fact>
     Public Sub TimesheetEditIsSavedOnceWhenItsRowIsLeft()
@@ -378,7 +378,7 @@ Public Class JanusFormTests
         Assert.Equal({3.0, 120.0}, {CDbl(saved("units")), CDbl(saved("totalamount"))})
     End Sub
 
-    ' Issue 19: the Summary view's layout is blank, so its grid shows the summary's own fields, a row a week, in place
+    ' The Summary view's layout is blank, so its grid shows the summary's own fields, a row a week, in place
     ' of the weekly view's columns.
     <Fact>
     Public Sub TimesheetSummaryViewShowsTheSummarysColumns()
@@ -395,7 +395,7 @@ Public Class JanusFormTests
 
 #Region "frmSAIL"
 
-    ' Issue 19: frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
+    ' frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
     ' user picks gives its code.
     <Fact>
     Public Sub SailCountryListShowsTheCountriesByName()
@@ -429,7 +429,7 @@ Public Class JanusFormTests
         End Try
     End Sub
 
-    ' Issue 19: a report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
+    ' A report viewed in MDIMain's Reports tab shows the report's Full Size command at once, though the command
     ' was hidden while the tab was shown.
     <Fact>
     Public Sub ViewedReportsFullSizeCommandShowsAtOnce()
@@ -444,7 +444,7 @@ Public Class JanusFormTests
                      End Sub)
     End Sub
 
-    ' Issue 37 item 4: Reports > Tasks lists the task types; a Tasks per Staff report with two of them left ticked
+    ' Reports > Tasks lists the task types; a Tasks per Staff report with two of them left ticked
     ' selects those types.
     <Fact>
     Public Sub TasksReportSelectsTheTickedTaskTypes()
@@ -466,8 +466,8 @@ Public Class JanusFormTests
                      End Sub)
     End Sub
 
-    ' Issue 19: the Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
-    ' client, not every field of the tasks' view; issue 37 item 1: so does Approaching Deadlines, a deadline's date,
+    ' The Unscheduled Jobs panel shows a job with no date in two columns that can be read, its subject and
+    ' client, not every field of the tasks' view; so does Approaching Deadlines, a deadline's date,
     ' client ID, client and text.
     <Fact>
     Public Sub UnscheduledJobsAndDeadlinesPanelsShowTheJobAndItsClient()
@@ -494,7 +494,7 @@ Public Class JanusFormTests
 
 #Region "frmTasks"
 
-    ' Issue 19: in the diary's week, a task dragged from its day to the next keeps its time and is saved on the new day.
+    ' In the diary's week, a task dragged from its day to the next keeps its time and is saved on the new day.
     <Fact>
     Public Sub DiaryTaskDraggedToTheNextDayIsSavedThere()
         Dim nine As Date = Date.Today.AddHours(9)

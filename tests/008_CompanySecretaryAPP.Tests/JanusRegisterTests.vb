@@ -7,7 +7,7 @@ Imports DAC_DAL
 
 ''' <summary>
 ''' The register's minutes and share certificates with the dates and ticks a user gives through the Janus controls
-''' stand-in (issue 23 items 6 and 7): a date picked from a calendar combo's calendar, which keeps the time of day of
+''' stand-in: a date picked from a calendar combo's calendar, which keeps the time of day of
 ''' the picker, and the officers present ticked in the minutes dialog's checked combo. Driven as RegisterMinutesTests.
 ''' </summary>
 Public Class JanusRegisterTests
@@ -66,7 +66,7 @@ Public Class JanusRegisterTests
         Assert.Equal({"Mr John Smith"}, meeting.AppointedOfficers.Select(Function(o) o.OfficerName))
     End Sub
 
-    ' Board minutes (issue 36 item 4): two directors ticked in the officers' checked combo, whose list opens in its
+    ' Board minutes: two directors ticked in the officers' checked combo, whose list opens in its
     ' drop-down with both rows in view, are both present in the minutes written.
     <Fact>
     Public Sub MinutesListBothTickedOfficersAsPresent()
@@ -94,7 +94,7 @@ Public Class JanusRegisterTests
         Assert.Contains("Present:Mr John Smith (Director)Mr Jane Doe (Director)", text)
     End Sub
 
-    ' Board minutes (issue 41 item 3): the events ticked for the meeting, two directors appointed today (one also
+    ' Board minutes: the events ticked for the meeting, two directors appointed today (one also
     ' resigned today), a dividend paid today and shares allotted today, are each listed in the minutes written.
     <Fact>
     Public Sub MinutesListTheTickedEvents()
@@ -131,7 +131,7 @@ Public Class JanusRegisterTests
         Assert.DoesNotContain("«", text)
     End Sub
 
-    ' LLP minutes (issue 46 item 2): two members appointed today, both ticked present, are both listed as present in the
+    ' LLP minutes: two members appointed today, both ticked present, are both listed as present in the
     ' minutes written from the members' template, which lists their appointments too.
     <Fact>
     Public Sub LlpMinutesListBothTickedMembersAsPresent()
@@ -193,7 +193,7 @@ Public Class JanusRegisterTests
         End Try
     End Sub
 
-    ' Share certificates (issue 36 item 1): the certificate is listed by number, holder, shares and class, and a
+    ' Share certificates: the certificate is listed by number, holder, shares and class, and a
     ' double-click on it cancels it with a note, which the list then shows.
     <Fact>
     Public Sub CertificateIsCancelledFromTheList()

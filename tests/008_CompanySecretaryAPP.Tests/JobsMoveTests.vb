@@ -5,7 +5,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 21, item 12: moving and launching a job, on the database of StartAndDiaryTests with an individual client,
+''' Moving and launching a job, on the database of StartAndDiaryTests with an individual client,
 ''' John Smith (C001), and his duplicate (C002, the same name).
 ''' </summary>
 Public Class JobsMoveTests
@@ -80,7 +80,7 @@ Public Class JobsMoveTests
     End Sub
 
     ' Move (the Jobs grid): with a duplicate of the client, the job row's Move button, the duplicate chosen (the list
-    ' shows each duplicate's ID, name, type, reg. no. and UTR: issue 37 item 3) and the questions answered, moves the
+    ' shows each duplicate's ID, name, type, reg. no. and UTR) and the questions answered, moves the
     ' job to the duplicate.
     <Fact>
     Public Sub JobsGridMoveButtonMovesTheJobToTheDuplicate()
@@ -101,7 +101,7 @@ Public Class JobsMoveTests
         Assert.Equal("Bookkeeping", clsServiceManager.GetServicesForClient(m_Duplicate).Single().Name)
     End Sub
 
-    ' Issue 59: with two duplicates, the list sorted by Client ID from the last down, the duplicate on its first row
+    ' With two duplicates, the list sorted by Client ID from the last down, the duplicate on its first row
     ' (C003) is the one the job moves to.
     <Fact>
     Public Sub JobsGridMoveTakesTheDuplicateChosenInTheSortedList()
@@ -153,7 +153,7 @@ Public Class JobsMoveTests
         End Try
     End Sub
 
-    ' Move with time (issue 37, item 7): a job of a client with a timesheet entry, moved from the Jobs grid to the
+    ' Move with time: a job of a client with a timesheet entry, moved from the Jobs grid to the
     ' duplicate, takes the entry and its log with it.
     <Fact>
     Public Sub JobMovedWithItsTimeTakesTheTimesheetEntryAndItsLog()

@@ -38,7 +38,7 @@ Public Class LoginJobTests
         Return asked
     End Function
 
-    ' J3: a password changed through frmPasswordChange is the one the log-in then takes.
+    ' A password changed through frmPasswordChange is the one the log-in then takes.
     <Fact>
     Public Sub PasswordChangedThroughTheDialogIsTheOneTheLogInTakes()
         m_Reply = "Yes"
@@ -58,7 +58,7 @@ Public Class LoginJobTests
         Assert.Equal(0, New ClsUser(False).CheckPassword("ADMINISTRATOR", "wrong"))
     End Sub
 
-    ' J1: FrmUserLogin refuses a wrong password and keeps the dialog open; the fourth wrong one ends the log-in.
+    ' FrmUserLogin refuses a wrong password and keeps the dialog open; the fourth wrong one ends the log-in.
     <Fact>
     Public Sub LogInRefusesAWrongPasswordAndTheFourthEndsIt()
         ClsUser.SystemUser.ResetPassword("Secret1", True)
@@ -75,7 +75,7 @@ Public Class LoginJobTests
         End Using
     End Sub
 
-    ' J2: a second user, added as the staff list adds one, logs in with the right password in the administrator's place.
+    ' A second user, added as the staff list adds one, logs in with the right password in the administrator's place.
     <Fact>
     Public Sub SecondUserLogsInInPlaceOfTheAdministrator()
         Dim oUser As New clsSystemUser
@@ -95,7 +95,7 @@ Public Class LoginJobTests
         Assert.Equal("JSMITH", ClsUser.sUserCode)
     End Sub
 
-    ' J2: the staff list shows a user it has just added (the users list it reads is kept between reads).
+    ' The staff list shows a user it has just added (the users list it reads is kept between reads).
     <Fact>
     Public Sub StaffListShowsTheUserItAdds()
         Using f As New frmUserList
@@ -132,7 +132,7 @@ Public Class LoginJobTests
         End Using
     End Sub
 
-    ' J4: a start view chosen in My Settings is saved with the user.
+    ' A start view chosen in My Settings is saved with the user.
     <Fact>
     Public Sub MySettingsAreSavedWithTheUser()
         Dim main As MDIMain = JanusFormTests.ShowMain()
@@ -149,7 +149,7 @@ Public Class LoginJobTests
         GetType(MDIMain).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})
     End Sub
 
-    ' J6: practice details edited on the backstage and saved are the presenter's details.
+    ' Practice details edited on the backstage and saved are the presenter's details.
     <Fact>
     Public Sub PracticeDetailsSavedFromTheBackstageAreKept()
         Dim main As MDIMain = JanusFormTests.ShowMain()

@@ -5,7 +5,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' Issue 21: the jobs of the suite's other products, added as the register's and the person form's job menus add them
+''' The jobs of the suite's other products, added as the register's and the person form's job menus add them
 ''' (modServices.AddService), on the database of StartAndDiaryTests with one company client, C001. The products' own
 ''' databases are made from their shipped schemas in a folder of the test's own that the registry points at, as the
 ''' start script does, and the program's start joins them (clsClientM.SetUpDatabases). A product's licence is a row of
@@ -177,7 +177,7 @@ Public Class ProductJobTests
         Assert.EndsWith("Monthly", clsServiceManager.GetServicesForClient(m_Client).Single().Year)
     End Sub
 
-    ' Issue 57: on a new payroll data folder, with no company count in its Company.ini yet, the job registers the
+    ' On a new payroll data folder, with no company count in its Company.ini yet, the job registers the
     ' company as the first.
     <Fact>
     Public Sub PayrollJobRegistersTheFirstCompanyOfANewPayrollFolder()

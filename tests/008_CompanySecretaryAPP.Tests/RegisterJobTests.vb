@@ -5,7 +5,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The company register's jobs (issue 23) as ADMINISTRATOR runs them: a company added from frm_Client's list, its
+''' The company register's jobs as ADMINISTRATOR runs them: a company added from frm_Client's list, its
 ''' register (frm_CombRegister) and the dialogs it opens (FrmSelection, FrmPersonMaintain ...), on the database of
 ''' StartAndDiaryTests with a Company Secretarial licence row.
 ''' </summary>
@@ -315,7 +315,7 @@ Public Class RegisterJobTests
         f.rbtn_Add.InvokeOnClick()
     End Sub
 
-    ' Distribution groups (issue 36 item 3): on the register's Distribution Groups tab a group and a sub-group of
+    ' Distribution groups: on the register's Distribution Groups tab a group and a sub-group of
     ' another group, opened under it, are ticked by name; saved, the client is in both, and ticked there again.
     <Fact>
     Public Sub GroupAndSubGroupTickedOnTheRegisterAreSaved()
@@ -435,7 +435,7 @@ Public Class RegisterJobTests
         End Try
     End Function
 
-    ' Jobs (issue 40 item 2): a deferred job's year row on the Jobs tab shows Not Started with a button, which opens the
+    ' Jobs: a deferred job's year row on the Jobs tab shows Not Started with a button, which opens the
     ' job's workflow; the job started and saved there shows its start date on the tab.
     <Fact>
     Public Sub DeferredJobsNotStartedButtonOpensItsWorkflowToStartIt()

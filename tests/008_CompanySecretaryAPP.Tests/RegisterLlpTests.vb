@@ -4,7 +4,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The company register's LLP, lock and archive jobs (issue 23), driven as RegisterJobTests drives the register, on
+''' The company register's LLP, lock and archive jobs, driven as RegisterJobTests drives the register, on
 ''' its database and licence row.
 ''' </summary>
 Public Class RegisterLlpTests
@@ -178,7 +178,7 @@ Public Class RegisterLlpTests
         Assert.True(joint)
     End Sub
 
-    ' Joint holders (issue 57): with the fields cleared after the first stored holder was made current, Delete twice,
+    ' Joint holders: with the fields cleared after the first stored holder was made current, Delete twice,
     ' answered Yes, takes both stored holders out, and they are gone from the database when the dialog closes.
     <Fact>
     Public Sub JointHoldersDeletedAfterClearAreGoneWhenTheDialogCloses()
@@ -197,7 +197,7 @@ Public Class RegisterLlpTests
         Assert.Equal(0, CInt(Dac.ExecuteDataTable("SELECT COUNT(*) FROM coJointShareHoldingNames", Nothing).Rows(0)(0)))
     End Sub
 
-    ' Transfers (issue 57): the transferring holder's lot of -20 is linked to the holder the shares went to, as that
+    ' Transfers: the transferring holder's lot of -20 is linked to the holder the shares went to, as that
     ' holder's lot of 20 is linked to him.
     <Fact>
     Public Sub TransferredLotIsLinkedToTheOtherHolder()

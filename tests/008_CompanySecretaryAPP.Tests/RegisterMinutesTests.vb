@@ -5,7 +5,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' The register's board minutes and share certificates (issue 23 items 6 and 7), driven as RegisterJobTests drives the
+''' The register's board minutes and share certificates, driven as RegisterJobTests drives the
 ''' register, with the minutes folders of the System_InfoBLL paths in the test's data folder and the templates the start
 ''' puts in minutesTemplates.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports CompanySecretary_APP
 Imports DAC_DAL
 
-' The register's PSC and dividend jobs (issue 23 items 3 and 5), driven as RegisterJobTests drives the register.
+' The register's PSC and dividend jobs, driven as RegisterJobTests drives the register.
 Partial Public Class RegisterJobTests
 
     ' PSCs: an individual PSC added through the register's PSCs tab keeps the status chosen for him, also when he is

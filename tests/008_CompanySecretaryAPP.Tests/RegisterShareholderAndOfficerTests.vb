@@ -4,7 +4,7 @@ Imports CompanySecretary_APP
 Imports DAC_DAL
 
 ''' <summary>
-''' A client of the practice taken on as a company's shareholder (issue 23), driven as RegisterJobTests drives the
+''' A client of the practice taken on as a company's shareholder, driven as RegisterJobTests drives the
 ''' register, on its database and licence row.
 ''' </summary>
 Public Class RegisterShareholderAndOfficerTests
@@ -45,7 +45,7 @@ Public Class RegisterShareholderAndOfficerTests
         Assert.Equal("LLP", Dac.ExecuteDataTable("SELECT CosecType FROM ClientStore WHERE NAME = 'EXAMPLE PARTNERS LLP'", Nothing).Rows(0)(0))
     End Sub
 
-    ' A person's roles (issue 36 item 2): a director of one company, taken on as the shareholder of another, opened
+    ' A person's roles: a director of one company, taken on as the shareholder of another, opened
     ' from the client list shows each role by its name with its company.
     <Fact>
     Public Sub PersonsRolesShowByNameWithTheirCompanies()

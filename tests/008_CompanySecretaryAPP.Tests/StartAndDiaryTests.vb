@@ -78,7 +78,7 @@ Public Class StartAndDiaryTests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    ' J18: after log-in the client list reads MAINCLIENT as frm_Client.SetDataSource does.
+    ' After log-in the client list reads MAINCLIENT as frm_Client.SetDataSource does.
     <Fact>
     Public Sub ClientListLoadsAfterLogIn()
         Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible) VALUES ('C001', 'Example Ltd', 'Company Limited by Shares', 'ADMINISTRATOR', 'Active', 0, 0)")
