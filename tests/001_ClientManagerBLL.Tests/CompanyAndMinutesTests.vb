@@ -74,7 +74,7 @@ Public Class CompanyAndMinutesTests
                                                   End Sub)
 
         Assert.Equal(0, shown)
-        Assert.Equal({100.0, 200.0}, oMeeting.DividendsPaid.OrderBy(Function(d) d.PaymentDate).Select(Function(d) CDbl(d.TotalRate)))
+        Assert.Equal({100.0, 200.0}, oMeeting.DividendsPaid.OrderBy(Function(d) d.PaymentDate).Select(Function(d) d.TotalRate))
         Assert.Equal(2, oMeeting.CompanyDetails.DividendsList.Count)
     End Sub
 
