@@ -60,11 +60,11 @@ Public Class frmImportMapping
     ''' The default mapping file of the format, in the tax program's organisation folder.
     ''' </summary>
     Private Function DefaultMappingFile() As String
-        Dim s As String = GetSetting("Tax " & ClientManager_BLL.clsClientM.TAXVersion.ToString, "Paths", "OrgFile", "").Trim
+        Dim sOrgFolder As String = GetSetting("Tax " & ClientManager_BLL.clsClientM.TAXVersion.ToString, "Paths", "OrgFile", "").Trim
         If m_ImportEnumType = clsImporter.ImportFileType.BRAROZO Then
-            Return System.IO.Path.Combine(s, "BRAROZODefaultImportMapping.txt")
+            Return System.IO.Path.Combine(sOrgFolder, "BRAROZODefaultImportMapping.txt")
         End If
-        Return System.IO.Path.Combine(s, "LanviriaDefaultImportMapping.txt")
+        Return System.IO.Path.Combine(sOrgFolder, "LanviriaDefaultImportMapping.txt")
     End Function
 
     Private Function ReadImportFile() As Boolean
