@@ -1,4 +1,3 @@
-// ReSharper disable once CheckNamespace
 namespace Brarozo.GenInstaller.CustomAction.Lanviria
 {
     /// <summary>
