@@ -688,7 +688,7 @@ namespace Brarozo.Lanviria.Framework
                             // For the first segment GetParentKey has no backslash to find and
                             // throws, so the top segment must already exist.
                             RegistryKey newParentRef = hive.OpenSubKey(saveSegment.GetParentKey(), LocalRegEx.OPEN_AS_WRITABLE);
-                            using (RegistryKey createdRef = newParentRef.CreateSubKey(segments[i])) { }
+                            using (newParentRef.CreateSubKey(segments[i])) { }
                             newParentRef.Close();
                         }
 
