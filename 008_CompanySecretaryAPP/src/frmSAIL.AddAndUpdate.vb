@@ -30,18 +30,18 @@ Partial Public Class frmSAIL
     ''' two is due.
     ''' </summary>
     Private Function GetFiledChanges() As Boolean
-        Dim y = GetFiledChangeEH()
-        If y = False Then
-            y = GetFiledChangeEW()
+        Dim FiledChange = GetFiledChangeEH()
+        If FiledChange = False Then
+            FiledChange = GetFiledChangeEW()
         End If
-        Return y
+        Return FiledChange
     End Function
 
     ''' <summary>
     ''' Returns the company fields plus at most one PSC register election, EH or EW.
     ''' </summary>
     Private Function GetDictionaryOfChanges() As Dictionary(Of String, Object)
-        Dim y As New Dictionary(Of String, Object)
+        Dim ChangeFields As New Dictionary(Of String, Object)
         Dim CH_EW As String
 
         '=================================================================
@@ -52,7 +52,7 @@ Partial Public Class frmSAIL
         Dim Change As New General_ChangesFactory()
 
         'Add <Company> fields
-        Change.AddCompanyFields(CHHeld, y)
+        Change.AddCompanyFields(CHHeld, ChangeFields)
 
         ' With central holding ticked, the EH04 election is added only while neither EH nor EW is
         ' ticked; once either is ticked nothing is added. With it unticked, EW04 is added only
@@ -63,18 +63,18 @@ Partial Public Class frmSAIL
                 CH_EW = "Elect to hold at Companies House (EH04)"
                 ' At most one branch adds, so "CHHeldType" appears once at most. It carries the
                 ' election code, and the description sits under the matching column name.
-                y.Add("CHHeldType", "EH")
-                y.Add(tbl_SAIL.RegisterOfPSCs_CH_EHColumn.ColumnName, CH_EW)
+                ChangeFields.Add("CHHeldType", "EH")
+                ChangeFields.Add(tbl_SAIL.RegisterOfPSCs_CH_EHColumn.ColumnName, CH_EW)
             End If
         Else
             If cb_RegOfPSCs_CH_EH.Checked = True AndAlso cb_RegOfPSCs_CH_EW.Checked = False Then
                 CH_EW = "Elect to withdraw from Companies House (EW04)"
-                y.Add("CHHeldType", "EW")
-                y.Add(tbl_SAIL.RegisterOfPSCs_CH_EWColumn.ColumnName, CH_EW)
+                ChangeFields.Add("CHHeldType", "EW")
+                ChangeFields.Add(tbl_SAIL.RegisterOfPSCs_CH_EWColumn.ColumnName, CH_EW)
             End If
         End If
 
-        Return y
+        Return ChangeFields
     End Function
 
     Private Function Get_AD02Changes(ByVal ColumnChangesIn As List(Of ColumnChanges), ByVal ColumNameIn As String) As Boolean
@@ -129,41 +129,41 @@ Partial Public Class frmSAIL
     End Function
     Public Function WhatsChanged(ByRef ChangedEntities As Dictionary(Of String, Boolean), ByVal ColumnChangesIn As List(Of ColumnChanges)) As Boolean
 
-        Dim y1 As Boolean = False
-        Dim y As Boolean = False
-        Dim y2 As Boolean = False
-        Dim y3 As Boolean = False
-        Dim y4 As Boolean = False
+        Dim AD03Changed As Boolean = False
+        Dim AD02Changed As Boolean = False
+        Dim AD04Changed As Boolean = False
+        Dim EHChanged As Boolean = False
+        Dim AnyChanged As Boolean = False
 
         'AD02
-        y = AD02Changes(ColumnChangesIn)
+        AD02Changed = AD02Changes(ColumnChangesIn)
 
         'AD03
-        y1 = AD03AndAD04Changes(ColumnChangesIn, True)
+        AD03Changed = AD03AndAD04Changes(ColumnChangesIn, True)
 
         'AD04
-        y2 = AD03AndAD04Changes(ColumnChangesIn, False)
+        AD04Changed = AD03AndAD04Changes(ColumnChangesIn, False)
 
-        y3 = GetFiledChangeEH()
-        Dim y4x = GetFiledChangeEW()
+        EHChanged = GetFiledChangeEH()
+        Dim EWChanged = GetFiledChangeEW()
         ' Dictionary.Add throws on a key that is already present, so the caller must pass a
         ' dictionary holding none of AD02, AD03, AD04, EH or EW. Every call adds all five keys.
-        ChangedEntities.Add("AD02", y)
-        ChangedEntities.Add("AD03", y1)
-        ChangedEntities.Add("AD04", y2)
-        ChangedEntities.Add("EH", y3)
-        ChangedEntities.Add("EW", y4x)
+        ChangedEntities.Add("AD02", AD02Changed)
+        ChangedEntities.Add("AD03", AD03Changed)
+        ChangedEntities.Add("AD04", AD04Changed)
+        ChangedEntities.Add("EH", EHChanged)
+        ChangedEntities.Add("EW", EWChanged)
 
         ' All five checks have already run, so the dictionary is filled whether or not anything
         ' changed. True when any one of them is due.
-        If y Or y1 Or y2 Or y3 Or y4x Then
-            y4 = True
+        If AD02Changed Or AD03Changed Or AD04Changed Or EHChanged Or EWChanged Then
+            AnyChanged = True
         Else
-            y4 = False
+            AnyChanged = False
         End If
 
 
-        Return y4
+        Return AnyChanged
     End Function
     Private Function Add_SAIL() As Boolean
 
@@ -176,12 +176,12 @@ Partial Public Class frmSAIL
             ' The row is put in tbl_SAIL before saving. Nothing here removes it if the save
             ' affects no row or throws.
             tbl_SAIL.Rows.Add(RowIn)
-            Dim y As Integer = DataManager.Add(RowIn)
+            Dim RowsAdded As Integer = DataManager.Add(RowIn)
 
             ' Success means exactly one row affected. Pending form actions are then cleared,
             ' Refresh_OriginalTable runs, and cb_FileAD02 is ticked so an AD02 filing is
             ' preselected for the new address.
-            If y = 1 Then
+            If RowsAdded = 1 Then
                 UpdateStatus("Added New SAIL Address   at: " & Now.ToString)
 
                 MyFormActions.Clear()
@@ -203,8 +203,8 @@ Partial Public Class frmSAIL
             Dim DataManager As New SAILBLL()
             ' Form values are written into row 0 of tbl_SAIL first. As in Add_SAIL, anything but
             ' exactly one affected row just clears the status.
-            Dim y As Integer = DataManager.Update(LoadUserInput_Table(tbl_SAIL))
-            If y = 1 Then
+            Dim RowsUpdated As Integer = DataManager.Update(LoadUserInput_Table(tbl_SAIL))
+            If RowsUpdated = 1 Then
                 UpdateStatus("Updated SAIL Address   at: " & Now.ToString)
 
             Else
