@@ -201,7 +201,7 @@ Partial Public Class frmReports
 
     Private Function GetReportDocument(sReport As String) As CrystalDecisions.CrystalReports.Engine.ReportDocument
 
-        Dim y As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim oReport As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim sPath As String = ""
 
         ' The file name is appended directly, so the returned folder path must end with a
@@ -210,8 +210,8 @@ Partial Public Class frmReports
 
         ' A load failure goes back to the caller, and no document is returned.
         Try
-            y.Load(sPath)
-            Return y
+            oReport.Load(sPath)
+            Return oReport
 
         Catch ex As Exception
             Throw ex
