@@ -588,14 +588,14 @@ Partial Public Class MDIMain
         Showterms(False, True)
     End Sub
 
-    Private bu As Boolean
+    Private m_TestingCredentials As Boolean
 
     Private Sub btn_TestBRAROZOCredentials_Click(sender As Object, e As System.EventArgs) Handles btn_TestBRAROZOCredentials.Click
         Dim bEnableButton As Boolean = False
-        ' bu stops a second click from re-entering while the message box or DoEvents pumps
-        ' messages.
-        If bu = True Then Exit Sub
-        bu = True
+        ' m_TestingCredentials stops a second click from re-entering while the message box or
+        ' DoEvents pumps messages.
+        If m_TestingCredentials = True Then Exit Sub
+        m_TestingCredentials = True
 
         If Not String.IsNullOrEmpty(tb_OSUsername.Text) AndAlso Not String.IsNullOrEmpty(tb_OSPassword.Text) Then
             ' Only attempts with both fields filled count. A success resets the count to 0.
@@ -628,7 +628,7 @@ Partial Public Class MDIMain
                 lbl_TestMaxMessage.Visible = True
             End If
         End If
-        bu = False
+        m_TestingCredentials = False
     End Sub
 
     Private Sub tb_OSUsername_Enter(sender As Object, e As System.EventArgs) Handles tb_OSUsername.Enter
