@@ -300,7 +300,7 @@ Partial Public Class frmTimesheetGridView
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         vm = ValidateTimesheet(ts)
 
-        If vm > 0 And Not bNoMessage Then
+        If vm > ValidationMessage.NoError And Not bNoMessage Then
 
             Select Case vm
 
@@ -326,7 +326,7 @@ Partial Public Class frmTimesheetGridView
 
         End If
 
-        If vm > 0 Then
+        If vm > ValidationMessage.NoError Then
             bOK = False
         End If
 
