@@ -505,7 +505,7 @@ Partial Class frm_CombRegister
     ''' </summary>
     Private Sub GrdOfficers_FetchCellToolTipText(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.FetchCellToolTipTextEventArgs) Handles GrdOfficers.FetchCellToolTipText
         If e.Cell IsNot Nothing AndAlso e.Cell.Row IsNot Nothing Then
-            If e.Cell.Row.RowType = 0 Then
+            If e.Cell.Row.RowType = Janus.Windows.GridEX.RowType.Record Then
                 If e.Cell.Row.Cells("OutStatus").ImageIndex = 17 Then
                     e.ToolTipText = "This officer is not on this company record at Companies House."
                 Else
