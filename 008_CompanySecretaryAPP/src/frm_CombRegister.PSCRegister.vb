@@ -311,7 +311,7 @@ Partial Public Class frm_CombRegister
     Private Sub cbo_CompanyStatement_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_CompanyStatement.SelectedIndexChanged
         Dim sStatement As String
         Dim sNewStatement As String
-        Dim fffClass As DownloadDifference
+        Dim statementDiff As DownloadDifference
 
         If bLoading OrElse bUpdate Then Exit Sub
 
@@ -337,30 +337,30 @@ Partial Public Class frm_CombRegister
             End If
 
             m_lstCompanyDownloadDiffs = m_blstCompanyDownloadDiffs.ToList()
-            fffClass = m_lstCompanyDownloadDiffs.Find(Function(x) x.FieldName = ClientManager_BLL.Utility.CompanyFields.Statement.ToString)
-            If Not fffClass Is Nothing Then
+            statementDiff = m_lstCompanyDownloadDiffs.Find(Function(x) x.FieldName = ClientManager_BLL.Utility.CompanyFields.Statement.ToString)
+            If Not statementDiff Is Nothing Then
                 'Set current control value on the instance
-                fffClass.SetCurrentValueToPersist(sStatement)
+                statementDiff.SetCurrentValueToPersist(sStatement)
             Else
-                fffClass = New ClientManager_BLL.DownloadDifference("Company", Utility.CompanyFields.Statement, sStatement, sNewStatement)
-                fffClass.Dirty = True
+                statementDiff = New ClientManager_BLL.DownloadDifference("Company", Utility.CompanyFields.Statement, sStatement, sNewStatement)
+                statementDiff.Dirty = True
             End If
 
-            If Not fffClass Is Nothing Then
+            If Not statementDiff Is Nothing Then
                 'Set CH View
                 Call General.DownloadView.Set_CHView(sender, ToolTip1)
 
                 ' A listed entry is removed once the values match again. An unlisted one is added
                 ' only while they differ.
-                If m_blstCompanyDownloadDiffs.Contains(fffClass) Then
+                If m_blstCompanyDownloadDiffs.Contains(statementDiff) Then
                     If sStatement = sNewStatement Then
-                        fffClass.Dirty = True
-                        m_blstCompanyDownloadDiffs.Remove(fffClass)
+                        statementDiff.Dirty = True
+                        m_blstCompanyDownloadDiffs.Remove(statementDiff)
                     End If
                 Else
                     If sStatement <> sNewStatement Then
-                        fffClass.Dirty = False
-                        m_blstCompanyDownloadDiffs.Add(fffClass)
+                        statementDiff.Dirty = False
+                        m_blstCompanyDownloadDiffs.Add(statementDiff)
                     End If
                 End If
 
