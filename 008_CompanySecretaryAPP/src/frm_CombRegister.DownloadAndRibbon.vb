@@ -20,7 +20,7 @@ Partial Public Class frm_CombRegister
 
             ' Check if service marked as completed
             Dim cm As Janus.Windows.GridEX.GridEXRow
-            Dim gmg As Janus.Windows.GridEX.GridEXRow
+            Dim parentRow As Janus.Windows.GridEX.GridEXRow
             Dim CompleteRef As Long = 0
             Dim bComplete = False
             ' sender is used late-bound, which relies on Option Strict Off.
@@ -28,7 +28,7 @@ Partial Public Class frm_CombRegister
             ' Only child rows (jobs under a service) are handled. Edits on top-level rows fall
             ' through with no effect.
             If sender.currentrow.Parent IsNot Nothing Then
-                gmg = sender.currentrow.parent
+                parentRow = sender.currentrow.parent
                 Select Case e.Column.Key.ToLower
                     Case "scomplete"
 
@@ -104,7 +104,7 @@ Partial Public Class frm_CombRegister
                                 co.Save()
 
                                 ' find out if this was the period end service 
-                                If Not co_porttype.Lanviria AndAlso gmg.Cells("RefNo").Value = cm.Cells("RefNo").Value Then
+                                If Not co_porttype.Lanviria AndAlso parentRow.Cells("RefNo").Value = cm.Cells("RefNo").Value Then
                                     If MsgBox("Do you want to period end job " & co_porttype.ServiceName & "?", MsgBoxStyle.Question Or vbYesNo, "Period End") = vbYes Then
 
                                         ' This lets the message box close and the screen repaint
@@ -112,7 +112,7 @@ Partial Public Class frm_CombRegister
                                         System.Windows.Forms.Application.DoEvents()
                                         If co_porttype IsNot Nothing Then
                                             ' On success the form and the jobs grid are rebuilt,
-                                            ' so the rows held in cm and gmg are stale after this.
+                                            ' so the rows held in cm and parentRow are stale after this.
                                             If modServices.AddService(Me, Nothing, co_porttype, True) = True Then
                                                 InitLoad(True)
                                                 ShowServicesAndJobsGrid(False)
