@@ -1,6 +1,6 @@
 ' Stand-in for the Janus Windows Forms common types (Janus.Windows.Common): visual style manager, colour schemes,
 ' super tips and layout references, written from the callers in this repository. Look-only settings keep their value.
-' Part 2 (stubs/Janus.UI) may add members in CommonForUI.vb: the classes here are Partial.
+' The Janus.UI stand-in (stubs/Janus.UI) uses these same types.
 
 Namespace Janus.Windows.Common
 
@@ -32,7 +32,7 @@ Namespace Janus.Windows.Common
     End Interface
 
     ''' <summary>A named set of colours, kept by a VisualStyleManager.</summary>
-    Partial Public Class JanusColorScheme
+    Public Class JanusColorScheme
         Public Property Name As String = ""
         Public Property ActiveCaptionColor As Color = Color.Empty
         Public Property ActiveCaptionTextColor As Color = Color.Empty
@@ -69,7 +69,7 @@ Namespace Janus.Windows.Common
     End Class
 
     ''' <summary>Keeps the colour schemes that controls name; controls point at it through VisualStyleManager.</summary>
-    Partial Public Class VisualStyleManager
+    Public Class VisualStyleManager
         Inherits Component
 
         Public Sub New()
@@ -84,7 +84,7 @@ Namespace Janus.Windows.Common
     End Class
 
     ''' <summary>The text and look of one super tip.</summary>
-    Partial Public Class SuperTipSettings
+    Public Class SuperTipSettings
         Public Property Text As String = ""
         Public Property HeaderText As String = ""
         Public Property FooterText As String = ""
@@ -94,7 +94,7 @@ Namespace Janus.Windows.Common
     End Class
 
     ''' <summary>Shows super tips over controls, through a Windows Forms ToolTip.</summary>
-    Partial Public Class JanusSuperTip
+    Public Class JanusSuperTip
         Inherits Component
 
         Private ReadOnly mTip As New ToolTip

@@ -1,6 +1,6 @@
 ' Stand-in for the shared look enums of the Janus Windows Forms suite (Janus.Windows.UI) that the edit controls of this
-' project take (designers set e.g. UIComboBox.BorderStyle = Janus.Windows.UI.BorderStyle.FixedSingle). Part 2
-' (stubs/Janus.UI) uses these same enums for its controls.
+' project take (designers set e.g. UIComboBox.BorderStyle = Janus.Windows.UI.BorderStyle.FixedSingle). The
+' Janus.UI stand-in (stubs/Janus.UI) uses these same enums for its controls.
 
 Namespace Janus.Windows.UI
 
