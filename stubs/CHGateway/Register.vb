@@ -77,7 +77,7 @@ Public Class Register
         Return value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
     End Function
 
-    ''' <summary>Sets a CompanyData child (made where it is missing, before the named one that follows it).</summary>
+    ''' <summary>Sets a CompanyData child (added at its end where it is missing).</summary>
     Private Shared Sub SetChild(ByVal data As XElement, ByVal name As String, ByVal content As Object)
         Dim e As XElement = data.Element(Xmlgw + name)
         If e Is Nothing Then
