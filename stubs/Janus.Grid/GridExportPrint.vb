@@ -23,7 +23,7 @@ Namespace Janus.Windows.GridEX.Export
         Public Property IncludeExcelProcessingInstruction As Boolean = True
         Public Property IncludeHeaders As Boolean = True
         Public Property IncludeFormatStyle As Boolean = True
-        ''' <summary>Whether child rows are written too (the grid shows one level, so there are none).</summary>
+        ''' <summary>Kept, not acted on: the rows written are the ones the grid shows, child rows of expanded records among them.</summary>
         Public Property IncludeChildTables As Boolean
 
         ''' <summary>Writes the grid's shown columns and rows (or its selected rows) to the stream as an Excel XML workbook.</summary>
