@@ -1168,7 +1168,6 @@ Namespace Global.System.Data.OleDb
         Private Shared Function AlterTable(ByVal nodes As List(Of JetNode)) As Boolean
             Dim w As List(Of JetNode) = Words(nodes, 6)
             If w.Count < 5 Then Return True
-            Dim iVerb As Integer = 3
             If w(3).IsWord("ALTER") Then Return False
             If Not w(3).IsWord("ADD") Then Return True
             If w(4).IsWord("CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN") Then Return False
