@@ -1011,13 +1011,9 @@ Namespace Janus.Windows.GridEX
                     If View.Columns(i).Visible Then col = i : Exit For
                 Next
             End If
-            If col < 0 Then
-                mHeadlessCurrent = index
-                Return
-            End If
+            If col < 0 Then Return
             View.CurrentCell = View.Rows(index).Cells(col)
         End Sub
-        Private mHeadlessCurrent As Integer = -1
 
         Public Function GetRow() As GridEXRow
             Return CurrentRow
