@@ -640,8 +640,7 @@ Namespace Janus.Windows.GridEX
             End If
             Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row.DataRow).Find(member, True)
             If p Is Nothing Then Return New ArrayList
-            Dim l As IList = TryCast(p.GetValue(row.DataRow), IList)
-            Return If(l, New ArrayList)
+            Return If(TryCast(p.GetValue(row.DataRow), IList), New ArrayList)
         End Function
 
         Friend Function ChildRowFor(parent As GridEXRow, item As Object) As GridEXRow
