@@ -423,8 +423,7 @@ Public Class CheckSubmissions
 
 
         Catch ex As Exception
-            Dim sTmp As String = ex.Message
-            sResponse = sTmp
+            sResponse = ex.Message
         Finally
             If ConOlEHistory IsNot Nothing Then ConOlEHistory.Close()
         End Try
