@@ -122,8 +122,7 @@ Public Class PayrollTemplatesContext
 
     Public Overrides Function Save() As Boolean
         Save = False
-        Dim Result As Boolean = WriteOutputPath()
-        Save = Result
+        Save = WriteOutputPath()
     End Function
 
     Protected Overrides Function GetMasterTemplatePath() As String
