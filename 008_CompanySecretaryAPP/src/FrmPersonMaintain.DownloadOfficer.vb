@@ -306,7 +306,7 @@ Partial Public Class FrmPersonMaintain
                 m_lstOfficerDDiffs.Add(New DownloadDifference("Officer", Utility.OfficerFields.Date_Left, cdateLeft.Text, CStr(If(_pOfficer.OfficerResigned = Nothing, String.Empty, _pOfficer.OfficerResigned.ToShortDateString))))
             End If
 
-            cOrgRow.DateLeft = CStr(If(_pOfficer.OfficerResigned = Nothing, String.Empty, _pOfficer.OfficerResigned.ToShortDateString))
+            cOrgRow.DateLeft = If(_pOfficer.OfficerResigned = Nothing, String.Empty, _pOfficer.OfficerResigned.ToShortDateString)
             bedit = True
 
 

@@ -393,7 +393,7 @@ Partial Public Class FrmPersonMaintain
 
 
             If DoSwap Then
-                Dim dd = CType(m_lstOfficerDDiffs.Find(Function(x) (x.FieldName = OfficerFields.ServiceAddress.ToString())), DownloadDifference)
+                Dim dd = m_lstOfficerDDiffs.Find(Function(x) (x.FieldName = OfficerFields.ServiceAddress.ToString()))
                 If dd Is Nothing Then
                     Dim ddAddr As New Address(tb_ServiceAdd1.Text, tb_ServiceAdd2.Text, _
                                             tb_ServiceTown.Text, tb_ServiceCounty.Text, _
@@ -444,7 +444,7 @@ Partial Public Class FrmPersonMaintain
                 m_lstOfficerDDiffs = New List(Of DownloadDifference)
             End If
 
-            Dim dwn = CType(m_lstOfficerDDiffs.Find(Function(x) (x.FieldName = OfficerFields.ServiceAddress.ToString())), DownloadDifference)
+            Dim dwn = m_lstOfficerDDiffs.Find(Function(x) (x.FieldName = OfficerFields.ServiceAddress.ToString()))
             ' A new entry pairs the current form values with the downloaded ones. It is only kept
             ' when bAdd is True.
             If dwn Is Nothing Then
@@ -531,9 +531,9 @@ Partial Public Class FrmPersonMaintain
                         DownloadView.Set_CHView(cbCHBox, ToolTip1, bCheckFOnly)
 
                         If cbCHBox.Name.ToLower = "cb_condition3" Then
-                            dd = CType(dwns.Find(Function(x) (x.FieldName = PSCFields.Condition3.ToString)), DownloadDifference)
+                            dd = dwns.Find(Function(x) (x.FieldName = PSCFields.Condition3.ToString))
                         Else
-                            dd = CType(dwns.Find(Function(x) (x.FieldName = PSCFields.Condition4.ToString)), DownloadDifference)
+                            dd = dwns.Find(Function(x) (x.FieldName = PSCFields.Condition4.ToString))
                         End If
                         If dd Is Nothing Then
                             If cbCHBox.Name.ToLower = "cb_condition3" Then
