@@ -21,10 +21,10 @@ Partial Public Class FrmPersonMaintain
                 bOK = True
                 Return bOK
             End If
-            ' Mode 0 and the person-type modes look for a separate control record for the same
+            ' Officer mode and the person-type modes look for a separate control record for the same
             ' person. PSCKey, PSCAdditional and bPSCFiled change only when one is found, and
             ' otherwise keep earlier values.
-            If _MyMode = 0 Or _MyMode = Modes.LLPMEMBER Or _MyMode = Modes.SHAREHOLDER Or _MyMode = Modes.PERSON Then
+            If _MyMode = Modes.OFFICER Or _MyMode = Modes.LLPMEMBER Or _MyMode = Modes.SHAREHOLDER Or _MyMode = Modes.PERSON Then
                 PSCRow = oCVofficersBLL.GetPSCBy_CompanyAndClientstoreRefNos(CInt(General_SelectedClient.RefNo), PersonKey)
                 If PSCRow IsNot Nothing Then
                     PSCKey = PSCRow.CVOfficerID

@@ -627,10 +627,10 @@ Partial Public Class FrmPersonMaintain
     End Function
     Private Function GetConditionType()
 
-        ' LLPs use condition type 2, all other companies type 1.
-        Dim nCompanyType As ConditionType = CType(1, ConditionType)
+        ' LLPs use the LLP condition type, all other companies the Company one.
+        Dim nCompanyType As ConditionType = ConditionType.Company
         If _Is_LLP Then
-            nCompanyType = CType(2, ConditionType)
+            nCompanyType = ConditionType.LLP
         End If
         Return nCompanyType
     End Function
