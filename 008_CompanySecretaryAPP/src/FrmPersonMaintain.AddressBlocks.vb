@@ -186,14 +186,14 @@ Partial Public Class FrmPersonMaintain
                         ' BindingList(Of T) has no Find, so a List copy is searched instead. The
                         ' copy is taken before anything below adds to or removes from the bound
                         ' list.
-                        Dim m_lstOfficerDDiffs As List(Of DownloadDifference) = If(m_bindlstOfficerDDiffs IsNot Nothing, m_bindlstOfficerDDiffs.ToList(), New List(Of DownloadDifference)())
+                        Dim lstOfficerDDiffs As List(Of DownloadDifference) = If(m_bindlstOfficerDDiffs IsNot Nothing, m_bindlstOfficerDDiffs.ToList(), New List(Of DownloadDifference)())
 
                         ' The swap runs before AddressCH is built, so a newly created difference
                         ' holds the text boxes as they read after the swap, not before it.
                         SetResAddressBlockView()
 
 
-                        Dim sngleDDiff As DownloadDifference = m_lstOfficerDDiffs.Find(Function(x) x.FieldName = OfficerFields.ResidentialAddress.ToString)
+                        Dim sngleDDiff As DownloadDifference = lstOfficerDDiffs.Find(Function(x) x.FieldName = OfficerFields.ResidentialAddress.ToString)
                         If sngleDDiff Is Nothing Then
                             Dim AddressCH As New ClientManager_BLL.Address(tb_Premise.Text, tb_Street.Text, tb_Town.Text, tb_County.Text, tb_Postcode.Text, CStr(MCountryCombo.Value))
                             Dim AddressDLD As ClientManager_BLL.Address
@@ -254,11 +254,11 @@ Partial Public Class FrmPersonMaintain
                 If _IsHuman = True OrElse PersonKey = 0 OrElse (_IsHuman = False And Me.cb_VisibleToClientManager.Checked = False) Then
                     If m_bindlstOfficerDDiffs IsNot Nothing Then
 
-                        Dim m_lstOfficerDDiffs As List(Of DownloadDifference) = If(m_bindlstOfficerDDiffs IsNot Nothing, m_bindlstOfficerDDiffs.ToList(), New List(Of DownloadDifference)())
+                        Dim lstOfficerDDiffs As List(Of DownloadDifference) = If(m_bindlstOfficerDDiffs IsNot Nothing, m_bindlstOfficerDDiffs.ToList(), New List(Of DownloadDifference)())
 
                         SetRegAddressBlockView()
 
-                        Dim sngleDDiff As DownloadDifference = m_lstOfficerDDiffs.Find(Function(x) x.FieldName = OfficerFields.RegisteredAddress.ToString)
+                        Dim sngleDDiff As DownloadDifference = lstOfficerDDiffs.Find(Function(x) x.FieldName = OfficerFields.RegisteredAddress.ToString)
                         If sngleDDiff Is Nothing Then
                             Dim AddressCH As New ClientManager_BLL.Address(tb_Premise3.Text, tb_Street3.Text, tb_Town3.Text, tb_County3.Text, tb_Postcode3.Text, CStr(MCountryCombo3.Value))
 
