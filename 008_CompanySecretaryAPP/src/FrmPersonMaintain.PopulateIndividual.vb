@@ -850,23 +850,23 @@ Partial Public Class FrmPersonMaintain
 
                         ' Fields are loaded as for a new record when there is no officer key yet
                         ' or the caller passes IsNew. The flag goes to the PSC or officer loader.
-                        Dim doit As Boolean = False
+                        Dim bLoadAsNew As Boolean = False
 
                         If OfficerKey = 0 Then
-                            doit = True
+                            bLoadAsNew = True
                         End If
 
                         If IsNew Then
-                            doit = True
+                            bLoadAsNew = True
                         End If
 
                         If MyMode = Modes.PSC Then
 
-                            PopulateDataDownloadPSC(CHelseOfficer, doit)
+                            PopulateDataDownloadPSC(CHelseOfficer, bLoadAsNew)
 
                         Else
                             ' load the general officer type
-                            PopulateDataDownloadOfficer(CHelseOfficer, doit)
+                            PopulateDataDownloadOfficer(CHelseOfficer, bLoadAsNew)
 
                         End If
 
