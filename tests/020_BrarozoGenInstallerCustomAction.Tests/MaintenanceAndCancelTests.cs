@@ -13,6 +13,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
     public class MaintenanceAndCancelTests
     {
         private const string BrarozoKey = @"Software\BRAROZO Lanviria";
+        private const string ActiveKey = @"Software\BRAROZO Lanviria\Lanviria Accountant Suite\Properties\Z_Active";
         private const string InstallerFlagsKey = @"Software\BRAROZO Lanviria\Lanviria Accountant Suite\Properties\Z_Active\Installer Flags";
 
         /// <summary>
@@ -67,6 +68,36 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
                 var lines = File.ReadAllLines(session["USER_LOG_FILE"]);
                 var runIdLine = Array.IndexOf(lines, "->- Run ID: " + session["INSTALL_ATTEMPT_GUID"]);
                 Assert.True(runIdLine > 0, string.Join(Environment.NewLine, lines));
+            }
+            finally
+            {
+                Registry.LocalMachine.DeleteSubKeyTree(BrarozoKey, false);
+                Directory.Delete(root, true);
+            }
+        }
+
+        /// <summary>
+        /// A silent install names its config file in single quotes: the file is read and the install is silent.
+        /// </summary>
+        [Fact]
+        public void SetFlavourAndSecure_ReadsAConfigFileNamedInSingleQuotes()
+        {
+            var root = NewRoot();
+            try
+            {
+                var configFile = Path.Combine(root, "Lanviria Config.xml");
+                File.WriteAllText(configFile,
+                    "<root xmlns=\"http://brarozo.co.uk/pihc_installer_data/lanviria/v1.0\">" +
+                    "<installer install_dir=\"" + Path.Combine(root, "Lanviria") + "\" />" +
+                    "<customer company_name=\"Acme Accountants\" company_reference=\"ACME-0042\" /></root>");
+                var session = NewSession(root);
+                session["INSTALLPROCESS"] = "New";
+                session["CONFIG_XML_FILE"] = "'" + configFile + "'";
+
+                Assert.Equal(ActionResult.Success, CA.InitialiseTraceSettings(session));
+                Assert.Equal(ActionResult.Success, CA.SetFlavourAndSecure(session));
+
+                Assert.Equal("Yes", Registry.GetValue(Registry.LocalMachine.Name + @"\" + ActiveKey, "Is Silent Install", null));
             }
             finally
             {

@@ -98,19 +98,19 @@ namespace Brarozo.GenInstaller.CustomAction.Model
 
             if (!string.IsNullOrEmpty(filePath))
             {
-                // Resolved against the current directory before the quote check, so the quote test
-                // sees the full path.
-                filePath = Path.GetFullPath(filePath);
-                this.UnivHelper.TraceMessage("Full path = [{0}]", filePath);
-
                 // Strips one pair of surrounding single quotes, so '...\cfg.xml' becomes
-                // ...\cfg.xml; a path that is only a single quote also matches and becomes empty.
+                // ...\cfg.xml.
                 int lastChar = filePath.Length;
                 if (filePath.IndexOf('\'') == 0 && filePath.LastIndexOf('\'') == (lastChar - 1))
                 {
                     filePath = filePath.Substring(1, lastChar - 2);
                     this.UnivHelper.TraceMessage("Trimmed leading & trailing single quotes [{0}]", filePath);
                 }
+
+                // Resolved against the current directory after the quotes are stripped, so the
+                // quote test sees the path as given.
+                filePath = Path.GetFullPath(filePath);
+                this.UnivHelper.TraceMessage("Full path = [{0}]", filePath);
                 if (System.IO.File.Exists(filePath))
                 {
                     List<Stream> schemaFiles = this.InternalGetConfigSchemas();
