@@ -892,6 +892,7 @@ Public Class TimesheetCoordinator
             AddToTimesheetLog(sCode, calStart, calEnd)
             Dac.CommitTrans()
         Catch ex As Exception
+            Dac.RollbackTrans()
             Throw ex
         End Try
 

@@ -30,6 +30,14 @@ Public Class DataFolder
         Utility.SetPassword("<DB_PASSWORD_A>", "<DB_PASSWORD_B>")
     End Sub
 
+    ''' <summary>The database as another user has it while writing to it: the write lock is held until the connection is disposed.</summary>
+    Public Function OtherUserWriting() As SqliteConnection
+        Dim conn As New SqliteConnection("Data Source=" & Path.Combine(Folder, "ClientDB09A.mdb"))
+        conn.Open()
+        conn.BeginTransaction()
+        Return conn
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else SaveSetting("CM+", "Controls", "DataPath", m_OldPath)
         If m_OldHistoryPath Is Nothing Then DeleteSetting("CH FILER", "Paths", "DBPath") Else SaveSetting("CH FILER", "Paths", "DBPath", m_OldHistoryPath)

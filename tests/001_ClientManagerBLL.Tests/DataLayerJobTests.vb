@@ -9,7 +9,10 @@ Imports DAC_DAL
 <Collection("Data folder")>
 Public Class DataLayerJobTests
 
+    Private ReadOnly m_Data As DataFolder
+
     Public Sub New(ByVal data As DataFolder)
+        m_Data = data
         ClsUser.SetDetails("ADMINISTRATOR")
     End Sub
 
@@ -113,6 +116,24 @@ Public Class DataLayerJobTests
         Call New TimesheetCoordinator().ModifyTimesheetsStatus("PASS18", #3/3/2025#, #3/9/2025#, True)
         Assert.Equal("True", Dac.ExecScalarString("SELECT confirm FROM timesheetbuildup WHERE staff = 'PASS18'"))
         Assert.Equal(1, Dac.ExecScalar("SELECT Count(*) FROM timesheetbuilduplog WHERE staff = 'PASS18'"))
+    End Sub
+
+    ' Pass All refused while another user is writing leaves nothing of its own open: a client is deleted afterwards.
+    <Fact>
+    Public Sub PassAllRefusedByAnotherUsersLockLeavesLaterJobsWorking()
+        Dac.ExecNonQuery("INSERT INTO timesheetbuildup (staff, datesheet, new_datesheet, billed, confirm) VALUES ('LOCK18', #2025-03-04#, #2025-03-04#, 0, 0)")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5818, 'DEL58', 'Gone Ltd')")
+        Try
+            Using m_Data.OtherUserWriting()
+                Assert.ThrowsAny(Of Exception)(Sub() Call New TimesheetCoordinator().ModifyTimesheetsStatus("LOCK18", #3/3/2025#, #3/9/2025#, True))
+            End Using
+            Assert.Equal("False", Dac.ExecScalarString("SELECT confirm FROM timesheetbuildup WHERE staff = 'LOCK18'"))
+
+            Assert.True(New clsArchive With {.lClientRefno = 5818}.DeleteClient())
+            Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM CLIENTSTORE WHERE Refno = 5818"))
+        Finally
+            Dac.RollbackTrans()
+        End Try
     End Sub
 
     ' A dividend is saved with its total rate.
