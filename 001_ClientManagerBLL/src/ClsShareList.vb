@@ -248,7 +248,7 @@ Public Class ClsShareList
                     _lstDifferences.Add(New DownloadDifference("Nominal Value", Utility.ShareFields.NominalValue, NominalValue.ToString, SC.NominalValue.ToString))
                 End If
                 If sCurrency <> SC.sCurrency Then
-                    _lstDifferences.Add(New DownloadDifference("Currency", Utility.ShareFields.VotingRights, sCurrency, SC.sCurrency))
+                    _lstDifferences.Add(New DownloadDifference("Currency", Utility.ShareFields.Currency, sCurrency, SC.sCurrency))
                 End If
                 'VotingRights
                 If Not MatchingVotingRights_WithoutCRs(If(Voting, ""), If(SC.Voting, "")) Then

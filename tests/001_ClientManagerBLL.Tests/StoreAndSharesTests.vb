@@ -69,4 +69,18 @@ Public Class StoreAndSharesTests
         Assert.Equal(0.75, cert.GetTotalPayable())
     End Sub
 
+    ' A stored share class and the downloaded one that differ only in currency differ in the currency, and in
+    ' nothing else.
+    <Fact>
+    Public Sub ShareClassesInTwoCurrenciesDifferInTheCurrency()
+        Dim stored As New ClsShareList.ShareClass With {.sClass = "Ordinary", .sCurrency = "GBP", .NominalValue = 1, .Voting = "One vote per share"}
+        Dim downloaded As New ClsShareList.ShareClass With {.sClass = "Ordinary", .sCurrency = "USD", .NominalValue = 1, .Voting = "One vote per share"}
+
+        Assert.False(stored.Equals(downloaded))
+        Dim difference As DownloadDifference = Assert.Single(stored.DownloadDifferences)
+        Assert.Equal(Utility.ShareFields.Currency.ToString(), difference.FieldName)
+        Assert.Equal("Currency", difference.Description)
+        Assert.Equal({"GBP", "USD"}, {difference.CurrentValue, difference.DownloadValue})
+    End Sub
+
 End Class
