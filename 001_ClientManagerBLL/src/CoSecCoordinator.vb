@@ -211,7 +211,8 @@ Public Class CoSecCoordinator
     ''' <remarks></remarks>
     Private Function GetPSCOfficerKeys(ByVal rw As DataRow, ByVal colName As String) As PSCOfficerKey
         ' Splits on single spaces: word one is the title, word two the forename, the last word the
-        ' surname, e.g. "Mr X Y". A two-word value sets no surname. A DBNull column value throws
+        ' surname, e.g. "Mr X Y"; middle words are skipped, so "Mr John Paul Smith" gives Mr, John
+        ' and Smith. A two-word value sets no surname. A DBNull column value throws
         ' on the cast.
         Dim st() As String
         Dim sTitle As String
@@ -232,9 +233,7 @@ Public Class CoSecCoordinator
             ElseIf iLoop = st.Count - 1 Then
                 pKey.SurnameKey = st(iLoop)
             Else
-                pKey.TitleKey = ""
-                pKey.ForeNameKey = ""
-                pKey.SurnameKey = ""
+                ' Middle words are skipped, so the title and forename already set are kept.
             End If
         Next
 
