@@ -39,6 +39,27 @@ Public Class ImportAndTimesheetTests
         Assert.Equal(1, again.UpdateCount)
     End Sub
 
+    ' A person imported again, its NI number or UTR written with spaces as the first time, is found by them and
+    ' not added a second time.
+    <Theory>
+    <InlineData("NIS1,person,,Ann,Lee,AB 12 34 56 C,1234567890")>
+    <InlineData("UTRS1,person,,Ann,Lee,AB123456C,12345 67890")>
+    Public Sub ReimportedPersonWithSpacedReferencesIsFoundAgain(ByVal sLine As String)
+        Dim fields As String() = Nothing
+        For iRun As Integer = 1 To 2
+            Dim importer As New clsImporter
+            importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 49, 50, 47, 36})
+            Assert.True(importer.ValidateMapping(sLine, fields, 1))
+            importer.ValidateFields(fields, 1)
+            importer.ImportClientMapped(fields, "")
+        Next
+
+        Dim clients As DataTable = Dac.ExecDataTable("SELECT NINO, UTR FROM CLIENTSTORE WHERE CLIENTID = '" & sLine.Split(","c)(0) & "'")
+        Assert.Equal(1, clients.Rows.Count)
+        Assert.Equal("AB123456C", CStr(clients.Rows(0)("NINO")))
+        Assert.Equal("1234567890", CStr(clients.Rows(0)("UTR")))
+    End Sub
+
     ' The summary of a past year puts an entry in that year's week, labelled with the week's first
     ' and last day, for its staff member and among all staff; the timesheet screen's own weeks stay
     ' those of this year.

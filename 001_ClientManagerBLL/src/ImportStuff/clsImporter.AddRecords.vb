@@ -31,7 +31,8 @@ Partial Public Class clsImporter
 
         If isMapValue(47, MapArray, 1) Then   'Nino value check
             If Not custArray(MapValue(47, MapArray, 1)) Is Nothing Then
-                Dim sNinOspace As String = custArray(MapValue(47, MapArray, 1))
+                ' Spaces are removed first, as AddClientstoreRecord stores the NI number without them.
+                Dim sNinOspace As String = removeSpaceFromText(custArray(MapValue(47, MapArray, 1)))
                 ' Single quotes are doubled so the value stays one string literal inside the
                 ' filter expression, e.g. O'Neil becomes 'O''Neil'.
                 sNinoChk = " NINO = '" & Replace(sNinOspace, "'", "''") & "'"
@@ -43,7 +44,8 @@ Partial Public Class clsImporter
 
         If isMapValue(36, MapArray, 1) Then   'utr value check
             If Not custArray(MapValue(36, MapArray, 1)) Is Nothing Then
-                Dim strutr As String = custArray(MapValue(36, MapArray, 1))
+                ' The UTR is stored without spaces too.
+                Dim strutr As String = removeSpaceFromText(custArray(MapValue(36, MapArray, 1)))
                 sUTRChk = " UTR = '" & Replace(strutr, "'", "''") & "'"
                 If sb.Length > 0 Then
                     sb.Append(" AND " & sUTRChk)
