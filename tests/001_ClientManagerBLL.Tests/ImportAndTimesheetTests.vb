@@ -60,6 +60,28 @@ Public Class ImportAndTimesheetTests
         Assert.Equal("1234567890", CStr(clients.Rows(0)("UTR")))
     End Sub
 
+    ' A person imported again keeps the correspondence address line stored since (kept in the item3 fields for a
+    ' person), while a line found blank there is filled from the file.
+    <Fact>
+    Public Sub ReimportedPersonKeepsTheStoredCorrespondenceAddress()
+        Dim sLine As String = "ADR1,person,,Ann,Lee,1 High St,AB1 2CD"
+        Dim fields As String() = Nothing
+        For iRun As Integer = 1 To 2
+            Dim importer As New clsImporter
+            importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 49, 50, 15, 19})
+            Assert.True(importer.ValidateMapping(sLine, fields, 1))
+            importer.ValidateFields(fields, 1)
+            importer.ImportClientMapped(fields, "")
+            If iRun = 1 Then
+                Dac.ExecNonQuery("UPDATE Contact SET [3Address1] = '2 New Rd', [3Postcode] = NULL WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'ADR1')")
+            End If
+        Next
+
+        Dim contact As DataRow = Dac.ExecDataTable("SELECT [3Address1], [3Postcode] FROM Contact WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'ADR1')").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("2 New Rd", CStr(contact("3Address1")))
+        Assert.Equal("AB1 2CD", CStr(contact("3Postcode")))
+    End Sub
+
     ' The summary of a past year puts an entry in that year's week, labelled with the week's first
     ' and last day, for its staff member and among all staff; the timesheet screen's own weeks stay
     ' those of this year.

@@ -283,15 +283,14 @@ Partial Public Class clsImporter
 
             ' For a client whose type is individual, mapped fields 15 to 23 are written into the
             ' item3 fields (item3Address1 to item3Fax, _3Country). For any other type they go to
-            ' the matching item2 fields.
+            ' the matching item2 fields. The blank test reads the same field that is written.
             If isMapValue(15, MapArray, 1) Then
-                If fContactTable(0).Isitem2Address1Null Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3Address1Null, fContactTable(0).Isitem2Address1Null) Then
                     If customerArray(MapValue(15, MapArray, 1)) <> "" Then
                         ' ToLower makes the type match case-insensitive, so "Individual" and
-                        ' "INDIVIDUAL" both route to item3. This test is reached only when the
-                        ' cell is non-empty. fTypeString must not be Nothing at that point:
-                        ' ToLower on Nothing throws, and the catch then ends the whole update
-                        ' unsaved.
+                        ' "INDIVIDUAL" both route to item3. fTypeString must not be Nothing here or
+                        ' in the blank test above: ToLower on Nothing throws, and the catch then
+                        ' ends the whole update unsaved.
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Address1 = customerArray(MapValue(15, MapArray, 1))
                         Else
@@ -301,7 +300,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Address1 = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Address1, fContactTable(0).item2Address1) = "" Then
                         If customerArray(MapValue(15, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Address1 = customerArray(MapValue(15, MapArray, 1))
@@ -320,7 +319,7 @@ Partial Public Class clsImporter
             End If
 
             If isMapValue(16, MapArray, 1) Then
-                If fContactTable(0).Isitem2Address2Null Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3Address2Null, fContactTable(0).Isitem2Address2Null) Then
                     If customerArray(MapValue(16, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Address2 = customerArray(MapValue(16, MapArray, 1))
@@ -331,7 +330,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Address2 = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Address2, fContactTable(0).item2Address2) = "" Then
                         If customerArray(MapValue(16, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Address2 = customerArray(MapValue(16, MapArray, 1))
@@ -349,7 +348,7 @@ Partial Public Class clsImporter
 
             End If
             If isMapValue(17, MapArray, 1) Then
-                If fContactTable(0).Isitem2Address3Null Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3Address3Null, fContactTable(0).Isitem2Address3Null) Then
                     If customerArray(MapValue(17, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Address3 = customerArray(MapValue(17, MapArray, 1))
@@ -360,7 +359,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Address3 = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Address3, fContactTable(0).item2Address3) = "" Then
                         If customerArray(MapValue(17, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Address3 = customerArray(MapValue(17, MapArray, 1))
@@ -377,7 +376,7 @@ Partial Public Class clsImporter
 
             End If
             If isMapValue(18, MapArray, 1) Then
-                If fContactTable(0).Isitem2Address4Null Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3Address4Null, fContactTable(0).Isitem2Address4Null) Then
                     If customerArray(MapValue(18, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Address4 = customerArray(MapValue(18, MapArray, 1))
@@ -387,7 +386,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Address4 = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Address4, fContactTable(0).item2Address4) = "" Then
                         If customerArray(MapValue(18, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Address4 = customerArray(MapValue(18, MapArray, 1))
@@ -405,7 +404,7 @@ Partial Public Class clsImporter
 
             End If
             If isMapValue(19, MapArray, 1) Then
-                If fContactTable(0).Isitem2PostcodeNull Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3PostcodeNull, fContactTable(0).Isitem2PostcodeNull) Then
                     If customerArray(MapValue(19, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Postcode = customerArray(MapValue(19, MapArray, 1))
@@ -415,7 +414,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Postcode = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Postcode, fContactTable(0).item2Postcode) = "" Then
                         If customerArray(MapValue(19, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Postcode = customerArray(MapValue(19, MapArray, 1))
@@ -433,7 +432,7 @@ Partial Public Class clsImporter
             End If
 
             If isMapValue(20, MapArray, 1) Then
-                If fContactTable(0).Is_2CountryNull Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Is_3CountryNull, fContactTable(0).Is_2CountryNull) Then
                     If customerArray(MapValue(20, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0)._3Country = customerArray(MapValue(20, MapArray, 1))
@@ -443,7 +442,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0)._2Country = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0)._3Country, fContactTable(0)._2Country) = "" Then
                         If customerArray(MapValue(20, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0)._3Country = customerArray(MapValue(20, MapArray, 1))
@@ -460,7 +459,7 @@ Partial Public Class clsImporter
 
             End If
             If isMapValue(21, MapArray, 1) Then
-                If fContactTable(0).Isitem2EmailNull Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3EmailNull, fContactTable(0).Isitem2EmailNull) Then
                     If customerArray(MapValue(21, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Email = customerArray(MapValue(21, MapArray, 1))
@@ -470,7 +469,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Email = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Email, fContactTable(0).item2Email) = "" Then
                         If customerArray(MapValue(21, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Email = customerArray(MapValue(21, MapArray, 1))
@@ -489,7 +488,7 @@ Partial Public Class clsImporter
             End If
 
             If isMapValue(22, MapArray, 1) Then
-                If fContactTable(0).Isitem2TelephoneNull Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3TelephoneNull, fContactTable(0).Isitem2TelephoneNull) Then
                     If customerArray(MapValue(22, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Telephone = customerArray(MapValue(22, MapArray, 1))
@@ -499,7 +498,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Telephone = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Telephone, fContactTable(0).item2Telephone) = "" Then
                         If customerArray(MapValue(22, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Telephone = customerArray(MapValue(22, MapArray, 1))
@@ -517,7 +516,7 @@ Partial Public Class clsImporter
             End If
 
             If isMapValue(23, MapArray, 1) Then
-                If fContactTable(0).Isitem2FaxNull Then
+                If If(fTypeString.ToLower = "individual", fContactTable(0).Isitem3FaxNull, fContactTable(0).Isitem2FaxNull) Then
                     If customerArray(MapValue(23, MapArray, 1)) <> "" Then
                         If fTypeString.ToLower = "individual" Then
                             fContactTable(0).item3Fax = customerArray(MapValue(23, MapArray, 1))
@@ -527,7 +526,7 @@ Partial Public Class clsImporter
                         doUpdate = True
                     End If
                 Else
-                    If fContactTable(0).item2Fax = "" Then
+                    If If(fTypeString.ToLower = "individual", fContactTable(0).item3Fax, fContactTable(0).item2Fax) = "" Then
                         If customerArray(MapValue(23, MapArray, 1)) <> "" Then
                             If fTypeString.ToLower = "individual" Then
                                 fContactTable(0).item3Fax = customerArray(MapValue(23, MapArray, 1))
