@@ -509,10 +509,10 @@ Partial Public Class clsMailMerge
         Dim sFld As String
         Dim bSin As Boolean
 
-        ' A merge field instruction can be split over several SimpleField or FieldCode elements.
-        ' The pieces are joined in sFld until the text holds the "\* MERGEFORMAT " switch, which
-        ' is taken as the end of one field. bSin is not reset per paragraph or between the two
-        ' loops, so pieces without the switch carry over into the next field found.
+        ' A simple field holds its whole instruction and is read on its own. A field code may be
+        ' split over several FieldCode elements; the pieces are joined in sFld until the text
+        ' holds the "\* MERGEFORMAT " switch or the next run holds a field character, either of
+        ' which ends one field.
         For Each par As Paragraph In docBody.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph)()
             bSimpField = False
             bFieldCd = False
@@ -520,14 +520,9 @@ Partial Public Class clsMailMerge
             For Each simp As SimpleField In par.Descendants(Of SimpleField)()
                 sFN = GetFieldName(simp)
 
-                If bSin = False Then
-                    sFld = simp.Instruction.InnerText
-                    bSin = True
-                Else
-                    sFld = sFld + simp.Instruction.InnerText
-                End If
+                sFld = simp.Instruction.InnerText
 
-                If sFld.Contains("\* MERGEFORMAT ") Or simp.Instruction.InnerText.Contains("\* MERGEFORMAT ") Then
+                If sFld.Length > 0 Then
                     bSin = False
                     sFld = GlobalFunctions.PreProcessMergeField(sFld)
                     sFN = GetFieldName(sFld)
@@ -549,7 +544,8 @@ Partial Public Class clsMailMerge
                     sFld = sFld + fldCode.InnerXml
                 End If
 
-                If sFld.Contains("\* MERGEFORMAT ") Then
+                Dim oNextRun As Run = fldCode.Parent.NextSibling(Of Run)()
+                If sFld.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
                     bSin = False
                     sFld = GlobalFunctions.PreProcessMergeField(sFld)
                     sFN = GetFieldName(sFld)

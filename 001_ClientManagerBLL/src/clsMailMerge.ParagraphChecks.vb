@@ -164,10 +164,10 @@ Partial Public Class clsMailMerge
     Private Sub addNewParagraphsForMultipleBlocksOfData(oDoc As MailMergeDocument, docBody As Body)
         '******Section to add paragraphs in case there are multiple blocks of data*****************
         Dim strMergeFld As String = ""
-        ' Field instructions can be split over several SimpleField or FieldCode elements, so their
-        ' text is joined until a "\* MERGEFORMAT " switch shows the instruction is complete. This
-        ' flag is not reset per paragraph, so an instruction started in one paragraph keeps
-        ' joining with fields in the next.
+        ' A simple field holds its whole instruction and is read on its own. A field code may be
+        ' split over several FieldCode elements, so its text is joined until a "\* MERGEFORMAT "
+        ' switch appears or the next run holds a field character, either of which shows the
+        ' instruction is complete.
         Dim bTextFld As Boolean
         Dim sMailMrgFld As String
         For Each aPar As Paragraph In docBody.Descendants(Of Paragraph)()
@@ -178,18 +178,11 @@ Partial Public Class clsMailMerge
             bFieldCd = False
             'Fields may also be of type simplefield
             For Each aSimpField As SimpleField In aPar.Descendants(Of SimpleField)()
-                If Not bTextFld Then
-                    sMailMrgFld = aSimpField.Instruction.InnerText
-                    bTextFld = True
-                Else
-                    sMailMrgFld = sMailMrgFld + aSimpField.Instruction.InnerText
-                End If
+                sMailMrgFld = aSimpField.Instruction.InnerText
 
-                ' The test also checks the current element alone, in case the joined text was
-                ' changed before it.
-                If CBool((sMailMrgFld.Contains("\* MERGEFORMAT ") Or aSimpField.Instruction.InnerText.Contains("\* MERGEFORMAT "))) Then
+                If sMailMrgFld.Length > 0 Then
                     bTextFld = False
-                    ' The joined instruction is preprocessed before its name is read; the marker
+                    ' The instruction is preprocessed before its name is read; the marker
                     ' names matched below are compared case-sensitively.
                     sMailMrgFld = GlobalFunctions.PreProcessMergeField(sMailMrgFld)
                     strMergeFld = GetFieldName(sMailMrgFld)
@@ -208,7 +201,8 @@ Partial Public Class clsMailMerge
                     sMailMrgFld = sMailMrgFld + aFld.InnerXml
                 End If
 
-                If sMailMrgFld.Contains("\* MERGEFORMAT ") Then
+                Dim oNextRun As Run = aFld.Parent.NextSibling(Of Run)()
+                If sMailMrgFld.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
                     bTextFld = False
                     sMailMrgFld = GlobalFunctions.PreProcessMergeField(sMailMrgFld)
                     strMergeFld = GetFieldName(sMailMrgFld)

@@ -25,18 +25,11 @@ Partial Public Class clsMailMerge
         ' Move Parent to a List
         For Each p As Paragraph In oBody.Descendants(Of Paragraph)()
             For Each sf As SimpleField In p.Descendants(Of SimpleField)()
-                ' An instruction split over several fields is joined until the text "\*
-                ' MERGEFORMAT " (with trailing space) appears. The joined text carries across
-                ' fields and paragraphs.
-                If Not bStartFound Then
-                    sFieldInstruction = sf.Instruction.InnerText
-                    bStartFound = True
-                Else
-                    sFieldInstruction &= sf.Instruction.InnerText
-                End If
+                ' A simple field holds its whole instruction, with or without the "\* MERGEFORMAT "
+                ' switch, so it is read on its own.
+                sFieldInstruction = sf.Instruction.InnerText
 
-                If sFieldInstruction.Contains("\* MERGEFORMAT ") _
-                    Or sf.Instruction.InnerText.Contains("\* MERGEFORMAT ") Then
+                If sFieldInstruction.Length > 0 Then
                     bStartFound = False
                     sFieldInstruction = GlobalFunctions.PreProcessMergeField(sFieldInstruction)
                     sFieldName = GetFieldName(sFieldInstruction)
@@ -54,8 +47,8 @@ Partial Public Class clsMailMerge
 
             For Each f As FieldCode In p.Descendants(Of FieldCode)()
                 sFieldName = GetFieldName(f)
-                ' Shares the buffer and flag with the SimpleField loop above, so pieces of one
-                ' instruction may come from both kinds of element.
+                ' A field code may be split over several elements; the pieces are joined until
+                ' the switch appears or the next run holds a field character, which ends the code.
                 If Not bStartFound Then
                     sFieldInstruction = f.InnerXml
                     bStartFound = True
@@ -63,7 +56,8 @@ Partial Public Class clsMailMerge
                     sFieldInstruction &= f.InnerXml
                 End If
 
-                If sFieldInstruction.Contains("\* MERGEFORMAT ") Then
+                Dim oNextRun As Run = f.Parent.NextSibling(Of Run)()
+                If sFieldInstruction.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
                     bStartFound = False
                     sFieldInstruction = GlobalFunctions.PreProcessMergeField(sFieldInstruction)
                     sFieldName = GetFieldName(sFieldInstruction)

@@ -183,8 +183,8 @@ Partial Public Class clsMailMerge
                 lastRepeatMark = ""
 
                 ' These have no initializer, so they keep their values from the previous
-                ' paragraph. A field code not yet closed by its switch keeps accumulating into the
-                ' next paragraph.
+                ' paragraph. A field code not yet closed by its switch or a following field
+                ' character keeps accumulating into the next paragraph.
                 Dim _FieldCharacterCellFound As Boolean
                 Dim FieldCharacterCellValue As String
 
@@ -196,9 +196,10 @@ Partial Public Class clsMailMerge
                         FieldCharacterCellValue &= fldCode.InnerXml
                     End If
                     ' Word can split one field code over several FieldCode elements. The text is
-                    ' built up until the MERGEFORMAT switch appears, and the match needs its
-                    ' trailing space.
-                    If FieldCharacterCellValue.Contains("\* MERGEFORMAT ") Then
+                    ' built up until the MERGEFORMAT switch appears (the match needs its trailing
+                    ' space) or the next run holds a field character, which ends the code.
+                    Dim oNextRun As Run = fldCode.Parent.NextSibling(Of Run)()
+                    If FieldCharacterCellValue.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
                         _FieldCharacterCellFound = False
                         FieldCharacterCellValue = GlobalFunctions.PreProcessMergeField(FieldCharacterCellValue)
                         fieldname = GetFieldName(FieldCharacterCellValue)

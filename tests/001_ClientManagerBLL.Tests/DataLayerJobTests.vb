@@ -1,6 +1,8 @@
 Imports ClientManager_BLL
 Imports ClientManager_BLL.ImportStuff
 Imports DAC_DAL
+Imports DocumentFormat.OpenXml.Packaging
+Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
 ''' The business layer's jobs that rest on the Access engine's reading of their SQL and on the rows a new
@@ -204,6 +206,67 @@ Public Class DataLayerJobTests
         Dim letter As New MailMergeDocument
         Call New clsMailMerge().SetBookmarksClient(client, letter)
         Assert.Equal("Dr", letter.BookmarkValues(56))
+    End Sub
+
+    ' A letter whose data fields lack the \* MERGEFORMAT switch (as simple fields or as field codes) has them
+    ' filled and loses its section marker paragraphs; its appointments section is dropped when there are none, and
+    ' its repeated block is written once for each of two.
+    <Theory>
+    <InlineData(False, False)>
+    <InlineData(False, True)>
+    <InlineData(True, False)>
+    <InlineData(True, True)>
+    Public Sub MergeOfFieldsWithoutTheFormatSwitchKeepsItsSections(ByVal bFieldCodes As Boolean, ByVal bAppointed As Boolean)
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "merge-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(sFolder)
+        Try
+            Dim sTemplate As String = IO.Path.Combine(sFolder, "Letter.docx")
+            ' A merge field as Word writes one, with the \* MERGEFORMAT switch or without it.
+            Dim MergeField = Function(sName As String, bSwitch As Boolean) As DocumentFormat.OpenXml.OpenXmlElement()
+                                 Dim sInstruction As String = " MERGEFIELD " & sName & " " & If(bSwitch, "\* MERGEFORMAT ", "")
+                                 Dim shown As New W.Run(New W.Text("«" & sName & "»"))
+                                 If Not bFieldCodes Then
+                                     Return {New W.SimpleField(shown) With {.Instruction = sInstruction}}
+                                 End If
+                                 Return {New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Begin}),
+                                         New W.Run(New W.FieldCode(sInstruction)),
+                                         New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Separate}),
+                                         shown,
+                                         New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.End})}
+                             End Function
+            ' Each paragraph: its leading text, its field (Nothing: none) and whether the field has the switch.
+            Dim paragraphs As New List(Of Tuple(Of String, String, Boolean)) From {
+                Tuple.Create("Dear ", "Title", False),
+                Tuple.Create("", "appointmentStart", True),
+                Tuple.Create("", "appointmentRepeatOn", True),
+                Tuple.Create("Appointed ", "appointedName", False),
+                Tuple.Create("", "appointmentRepeatOff", True),
+                Tuple.Create("", "appointmentEnd", True),
+                Tuple.Create("Yours", CStr(Nothing), False)}
+            Using template As WordprocessingDocument = WordprocessingDocument.Create(sTemplate, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+                Dim body As New W.Body
+                For Each item In paragraphs
+                    Dim paragraph As New W.Paragraph
+                    If item.Item1 <> "" Then paragraph.Append(New W.Run(New W.Text(item.Item1) With {.Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve}))
+                    If item.Item2 IsNot Nothing Then paragraph.Append(MergeField(item.Item2, item.Item3))
+                    body.Append(paragraph)
+                Next
+                template.AddMainDocumentPart().Document = New W.Document(body)
+            End Using
+
+            Dim letter As New MailMergeDocument With {.AppointedOfficers = bAppointed}
+            letter.ListOfAppointedOfficers = New List(Of Officer) From {New Officer, New Officer}
+            letter.SetBookMark("Title", "Dr", 56)
+            Dim sLetter As String = New clsMailMerge().ProcessBookMarks(letter, sTemplate, sFolder)
+
+            Dim expected As New List(Of String) From {"Dear Dr", "Yours"}
+            If bAppointed Then expected.InsertRange(1, {"Appointed «appointedName»", "Appointed «appointedName»"})
+            Using merged As WordprocessingDocument = WordprocessingDocument.Open(sLetter, False)
+                Assert.Equal(expected, merged.MainDocumentPart.Document.Body.Elements(Of W.Paragraph)().Select(Function(p) String.Concat(p.Descendants(Of W.Text)().Select(Function(t) t.Text))))
+            End Using
+        Finally
+            IO.Directory.Delete(sFolder, True)
+        End Try
     End Sub
 
     ' The job lists by a client's kind read, and a job whose item has no fixed cost is added with none.
