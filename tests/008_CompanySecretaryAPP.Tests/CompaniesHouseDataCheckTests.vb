@@ -86,6 +86,21 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("Do you want to add a Company Secretarial service to this client record?", asked)
     End Sub
 
+    ' A company whose number has a prefix Companies House does not use (XY): Data Check says the company details
+    ' request could not be made, as the number's format is invalid, and downloads nothing.
+    <Fact>
+    Public Sub DataCheckOfANumberWithAnUnknownPrefixSaysItsFormatIsInvalid()
+        AddCompany(number:="XY123456")
+        Dim asked As List(Of String) = Nothing
+        WithCoordinator(Sub() asked = Running("OK", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub)))
+        Assert.Contains(asked, Function(x) x.StartsWith("ERROR:  Create XML for:  Company Details Request") AndAlso x.Contains("Company Number invalid registration number format"))
+        Assert.Contains("No data has been downloaded the registration is invalid or can't be found at Companies House", asked)
+    End Sub
+
     ' With no internet, a data check that can't reach the internet says so and leaves download mode, so a job added
     ' next on the Jobs tab (VAT, with its licence in this test's database) and started is listed.
     <Fact>

@@ -24,8 +24,8 @@ Namespace CHOutputClasses
         End Sub
 
         ''' <summary>
-        ''' Returns whatever the message wrapper reports. Errors found while building the envelope
-        ''' go to ErrListIn.
+        ''' Returns True for a company number of an invalid format, and otherwise whatever the
+        ''' message wrapper reports. Errors found go to ErrListIn.
         ''' </summary>
         Public Function Create_Request_XML(ByRef ErrListIn As List(Of General.CompSec_Errors), ByVal PathIn As String, ByVal CompanyNumberIn As String) As String
 
@@ -42,8 +42,12 @@ Namespace CHOutputClasses
             'Just returns number without the prefix if user left it out otherwise returns uppercase prefix and number with zero padding
             fmt = General.Helpers.CompanyPrefixConverter(fmt, CompanyPrefix, CompanyNumberAsString, ErrorMessage)
 
-            ' An invalid prefix stops the method before anything is serialized or saved.
-            If CompanyPrefix = "INVALID" Then Return Err
+            ' An invalid prefix is listed and stops the method before anything is serialized or saved.
+            If CompanyPrefix = "INVALID" Then
+                ErrListIn.Add(New General.CompSec_Errors With {.ErrMessage = "Company Number invalid registration number format",
+                                                               .ErrSource = "CompanyDetailsRequest.Create_Request_XML"})
+                Return True
+            End If
 
             CompanyNumberAsString = CompanyNumberIn 'We do not pad with zeros for this
             Me.CompanyNumber = CompanyNumberAsString
