@@ -165,8 +165,8 @@ Partial Public Class frm_CombRegister
                             If Not Is_Download Then oCHDownload = Nothing
 
                             ' Only CS01 actions marked as sent decide whether the records move.
-                            ' The filed-by-post result is not used for bUpdateDone, so a
-                            ' postal-only filing leaves the dates as they were.
+                            ' A filing by post marks its action as sent too, so the filed-by-post
+                            ' result is not needed for bUpdateDone.
                             bUpdateDone = Get_FormsMarkedAsSentToCH(.FormActions, "CS01")
                             Get_FormsMarkedAsFiledByPost(.FormActions, "CS01")
                             .Dispose()
