@@ -527,4 +527,20 @@ Public Class RegisterJobTests
         Assert.Equal("Anne Jones", opened)
     End Sub
 
+    ' All Addresses: a new unincorporated charity's register hides its third address tab (the first address, typed
+    ' before); OK in the all-addresses dialog, whose section for that tab is hidden too, keeps the first address.
+    <Fact>
+    Public Sub AllAddressesOkKeepsTheHiddenFirstAddress()
+        Dim kept As String = Nothing
+        Driving(Replies(), Sub() m_List.dd_CreateCharityUnincorporated.InvokeOnClick(),
+                InForm(Of frm_CombRegister)(Sub(f)
+                                                f.tb_Premise.Text = "2 Low Road"
+                                                Assert.False(f.UiTabAddress3.TabVisible)
+                                                ClientJobTests.WithDialog(Of frmAllAddresses)(Sub(d) d.OK_Button.PerformClick(), AddressOf f.rbtn_AllAddress.InvokeOnClick)
+                                                kept = f.tb_Premise.Text
+                                                f.Close()
+                                            End Sub))
+        Assert.Equal("2 Low Road", kept)
+    End Sub
+
 End Class
