@@ -190,7 +190,7 @@ Public Class frmLink
                     ' counter relationship name for the other side.
                     If m_link.RefNo = 0 Then
                         ' Need to create a link between the client and this person.
-                        m_CMAssoc.AddCVOfficerToLinkManagement(CShort(m_link.AssociateClientRefNo), m_link.Description, CShort(m_link.ClientRefNo), 0, CType(cbo_Relationships.SelectedItem, clsRelationship).CounterRelationshipName)
+                        m_CMAssoc.AddCVOfficerToLinkManagement(m_link.AssociateClientRefNo, m_link.Description, m_link.ClientRefNo, 0, CType(cbo_Relationships.SelectedItem, clsRelationship).CounterRelationshipName)
 
                         Rtn = m_link.Save
                     Else

@@ -193,6 +193,23 @@ Public Class DiaryCommsJobsTests
         Assert.Equal({"Company", "Director"}, Dac.ExecuteDataTable("SELECT DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
 
+    ' Links: a client whose reference number is past 32767 is linked with the company as any other, both ways round.
+    <Fact>
+    Public Sub LinkWithAClientOfAHighReferenceIsStoredBothWays()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Surname) VALUES (40000, 'SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'Smith')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (40000)")
+        Using f As New frmLink With {.ClientRefNo = m_Client, .ClientID = "C001", .ClientName = "Alpha Ltd"}
+            f.Show()
+            ClientJobTests.WithDialog(Of FrmSelection)(Sub(d)
+                                                           GridClicks.ClickCell(d.GRDSelection, d.GRDSelection.GetRows().ToList().FindIndex(Function(x) CStr(x.Cells("Client ID").Value) = "SMI01"), 0, {&H201, &H202})
+                                                           d.bt_Select.PerformClick()
+                                                       End Sub, Sub() f.btn_SearchClients.PerformClick())
+            f.cbo_Relationships.SelectedIndex = clsOptionsManager.GetSingleSidedRelationships().FindIndex(Function(x) x.Name = "Director")
+            f.btn_Save.PerformClick()
+        End Using
+        Assert.Equal({m_Client & " Company", "40000 Director"}, Dac.ExecuteDataTable("SELECT ClientNo, DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CStr(r(1))))
+    End Sub
+
     ' Links from the person form: with no relationships set, Add on its Links tab shows the code's own "You
     ' have no relationships set" and opens no link form.
     <Fact>
