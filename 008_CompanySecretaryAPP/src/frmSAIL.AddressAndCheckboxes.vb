@@ -62,7 +62,7 @@ Partial Public Class frmSAIL
         End If
     End Sub
 
-    Private Sub cb_OwnSharesPrivateCo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_OwnSharesPrivateCo.CheckedChanged, cb_RegOfHistoricMembers_AD04.Click, cb_RegOfHistoricMembers_AD03.Click
+    Private Sub cb_OwnSharesPrivateCo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_OwnSharesPrivateCo.CheckedChanged
         If cb_OwnSharesPrivateCo.Checked = True Then
             If cb_OwnSharesPrivateCo_AD03.Checked = True And cb_OwnSharesPrivateCo_AD04.Checked = True Then
                 cb_OwnSharesPrivateCo_AD03.Checked = False

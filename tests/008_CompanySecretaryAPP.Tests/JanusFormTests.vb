@@ -409,6 +409,29 @@ Public Class JanusFormTests
         End Using
     End Sub
 
+    ' frmSAIL: with the own shares register kept at the SAIL and both its AD03 and AD04 ticked, a click on the
+    ' historic members register's AD03 box (filed status enabled) ticks that box and leaves the own shares boxes ticked.
+    <Fact>
+    Public Sub SailHistoricMembersBoxLeavesTheOwnSharesBoxes()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Using f As New frmSAIL
+            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+            ' The address first, which the screen asks for before it shows the registers.
+            CompaniesHouseFilingTests.Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premisex, "5 Dock Street"}, {f.tb_PostTownx, "Hull"}, {f.tb_PostCodex, "HU1 3AA"}})
+            f.MCountryCombo.SelectedIndex = 0
+            f.Tab_Sail.SelectedTab = f.tp_RecordsAtSail
+            Assert.Same(f.tp_RecordsAtSail, f.Tab_Sail.SelectedTab)
+            f.cb_OwnSharesPrivateCo.Checked = True
+            f.cb_OwnSharesPrivateCo_AD03.Checked = True
+            f.cb_OwnSharesPrivateCo_AD04.Checked = True
+            f.bt_EditFiledStatus.PerformClick()
+            SendMouse(f.cb_RegOfHistoricMembers_AD03, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+            Assert.True(f.cb_RegOfHistoricMembers_AD03.Checked)
+            Assert.Equal({True, True}, {f.cb_OwnSharesPrivateCo_AD03.Checked, f.cb_OwnSharesPrivateCo_AD04.Checked})
+        End Using
+    End Sub
+
 #End Region
 
 #Region "MDIMain"
