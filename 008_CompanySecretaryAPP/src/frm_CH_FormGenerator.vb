@@ -1072,10 +1072,6 @@ SkipOver:
 
             End If
 
-            ' From here on e-file is enabled for every row, whatever the checks above decided.
-            ' Only _CSPaperOnly below turns it off again.
-            bt_eFile.Enabled = True
-
             ' Forms that accept a date of change start with today's date in the box. Other forms
             ' clear and hide it.
             If IsDateOfChangeInputAllowed(.CurrentRow.Cells("FormName").Value) Then

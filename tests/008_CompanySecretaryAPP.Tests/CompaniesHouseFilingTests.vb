@@ -339,6 +339,27 @@ Public Class CompaniesHouseFilingTests
         Assert.Equal("30-06", CStr(HeldCompany().Parent.Attribute("AccountRefDate")))
     End Sub
 
+    ' The filing screen offers e-File for a form still to file, and not for one already sent (as the annual return
+    ' comes when it may only be previewed), whichever row the user selects first.
+    <Fact>
+    Public Sub FilingScreenOffersNoEFileForASentForm()
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Dim actions As New List(Of General.FormAction) From {
+            New General.FormAction With {.FormName = "AD01", .FormDescription = "Change of registered office address", .Form_CH_FilerFields = New Dictionary(Of String, Object) From {{"PostTown", "Leeds"}}},
+            New General.FormAction With {.FormName = "AR01", .FormDescription = "Annual Return", .Form_CH_FilerFields = New Dictionary(Of String, Object) From {{"Client Name", "Acme Ltd"}}, .Form_CH_eFIle_Sent = True}}
+        Dim offered As New List(Of Boolean)
+        Using f As New frm_CH_FormGenerator With {.FormActions = actions}
+            f.Show()
+            For Each i As Integer In {1, 0, 1}
+                f.dg_SelectFormsList.CurrentCell = f.dg_SelectFormsList.Rows(i).Cells("FormName")
+                offered.Add(f.bt_eFile.Enabled)
+            Next
+            ' Closed as the user closes it, past the poller's offer.
+            JanusFormTests.CloseDialogs(Of FrmPoller)(AddressOf f.Close)
+        End Using
+        Assert.Equal({False, True, False}, offered)
+    End Sub
+
     ' Options > Reset Submission Number: with the prefix emptied, Close clicked closes the dialog.
     <Fact>
     Public Sub ResetSubmissionNumberClosesFromAnEmptiedPrefix()
