@@ -155,11 +155,13 @@ Public Class DiaryCommsJobsTests
     End Sub
 
     ' Links: with no relationships set, the register's Add on the Links tab shows the code's own "You have no
-    ' relationships set"; with them, frmLink links the client with another, both ways round.
+    ' relationships set"; with them, frmLink links the client with another (one whose reference number is past
+    ' 32767), both ways round.
     <Fact>
     Public Sub LinkNeedsARelationshipAndIsStoredBothWays()
         SchemaDatabase.Make(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "LOGS.mdb"), "LOGS")
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Surname) VALUES ('SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'Smith')")
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Surname) VALUES (40000, 'SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'Smith')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (40000)")
         Dim relationships As DataTable = Dac.ExecuteDataTable("SELECT Relationship, CounterAssociation FROM Relationship", Nothing)
         Dac.ExecNonQuery("DELETE FROM Relationship")
         PMDebugNationality = Utility.DoesNationalityTableExist
@@ -181,23 +183,6 @@ Public Class DiaryCommsJobsTests
         For Each r As DataRow In relationships.Rows
             Dac.ExecNonQuery("INSERT INTO Relationship (Relationship, CounterAssociation, [Type]) VALUES ('" & CStr(r(0)) & "', '" & CStr(r(1)) & "', 0)")
         Next
-        Using f As New frmLink With {.ClientRefNo = m_Client, .ClientID = "C001", .ClientName = "Alpha Ltd"}
-            f.Show()
-            ClientJobTests.WithDialog(Of FrmSelection)(Sub(d)
-                                                           GridClicks.ClickCell(d.GRDSelection, d.GRDSelection.GetRows().ToList().FindIndex(Function(x) CStr(x.Cells("Client ID").Value) = "SMI01"), 0, {&H201, &H202})
-                                                           d.bt_Select.PerformClick()
-                                                       End Sub, Sub() f.btn_SearchClients.PerformClick())
-            f.cbo_Relationships.SelectedIndex = clsOptionsManager.GetSingleSidedRelationships().FindIndex(Function(x) x.Name = "Director")
-            f.btn_Save.PerformClick()
-        End Using
-        Assert.Equal({"Company", "Director"}, Dac.ExecuteDataTable("SELECT DescriptionOfAss FROM LinkManagement ORDER BY DescriptionOfAss", Nothing).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
-    End Sub
-
-    ' Links: a client whose reference number is past 32767 is linked with the company as any other, both ways round.
-    <Fact>
-    Public Sub LinkWithAClientOfAHighReferenceIsStoredBothWays()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], AssignedTo, [Status], VisibleToClientManager, Invisible, Surname) VALUES (40000, 'SMI01', 'John Smith', 'Individual', 'ADMINISTRATOR', 'Active', 0, 0, 'Smith')")
-        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo) VALUES (40000)")
         Using f As New frmLink With {.ClientRefNo = m_Client, .ClientID = "C001", .ClientName = "Alpha Ltd"}
             f.Show()
             ClientJobTests.WithDialog(Of FrmSelection)(Sub(d)
