@@ -526,6 +526,13 @@ CheckUTR:
         End If
     End Function
 
+    ''' <summary>True when the instruction joined from a field code's pieces is whole: it holds the
+    ''' "\* MERGEFORMAT " switch (with its trailing space), or the run after this piece holds a field character.</summary>
+    Public Shared Function IsFieldCodeComplete(ByVal sInstruction As String, ByVal oFieldCode As DocumentFormat.OpenXml.Wordprocessing.FieldCode) As Boolean
+        Dim oNextRun As DocumentFormat.OpenXml.Wordprocessing.Run = oFieldCode.Parent.NextSibling(Of DocumentFormat.OpenXml.Wordprocessing.Run)()
+        Return sInstruction.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of DocumentFormat.OpenXml.Wordprocessing.FieldChar)() IsNot Nothing)
+    End Function
+
     Public Shared Sub MakePMUnregistered()
         Try
             DAC_DAL.Dac.ExecNonQuery("UPDATE [RegDetails] " & "SET [Active] = 0 " &

@@ -62,8 +62,7 @@ Partial Public Class MinuteDetails
 
                 ' The code ends at the MERGEFORMAT switch or where the next run holds a field
                 ' character, so a code without the switch does not run into the next one.
-                Dim oNextRun As Run = fc.Parent.NextSibling(Of Run)()
-                If sFieldCode.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then 'merge code done.
+                If GlobalFunctions.IsFieldCodeComplete(sFieldCode, fc) Then 'merge code done.
                     bFirstOccurence = False
                     sFieldCode = GlobalFunctions.PreProcessMergeField(sFieldCode)
                     sFieldName = GetFieldName(sFieldCode)

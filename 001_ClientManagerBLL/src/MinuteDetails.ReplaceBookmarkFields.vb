@@ -74,8 +74,7 @@ Partial Public Class MinuteDetails
                     Else
                         fieldData = fieldData & oFieldCode.InnerXml
                     End If
-                    Dim oNextRun As Run = oFieldCode.Parent.NextSibling(Of Run)()
-                    If fieldData.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
+                    If GlobalFunctions.IsFieldCodeComplete(fieldData, oFieldCode) Then
                         bIsFound = False
                         fieldData = GlobalFunctions.PreProcessMergeField(fieldData)
                         sFieldName = GetFieldName(fieldData)

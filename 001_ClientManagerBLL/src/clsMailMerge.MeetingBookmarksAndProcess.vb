@@ -544,8 +544,7 @@ Partial Public Class clsMailMerge
                     sFld = sFld + fldCode.InnerXml
                 End If
 
-                Dim oNextRun As Run = fldCode.Parent.NextSibling(Of Run)()
-                If sFld.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
+                If GlobalFunctions.IsFieldCodeComplete(sFld, fldCode) Then
                     bSin = False
                     sFld = GlobalFunctions.PreProcessMergeField(sFld)
                     sFN = GetFieldName(sFld)

@@ -201,8 +201,7 @@ Partial Public Class clsMailMerge
                     sMailMrgFld = sMailMrgFld + aFld.InnerXml
                 End If
 
-                Dim oNextRun As Run = aFld.Parent.NextSibling(Of Run)()
-                If sMailMrgFld.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
+                If GlobalFunctions.IsFieldCodeComplete(sMailMrgFld, aFld) Then
                     bTextFld = False
                     sMailMrgFld = GlobalFunctions.PreProcessMergeField(sMailMrgFld)
                     strMergeFld = GetFieldName(sMailMrgFld)

@@ -56,8 +56,7 @@ Partial Public Class clsMailMerge
                     sFieldInstruction &= f.InnerXml
                 End If
 
-                Dim oNextRun As Run = f.Parent.NextSibling(Of Run)()
-                If sFieldInstruction.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
+                If GlobalFunctions.IsFieldCodeComplete(sFieldInstruction, f) Then
                     bStartFound = False
                     sFieldInstruction = GlobalFunctions.PreProcessMergeField(sFieldInstruction)
                     sFieldName = GetFieldName(sFieldInstruction)

@@ -198,8 +198,7 @@ Partial Public Class clsMailMerge
                     ' Word can split one field code over several FieldCode elements. The text is
                     ' built up until the MERGEFORMAT switch appears (the match needs its trailing
                     ' space) or the next run holds a field character, which ends the code.
-                    Dim oNextRun As Run = fldCode.Parent.NextSibling(Of Run)()
-                    If FieldCharacterCellValue.Contains("\* MERGEFORMAT ") OrElse (oNextRun IsNot Nothing AndAlso oNextRun.GetFirstChild(Of FieldChar)() IsNot Nothing) Then
+                    If GlobalFunctions.IsFieldCodeComplete(FieldCharacterCellValue, fldCode) Then
                         _FieldCharacterCellFound = False
                         FieldCharacterCellValue = GlobalFunctions.PreProcessMergeField(FieldCharacterCellValue)
                         fieldname = GetFieldName(FieldCharacterCellValue)
