@@ -45,14 +45,7 @@ Public Class ImportAndTimesheetTests
     <InlineData("NIS1,person,,Ann,Lee,AB 12 34 56 C,1234567890")>
     <InlineData("UTRS1,person,,Ann,Lee,AB123456C,12345 67890")>
     Public Sub ReimportedPersonWithSpacedReferencesIsFoundAgain(ByVal sLine As String)
-        Dim fields As String() = Nothing
-        For iRun As Integer = 1 To 2
-            Dim importer As New clsImporter
-            importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 49, 50, 47, 36})
-            Assert.True(importer.ValidateMapping(sLine, fields, 1))
-            importer.ValidateFields(fields, 1)
-            importer.ImportClientMapped(fields, "")
-        Next
+        ImportTwice(sLine, New List(Of Integer) From {0, 37, 46, 49, 50, 47, 36})
 
         Dim clients As DataTable = Dac.ExecDataTable("SELECT NINO, UTR FROM CLIENTSTORE WHERE CLIENTID = '" & sLine.Split(","c)(0) & "'")
         Assert.Equal(1, clients.Rows.Count)
@@ -65,21 +58,25 @@ Public Class ImportAndTimesheetTests
     <Fact>
     Public Sub ReimportedPersonKeepsTheStoredCorrespondenceAddress()
         Dim sLine As String = "ADR1,person,,Ann,Lee,1 High St,AB1 2CD"
-        Dim fields As String() = Nothing
-        For iRun As Integer = 1 To 2
-            Dim importer As New clsImporter
-            importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 49, 50, 15, 19})
-            Assert.True(importer.ValidateMapping(sLine, fields, 1))
-            importer.ValidateFields(fields, 1)
-            importer.ImportClientMapped(fields, "")
-            If iRun = 1 Then
-                Dac.ExecNonQuery("UPDATE Contact SET [3Address1] = '2 New Rd', [3Postcode] = NULL WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'ADR1')")
-            End If
-        Next
+        ImportTwice(sLine, New List(Of Integer) From {0, 37, 46, 49, 50, 15, 19},
+                    Sub() Dac.ExecNonQuery("UPDATE Contact SET [3Address1] = '2 New Rd', [3Postcode] = NULL WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'ADR1')"))
 
         Dim contact As DataRow = Dac.ExecDataTable("SELECT [3Address1], [3Postcode] FROM Contact WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE CLIENTID = 'ADR1')").Rows.Cast(Of DataRow).Single()
         Assert.Equal("2 New Rd", CStr(contact("3Address1")))
         Assert.Equal("AB1 2CD", CStr(contact("3Postcode")))
+    End Sub
+
+    ' Imports the line twice with the map, as two runs of the import job, calling between (if given) after the first.
+    Private Shared Sub ImportTwice(ByVal sLine As String, ByVal map As List(Of Integer), Optional ByVal between As Action = Nothing)
+        Dim fields As String() = Nothing
+        For iRun As Integer = 1 To 2
+            Dim importer As New clsImporter
+            importer.SetMapArray(map)
+            Assert.True(importer.ValidateMapping(sLine, fields, 1))
+            importer.ValidateFields(fields, 1)
+            importer.ImportClientMapped(fields, "")
+            If iRun = 1 AndAlso between IsNot Nothing Then between()
+        Next
     End Sub
 
     ' The summary of a past year puts an entry in that year's week, labelled with the week's first

@@ -14,7 +14,7 @@ namespace Brarozo.GenInstaller.CustomAction.Lanviria.Tests
     {
         private const string BrarozoKey = @"Software\BRAROZO Lanviria";
         private const string ActiveKey = @"Software\BRAROZO Lanviria\Lanviria Accountant Suite\Properties\Z_Active";
-        private const string InstallerFlagsKey = @"Software\BRAROZO Lanviria\Lanviria Accountant Suite\Properties\Z_Active\Installer Flags";
+        private const string InstallerFlagsKey = ActiveKey + @"\Installer Flags";
 
         /// <summary>
         /// Before the dialogs the installer's flags go to the registry for the actions that read only the registry:
