@@ -924,7 +924,7 @@ Public Class General_DataMineEngine
                     Case "LessThanOrEqual"
                         f = Janus.Windows.GridEX.FilterConditionOperator.LessThanOrEqualTo
                     Case "NotContains"
-                        f = Janus.Windows.GridEX.FilterConditionOperator.Contains
+                        f = Janus.Windows.GridEX.FilterConditionOperator.NotContains
                     Case "NotEqual"
                         f = Janus.Windows.GridEX.FilterConditionOperator.NotEqual
                     Case "NotIsEmpty"

@@ -271,4 +271,31 @@ Public Class ClientJobTests
         Assert.Equal({"C001 Alpha Ltd", "C002 Beta Ltd"}, rows)
     End Sub
 
+    ' A saved query whose output layout holds a "does not contain" filter on the client name opens
+    ' with that filter: the output leaves out the client whose name contains the value.
+    <Fact>
+    Public Sub OpenedQueryKeepsItsNotContainsFilter()
+        AddClient("C001", "Alpha Ltd")
+        AddClient("C002", "Beta Ltd")
+        Dim shown As List(Of String) = Nothing
+        WithDialog(Of frmDataMine)(Sub(d)
+                                       WithDialog(Of frmSaveDataMineQuery)(Sub(s)
+                                                                               s.tb_Name.Text = "NotAlpha"
+                                                                               s.btn_OK.PerformClick()
+                                                                           End Sub, Sub() d.rbtn_Save.InvokeOnClick())
+                                       Dim name As Janus.Windows.GridEX.GridEXColumn = d.grd_Output.RootTable.Columns.Cast(Of Janus.Windows.GridEX.GridEXColumn).Single(Function(c) c.Caption = "Client Name")
+                                       ' The filter row's condition as the grid writes it into the output layout.
+                                       Dim gxl As String = Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "DataMineQueries", "NotAlpha.gxl")
+                                       File.WriteAllText(gxl, File.ReadAllText(gxl).Replace("</GridEXLayout>", "  <FilterCondition>" & vbLf & "    <ColumnIndex>" & name.Index & "</ColumnIndex>" & vbLf &
+                                                                                             "    <ConditionOperator>NotContains</ConditionOperator>" & vbLf & "    <Value1>Alpha</Value1>" & vbLf & "  </FilterCondition>" & vbLf & "</GridEXLayout>"))
+                                       WithDialog(Of frmQueryOpenSave)(Sub(o)
+                                                                           o.tv_Queries.SelectedNode = o.tv_Queries.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "NotAlpha")
+                                                                           o.btn_OK.PerformClick()
+                                                                       End Sub, Sub() d.rbtn_Open.InvokeOnClick())
+                                       shown = d.grd_Output.GetRows().Select(Function(r) CStr(r.Cells(name.Key).Value)).ToList()
+                                       d.Close()
+                                   End Sub, Sub() Answering("No", Sub() m_List.btn_DataMining.InvokeOnClick()))
+        Assert.Equal({"Beta Ltd"}, shown)
+    End Sub
+
 End Class
