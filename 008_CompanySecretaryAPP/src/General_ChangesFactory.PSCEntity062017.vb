@@ -243,7 +243,7 @@ Partial Public Class General_ChangesFactory
     If WorkRow Is Nothing Then
       dtPSC = ClientBLL.bo_Get_PSCsCheckData(iPersonKey, iOfficerKey, iCompanyRefno, bConfirmed)
     Else
-      dtPSC = New DataTable
+      dtPSC = WorkRow.Table.Clone
       dtPSC.ImportRow(WorkRow)
     End If
 
