@@ -361,16 +361,14 @@ Public Class R64_8Form
         sb.Append("R64_8SelfEmployed = " & SelfEmployed.ToString() & ", ")
         sb.Append("R64_8HasTaxCredits = " & TaxCredits.ToString() & ", ")
         sb.Append("R64_8JointClaimantName = '" & SqlText(JointClaimantName) & "', ")
-        ' JointClaimantNINO and NINO must not be Nothing, because ToUpper and ToString are called
-        ' on them before quoting.
-        sb.Append("R64_8JointClaimantNINO = '" & SqlText(JointClaimantNINO.ToUpper) & "', ")
+        sb.Append("R64_8JointClaimantNINO = '" & SqlText(UCase(JointClaimantNINO)) & "', ")
         sb.Append("R64_8VATRegNumber = '" & SqlText(VATNo) & "', ")
         ' VAT is written as quoted text 'True' or 'False', unlike the other flags. GetDetails
         ' reads a null back as "False".
         sb.Append("R64_8VAT = '" & VAT & "', ")
         sb.Append("UTRIssued = " & UTRIssued.ToString() & ", ")
         sb.Append("isSelfAssessment = " & SelfAssessment.ToString() & ", ")
-        sb.Append("nino = '" & SqlText(NINO.ToString) & "', ")
+        sb.Append("nino = '" & SqlText(NINO) & "', ")
         sb.Append("payeref = '" & SqlText(PAYERef) & "', ")
         sb.Append("r64_8_taxreturn = " & TaxReturn.ToString() & " ")
         ' Every listed column on the matching row is overwritten, including empty strings for

@@ -33,6 +33,25 @@ Public Class ClientTests
         Assert.False(complete("SA 64-8 activate code"))
     End Sub
 
+    ' A client's 64-8 options are saved from a new form and again after reading them back, with no NI number or joint
+    ' claimant given.
+    <Fact>
+    Public Sub R64_8OptionsAreSavedWithNoNINumberGiven()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name]) VALUES (5604, 'R6456', 'Options Ltd')")
+        Dim first As New R64_8Form(5604) With {.PAYE = True}
+        first.Save()
+
+        Dim again As New R64_8Form(5604)
+        Assert.True(again.GetDetails())
+        again.SelfEmployed = True
+        again.Save()
+
+        Dim stored As New R64_8Form(5604)
+        stored.GetDetails()
+        Assert.True(stored.PAYE)
+        Assert.True(stored.SelfEmployed)
+    End Sub
+
     ' Deleting a client's history up to a date keeps the filing log's details of the filings made after it.
     <Fact>
     Public Sub DeletingHistoryKeepsTheLogDetailsOfLaterFilings()
