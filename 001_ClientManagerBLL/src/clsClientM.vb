@@ -514,7 +514,7 @@ Public Class clsClientM
     ''' <summary>
     ''' Returns 999 when setup has not run, 0 when every product succeeded, and 1 to 5 for the first
     ''' failing product (AP, CT, TAX, Trusts, P11D in that order). Products after a failure are not
-    ''' attempted. pGUIDs must not be Nothing, and each GUID property it reads must not be Nothing,
+    ''' attempted. No pGUIDs updates no product. Each GUID property it reads must not be Nothing,
     ''' because ToLower is called on each before the empty check. A GUID of "n/a" in any case, or an
     ''' empty GUID, skips that product.
     ''' </summary>
@@ -524,6 +524,7 @@ Public Class clsClientM
         If m_Setup Then
             iError = 0
         End If
+        If pGUIDs Is Nothing Then Return iError
 
 
         If iError <= 0 Then

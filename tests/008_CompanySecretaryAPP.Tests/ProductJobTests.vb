@@ -211,6 +211,14 @@ Public Class ProductJobTests
         Return firstPay
     End Function
 
+    ' A client updated in the products with no product identifiers given is written to none of them.
+    <Fact>
+    Public Sub ClientUpdatedWithNoProductIdentifiersGoesToNoProduct()
+        Dim client As Object = New ClientStoreBLL().GetBy_RefNO(CInt(m_Client))
+        Assert.Equal(0L, clsClientM.UpdateClient(client(0)))
+        Assert.Empty(Rows(clsClientM.CTConnectionString, LanviriaDatabase.CT, "SELECT REPID FROM COMPANY"))
+    End Sub
+
     ' Move: a practice job moved from the register to a duplicate of the client (backed up, as asked) belongs to the
     ' duplicate.
     <Fact>
