@@ -66,6 +66,23 @@ Public Class ImportAndTimesheetTests
         Assert.Equal("AB1 2CD", CStr(contact("3Postcode")))
     End Sub
 
+    ' An imported charity takes the company-secretarial type of its kind: an unincorporated one its own, an incorporated
+    ' one that of a company limited by guarantee.
+    <Theory>
+    <InlineData("CHU1,charity,charity unic,Village Hall Fund", "Charity Unincorporated", "Charity Unincorporated")>
+    <InlineData("CHI1,charity,charity inc,Village Hall Ltd", "Charity Incorporated", "Private Company Limited by Guarantee (no share cap)")>
+    Public Sub ImportedCharityTakesTheCompanySecretarialTypeOfItsKind(ByVal sLine As String, ByVal sType As String, ByVal sCosec As String)
+        Dim importer As New clsImporter
+        importer.SetMapArray(New List(Of Integer) From {0, 37, 46, 1})
+        Dim fields As String() = Nothing
+        Assert.True(importer.ValidateMapping(sLine, fields, 1))
+        importer.ImportClientMapped(fields, "")
+
+        Dim client As DataRow = Dac.ExecDataTable("SELECT [TYPE], CosecType FROM CLIENTSTORE WHERE CLIENTID = '" & sLine.Split(","c)(0) & "'").Rows(0)
+        Assert.Equal(sType, CStr(client("TYPE")))
+        Assert.Equal(sCosec, CStr(client("CosecType")))
+    End Sub
+
     ' Imports the line twice with the map, as two runs of the import job, calling between (if given) after the first.
     Private Shared Sub ImportTwice(ByVal sLine As String, ByVal map As List(Of Integer), Optional ByVal between As Action = Nothing)
         Dim fields As String() = Nothing

@@ -252,10 +252,10 @@ Partial Public Class clsImporter
                         Select Case LCase(CustomerArray(MapValue(46, MapArray, 1) + fArrayOffsetNumber))
                             Case "charity unic"
                                 sType = "Charity Unincorporated"
-                                sCosec = "Private Company Limited by Guarantee (no share cap)"
+                                sCosec = "Charity Unincorporated"
                             Case "charity inc"
                                 sType = "Charity Incorporated"
-                                sCosec = "Charity Unincorporated"
+                                sCosec = "Private Company Limited by Guarantee (no share cap)"
                             Case "charity trust"
                                 sType = "Charitable Trust"
                                 sCosec = "Charitable Trust"
