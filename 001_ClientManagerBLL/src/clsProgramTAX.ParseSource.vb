@@ -34,7 +34,6 @@ Partial Public Class clsProgramTAX
                 Dim iPMRefNo As Long = 0
                 Dim sPersonTable As String = String.Empty
                 Dim sBName As String = String.Empty
-                Dim iOfficerTypeID As Long = 21
                 Dim iMaxTaxYear As Long = 0
                 Dim iCurrentTaxYear As Long = 0
                 Dim sPrevRepID As String = String.Empty
@@ -103,8 +102,8 @@ Partial Public Class clsProgramTAX
                     ' this loop.
                     Application.DoEvents()
 
-                    'only add rows for persons that are not partners or officers
-                    If Not NzBoolean(drPerson("PARTCREATE"), False) AndAlso drPerson("RefNo") <> iOfficerTypeID Then
+                    'only add rows for persons that the practice manager did not create itself (PARTCREATE)
+                    If Not NzBoolean(drPerson("PARTCREATE"), False) Then
 
                         drNewRow = dtResults.NewRow
 
@@ -284,7 +283,7 @@ Partial Public Class clsProgramTAX
 
                     End If
 
-                    ' Every source row is counted, including skipped partner and officer rows, so
+                    ' Every source row is counted, including the skipped PARTCREATE rows, so
                     ' progress tracks rows read rather than rows added. The step test below needs
                     ' iCount to rise by exactly one per row or it misses its exact-equality hits.
                     iCount += 1

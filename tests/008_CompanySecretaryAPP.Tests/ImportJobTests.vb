@@ -40,13 +40,15 @@ Public Class ImportJobTests
     End Sub
 
     ' A person in the Tax database, with the return's first page, is imported with SA100 ticked: listed with the
-    ' return's address and NI number, and with the SA100 job.
-    <Fact>
-    Public Sub TaxClientIsImportedWithItsSA100Job()
+    ' return's address and NI number, and with the SA100 job, whatever the person's record number.
+    <Theory>
+    <InlineData(1)>
+    <InlineData(21)>
+    Public Sub TaxClientIsImportedWithItsSA100Job(ByVal iRefNo As Integer)
         Using conn As New SqliteConnection("Data Source=" & Path.Combine(m_Products, "pstax2019.mdb")), cmd As SqliteCommand = conn.CreateCommand()
             conn.Open()
-            cmd.CommandText = "INSERT INTO PERSONS (REPID, TITLE, FIRSTNAME, LASTNAME, NAME, FEMALE, TAXYEAR, UTR, REP_REF, [PARTNER]) VALUES ('TAX-1', 'Mrs', 'Ann', 'Taxpayer', 'Ann Taxpayer', -1, 2019, '1234567890', 'ANN01', 0);" &
-                              "INSERT INTO [_TRN1_2019] (PERSONNO, NINO, AD1, AD2, AD5) VALUES (1, 'AB123456C', '1 High Street', 'Townsville', 'AB1 2CD')"
+            cmd.CommandText = "INSERT INTO PERSONS (RefNo, REPID, TITLE, FIRSTNAME, LASTNAME, NAME, FEMALE, TAXYEAR, UTR, REP_REF, [PARTNER]) VALUES (" & iRefNo & ", 'TAX-1', 'Mrs', 'Ann', 'Taxpayer', 'Ann Taxpayer', -1, 2019, '1234567890', 'ANN01', 0);" &
+                              "INSERT INTO [_TRN1_2019] (PERSONNO, NINO, AD1, AD2, AD5) VALUES (" & iRefNo & ", 'AB123456C', '1 High Street', 'Townsville', 'AB1 2CD')"
             cmd.ExecuteNonQuery()
         End Using
         Using f As New frmLanviriaSystemIntegration
