@@ -208,6 +208,18 @@ Public Class DataLayerJobTests
         Assert.Equal("Dr", letter.BookmarkValues(56))
     End Sub
 
+    ' A trust's letter takes its first address as the business address, its second as billing and its third as its home.
+    <Fact>
+    Public Sub TrustLetterTakesTheThirdAddressAsHome()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (6429, 'TRU64', 'Family Trust', 'Trust')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1], [2Address1], [3Address1]) VALUES (6429, '1 Trade Street', '2 Bill Lane', '3 Home Road')")
+        Dim client As New clsClient
+        client.setCompanyDetails(6429)
+        Dim letter As New MailMergeDocument
+        Call New clsMailMerge().SetBookmarksClient(client, letter)
+        Assert.Equal({"1 Trade Street", "2 Bill Lane", "3 Home Road"}, {letter.BookmarkValues(2), letter.BookmarkValues(13), letter.BookmarkValues(35)})
+    End Sub
+
     ' A letter whose data fields lack the \* MERGEFORMAT switch (as simple fields or as field codes) has them
     ' filled and loses its section marker paragraphs; its appointments section is dropped when there are none, and
     ' its repeated block is written once for each of two.
