@@ -294,7 +294,7 @@ Partial Public Class clsProgramVAT
         If blnProceed Then
 
             ' A REPID of "n/a" or empty is replaced with a new GUID before insert.
-            If m_REPID.ToLower.Equals("n/a") OrElse String.IsNullOrEmpty(m_REPID) Then
+            If String.IsNullOrEmpty(m_REPID) OrElse m_REPID.ToLower.Equals("n/a") Then
                 m_REPID = GlobalFunctions.CreateSafeGUID
             End If
 
@@ -392,8 +392,10 @@ Partial Public Class clsProgramVAT
                 End If
 
                 ' Each branch appends the closing bracket of both the column list and the
-                ' values list. Only the last column of each branch ends with ")".
-                Select Case m_Assessment.ToLower
+                ' values list. Only the last column of each branch ends with ")". An unset or
+                ' other assessment has no return to insert, so nothing is written and the
+                ' function returns False.
+                Select Case If(m_Assessment, String.Empty).ToLower
                     Case "100", "sa100"
                         ReDim Preserve iParams(15)
                         sbInsert.Append("[Status], ")
@@ -466,6 +468,8 @@ Partial Public Class clsProgramVAT
                         sbInsertValues.Append("@Status)")
                         iParams(12) = Parameter("@Status", m_Status)
 
+                    Case Else
+                        Return False
                 End Select
 
 

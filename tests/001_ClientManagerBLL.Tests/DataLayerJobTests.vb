@@ -220,6 +220,14 @@ Public Class DataLayerJobTests
         Assert.Equal({"1 Trade Street", "2 Bill Lane", "3 Home Road"}, {letter.BookmarkValues(2), letter.BookmarkValues(13), letter.BookmarkValues(35)})
     End Sub
 
+    ' A VAT program made as its callers make it, with no assessment, refuses a save with False.
+    <Fact>
+    Public Sub VatSaveWithoutAnAssessmentIsRefused()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], VATNo) VALUES (6530, 'VAT65', 'Vat Ltd', 'Company Limited By Shares', '123456789')")
+        Dac.ExecNonQuery("INSERT INTO Contact (ClientNo, [1Address1]) VALUES (6530, '1 Vat Street')")
+        Assert.False(New clsProgramVAT().Save(6530))
+    End Sub
+
     ' A letter whose data fields lack the \* MERGEFORMAT switch (as simple fields or as field codes) has them
     ' filled and loses its section marker paragraphs; its appointments section is dropped when there are none, and
     ' its repeated block is written once for each of two.
