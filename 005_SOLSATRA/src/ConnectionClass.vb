@@ -93,6 +93,8 @@ Public Class ConnectionClass
         Dim sDBName As String
         Dim sPwd As String
         Select Case iProduct
+            Case -1  'history
+                Return GetconnectionOLEStringHistory()
             Case 0   'CHSA09A
                 oReg = Registry.CurrentUser.OpenSubKey("Software\\VB and VBA Program Settings\\CM+\\Controls", True)
                 sDBName = "ClientDB09A.mdb"

@@ -44,4 +44,23 @@ Public Class ModMainTests
             Assert.Equal({"api.service.hmrc.gov.uk:443"}, oProxy.Requests)
         End Using
     End Sub
+
+    ' Product -1, the history database, is found in the folder CH FILER\Paths\DBPath names.
+    <Fact>
+    Public Sub HistoryConnectionIsInTheFilerFolder()
+        ' The spelling ConnectionClass opens the key by, as Mono keeps each spelling apart.
+        Dim sPaths = "Software\VB and VBA Program Settings\CH FILER\Paths".Replace("\", "\\")
+        Dim oOld As Object
+        Using oKey = Registry.CurrentUser.CreateSubKey(sPaths)
+            oOld = oKey.GetValue("DBPath")
+            oKey.SetValue("DBPath", "/tmp/filer")
+        End Using
+        Try
+            Assert.Contains(";Data Source=/tmp/filer\", ConnectionClass.GetconnectionOLEString(-1))
+        Finally
+            Using oKey = Registry.CurrentUser.CreateSubKey(sPaths)
+                If oOld Is Nothing Then oKey.DeleteValue("DBPath", False) Else oKey.SetValue("DBPath", oOld)
+            End Using
+        End Try
+    End Sub
 End Class
