@@ -2243,9 +2243,11 @@ Partial Public Class CVOfficersBLL
                 lParams(65) = Dac.Parameter("@RDDDF", DBNull.Value)
             End If
             sSQL.Append("[ConsentToAct] = @CONTOACT, ")
-            ' ConsentToAct is read without a null check. On a null value the typed row accessor
-            ' throws, the Catch below takes it, and the row is not saved.
-            lParams(66) = Dac.Parameter("@CONTOACT", tbIn.ConsentToAct)
+            If Not tbIn.IsConsentToActNull Then
+                lParams(66) = Dac.Parameter("@CONTOACT", tbIn.ConsentToAct)
+            Else
+                lParams(66) = Dac.Parameter("@CONTOACT", False)
+            End If
             sSQL.Append("JointShareHolding = @JSH, ")
             If Not tbIn.IsJointShareHoldingNull Then
                 lParams(67) = Dac.Parameter("@JSH", tbIn.JointShareHolding)

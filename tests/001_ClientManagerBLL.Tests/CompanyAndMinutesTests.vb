@@ -97,4 +97,19 @@ Public Class CompanyAndMinutesTests
         Assert.Equal("2 Bill Lane", valueOf("BillingAddress1"))
         Assert.Equal("3 Home Road", valueOf("HomeAddress1"))
     End Sub
+
+    ' An officer row saved with no consent-to-act value keeps its changes, and consent is stored as not given.
+    <Fact>
+    Public Sub OfficerSavedWithNoConsentValueKeepsItsChanges()
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName, Occupation) VALUES (5741, 5740, 5742, 2, 'Ann Lee', 'Clerk')")
+        Dim oOfficers As New CVOfficersBLL
+        Dim row As ClientManager_DAL.ds_ClientManager.CVOfficersRow = oOfficers.GetBy_CVOfficerID(5741)(0)
+        row.Occupation = "Accountant"
+        row.SetConsentToActNull()
+
+        Assert.Equal(0, oOfficers.Update(row))
+        row = oOfficers.GetBy_CVOfficerID(5741)(0)
+        Assert.Equal("Accountant", row.Occupation)
+        Assert.False(row.ConsentToAct)
+    End Sub
 End Class
