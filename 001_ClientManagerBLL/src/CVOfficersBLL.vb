@@ -2325,8 +2325,7 @@ Partial Public Class CVOfficersBLL
         Try
             Dim sSQL As String
             ' The officer row goes first, then its link record, then its joint-holding names.
-            ' Every failure is swallowed by the empty Catch. The caller is not told, and the steps
-            ' after the failing one do not run.
+            ' A failure is passed back to the caller, and the steps after the failing one do not run.
             sSQL = String.Format("Delete from CVOfficers where CVOfficerID = {0}", cvOfficerID).ToString
             Dim iNoUp As Integer = Dac.ExecNonQuery(sSQL)
 
@@ -2335,8 +2334,8 @@ Partial Public Class CVOfficersBLL
 
             RemoveJointShareHoldings(cvOfficerID)
 
-        Catch
-
+        Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -2347,7 +2346,7 @@ Partial Public Class CVOfficersBLL
             ' In this PSC form, the delete also needs the company to match. The link goes through
             ' clsSystemManager.DeleteLink, keyed by company, person and type, and then the joint
             ' names and PSC change log are removed. These later steps run even when no officer row
-            ' matched, and failures are swallowed as above.
+            ' matched. A failure is passed back as above (DeleteLink logs its own and goes on).
             sSQL = String.Format("Delete from CVOfficers where CVOfficerID = {0} and CompanyID = {1}", OfficerID, CompanyID).ToString
             Dim iNoUp As Integer = Dac.ExecNonQuery(sSQL)
 
@@ -2355,8 +2354,8 @@ Partial Public Class CVOfficersBLL
             RemoveJointShareHoldings(OfficerID)
             clsPSCChangeManager.DeleteChangeLog(OfficerID)
 
-        Catch
-
+        Catch ex As Exception
+            Throw
         End Try
 
     End Sub

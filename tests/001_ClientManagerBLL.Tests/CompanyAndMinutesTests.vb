@@ -9,7 +9,10 @@ Imports DAC_DAL
 <Collection("Data folder")>
 Public Class CompanyAndMinutesTests
 
+    Private ReadOnly m_Data As DataFolder
+
     Public Sub New(ByVal data As DataFolder)
+        m_Data = data
     End Sub
 
     ''' <summary>Runs the work while a timer closes each message box it shows, and tells how many there were.</summary>
@@ -111,5 +114,23 @@ Public Class CompanyAndMinutesTests
         row = oOfficers.GetBy_CVOfficerID(5741)(0)
         Assert.Equal("Accountant", row.Occupation)
         Assert.False(row.ConsentToAct)
+    End Sub
+
+    ' Removing an officer while another user holds the database is reported, not taken as done; once the lock goes,
+    ' the removal takes the officer with its link (plain and PSC forms alike).
+    <Fact>
+    Public Sub OfficerRemovalRefusedByAnotherUsersLockIsReported()
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName) VALUES (5751, 5750, 5752, 2, 'Rob Gone'), (5753, 5750, 5754, 9, 'Pat Gone')")
+        Dac.ExecNonQuery("INSERT INTO LinkManagement (RefNo, Link_Ref_ID, ClientNo, AssosiateClientID, DescriptionOfAss, CVOfficerID) VALUES (5755, 5755, 5750, '5752', 'Director', 5751)")
+        Dim oOfficers As New CVOfficersBLL
+        Using m_Data.OtherUserWriting()
+            Assert.ThrowsAny(Of Exception)(Sub() oOfficers.RemoveOfficer(5751))
+            Assert.ThrowsAny(Of Exception)(Sub() oOfficers.RemoveOfficer(5753, 5754, 5750, "PSC"))
+        End Using
+
+        oOfficers.RemoveOfficer(5751)
+        oOfficers.RemoveOfficer(5753, 5754, 5750, "PSC")
+        Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM CVOfficers WHERE CompanyID = 5750"))
+        Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM LinkManagement WHERE CVOfficerID = 5751"))
     End Sub
 End Class
