@@ -245,9 +245,8 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.Name_DataChanged = False,")
             strDbuild.Append(" CVOfficers.Name_Filed = True,")
-            ' Now is turned into text in the current culture's date format and quoted, so the
-            ' database must read that format. Each field calls Now separately.
-            strDbuild.AppendFormat(" CVOfficers.Name_DateFiled  = '{0}'", Now)
+            ' Each field filed takes the one time given as the parameter @DateFiled.
+            strDbuild.Append(" CVOfficers.Name_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -256,7 +255,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.ServiceAddress_DataChanged = False,")
             strDbuild.Append(" CVOfficers.ServiceAddress_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.ServiceAddress_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.ServiceAddress_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -265,7 +264,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.Occupation_DataChanged = False,")
             strDbuild.Append(" CVOfficers.Occupation_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.Occupation_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.Occupation_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -274,7 +273,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.Appointed_DataChanged = False,")
             strDbuild.Append(" CVOfficers.Appointed_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.Appointed_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.Appointed_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -283,7 +282,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.Resigned_DataChanged = False,")
             strDbuild.Append(" CVOfficers.Resigned_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.Resigned_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.Resigned_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -292,7 +291,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.RegOffice_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.RegOffice_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.RegOffice_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.RegOffice_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -301,7 +300,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.ResAddress_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.ResAddress_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.ResAddress_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.ResAddress_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -310,7 +309,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.CountryOfRes_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.CountryOfRes_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.CountryOfRes_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.CountryOfRes_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -319,7 +318,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.PlaceOfReg_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.PlaceOfReg_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.PlaceOfReg_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.PlaceOfReg_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -328,7 +327,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.Nationality_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.Nationality_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.Nationality_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.Nationality_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -337,7 +336,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.RegNo_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.RegNo_Filed = True,")
-            strDbuild.AppendFormat(" CVOfficers.RegNo_DateFiled = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.RegNo_DateFiled = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -346,7 +345,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.LegalForm_DataChanged = False,")
             strDbuild.Append(" CVOfficers.LegalForm_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.LegalForm_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.LegalForm_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -355,7 +354,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.GovLaw_DataChanged  = False,")
             strDbuild.Append(" CVOfficers.GovLaw_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.GovLaw_DateFiled   = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.GovLaw_DateFiled   = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -364,7 +363,7 @@ Partial Public Class CVOfficersBLL
 
             strDbuild.Append(" CVOfficers.LLPMemberStat_DataChanged = False,")
             strDbuild.Append(" CVOfficers.LLPMemberStat_Filed  = True,")
-            strDbuild.AppendFormat(" CVOfficers.LLPMemberStat_DateFiled  = '{0}'", Now)
+            strDbuild.Append(" CVOfficers.LLPMemberStat_DateFiled  = @DateFiled")
             strDbuild.Append(",")
 
         End If
@@ -372,8 +371,8 @@ Partial Public Class CVOfficersBLL
 
         Dim sSQLMid As String
         sSQLMid = strDbuild.ToString
-        ' -10 means no recognised name was passed and nothing ran. Callers must tell it apart from
-        ' a row count of 0.
+        ' -10 means no recognised name was passed and nothing ran. Otherwise the result is
+        ' Dac.ExecNonQueryParam's (the last new identity, 0 after an update).
         If String.IsNullOrEmpty(sSQLMid) Then
 
             iNoUp = -10
@@ -390,7 +389,7 @@ Partial Public Class CVOfficersBLL
 
         Try
 
-            iNoUp = Dac.ExecNonQuery(sSQL)
+            iNoUp = Dac.ExecNonQueryParam(sSQL, New DbParameter() {Dac.Parameter("@DateFiled", Now)})
 
         Catch ex As Exception
 

@@ -116,6 +116,15 @@ Public Class CompanyAndMinutesTests
         Assert.False(row.ConsentToAct)
     End Sub
 
+    ' The fields of an officer's changes marked filed take today's date, which the database reads as a date.
+    <Fact>
+    Public Sub OfficerChangesMarkedFiledAreDatedToday()
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CVOfficerID, CompanyID, OfficerRefno, OfficerTypeID, PersonName, Name_DataChanged, Occupation_DataChanged) VALUES (5745, 5740, 5746, 2, 'Dan Day', -1, -1)")
+
+        Assert.NotEqual(-10, New CVOfficersBLL().bo_Update_OfficerChanges(5745, "Name,Occupation"))
+        Assert.Equal(1, Dac.ExecScalar("SELECT Count(*) FROM CVOfficers WHERE CVOfficerID = 5745 AND Name_Filed AND Name_DateFiled BETWEEN Date() AND Date() + 1 AND Occupation_DateFiled BETWEEN Date() AND Date() + 1"))
+    End Sub
+
     ' Removing an officer while another user holds the database is reported, not taken as done; once the lock goes,
     ' the removal takes the officer with its link (plain and PSC forms alike).
     <Fact>
