@@ -2536,9 +2536,9 @@ Public Class AR_LoadData
                 End If
 
             Case AddressToCheck.Residential
-                ' CBool needs "TRUE" or "FALSE" here. For corporate officers the service address
-                ' fields are compared and listed as the business address.
-                If CBool(ls_Own.OfficerIsCorporate) Then
+                ' An empty flag is an individual, as in Compare_Officers. For corporate officers the
+                ' service address fields are compared and listed as the business address.
+                If ls_Own.OfficerIsCorporate.ToUpper.Trim = "TRUE" Then
                     sAddrln1 = (Utility.CollapseAddressToLine(" ", VbStrConv.ProperCase, ls_Own.OfficerPremise, ls_Own.OfficerStreet, ls_Own.OfficerPostTown, ls_Own.OfficerCounty).Trim & " " & StrConv(NzString(ls_Own.OfficerPostcode, ""), VbStrConv.Uppercase).Trim).Trim
 
                     sAddrln2 = (Utility.CollapseAddressToLine(" ", VbStrConv.ProperCase, ls_CH.OfficerPremise, ls_CH.OfficerStreet, ls_CH.OfficerPostTown, ls_CH.OfficerCounty).Trim & " " & StrConv(NzString(ls_CH.OfficerPostcode, ""), VbStrConv.Uppercase).Trim).Trim

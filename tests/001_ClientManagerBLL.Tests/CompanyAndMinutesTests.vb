@@ -142,4 +142,14 @@ Public Class CompanyAndMinutesTests
         Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM CVOfficers WHERE CompanyID = 5750"))
         Assert.Equal(0, Dac.ExecScalar("SELECT Count(*) FROM LinkManagement WHERE CVOfficerID = 5751"))
     End Sub
+
+    ' A director whose stored record carries no corporate flag is compared with Companies House's as an individual,
+    ' residential address and all.
+    <Fact>
+    Public Sub OfficerWithNoCorporateFlagIsComparedAsAnIndividual()
+        Dim own As New AR_Officer With {.OfficerName = "LEE", .OfficerForename = "ANN", .OfficerType = "Director", .ResidentialPremise = "1 Home Road"}
+        Dim ch As New AR_Officer With {.OfficerName = "LEE", .OfficerForename = "ANN", .OfficerType = "Director", .OfficerIsCorporate = "FALSE", .ResidentialPremise = "2 Other Road"}
+
+        Assert.Equal(1, New AR_LoadData().Compare_Officers(own, ch))
+    End Sub
 End Class
