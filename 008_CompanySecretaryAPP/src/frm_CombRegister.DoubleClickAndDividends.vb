@@ -78,15 +78,14 @@ Partial Public Class frm_CombRegister
                     If sender.Equals(tb_Next_AR_MadeUpTo) Then
                         oOP = m_lstCompanyDownloadDiffs.Find(Function(x As DownloadDifference) x.FieldName = Utility.CompanyFields.NextAnnualReturnMadeUpTo.ToString())
                         If oOP Is Nothing AndAlso IsDate(oCHDownload.oAR_CH_CompanyDetails.ReturnsNextDueDate) Then
-                            ' The next-made-up-to value is derived rather than downloaded: step
-                            ' back nine months from the registry due date, then take
-                            ' GetLastDateOfTheMonth of that date. AddMonths clamps the day, so a
-                            ' due date of 30/11/2023 becomes 28/02/2023 before the month-end step.
+                            ' The next-made-up-to value is derived rather than downloaded, as
+                            ' PopulateControls derives it: 14 days before the registry due date,
+                            ' with 29 February moved to the 28th.
                             Dim dtNextAR As Date = CType(oCHDownload.oAR_CH_CompanyDetails.ReturnsNextDueDate, Date)
-                            Dim dtNextARmonth = dtNextAR.AddMonths(-9)
+                            Dim dtNextARmonth = dtNextAR.AddDays(-14)
                             ' ToShortDateString below formats the result with the current culture,
                             ' so it matches text shown in the culture's date format.
-                            Dim dtNextARMadeUpTo As Date = GetLastDateOfTheMonth(dtNextARmonth)
+                            Dim dtNextARMadeUpTo As Date = If(dtNextARmonth.Day = 29 AndAlso dtNextARmonth.Month = 2, dtNextARmonth.AddDays(-1), dtNextARmonth)
 
                             oOP = New DownloadDifference("Company", Utility.CompanyFields.NextAnnualReturnMadeUpTo, tb_Next_AR_MadeUpTo.Text, dtNextARMadeUpTo.ToShortDateString())
                             oOP.Dirty = True

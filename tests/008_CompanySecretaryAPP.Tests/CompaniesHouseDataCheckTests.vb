@@ -70,6 +70,27 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Equal(New Date(2012, 4, 2), CDate(FirstValue("SELECT IncorporationDate FROM ClientCompanyFields")))
     End Sub
 
+    ' Data Check lists the next confirmation statement's made-up date, 14 days before Companies House's due date of
+    ' 16/04/2026; a double-click on the register's date takes it off the list, and a second one lists the same date again.
+    <Fact>
+    Public Sub NextMadeUpDateDoubleClickedOffAndOnIsListedWithTheSameDate()
+        AddCompany()
+        Dim listed As New List(Of String)
+        Dim field As String = Utility.CompanyFields.NEXT_AR_MADE_UP_TO.ToString()
+        WithCoordinator(Sub() Running("No", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.bt_Check.InvokeOnClick()
+                                           Dim at As New Drawing.Point(5, 5)
+                                           For i As Integer = 0 To 2
+                                               If i > 0 Then JanusFormTests.SendMouse(f.tb_Next_AR_MadeUpTo, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                               listed.Add(String.Join(",", f.grdCompanyDownloadDiffs.GetRows().Select(Function(r) CType(r.DataRow, DownloadDifference)).Where(Function(d) d.FieldName = field).Select(Function(d) d.DownloadValue)))
+                                           Next
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick())))
+        Assert.Equal({"02/04/2026", "", "02/04/2026"}, listed)
+    End Sub
+
     ' A new company limited by shares, downloaded by Data Check and saved for the first time, is offered
     ' the Company Secretarial job.
     <Fact>
