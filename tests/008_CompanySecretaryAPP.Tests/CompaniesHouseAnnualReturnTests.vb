@@ -55,4 +55,15 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains(errors, Function(e) e.ErrMessage.Contains("Previous Surname"))
     End Sub
 
+    ' A director in a return being made, whose surname is too long, is reported.
+    <Fact>
+    Public Sub ReturnsDirectorIsCheckedWhenTheReturnIsMade()
+        Dim director As New CHFilerClasses.DirectorPersonType With {.Forename = "Anne", .Surname = New String("X"c, 51), .DOB = #03/04/1970#}
+        Dim ar As New CHFilerClasses.AnnualReturn With {.MadeUpDate = #06/01/2016#, .SICCodes = {"64209"},
+            .Officer = {New CHFilerClasses.AnnualReturnOfficer With {.Item = New CHFilerClasses.DirectorReturnTypeAR With {.Item = director}}}}
+        Dim errors As New List(Of General.CompSec_Errors)
+        ar.Create_XML(errors, Nothing, Nothing)
+        Assert.Contains(errors, Function(e) e.ErrMessage.Contains("Officer's Surname"))
+    End Sub
+
 End Class

@@ -529,9 +529,9 @@ Namespace CHFilerClasses
                         If _Item IsNot Nothing AndAlso TypeOf _Item Is AnnualReturnOfficer Then
                             ' Officers are dispatched on the runtime type of Item. An Item of any
                             ' other type gets no validation here.
-                            If TypeOf Me.Officer(iRec).Item Is DirectorReturnType Then
+                            If TypeOf Me.Officer(iRec).Item Is DirectorReturnTypeAR Then
                                 Dim TempType As New CompanySecretary_APP.CHFilerClasses.DirectorReturnType
-                                TempType = (CType(Me.Officer(iRec).Item, DirectorReturnType))
+                                TempType.Item = CType(Me.Officer(iRec).Item, DirectorReturnTypeAR).Item
                                 Dim DirectorValidation As New CompanySecretary_APP.CHFilerClasses.DirectorReturnValidation(TempType)
                                 RecSaved = DirectorValidation.Validate(ErrListInOut)
                                 If RecSaved = True Then
