@@ -1666,7 +1666,7 @@ SkipOver:
             For Each oFormAction In _FormActions.ToList()
 
                 ' StartsWith is case-sensitive here, so only names in upper case match.
-                If oFormAction.FormName.StartsWith("PSC") OrElse oFormAction.FormName.StartsWith("LLPPSC") Then
+                If oFormAction.FormName.StartsWith("PSC") OrElse oFormAction.FormName.StartsWith("LLPSC") Then
 
                     Dim FormName As String = oFormAction.FormName
                     Dim FormDesc As String = oFormAction.FormDescription

@@ -49,6 +49,47 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Single(Directory.GetFiles(Path.Combine(GetSetting("CM+", "Controls", "DataPath"), "PDF"), "PSC01*.pdf"))
     End Sub
 
+    ' An LLP's new PSC, added on the register's PSCs tab, is offered as LLPSC01; committed to the register as the
+    ' auto-commit of the filing screen's PSC forms does it, it leaves the screen and is logged as a change of the register.
+    <Fact>
+    Public Sub LlpPscNotificationIsCommittedToTheRegister()
+        AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
+        Dim offered, left As List(Of String)
+        RegisterJobTests.UnderPscRules(Function() Running("Yes", AddressOf m_List.OpenTheClient,
+            Step_(Of frm_CombRegister)(Sub(f)
+                                           f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
+                                           Application.DoEvents()
+                                           f.rbtn_Add.InvokeOnClick()
+                                           f.bt_Close.InvokeOnClick()
+                                       End Sub),
+            Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
+            Step_(Of FrmPersonMaintain)(Sub(f)
+                                            f.MTitle.Value = "Mr"
+                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Peter"}, {f.tb_Surname, "Grey"}, {f.tb_DefaultOfficerForename, "Peter"},
+                                                {f.tb_DefaultOfficerSurname, "Grey"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_Dob, "01/02/1970"}})
+                                            f.cboGender.Text = "Male"
+                                            f.cbo_Nationality.Text = "British"
+                                            f.MCountryCombo.SelectedIndex = 0
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.cc_PSCFrom.Value = Date.Today
+                                            f.cbo_PSCStatus.SelectedIndex = 0
+                                            f.cbo_Condition1.SelectedIndex = 3
+                                            f.cc_ConditionsFrom.Value = Date.Today
+                                            f.rbtn_Save.InvokeOnClick()
+                                            f.btn_Close.InvokeOnClick()
+                                        End Sub),
+            Step_(Of frm_CH_FormGenerator)(Sub(f)
+                                               offered = f.FormActions.Select(Function(a) a.FormName).ToList()
+                                               f.AutoCommitToPSCRegister(Date.Today)
+                                               left = f.FormActions.Select(Function(a) a.FormName).ToList()
+                                               f.bt_Close.PerformClick()
+                                           End Sub),
+            Step_(Of FrmPoller)(Sub(f) f.BtnClose.PerformClick())))
+        Assert.Equal({"LLPSC01"}, offered)
+        Assert.Empty(left)
+        Assert.Equal(1L, CLng(Dac.ExecScalar("SELECT COUNT(*) FROM PSC_ChangeLog")))
+    End Sub
+
     ' The register's Confirmation Statement, after its check against Companies House and the set-up's check and
     ' confirm report as PDF, as the user makes it, is offered as CS01 for the date of its set-up; e-filed, the gateway
     ' accepts it and takes the made-up date, and the register the next one.
