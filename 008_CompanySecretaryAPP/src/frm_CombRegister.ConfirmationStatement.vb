@@ -514,7 +514,7 @@ Partial Public Class frm_CombRegister
                     Dim oPSCLinkedStatement As CHFilerClasses.PSCLinkedStatement =
                         CType(oPSC.choice, CHFilerClasses.PSCLinkedStatement)
 
-                    Dim oPSCIdent As CHFilerClasses.PSCIdentificationType
+                    Dim oPSCIdent As New CHFilerClasses.PSCIdentificationType
                     If oPSCLinkedStatement.choice.ToString = "PSCIdentificationType" Then
                         oPSCIdent = CType(oPSCLinkedStatement.choice, CHFilerClasses.PSCIdentificationType)
                     End If
@@ -619,10 +619,9 @@ Partial Public Class frm_CombRegister
 
 
                 Case "Linked"
-                    ' CStr throws on DBNull, so Linked rows need Surname, Forename and Title set.
-                    .OfficerName = CStr(oPSC("Surname"))
-                    .OfficerForename = CStr(oPSC("Forename"))
-                    .OfficerTitle = CStr(oPSC("Title"))
+                    .OfficerName = GlobalFunctions.NzString(oPSC("Surname"), "")
+                    .OfficerForename = GlobalFunctions.NzString(oPSC("Forename"), "")
+                    .OfficerTitle = GlobalFunctions.NzString(oPSC("Title"), "")
                     .OfficerType = "Individual"
                     .OfficerAddressType = String.Empty
                     .OfficerPremise = String.Empty
