@@ -229,10 +229,9 @@ Public Class FrmJointShare
                                 Dim iMemberNo As Integer = grd_JointShareHolders.CurrentRow.Cells("member_no").Value 'GET THE MEMBER_NO IE. OFFICER LINKED TO THIS JOINT ENTITY
                                 Dim LL As List(Of ClientManager_BLL.JointShareHolder) = grd_JointShareHolders.DataSource
                                 iSelectedRefno = grd_JointShareHolders.CurrentRow.Cells("RefNo").Value
-                                ' Rows not yet stored all have RefNo 0, so Surname narrows the
-                                ' match. Two unsaved rows with the same surname are removed
-                                ' together.
-                                LL.RemoveAll(Function(f) f.RefNo() = grd_JointShareHolders.CurrentRow.Cells("Refno").Value And f.Surname() = grd_JointShareHolders.CurrentRow.Cells("Surname").Value)
+                                ' Rows not yet stored all have RefNo 0, so the current row's own
+                                ' holder is removed, not every row with its RefNo.
+                                LL.Remove(grd_JointShareHolders.CurrentRow.DataRow)
                                 grd_JointShareHolders.Refetch()
 
                                 ' Only rows already in the database (RefNo not 0) are queued for
@@ -248,9 +247,10 @@ Public Class FrmJointShare
                                 If LL.Count <> 0 Then
                                     InitJSH()
                                     grd_JointShareHolders.MoveToRowIndex(0)
-                                    ' After a removal, the first row becomes current, and its
-                                    ' RefNo is what the next Delete acts on.
-                                    iSelectedRefno = grd_JointShareHolders.GetRow(0).Cells("RefNo").Value
+                                    ' After a removal, the first row becomes current, and the next
+                                    ' Delete acts on it. The fields are empty, so Add adds a new
+                                    ' holder.
+                                    iSelectedRefno = 0
                                 Else
                                     btn_RemoveJointName.Enabled = False
                                     iSelectedRefno = 0
@@ -265,7 +265,7 @@ Public Class FrmJointShare
                                 Dim iMemberNo As Integer = grd_JointShareHolders.CurrentRow.Cells("member_no").Value 'GET THE MEMBER_NO IE. OFFICER LINKED TO THIS JOINT ENTITY
                                 Dim LL As List(Of ClientManager_BLL.JointShareHolder) = grd_JointShareHolders.DataSource
                                 iSelectedRefno = grd_JointShareHolders.CurrentRow.Cells("RefNo").Value
-                                LL.RemoveAll(Function(f) f.RefNo() = grd_JointShareHolders.CurrentRow.Cells("Refno").Value And f.Surname() = grd_JointShareHolders.CurrentRow.Cells("Surname").Value)
+                                LL.Remove(grd_JointShareHolders.CurrentRow.DataRow)
                                 grd_JointShareHolders.Refetch()
 
                                 If iSelectedRefno <> 0 Then
@@ -275,7 +275,7 @@ Public Class FrmJointShare
                                 If LL.Count <> 0 Then
                                     InitJSH()
                                     grd_JointShareHolders.MoveToRowIndex(0)
-                                    iSelectedRefno = grd_JointShareHolders.GetRow(0).Cells("RefNo").Value
+                                    iSelectedRefno = 0
                                 Else
                                     btn_RemoveJointName.Enabled = False
                                     iSelectedRefno = 0
@@ -422,8 +422,9 @@ Public Class FrmJointShare
             If LLL.Count > 0 Then
                 grd_JointShareHolders.MoveFirst()
                 ' When there are rows, the first one is made current so that Delete has a target
-                ' straight away.
-                iSelectedRefno = grd_JointShareHolders.GetRow(0).Cells("Refno").Value
+                ' straight away. The fields stay empty, so Add adds a new holder until a row is
+                ' clicked.
+                iSelectedRefno = 0
                 btn_RemoveJointName.Enabled = True
             Else
                 btn_RemoveJointName.Enabled = False

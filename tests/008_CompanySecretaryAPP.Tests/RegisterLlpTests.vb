@@ -178,6 +178,41 @@ Public Class RegisterLlpTests
         Assert.True(joint)
     End Sub
 
+    ' Joint holders: Anne Jones and Bob Jones, both picked with Add on a holder's Joint Shareholders dialog, and the
+    ' second deleted from it again: the first is still saved as his joint holder when the dialog closes.
+    <Fact>
+    Public Sub JointHolderStaysWhenAnotherOfTheSameSurnameIsDeleted()
+        Dim kept As String = Nothing
+        Dim steps As List(Of RegisterJobTests.DialogStep) = RegisterJobTests.Shareholder(Sub(f) f.rbtn_JointShares.InvokeOnClick())
+        For Each forename As String In {"Bob", "Anne"}
+            steps.InsertRange(1, RegisterJobTests.NewPerson(forename, "Jones", Sub(f)
+                                                                              End Sub))
+        Next
+        steps.Add(RegisterJobTests.InForm(Of FrmJointShare)(Sub(f)
+                                                                f.btn_JSHSelect.PerformClick()
+                                                                f.btn_JSHSelect.PerformClick()
+                                                                kept = f.grd_JointShareHolders.GetRow(0).Cells("Named").Text
+                                                                Dim view As DataGridView = f.grd_JointShareHolders.Controls.OfType(Of DataGridView).First()
+                                                                GridClicks.ClickCell(f.grd_JointShareHolders, 1, view.Columns("Named").Index, {&H201, &H202})
+                                                                f.btn_RemoveJointName.PerformClick()
+                                                                f.btn_Close.PerformClick()
+                                                            End Sub))
+        For i As Integer = 1 To 2
+            steps.Add(RegisterJobTests.InForm(Of FrmSelection)(Sub(f)
+                                                                   Dim names As List(Of String) = f.GRDSelection.GetRows().Select(Function(r) CStr(r.Cells("Name").Value)).ToList()
+                                                                   GridClicks.ClickCell(f.GRDSelection, names.IndexOf("Jones"), 0, {&H201, &H202})
+                                                                   f.bt_Select.PerformClick()
+                                                               End Sub))
+        Next
+        m_Register.AddClient(m_Register.m_List.dd_CreateCoShares, "EXAMPLE TRADING LIMITED", {"Delete", "Yes"}, Sub(f)
+                                                                                                     RegisterJobTests.AddShareholder(f)
+                                                                                                     f.rbtn_Add.InvokeOnClick()
+                                                                                                     f.rbtn_Add.InvokeOnClick()
+                                                                                                 End Sub, steps.ToArray())
+        Dim saved As DataTable = Dac.ExecuteDataTable("SELECT Forename, Surname FROM coJointShareHoldingNames", Nothing)
+        Assert.Equal({kept}, saved.Rows.Cast(Of DataRow).Select(Function(r) Trim(r(0) & " " & r(1))))
+    End Sub
+
     ' Joint holders: with the fields cleared after the first stored holder was made current, Delete twice,
     ' answered Yes, takes both stored holders out, and they are gone from the database when the dialog closes.
     <Fact>
