@@ -622,7 +622,7 @@ Partial Public Class FrmPersonMaintain
             End If
             ' A difference already in the bound list is removed and marked Dirty; otherwise it is
             ' added as not Dirty, so a second toggle undoes the first. With no bound list yet, the
-            ' list is built from lstDDiffs instead.
+            ' difference is added to lstDDiffs and the list is built from it.
             If m_bindlstOfficerDDiffs IsNot Nothing Then
                 If m_bindlstOfficerDDiffs.Contains(ch) Then
                     ch.Dirty = True
@@ -634,6 +634,7 @@ Partial Public Class FrmPersonMaintain
 
                 End If
             Else
+                If Not lstDDiffs.Contains(ch) Then lstDDiffs.Add(ch)
                 PopulateOfficerDDiffBindingList(lstDDiffs)
             End If
             DDiffBindListRefetch()
