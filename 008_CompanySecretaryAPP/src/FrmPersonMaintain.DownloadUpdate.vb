@@ -216,7 +216,7 @@ Partial Public Class FrmPersonMaintain
                     DownloadView.Set_CHView(tb_LegalForm, ToolTip1)
                     dd.Dirty = True
 
-                Case Utility.PersonFields.Nationality.ToString, Utility.OfficerFields.OfficerNationality.ToString
+                Case Utility.PersonFields.Nationality.ToString, Utility.OfficerFields.OfficerNationality.ToString, Utility.PersonFields.Nationality2.ToString
                     If PMDebugNationality Then
                         ' The item is looked up by the downloaded text, so that text must exist in
                         ' the combo's items.
@@ -260,19 +260,6 @@ Partial Public Class FrmPersonMaintain
                     SetResAddressBlockView()
                     dd.Dirty = True
                     AddressChanges(AddressCheck.RegOfficeNonService)
-
-                Case Utility.PersonFields.Nationality2.ToString
-                    Dim downloadValue As String = ""
-                    Dim errMsg As String = ""
-                    downloadValue = dd.DownloadValue
-                    errMsg = DownloadView.SetCHComboBoxView(MTitle, 1, downloadValue,)
-                    ' When the value is missing from the list, the difference stays undirty and
-                    ' remains for another try.
-                    If errMsg.Length > 0 Then
-                        ep_Warn.SetError(MTitle, "The download value " & errMsg & " is not present in the items list.")
-                    Else
-                        dd.Dirty = True
-                    End If
 
                 Case Utility.OfficerFields.OfficerServiceAddressType.ToString
                     dd.Dirty = True
