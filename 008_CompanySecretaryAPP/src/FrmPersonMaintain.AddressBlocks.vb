@@ -272,7 +272,7 @@ Partial Public Class FrmPersonMaintain
                                 sngleDDiff = New AddressDownloadDifference("Officer", "Registered Address", AddressCH, AddressDLD, OfficerFields.RegisteredAddress.ToString)
                             Else
 
-                                AddressDLD = New ClientManager_BLL.Address(Me.pOfficer.ResidentialPremise, Me.pOfficer.ResidentialStreet, Me.pOfficer.ResidentialPostTown, Me.pOfficer.ResidentialCounty, Me.pOfficer.ResidentialPostcode, Me.pOfficer.ResidentialCountry)
+                                AddressDLD = New ClientManager_BLL.Address(Me.pOfficer.OfficerPremise, Me.pOfficer.OfficerStreet, Me.pOfficer.OfficerPostTown, Me.pOfficer.OfficerCounty, Me.pOfficer.OfficerPostcode, Me.pOfficer.OfficerCountry)
                                 sngleDDiff = New AddressDownloadDifference("Officer", "Registered Address", AddressCH, AddressDLD, OfficerFields.RegisteredAddress.ToString)
                             End If
 

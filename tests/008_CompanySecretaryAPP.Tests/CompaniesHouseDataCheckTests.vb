@@ -460,6 +460,60 @@ Partial Public Class CompaniesHouseFilingTests
         Assert.Contains("Appointed Date:  > 02/04/2012", listed)
     End Sub
 
+    ' Northern Nominees Limited, a corporate director registered in France, appointed with its registered office at
+    ' 7 Quay Street and filed (AP02), then moved in the register to 9 Dock Road: on View Officer, a double-click on its
+    ' registered office lists the registered address with Companies House's, 7 Quay Street.
+    <Fact>
+    Public Sub ViewCorporateOfficerDoubleClickListsCompaniesHousesRegisteredOffice()
+        AddCompany()
+        Dim listed As List(Of String) = Nothing
+        Dim failed As Exception = Nothing
+        WithCoordinator(Sub()
+                            FileFromTheRegister("bt_eFile",
+                                Step_(Of frm_CombRegister)(Sub(f)
+                                                               f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
+                                                               f.rbtn_Add.InvokeOnClick()
+                                                               f.bt_Close.InvokeOnClick()
+                                                           End Sub),
+                                Step_(Of FrmSelection)(Sub(f) f.bt_AddCorporatePerson.PerformClick()),
+                                Step_(Of FrmPersonMaintain)(Sub(f)
+                                                                Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Surname, "NORTHERN NOMINEES LIMITED"},
+                                                                    {f.tb_Premise3, "7 Quay Street"}, {f.tb_Town3, "Hull"}, {f.tb_Postcode3, "HU1 1AA"}, {f.tb_RegistrationNo, "07654321"},
+                                                                    {f.tb_DefaultOfficerForename, "Northern"}, {f.tb_DefaultOfficerSurname, "Nominees"}})
+                                                                f.MCountryCombo3.SelectedIndex = 0
+                                                                f.tb_PlaceOfRegistration.Focus()
+                                                                f.tb_PlaceOfRegistration.Text = "France"
+                                                                f.rbtn_Save.InvokeOnClick()
+                                                                f.rb_Is_Director.Checked = True
+                                                                f.ActiveControl = f.cDateAppointed
+                                                                f.cDateAppointed.Value = New Date(2013, 1, 4)
+                                                                f.ActiveControl = f.cb_ConsentToAct
+                                                                f.cb_ConsentToAct.Checked = True
+                                                                f.rbtn_Save.InvokeOnClick()
+                                                                f.btn_Close.InvokeOnClick()
+                                                            End Sub))
+                            Dac.ExecNonQuery("UPDATE Contact SET [3Address1] = '9 Dock Road' WHERE Clientno IN (SELECT Refno FROM CLIENTSTORE WHERE [Name] = 'NORTHERN NOMINEES LIMITED')")
+                            Running("No", AddressOf m_List.OpenTheClient,
+                                ClickingDifference(Function(f) f.tp_Officers, Function(f) f.grdOfficerDownloadDiffs, 0, Sub(text)
+                                                                                                                         End Sub, 2),
+                                Step_(Of FrmPersonMaintain)(Sub(f)
+                                                                ' A failure here is given once the form is closed, so that the run goes on to it.
+                                                                Try
+                                                                    f.UiTab1.SelectedTab = f.tp_Address3
+                                                                    Dim at As New Drawing.Point(5, 5)
+                                                                    JanusFormTests.SendMouse(f.tb_Premise3, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                                                    listed = ListedDifferences(f)
+                                                                Catch ex As Exception
+                                                                    failed = ex
+                                                                End Try
+                                                                f.btn_Close.InvokeOnClick()
+                                                            End Sub),
+                                Step_(Of frmCoSecFilingDialog)(Sub(f) f.btnNo.PerformClick()))
+                        End Sub)
+        Assert.Null(failed)
+        Assert.Equal("Registered Address: 7 Quay Street, Hull, HU1 1AA, GB-ENG > 7 Quay Street, Hull, HU1 1AA, GB-ENG", listed.Last())
+    End Sub
+
     ' Mary Jones, the register's secretary, holds the appointment date Companies House holds (02/04/2012) and
     ' another title (Ms; Companies House's Mrs); View Officer opens her person form, whose Officer tab has not been shown,
     ' and lists the title but no appointment date row (closed unsaved).
