@@ -12,6 +12,37 @@ Partial Public Class CompaniesHouseFilingTests
         Return RegisterJobTests.UnderPscRules(Function() FileFromTheRegister("bt_eFile", work))
     End Function
 
+    ''' <summary>The register's PSCs tab and its Add.</summary>
+    Private Shared Function AddOnThePscsTab() As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of frm_CombRegister)(Sub(f)
+                                              f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
+                                              Application.DoEvents()
+                                              f.rbtn_Add.InvokeOnClick()
+                                              f.bt_Close.InvokeOnClick()
+                                          End Sub)
+    End Function
+
+    ''' <summary>Peter Grey typed into the person form, saved, then made a PSC from today, with the fourth condition, and saved.</summary>
+    Private Shared Function PeterGreyAsPsc(withOccupation As Boolean) As KeyValuePair(Of Type, Action(Of Form))
+        Return Step_(Of FrmPersonMaintain)(Sub(f)
+                                               f.MTitle.Value = "Mr"
+                                               Dim typed As New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Peter"}, {f.tb_Surname, "Grey"}, {f.tb_DefaultOfficerForename, "Peter"},
+                                                   {f.tb_DefaultOfficerSurname, "Grey"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_Dob, "01/02/1970"}}
+                                               If withOccupation Then typed.Add(f.tb_DefaultOccupation, "Builder")
+                                               Typing(typed)
+                                               f.cboGender.Text = "Male"
+                                               f.cbo_Nationality.Text = "British"
+                                               f.MCountryCombo.SelectedIndex = 0
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.cc_PSCFrom.Value = Date.Today
+                                               f.cbo_PSCStatus.SelectedIndex = 0
+                                               f.cbo_Condition1.SelectedIndex = 3
+                                               f.cc_ConditionsFrom.Value = Date.Today
+                                               f.rbtn_Save.InvokeOnClick()
+                                               f.btn_Close.InvokeOnClick()
+                                           End Sub)
+    End Function
+
     ' An individual whose details are confirmed, added on the register's PSCs tab, is offered as PSC01 for the date
     ' of change given; e-filed in the version 2.0 envelope, the gateway accepts it and holds him among the company's
     ' PSCs, and the form's PDF is kept.
@@ -19,29 +50,10 @@ Partial Public Class CompaniesHouseFilingTests
     Public Sub PscNotificationIsFiledAndApplied()
         AddCompany()
         Dim seen As List(Of String) = FileUnderPscRules(
-            Step_(Of frm_CombRegister)(Sub(f)
-                                           f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
-                                           Application.DoEvents()
-                                           f.rbtn_Add.InvokeOnClick()
-                                           f.bt_Close.InvokeOnClick()
-                                       End Sub),
+            AddOnThePscsTab(),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of frmDialogWithDateAndLegend)(Sub(f) f.btnOK.PerformClick()),
-            Step_(Of FrmPersonMaintain)(Sub(f)
-                                            f.MTitle.Value = "Mr"
-                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Peter"}, {f.tb_Surname, "Grey"}, {f.tb_DefaultOfficerForename, "Peter"},
-                                                {f.tb_DefaultOfficerSurname, "Grey"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_DefaultOccupation, "Builder"}, {f.tb_Dob, "01/02/1970"}})
-                                            f.cboGender.Text = "Male"
-                                            f.cbo_Nationality.Text = "British"
-                                            f.MCountryCombo.SelectedIndex = 0
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.cc_PSCFrom.Value = Date.Today
-                                            f.cbo_PSCStatus.SelectedIndex = 0
-                                            f.cbo_Condition1.SelectedIndex = 3
-                                            f.cc_ConditionsFrom.Value = Date.Today
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.btn_Close.InvokeOnClick()
-                                        End Sub))
+            PeterGreyAsPsc(True))
         Assert.Equal("PSC01", seen(0))
         Assert.Contains("Filed new submission", seen(1))
         Assert.DoesNotContain(seen, Function(x) x.Contains("ERROR"))
@@ -56,28 +68,9 @@ Partial Public Class CompaniesHouseFilingTests
         AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
         Dim offered, left As List(Of String)
         RegisterJobTests.UnderPscRules(Function() Running("Yes", AddressOf m_List.OpenTheClient,
-            Step_(Of frm_CombRegister)(Sub(f)
-                                           f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
-                                           Application.DoEvents()
-                                           f.rbtn_Add.InvokeOnClick()
-                                           f.bt_Close.InvokeOnClick()
-                                       End Sub),
+            AddOnThePscsTab(),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
-            Step_(Of FrmPersonMaintain)(Sub(f)
-                                            f.MTitle.Value = "Mr"
-                                            Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Forenames, "Peter"}, {f.tb_Surname, "Grey"}, {f.tb_DefaultOfficerForename, "Peter"},
-                                                {f.tb_DefaultOfficerSurname, "Grey"}, {f.tb_Premise, "9 Mill Lane"}, {f.tb_Town, "Hull"}, {f.tb_Dob, "01/02/1970"}})
-                                            f.cboGender.Text = "Male"
-                                            f.cbo_Nationality.Text = "British"
-                                            f.MCountryCombo.SelectedIndex = 0
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.cc_PSCFrom.Value = Date.Today
-                                            f.cbo_PSCStatus.SelectedIndex = 0
-                                            f.cbo_Condition1.SelectedIndex = 3
-                                            f.cc_ConditionsFrom.Value = Date.Today
-                                            f.rbtn_Save.InvokeOnClick()
-                                            f.btn_Close.InvokeOnClick()
-                                        End Sub),
+            PeterGreyAsPsc(False),
             Step_(Of frm_CH_FormGenerator)(Sub(f)
                                                offered = f.FormActions.Select(Function(a) a.FormName).ToList()
                                                f.AutoCommitToPSCRegister(Date.Today)
