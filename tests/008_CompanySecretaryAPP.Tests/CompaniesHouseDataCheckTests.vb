@@ -470,11 +470,7 @@ Partial Public Class CompaniesHouseFilingTests
         Dim failed As Exception = Nothing
         WithCoordinator(Sub()
                             FileFromTheRegister("bt_eFile",
-                                Step_(Of frm_CombRegister)(Sub(f)
-                                                               f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
-                                                               f.rbtn_Add.InvokeOnClick()
-                                                               f.bt_Close.InvokeOnClick()
-                                                           End Sub),
+                                AddOnTheTab(Function(f) f.tp_Officers),
                                 Step_(Of FrmSelection)(Sub(f) f.bt_AddCorporatePerson.PerformClick()),
                                 Step_(Of FrmPersonMaintain)(Sub(f)
                                                                 Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Surname, "NORTHERN NOMINEES LIMITED"},

@@ -29,11 +29,7 @@ Public Class CompaniesHouseOfficerFilingTests
     Private Sub AddCompanyWithDirector()
         m_Filing.AddCompany()
         Dim seen As List(Of String) = m_Filing.FileFromTheRegister("bt_eFile",
-            CompaniesHouseFilingTests.Step_(Of frm_CombRegister)(Sub(f)
-                                                                     f.TAB_CombinedRegister.SelectedTab = f.tp_Officers
-                                                                     f.rbtn_Add.InvokeOnClick()
-                                                                     f.bt_Close.InvokeOnClick()
-                                                                 End Sub),
+            CompaniesHouseFilingTests.AddOnTheTab(Function(f) f.tp_Officers),
             CompaniesHouseFilingTests.Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             CompaniesHouseFilingTests.AppointingDirector(New Date(2013, 1, 4)))
         Assert.Equal("AP01", seen(0))

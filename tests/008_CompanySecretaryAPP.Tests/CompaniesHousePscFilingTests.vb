@@ -12,11 +12,10 @@ Partial Public Class CompaniesHouseFilingTests
         Return RegisterJobTests.UnderPscRules(Function() FileFromTheRegister("bt_eFile", work))
     End Function
 
-    ''' <summary>The register's PSCs tab and its Add.</summary>
-    Private Shared Function AddOnThePscsTab() As KeyValuePair(Of Type, Action(Of Form))
+    ''' <summary>The register's step: the tab shown and its Add, then Close.</summary>
+    Friend Shared Function AddOnTheTab(page As Func(Of frm_CombRegister, Janus.Windows.UI.Tab.UITabPage)) As KeyValuePair(Of Type, Action(Of Form))
         Return Step_(Of frm_CombRegister)(Sub(f)
-                                              f.TAB_CombinedRegister.SelectedTab = f.tp_PSCs
-                                              Application.DoEvents()
+                                              RegisterJobTests.ShowTab(f, page(f))
                                               f.rbtn_Add.InvokeOnClick()
                                               f.bt_Close.InvokeOnClick()
                                           End Sub)
@@ -50,7 +49,7 @@ Partial Public Class CompaniesHouseFilingTests
     Public Sub PscNotificationIsFiledAndApplied()
         AddCompany()
         Dim seen As List(Of String) = FileUnderPscRules(
-            AddOnThePscsTab(),
+            AddOnTheTab(Function(f) f.tp_PSCs),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             Step_(Of frmDialogWithDateAndLegend)(Sub(f) f.btnOK.PerformClick()),
             PeterGreyAsPsc(True))
@@ -68,7 +67,7 @@ Partial Public Class CompaniesHouseFilingTests
         AddCompany("EXAMPLE PARTNERS LLP", "OC300001", "L9M8N7", m_List.dd_CreateLLP)
         Dim offered, left As List(Of String)
         RegisterJobTests.UnderPscRules(Function() Running("Yes", AddressOf m_List.OpenTheClient,
-            AddOnThePscsTab(),
+            AddOnTheTab(Function(f) f.tp_PSCs),
             Step_(Of FrmSelection)(Sub(f) f.bt_AddHumanPerson.PerformClick()),
             PeterGreyAsPsc(False),
             Step_(Of frm_CH_FormGenerator)(Sub(f)
