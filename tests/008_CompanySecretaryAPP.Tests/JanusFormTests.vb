@@ -395,14 +395,20 @@ Public Class JanusFormTests
 
 #Region "frmSAIL"
 
+    ''' <summary>frmSAIL shown, with no message, for Acme Ltd, a private company limited by shares made the selected client.</summary>
+    Private Shared Function OpenSailForAcme() As frmSAIL
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
+        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
+        Dim f As New frmSAIL
+        Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+        Return f
+    End Function
+
     ' frmSAIL, opened for a company, lists the countries by name for its required Country, and the one the
     ' user picks gives its code.
     <Fact>
     Public Sub SailCountryListShowsTheCountriesByName()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
-        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
-        Using f As New frmSAIL
-            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+        Using f As frmSAIL = OpenSailForAcme()
             Assert.Equal({"England", "Wales"}, f.MCountryCombo.DropDownList.GetRows().Take(2).Select(Function(r) CStr(r.Cells("Country").Value)))
             f.MCountryCombo.SelectedIndex = 1
             Assert.Equal({"Wales", "GB-WLS"}, {f.MCountryCombo.Text, CStr(f.MCountryCombo.Value)})
@@ -413,10 +419,7 @@ Public Class JanusFormTests
     ' historic members register's AD03 box (filed status enabled) ticks that box and leaves the own shares boxes ticked.
     <Fact>
     Public Sub SailHistoricMembersBoxLeavesTheOwnSharesBoxes()
-        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE], REPID) VALUES (9, 'C009', 'Acme Ltd', 'Private Company Limited by Shares', 'GUID-9')")
-        General_SelectedClient.Update_Client(9, "Acme Ltd", "GUID-9", "Private Company Limited by Shares")
-        Using f As New frmSAIL
-            Assert.Equal(0, CloseDialogs(Of Form)(AddressOf f.Show, "MessageBox"))
+        Using f As frmSAIL = OpenSailForAcme()
             ' The address first, which the screen asks for before it shows the registers.
             CompaniesHouseFilingTests.Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premisex, "5 Dock Street"}, {f.tb_PostTownx, "Hull"}, {f.tb_PostCodex, "HU1 3AA"}})
             f.MCountryCombo.SelectedIndex = 0
