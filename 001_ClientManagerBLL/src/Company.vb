@@ -820,9 +820,9 @@ Public Class Company
         Dim _sb2 As New StringBuilder
         _sb.Append("SELECT sc.refno, sc.date_generated, sc.cert_number, sc.filepath, sc.signed_by ")
         _sb.Append("FROM sharecertificate sc ")
-        ' Returns certificates of every client that at least one allotment points at through
-        ' share_cert_id. The result is not filtered by client number.
-        _sb.Append("WHERE EXISTS (SELECT * FROM coshareallotment csa WHERE csa.share_cert_id = sc.refno)")
+        ' Returns the certificates of client lRefno that at least one allotment points at through
+        ' share_cert_id.
+        _sb.Append("WHERE sc.client_no = @CLIENTNO AND EXISTS (SELECT * FROM coshareallotment csa WHERE csa.share_cert_id = sc.refno)")
         sSQL = _sb.ToString
 
         _sb.Clear()
@@ -830,7 +830,7 @@ Public Class Company
         Dim dtCert As DataTable
 
         Try
-            dtCert = DAC_DAL.Dac.ExecDataReader(sSQL, False)
+            dtCert = DAC_DAL.Dac.ExecuteDataTable(sSQL, DAC_DAL.Dac.Parameter("@CLIENTNO", lRefno))
             If dtCert.Rows.Count > 0 Then
                 For Each dr As DataRow In dtCert.Rows
                     Dim objShareCert As New ShareCertificate

@@ -69,6 +69,19 @@ Public Class StoreAndSharesTests
         Assert.Equal(0.75, cert.GetTotalPayable())
     End Sub
 
+    ' A company's share certificates are its own: another company's certificate is not among them.
+    <Fact>
+    Public Sub AllShareCertificatesAreThoseOfTheOneCompany()
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (5550, 'CE55', 'Cert One Ltd', 'company limited by shares'), (5551, 'CE56', 'Cert Two Ltd', 'company limited by shares'), (5552, 'SH56', 'Bob Hall', 'Individual')")
+        Dac.ExecNonQuery("INSERT INTO CoShareCapital (ref_no, client_no, [Class], [Currency], Share_Type) VALUES (5553, 5550, 'Ordinary', 'GBP', '1'), (5554, 5551, 'Ordinary', 'GBP', '1')")
+        Dac.ExecNonQuery("INSERT INTO sharecertificate (refno, client_no, cert_number, date_generated, filepath, signed_by) VALUES (5555, 5550, '1', #2024-01-02#, 'one.docx', '1'), (5556, 5551, '1', #2024-01-02#, 'two.docx', '1')")
+        Dac.ExecNonQuery("INSERT INTO CoShareAllotment (client_no, Member_no, TypeofShare, NumberofShares, DateAllocated, Method, share_cert_id) VALUES (5550, 5552, '5553', 10, #2024-01-02#, 0, 5555), (5551, 5552, '5554', 20, #2024-01-02#, 0, 5556)")
+
+        Dim certs As List(Of ShareCertificate) = New Company(5550L).GetAllShareCertificates(5550)
+
+        Assert.Equal({5555L}, certs.Select(Function(c) c.Refno))
+    End Sub
+
     ' A stored share class and the downloaded one that differ only in currency differ in the currency, and in
     ' nothing else.
     <Fact>
