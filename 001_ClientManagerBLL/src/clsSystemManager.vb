@@ -1213,8 +1213,8 @@ Public Class clsSystemManager
             SW = New IO.StreamWriter(FilePath)
 
             For Each item In pList
-                'Write each line into the file
-                SW.WriteLine(item.Product.ToString & "," & item.ClientRepID & "," & item.Description & "," & item.FilePath & "," & item.StaffCode)
+                'Write each line into the file, each field in double quotes (a quote inside doubled) so that a comma stays in its field
+                SW.WriteLine(String.Join(",", {item.Product.ToString, item.ClientRepID, item.Description, item.FilePath, item.StaffCode}.Select(Function(f) """" & Replace(f, """", """""") & """")))
                 item = Nothing
             Next
 

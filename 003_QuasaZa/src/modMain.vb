@@ -652,13 +652,13 @@ Module modMain
                 ' Reads file to the end
                 Do While streamIN.Peek <> -1
                     thisstring = streamIN.ReadLine()
-                    ' Each line is product, RepID, description, file name and staff code. Lines
-                    ' with any other number of fields are skipped silently, and a comma inside a
-                    ' value changes the count.
-                    Dim theValues() As String = thisstring.Split(",")
+                    ' Each line is product, RepID, description, file name and staff code, read as
+                    ' CSV: a value in double quotes may hold a comma. Blank lines and lines with any
+                    ' other number of fields are skipped silently.
+                    Dim theValues() As String = New FileIO.TextFieldParser(New StringReader(thisstring)) With {.Delimiters = {","}, .HasFieldsEnclosedInQuotes = True, .TrimWhiteSpace = False}.ReadFields()
 
                     'If File Line holds 5 elements
-                    If theValues.Count = 5 Then
+                    If theValues IsNot Nothing AndAlso theValues.Count = 5 Then
                         FI = New clsFileInfo()
                         With FI
                             ' A product that is not numeric throws. The whole batch is then

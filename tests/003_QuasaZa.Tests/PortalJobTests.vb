@@ -83,6 +83,27 @@ Public Class PortalJobTests
     End Sub
 
     ''' <summary>
+    ''' A batch list written by 001's CreateOpenspaceBatchFile (as a register's document is sent), one file's name
+    ''' holding a comma: that file reaches the portal whole, under its name, for the client of its line.
+    ''' </summary>
+    <Fact>
+    Public Sub BatchUploadSendsAFileWhoseNameHoldsAComma()
+        Dim sPdf = Path.Combine(m_Data, "accounts, 2024.pdf"), sText = Path.Combine(m_Data, "notes.txt")
+        File.WriteAllText(sPdf, "%PDF-1.4 accounts")
+        File.WriteAllText(sText, "notes")
+        Environment.SetEnvironmentVariable("TEMP", m_Data)
+        Dim sList = clsSystemManager.CreateOpenspaceBatchFile(New List(Of clsOpenspaceBatchItem) From {
+            New clsOpenspaceBatchItem(7, "R1", "accounts, 2024.pdf", sPdf, "ADMINISTRATOR"), New clsOpenspaceBatchItem(7, "R1", "notes.txt", sText, "ADMINISTRATOR")})
+        Environment.SetEnvironmentVariable("TEMP", Nothing)
+
+        Assert.Equal(0, Run("-b True -f """ & sList & """ -sc ""ADMINISTRATOR"""))
+
+        Dim oFiles = XElement.Load(Path.Combine(m_Portal, "portal.xml")).<file>.ToList()
+        Assert.Equal({"accounts, 2024.pdf|G1|ApprovalRequested", "notes.txt|G1|"}, oFiles.Select(Function(f) f.@name & "|" & f.@client & "|" & f.@status))
+        Assert.Equal("%PDF-1.4 accounts", File.ReadAllText(Path.Combine(m_Portal, "files", oFiles(0).@id, "accounts, 2024.pdf")))
+    End Sub
+
+    ''' <summary>
     ''' The log view (-s log, as ShowClientOpenspaceLog opens it) takes each sent file's status from the portal,
     ''' where the client approved one file and rejected the other with a reason.
     ''' </summary>
