@@ -46,6 +46,12 @@ End Namespace
 Public Class SearchCompany
 End Class
 
+Public Class SearchOfficer
+End Class
+
+Public Class SearchDisqOfficer
+End Class
+
 Namespace PSC
     Public Class Corporate
     End Class

@@ -102,6 +102,10 @@ Public Class Downloader
                     oChargesDownload = oObject
                 Case DownloadType.SearchCompany
                     oObject = m_serializer.Deserialize(Of CH_DownloadConverter.SearchCompany)(sJSON)
+                Case DownloadType.SearchOfficer
+                    oObject = m_serializer.Deserialize(Of CH_DownloadConverter.SearchOfficer)(sJSON)
+                Case DownloadType.SearchDisqOfficer
+                    oObject = m_serializer.Deserialize(Of CH_DownloadConverter.SearchDisqOfficer)(sJSON)
                 Case DownloadType.CorporatePSC
                     oObject = m_serializer.Deserialize(Of CH_DownloadConverter.PSC.Corporate)(sJSON)
                 Case DownloadType.IndividualPSC
@@ -118,8 +122,8 @@ Public Class Downloader
                     oObject = m_serializer.Deserialize(Of CH_DownloadConverter.PSC.SuperSecurePerson)(sJSON)
                 Case DownloadType.DocumentMetaData
                     oObject = m_serializer.Deserialize(Of CH_DownloadConverter.CHDocuments.FiledDocumentMetaData)(sJSON)
-                ' CHError and every type without its own case, such as the officer searches and
-                ' DocumentContent, are deserialized as CHError.
+                ' CHError and every type without its own case, such as DocumentContent, are
+                ' deserialized as CHError.
                 Case Else
                     oObject = m_serializer.Deserialize(Of CHError)(sJSON)
                     oError = oObject

@@ -71,4 +71,18 @@ Public Class DownloaderTests
             End Try
         End Using
     End Sub
+    ' An officer search and a disqualified officer search answer with their results, not as errors.
+    <Fact>
+    Public Sub OfficerSearchesBecomeTheirResults()
+        NewJsonFolder()
+        Using server As New LocalHttpServer(Function(target) Json("{""items"":[{""title"":""SMITH, John""}],""total_results"":1}"))
+            SaveSetting("CM+", "Controls", "CHApiUrl", server.BaseUrl)
+            Try
+                Assert.IsType(Of SearchOfficer)(New Downloader("key").GetObjectFromCH(Downloader.DownloadType.SearchOfficer, "Smith"))
+                Assert.IsType(Of SearchDisqOfficer)(New Downloader("key").GetObjectFromCH(Downloader.DownloadType.SearchDisqOfficer, "Smith"))
+            Finally
+                DeleteSetting("CM+", "Controls", "CHApiUrl")
+            End Try
+        End Using
+    End Sub
 End Class
