@@ -325,10 +325,10 @@ Public Class Dac
                     cmd.Connection = oConn
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = CommandTextIn
-                    ' An empty result (Nothing) converts to 0, while DBNull throws
-                    ' InvalidCastException. Fractions round to even, for example 2.5 becomes 2 and
-                    ' 3.5 becomes 4.
-                    icount = Convert.ToInt32(cmd.ExecuteScalar)
+                    ' An empty result (Nothing) and DBNull leave 0. Fractions round to even, for
+                    ' example 2.5 becomes 2 and 3.5 becomes 4.
+                    Dim oResult As Object = cmd.ExecuteScalar
+                    If Not IsDBNull(oResult) Then icount = Convert.ToInt32(oResult)
                 End Using
             End Using
         Catch ex As Exception
@@ -416,9 +416,9 @@ Public Class Dac
                         Next
                     End If
 
-                    ' A DBNull result throws on the implicit conversion to Integer, and an empty
-                    ' result gives 0.
-                    icount = cmd.ExecuteScalar
+                    ' A DBNull result and an empty result give 0.
+                    Dim oResult As Object = cmd.ExecuteScalar
+                    If Not IsDBNull(oResult) Then icount = oResult
                 End Using
             End Using
         Catch ex As Exception

@@ -81,7 +81,8 @@ Public Class DacHistory
                     cmd.Connection = cn
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = CommandTextIn
-                    receiptId = Convert.ToInt32(cmd.ExecuteScalar())
+                    Dim rResult As Object = cmd.ExecuteScalar()
+                    If Not IsDBNull(rResult) Then receiptId = Convert.ToInt32(rResult)
                 End Using
             End Using
         Catch ex As System.Exception

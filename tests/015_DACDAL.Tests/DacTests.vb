@@ -15,6 +15,7 @@ Public Class DataFolder
     Public Const Password As String = "DB_PASSWORD_PLACEHOLDER"
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dacdal-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_OldPath As String = GetSetting("CM+", "Controls", "DataPath", Nothing)
+    Private ReadOnly m_OldHistoryPath As String = GetSetting("CH FILER", "Paths", "DBPath", Nothing)
 
     Public Sub New()
         Type.GetType("System.Data.OleDb.OleDbFactory, DACDAL", True).GetMethod("Install").Invoke(Nothing, {Nothing})
@@ -22,6 +23,9 @@ Public Class DataFolder
         SaveSetting("CM+", "Controls", "DataPath", Folder)
         MakeFile("ClientDB09A.mdb", Password, "CREATE TABLE Probe (Id LONG);")
         MakeFile("Other.mdb", "other", "CREATE TABLE Codes (Code TEXT(10) COLLATE NOCASE); INSERT INTO Codes VALUES ('X1');")
+        ' The history database, where CH FILER\Paths\DBPath points, with the password DacHistory's connection carries.
+        MakeFile("CHHistory.mdb", "<HISTORY_DB_PASSWORD>", "CREATE TABLE History (REFNO INTEGER PRIMARY KEY AUTOINCREMENT, RegistrationNo TEXT(8));")
+        SaveSetting("CH FILER", "Paths", "DBPath", Folder)
     End Sub
 
     Public Sub MakeFile(ByVal name As String, ByVal pwd As String, ByVal sql As String)
@@ -35,6 +39,7 @@ Public Class DataFolder
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_OldPath Is Nothing Then DeleteSetting("CM+", "Controls", "DataPath") Else SaveSetting("CM+", "Controls", "DataPath", m_OldPath)
+        If m_OldHistoryPath Is Nothing Then DeleteSetting("CH FILER", "Paths", "DBPath") Else SaveSetting("CH FILER", "Paths", "DBPath", m_OldHistoryPath)
         Directory.Delete(Folder, True)
     End Sub
 End Class
@@ -81,6 +86,15 @@ Public Class DacTests
 
         dt = Dac.ExecDataTable("SELECT Code FROM [MS Access;DATABASE=" & m_Data.Folder & "\Other.mdb;PWD=other].[Codes]")
         Assert.Equal("X1", dt.Rows(0)("Code"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAggregateOverNoRowsIsZero()
+        ' Max over an empty table is a database null, which ExecScalar gives as 0 from either database.
+        Assert.Equal(0, DacHistory.ExecScalar("SELECT Max(REFNO) FROM History"))
+        Dac.ExecNonQuery("CREATE TABLE Grade (Ref_No COUNTER PRIMARY KEY, Grade_ID LONG)")
+        Assert.Equal(0, Dac.ExecScalar("SELECT MAX([Grade_ID]) AS CG FROM Grade"))
+        Assert.Equal(0, Dac.ExecScalar("SELECT MAX([Grade_ID]) AS CG FROM Grade WHERE Ref_No > @R", {Dac.Parameter("@R", 0)}))
     End Sub
 
     <Fact>
