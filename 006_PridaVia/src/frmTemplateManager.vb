@@ -480,12 +480,22 @@ Public Class frmTemplateManager
     End Sub
 
     Private Sub NewTemplate()
+        Dim i As Long = 1
+        Dim sNewName As String = "New Template" & i.ToString & ".docx"
+
         Try
             If Not m_SelectedNode.Parent Is Nothing AndAlso Not m_SelectedNode.Tag.ToString.Contains(".") Then
                 bTreeActive = True
 
-                ' This is a relative path, resolved against the process's current directory.
-                Process.Start("Blank.docx")
+                ' The blank is copied into the category under the first free name, "New
+                ' Template1.docx" and on, and the copy is opened, so the blank stays as it is.
+                ' "Blank.docx" is a relative path, resolved against the process's current directory.
+                While File.Exists(m_SelectedNode.Tag & "\" & sNewName)
+                    i = i + 1
+                    sNewName = "New Template" & i.ToString & ".docx"
+                End While
+                File.Copy("Blank.docx", m_SelectedNode.Tag & "\" & sNewName)
+                Process.Start(m_SelectedNode.Tag & "\" & sNewName)
             Else
                 MsgBox("Please select a category first!", MsgBoxStyle.Information, "New Template")
             End If

@@ -126,6 +126,41 @@ Public Class JobTests
         End Using
     End Sub
 
+    ' New Template with a category clicked in the tree makes a template in that category from the program's blank
+    ' (Blank.docx in the folder it starts in), and the blank stays as it was. The item is hidden on the bar as designed;
+    ' its click is raised as the bar raises it.
+    <Fact>
+    Public Sub TemplateManagerNewTemplateMakesATemplateInTheCategoryFromTheBlank()
+        Dim startedIn = Environment.CurrentDirectory
+        Using payroll As New PayrollCompany()
+            Dim category = Path.Combine(payroll.DataPath, "Company1", "Templates", "Letters")
+            Directory.CreateDirectory(category)
+            Environment.CurrentDirectory = payroll.Root
+            Try
+                Dim blank = Path.Combine(payroll.Root, "Blank.docx")
+                MakeTemplate(blank)
+                Dim blankBytes = File.ReadAllBytes(blank)
+                Dim main = payroll.StartProgram()
+                Dim manager As New frmTemplateManager With {.TemplateHandler = main.Context.TemplateHandler, .Management = True}
+                manager.Show()
+                Dim tree = PayrollCompany.Find(Of TreeView)(manager, "TreeView1")
+                Dim at = tree.Nodes(0).Nodes("Letters").Bounds.Location + New System.Drawing.Size(2, 2)
+                Dim wndProc = GetType(System.Windows.Forms.Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+                For Each msg In {&H201, &H202}
+                    wndProc.Invoke(tree, {Message.Create(tree.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(at.Y << 16 Or at.X))})
+                Next
+                ' No word processor here: opening the new template shows the shell's message, which is closed.
+                PayrollCompany.AnswerMessageBoxes(Sub() Click(PayrollCompany.Find(Of ButtonBar)(manager, "bbrTemplate"), "btnTemplateNew"))
+                Dim made = Assert.Single(Directory.GetFiles(category))
+                Assert.Equal(blankBytes, File.ReadAllBytes(made))
+                Assert.Equal(blankBytes, File.ReadAllBytes(blank))
+                manager.Close()
+            Finally
+                Environment.CurrentDirectory = startedIn
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SettingsSaveTheOutputPathInTheCompany()
         Using payroll As New PayrollCompany()
