@@ -45,10 +45,9 @@ Partial Public Class MinuteDetails
                             sMergeFieldText = sMergeFieldText & fldCode.InnerXml
                         End If
 
-                        ' Both the leading " MERGEFIELD" and the space after "\* MERGEFORMAT" are
-                        ' required, so a field without the MERGEFORMAT switch is never matched
-                        ' here.
-                        If sMergeFieldText.StartsWith(" MERGEFIELD") AndAlso sMergeFieldText.Contains("\* MERGEFORMAT ") Then
+                        ' The leading " MERGEFIELD" is required; the code ends at the MERGEFORMAT
+                        ' switch or where the next run holds a field character.
+                        If sMergeFieldText.StartsWith(" MERGEFIELD") AndAlso GlobalFunctions.IsFieldCodeComplete(sMergeFieldText, fldCode) Then
                             bMergeFieldFound = False
                             mergeFieldName = GetFieldName(sMergeFieldText)
                             If Not bAppointmentProcessed Then
@@ -333,8 +332,8 @@ Partial Public Class MinuteDetails
     Private Sub addNewParagraphsForMultipleBlocksOfData(docBody As Wordprocessing.Body)
         Dim sParaText As String = ""
         Dim sMergeFieldName As String
-        ' Declared once for the whole body, so an unfinished instruction carries across paragraphs
-        ' and from the simple-field loop into the field-code loop.
+        ' Declared once for the whole body, so an unfinished field code carries across paragraphs.
+        ' A simple field holds its whole instruction and is read on its own.
         Dim bMergeFieldFound As Boolean = False
 
         For Each docParagraph In docBody.Descendants(Of Wordprocessing.Paragraph)()
@@ -343,15 +342,8 @@ Partial Public Class MinuteDetails
             bSimpField = False
             bFieldCd = False
             For Each simpleField In docParagraph.Descendants(Of Wordprocessing.SimpleField)()
-                If Not bMergeFieldFound Then
-                    sMergeFieldName = simpleField.Instruction.InnerText
-                    bMergeFieldFound = True
-                Else
-                    sMergeFieldName = sMergeFieldName & simpleField.Instruction.InnerText
-                End If
-                ' Or evaluates both sides, so a field whose own instruction holds the switch
-                ' completes even when earlier pieces were still pending.
-                If sMergeFieldName.Contains("\* MERGEFORMAT ") Or simpleField.Instruction.InnerText.Contains("\* MERGEFORMAT ") Then
+                sMergeFieldName = simpleField.Instruction.InnerText
+                If sMergeFieldName.Length > 0 Then
                     bMergeFieldFound = False
                     sMergeFieldName = GlobalFunctions.PreProcessMergeField(sMergeFieldName)
                     sParaText = GetFieldName(sMergeFieldName)
@@ -369,9 +361,9 @@ Partial Public Class MinuteDetails
                 Else
                     sMergeFieldName = sMergeFieldName & fldCode.InnerXml
                 End If
-                ' Unlike the instance pass, any field code carrying the MERGEFORMAT switch counts
-                ' here, not only MERGEFIELD.
-                If sMergeFieldName.Contains("\* MERGEFORMAT ") Then
+                ' Unlike the instance pass, any complete field code counts here, not only
+                ' MERGEFIELD.
+                If GlobalFunctions.IsFieldCodeComplete(sMergeFieldName, fldCode) Then
                     bMergeFieldFound = False
                     sMergeFieldName = GlobalFunctions.PreProcessMergeField(sMergeFieldName)
                     sParaText = GetFieldName(sMergeFieldName)
@@ -397,8 +389,8 @@ Partial Public Class MinuteDetails
     Private Sub removeUnNeededParagraphs(docBody As Wordprocessing.Body)
         Dim fieldName As Object 'Can be a string or integer.
         Dim fieldText As String
-        ' No initializer and declared once, so it starts False and carries unfinished instruction
-        ' text across paragraphs.
+        ' No initializer and declared once, so it starts False and carries an unfinished field
+        ' code across paragraphs.
         Dim bMergeFieldFound As Boolean
 
         For Each docParagraph In docBody.Descendants(Of Wordprocessing.Paragraph)()
@@ -408,13 +400,8 @@ Partial Public Class MinuteDetails
                 ' Replaced once the instruction completes; until then it holds only the name read
                 ' from this single simple field.
                 fieldName = GetFieldName(simpleField)
-                If Not bMergeFieldFound Then
-                    fieldText = simpleField.Instruction.InnerText
-                    bMergeFieldFound = True
-                Else
-                    fieldText = fieldText & simpleField.Instruction.InnerText
-                End If
-                If fieldText.Contains("\* MERGEFORMAT ") Or simpleField.Instruction.InnerText.Contains("\* MERGEFORMAT ") Then
+                fieldText = simpleField.Instruction.InnerText
+                If fieldText.Length > 0 Then
                     bMergeFieldFound = False
                     fieldText = GlobalFunctions.PreProcessMergeField(fieldText)
                     fieldName = GetFieldName(fieldText)
@@ -432,7 +419,7 @@ Partial Public Class MinuteDetails
                 Else
                     fieldText = fieldText & fldCode.InnerXml
                 End If
-                If fieldText.Contains("\* MERGEFORMAT ") Then
+                If GlobalFunctions.IsFieldCodeComplete(fieldText, fldCode) Then
                     bMergeFieldFound = False
                     fieldText = GlobalFunctions.PreProcessMergeField(fieldText)
                     fieldName = GetFieldName(fieldText)

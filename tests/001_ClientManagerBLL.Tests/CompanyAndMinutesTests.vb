@@ -1,6 +1,8 @@
 Imports System.Windows.Forms
 Imports ClientManager_BLL
 Imports DAC_DAL
+Imports DocumentFormat.OpenXml.Packaging
+Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 ''' <summary>
 ''' A company's officers, contact flags, dividends and addresses as the register and the minutes read
@@ -99,6 +101,50 @@ Public Class CompanyAndMinutesTests
         Assert.Equal("1 Trade Street", valueOf("BusinessAddress1"))
         Assert.Equal("2 Bill Lane", valueOf("BillingAddress1"))
         Assert.Equal("3 Home Road", valueOf("HomeAddress1"))
+    End Sub
+
+    ' Minutes whose fields lack the \* MERGEFORMAT switch (as simple fields or as field codes) before a section
+    ' marker drop their empty resignations section and write their appointments block once for each of two.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub MinutesOfFieldsWithoutTheFormatSwitchKeepTheirSections(ByVal bFieldCodes As Boolean)
+        Dim iRefno As Integer = If(bFieldCodes, 5765, 5760)
+        Dac.ExecNonQuery("INSERT INTO CLIENTSTORE (Refno, CLIENTID, [Name], [TYPE]) VALUES (" & iRefno & ", 'MIN" & iRefno & "', 'Minutes Ltd', 'Company Limited by Shares')")
+        Dac.ExecNonQuery("INSERT INTO CVOfficers (CompanyID, OfficerRefno, OfficerTypeID, PersonName, IsCorporation, DateAppointed) VALUES (" & iRefno & ", " & iRefno + 1 & ", 1, 'Ann Able', 0, #2024-02-01#), (" & iRefno & ", " & iRefno + 2 & ", 1, 'Ben Baker', 0, #2024-03-01#)")
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "minutes-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(sFolder)
+        Dim sOldDocuments As String = System_InfoBLL.MinutesDocumentsPath
+        Try
+            Dim sTemplate As String = IO.Path.Combine(sFolder, "Board.docx")
+            DataLayerJobTests.WriteTemplate(sTemplate, bFieldCodes, {
+                Tuple.Create("Minutes of ", "BusinessName", False),
+                Tuple.Create("", "resignationStart", True),
+                Tuple.Create("Resigned ", "resignedName", True),
+                Tuple.Create("", "resignationEnd", True),
+                Tuple.Create("", "appointmentStart", True),
+                Tuple.Create("", "appointmentRepeatOn", True),
+                Tuple.Create("Appointed ", "appointedName", False),
+                Tuple.Create("", "appointmentRepeatOff", True),
+                Tuple.Create("", "appointmentEnd", True),
+                Tuple.Create("Signed", CStr(Nothing), False)})
+            System_InfoBLL.MinutesDocumentsPath = sFolder
+            ClsUser.SetDetails("ADMINISTRATOR")
+            Dim oMeeting As New Meeting
+            Dim sMinutes As String = Nothing
+            Assert.Equal(0, MessageBoxesDuring(Sub()
+                                                   oMeeting.setCompany(New CoSecCoordinator().getCompanyDetails(iRefno))
+                                                   oMeeting.setEvents(#1/1/2024#, #12/31/2024#, True, False, False, False, False)
+                                                   sMinutes = New CoSecCoordinator().RecordMinutesNoSave(oMeeting, sTemplate)
+                                               End Sub))
+
+            Using minutes As WordprocessingDocument = WordprocessingDocument.Open(sMinutes, False)
+                Assert.Equal({"Minutes of Minutes Ltd", "Appointed Ann Able", "Appointed Ben Baker", "Signed"}, minutes.MainDocumentPart.Document.Body.Elements(Of W.Paragraph)().Select(Function(p) String.Concat(p.Descendants(Of W.Text)().Select(Function(t) t.Text))))
+            End Using
+        Finally
+            System_InfoBLL.MinutesDocumentsPath = sOldDocuments
+            IO.Directory.Delete(sFolder, True)
+        End Try
     End Sub
 
     ' An officer row saved with no consent-to-act value keeps its changes, and consent is stored as not given.

@@ -228,6 +228,34 @@ Public Class DataLayerJobTests
         Assert.False(New clsProgramVAT().Save(6530))
     End Sub
 
+    ''' <summary>Writes a template of one paragraph per item: its leading text, its merge field (Nothing: none) and whether
+    ''' the field has the \* MERGEFORMAT switch; the fields as simple fields or as field codes.</summary>
+    Friend Shared Sub WriteTemplate(ByVal sTemplate As String, ByVal bFieldCodes As Boolean, ByVal paragraphs As IEnumerable(Of Tuple(Of String, String, Boolean)))
+        ' A merge field as Word writes one, with the \* MERGEFORMAT switch or without it.
+        Dim MergeField = Function(sName As String, bSwitch As Boolean) As DocumentFormat.OpenXml.OpenXmlElement()
+                             Dim sInstruction As String = " MERGEFIELD " & sName & " " & If(bSwitch, "\* MERGEFORMAT ", "")
+                             Dim shown As New W.Run(New W.Text("«" & sName & "»"))
+                             If Not bFieldCodes Then
+                                 Return {New W.SimpleField(shown) With {.Instruction = sInstruction}}
+                             End If
+                             Return {New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Begin}),
+                                     New W.Run(New W.FieldCode(sInstruction)),
+                                     New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Separate}),
+                                     shown,
+                                     New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.End})}
+                         End Function
+        Using template As WordprocessingDocument = WordprocessingDocument.Create(sTemplate, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            Dim body As New W.Body
+            For Each item In paragraphs
+                Dim paragraph As New W.Paragraph
+                If item.Item1 <> "" Then paragraph.Append(New W.Run(New W.Text(item.Item1) With {.Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve}))
+                If item.Item2 IsNot Nothing Then paragraph.Append(MergeField(item.Item2, item.Item3))
+                body.Append(paragraph)
+            Next
+            template.AddMainDocumentPart().Document = New W.Document(body)
+        End Using
+    End Sub
+
     ' A letter whose data fields lack the \* MERGEFORMAT switch (as simple fields or as field codes) has them
     ' filled and loses its section marker paragraphs; its appointments section is dropped when there are none, and
     ' its repeated block is written once for each of two.
@@ -241,19 +269,6 @@ Public Class DataLayerJobTests
         IO.Directory.CreateDirectory(sFolder)
         Try
             Dim sTemplate As String = IO.Path.Combine(sFolder, "Letter.docx")
-            ' A merge field as Word writes one, with the \* MERGEFORMAT switch or without it.
-            Dim MergeField = Function(sName As String, bSwitch As Boolean) As DocumentFormat.OpenXml.OpenXmlElement()
-                                 Dim sInstruction As String = " MERGEFIELD " & sName & " " & If(bSwitch, "\* MERGEFORMAT ", "")
-                                 Dim shown As New W.Run(New W.Text("«" & sName & "»"))
-                                 If Not bFieldCodes Then
-                                     Return {New W.SimpleField(shown) With {.Instruction = sInstruction}}
-                                 End If
-                                 Return {New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Begin}),
-                                         New W.Run(New W.FieldCode(sInstruction)),
-                                         New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.Separate}),
-                                         shown,
-                                         New W.Run(New W.FieldChar With {.FieldCharType = W.FieldCharValues.End})}
-                             End Function
             ' Each paragraph: its leading text, its field (Nothing: none) and whether the field has the switch.
             Dim paragraphs As New List(Of Tuple(Of String, String, Boolean)) From {
                 Tuple.Create("Dear ", "Title", False),
@@ -263,16 +278,7 @@ Public Class DataLayerJobTests
                 Tuple.Create("", "appointmentRepeatOff", True),
                 Tuple.Create("", "appointmentEnd", True),
                 Tuple.Create("Yours", CStr(Nothing), False)}
-            Using template As WordprocessingDocument = WordprocessingDocument.Create(sTemplate, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
-                Dim body As New W.Body
-                For Each item In paragraphs
-                    Dim paragraph As New W.Paragraph
-                    If item.Item1 <> "" Then paragraph.Append(New W.Run(New W.Text(item.Item1) With {.Space = DocumentFormat.OpenXml.SpaceProcessingModeValues.Preserve}))
-                    If item.Item2 IsNot Nothing Then paragraph.Append(MergeField(item.Item2, item.Item3))
-                    body.Append(paragraph)
-                Next
-                template.AddMainDocumentPart().Document = New W.Document(body)
-            End Using
+            WriteTemplate(sTemplate, bFieldCodes, paragraphs)
 
             Dim letter As New MailMergeDocument With {.AppointedOfficers = bAppointed}
             letter.ListOfAppointedOfficers = New List(Of Officer) From {New Officer, New Officer}
