@@ -307,14 +307,14 @@ Public Class frmTemplateManager
                 LabelEdit = m_SelectedNode.Text
                 ' Select is enabled only for template nodes, so SelectedTemplatePath changes only
                 ' to a file path.
-                btn_Select.Enabled = m_SelectedNode.Tag.ToString.Contains(".")
+                btn_Select.Enabled = Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".")
 
                 ' The company test runs first, so a path containing both roots enables only Copy To
-                ' Master. A Tag containing a dot is taken to mean a template file.
-                If m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.SpecificPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
+                ' Master. A Tag whose file or folder name contains a dot is taken to mean a template file.
+                If m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.SpecificPath) AndAlso Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = True
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = False
-                ElseIf m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.MasterPath) AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
+                ElseIf m_SelectedNode.Tag.ToString.Contains(my_TemplateHandler.MasterPath) AndAlso Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToMaster").Enabled = False
                     Me.bbrTemplate.Groups(0).Items.Item("btnCopyToCompany").Enabled = True
                 Else
@@ -378,7 +378,7 @@ Public Class frmTemplateManager
 
         Try
             If Not m_SelectedNode.Parent Is Nothing Then
-                If Not m_SelectedNode.Tag.ToString.Contains(".") Then
+                If Not Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                     Dim filesNames() As String = Directory.GetFiles(m_SelectedNode.Tag.ToString)
 
                     If filesNames.Length > 0 Then
@@ -443,7 +443,7 @@ Public Class frmTemplateManager
     Private Sub DeleteTemplate()
         Try
             If Not m_SelectedNode.Parent Is Nothing Then
-                If m_SelectedNode.Tag.ToString.Contains(".") Then
+                If Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                     Dim iResponse As MsgBoxResult = MsgBox("Delete Template " & m_SelectedNode.Name & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Are You Sure?")
 
                     If iResponse <> MsgBoxResult.No Then
@@ -469,7 +469,7 @@ Public Class frmTemplateManager
             bTreeActive = True
 
             If Not m_SelectedNode.Parent Is Nothing Then
-                If m_SelectedNode.Tag.ToString.Contains(".") Then
+                If Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
 
                     Process.Start(m_SelectedNode.Tag)
                 End If
@@ -484,7 +484,7 @@ Public Class frmTemplateManager
         Dim sNewName As String = "New Template" & i.ToString & ".docx"
 
         Try
-            If Not m_SelectedNode.Parent Is Nothing AndAlso Not m_SelectedNode.Tag.ToString.Contains(".") Then
+            If Not m_SelectedNode.Parent Is Nothing AndAlso Not Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                 bTreeActive = True
 
                 ' The blank is copied into the category under the first free name, "New
@@ -589,7 +589,7 @@ Public Class frmTemplateManager
             'Make sure you are not dragging a category
             If draggedNode Is Nothing Then
                 Exit Sub
-            ElseIf draggedNode.Tag.ToString.Contains(".") = False Then
+            ElseIf Path.GetFileName(draggedNode.Tag.ToString).Contains(".") = False Then
                 Exit Sub
             ElseIf String.Equals(Path.GetDirectoryName(draggedNode.Tag.ToString), CStr(targetNode.Tag), StringComparison.OrdinalIgnoreCase) Then
                 Exit Sub
@@ -600,7 +600,7 @@ Public Class frmTemplateManager
                 'Make sure that you are not trying to drop a node on one of its children
                 If Not ContainsNode(draggedNode, targetNode) Then
                     'Make sure that I am not trying to drop it into a category
-                    If targetNode.Parent IsNot Nothing AndAlso targetNode.Tag.ToString.Contains(".") = False Then
+                    If targetNode.Parent IsNot Nothing AndAlso Path.GetFileName(targetNode.Tag.ToString).Contains(".") = False Then
                         'Check if a template of the same name exists in the target destination
                         If File.Exists(targetNode.Tag & "\" & draggedNode.Name) = False Then
                             'Copy the file to the new directory
@@ -663,7 +663,7 @@ Public Class frmTemplateManager
 
     Private Sub btn_Select_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Select.Click
         Try
-            If Not m_SelectedNode Is Nothing AndAlso m_SelectedNode.Tag.ToString.Contains(".") Then
+            If Not m_SelectedNode Is Nothing AndAlso Path.GetFileName(m_SelectedNode.Tag.ToString).Contains(".") Then
                 ' The button's DialogResult is OK, so a modal caller sees OK when the form closes.
                 m_SelectedTemplatePath = m_SelectedNode.Tag
 

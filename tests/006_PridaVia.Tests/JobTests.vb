@@ -131,9 +131,19 @@ Public Class JobTests
     ' its click is raised as the bar raises it.
     <Fact>
     Public Sub TemplateManagerNewTemplateMakesATemplateInTheCategoryFromTheBlank()
+        NewTemplateInLetters("Company1")
+    End Sub
+
+    ' The same where the company's folder name holds a dot: its category is still a category, not a template.
+    <Fact>
+    Public Sub TemplateManagerNewTemplateMakesATemplateInACategoryUnderAFolderNamedWithADot()
+        NewTemplateInLetters("A.B. Smith Ltd")
+    End Sub
+
+    Private Shared Sub NewTemplateInLetters(company As String)
         Dim startedIn = Environment.CurrentDirectory
-        Using payroll As New PayrollCompany()
-            Dim category = Path.Combine(payroll.DataPath, "Company1", "Templates", "Letters")
+        Using payroll As New PayrollCompany(company:=company)
+            Dim category = Path.Combine(payroll.DataPath, company, "Templates", "Letters")
             Directory.CreateDirectory(category)
             Environment.CurrentDirectory = payroll.Root
             Try

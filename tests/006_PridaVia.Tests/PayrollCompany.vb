@@ -14,9 +14,10 @@ Public Class PayrollCompany
     Private ReadOnly m_OldIni As String
     Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "t006-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly DataPath As String = Path.Combine(Root, "data")
-    Public ReadOnly DbPath As String = Path.Combine(DataPath, "Company1", "Payroll.mdb")
+    Public ReadOnly DbPath As String
 
-    Public Sub New(Optional stage As Integer = -1, Optional refno As Integer = 0)
+    Public Sub New(Optional stage As Integer = -1, Optional refno As Integer = 0, Optional company As String = "Company1")
+        DbPath = Path.Combine(DataPath, company, "Payroll.mdb")
         Directory.CreateDirectory(Path.GetDirectoryName(DbPath))
         Exec(File.ReadAllText(FindUp("006_PridaVia/schema/payroll.sql")))
         Exec("INSERT INTO SYS_COMPANY (Company_Name, Address1, Address2, Postcode, ContactTitle, ContactForename, ContactSurname, AEStagingDate) " &
