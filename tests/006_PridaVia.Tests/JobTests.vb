@@ -155,10 +155,7 @@ Public Class JobTests
                 manager.Show()
                 Dim tree = PayrollCompany.Find(Of TreeView)(manager, "TreeView1")
                 Dim at = tree.Nodes(0).Nodes("Letters").Bounds.Location + New System.Drawing.Size(2, 2)
-                Dim wndProc = GetType(System.Windows.Forms.Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-                For Each msg In {&H201, &H202}
-                    wndProc.Invoke(tree, {Message.Create(tree.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(at.Y << 16 Or at.X))})
-                Next
+                GridClicks.SendMouse(tree, (&H201, at), (&H202, at))
                 ' No word processor here: opening the new template shows the shell's message, which is closed.
                 PayrollCompany.AnswerMessageBoxes(Sub() Click(PayrollCompany.Find(Of ButtonBar)(manager, "bbrTemplate"), "btnTemplateNew"))
                 Dim made = Assert.Single(Directory.GetFiles(category))

@@ -82,7 +82,7 @@ Partial Public Class CompaniesHouseFilingTests
                                            f.bt_Check.InvokeOnClick()
                                            Dim at As New Drawing.Point(5, 5)
                                            For i As Integer = 0 To 2
-                                               If i > 0 Then JanusFormTests.SendMouse(f.tb_Next_AR_MadeUpTo, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                               If i > 0 Then GridClicks.SendMouse(f.tb_Next_AR_MadeUpTo, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
                                                listed.Add(String.Join(",", f.grdCompanyDownloadDiffs.GetRows().Select(Function(r) CType(r.DataRow, DownloadDifference)).Where(Function(d) d.FieldName = field).Select(Function(d) d.DownloadValue)))
                                            Next
                                            f.bt_Close.InvokeOnClick()
@@ -324,7 +324,7 @@ Partial Public Class CompaniesHouseFilingTests
     Public Sub OfficerFormUpdateAppliesTheTickedResidentialAddress()
         Dim diffs = UpdatingNewOfficer(before:=Sub(f)
                                                    Dim at As New Drawing.Point(5, 5)
-                                                   JanusFormTests.SendMouse(f.tb_Premise, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                                   GridClicks.SendMouse(f.tb_Premise, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
                                                    Typing(New Dictionary(Of TextBoxBase, String) From {{f.tb_Premise, "3 Other Road"}, {f.tb_Town, "Leeds"}, {f.tb_Postcode, "LS1 1AA"}})
                                                    f.MCountryCombo.SelectedIndex = 0
                                                End Sub)
@@ -497,7 +497,7 @@ Partial Public Class CompaniesHouseFilingTests
                                                                 Try
                                                                     f.UiTab1.SelectedTab = f.tp_Address3
                                                                     Dim at As New Drawing.Point(5, 5)
-                                                                    JanusFormTests.SendMouse(f.tb_Premise3, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
+                                                                    GridClicks.SendMouse(f.tb_Premise3, (&H201, at), (&H202, at), (&H203, at), (&H202, at))
                                                                     listed = ListedDifferences(f)
                                                                 Catch ex As Exception
                                                                     failed = ex

@@ -367,7 +367,7 @@ Public Class CompaniesHouseFilingTests
         f.Show()
         f.tb_Prefix.Focus()
         f.tb_Prefix.Text = ""
-        JanusFormTests.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+        GridClicks.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
         Assert.True(f.IsDisposed)
     End Sub
 

@@ -101,7 +101,7 @@ Public Class CompaniesHouseOfficerFilingTests
                                                             f.cb_FileAD02.Checked = True
                                                             ' Save and Close lie inside the window, where the mouse reaches them.
                                                             Assert.True(f.ClientRectangle.Contains(f.Panel1.Bounds))
-                                                            JanusFormTests.SendMouse(f.bt_Save, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+                                                            GridClicks.SendMouse(f.bt_Save, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
                                                             f.bt_Close.PerformClick()
                                                         End Sub))
         Assert.Equal("AD02", seen(0))
@@ -122,7 +122,7 @@ Public Class CompaniesHouseOfficerFilingTests
                                                                  End Sub),
             CompaniesHouseFilingTests.Step_(Of frmSAIL)(Sub(f)
                                                             f.ActiveControl = f.tb_Premisex
-                                                            JanusFormTests.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+                                                            GridClicks.SendMouse(f.bt_Close, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
                                                             closed = Not f.Visible
                                                             ' Left open, it is ended as a dialog is, with no validation, so that the test goes on.
                                                             If Not closed Then f.DialogResult = DialogResult.Cancel

@@ -36,18 +36,6 @@ Public Class JanusFormTests
         Return closed
     End Function
 
-    ''' <summary>
-    ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
-    ''' (0x200), the button up (0x202).
-    ''' </summary>
-    Friend Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
-        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each s In steps
-            wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
-        Next
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>A double-click with the left button on a cell of the grid, as the mouse sends it.</summary>
     Private Shared Sub DoubleClickCell(grid As Janus.Windows.GridEX.GridEX, row As Integer)
         GridClicks.ClickCell(grid, row, 0, {&H201, &H202, &H203, &H202})
@@ -429,7 +417,7 @@ Public Class JanusFormTests
             f.cb_OwnSharesPrivateCo_AD03.Checked = True
             f.cb_OwnSharesPrivateCo_AD04.Checked = True
             f.bt_EditFiledStatus.PerformClick()
-            SendMouse(f.cb_RegOfHistoricMembers_AD03, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
+            GridClicks.SendMouse(f.cb_RegOfHistoricMembers_AD03, (&H201, New Drawing.Point(5, 5)), (&H202, New Drawing.Point(5, 5)))
             Assert.True(f.cb_RegOfHistoricMembers_AD03.Checked)
             Assert.Equal({True, True}, {f.cb_OwnSharesPrivateCo_AD03.Checked, f.cb_OwnSharesPrivateCo_AD04.Checked})
         End Using
@@ -464,7 +452,7 @@ Public Class JanusFormTests
                          reports.tvReports.Nodes(0).Expand()
                          Dim node As Drawing.Rectangle = reports.tvReports.Nodes(0).Nodes(0).Bounds
                          Dim at As New Drawing.Point(node.X + node.Width \ 2, node.Y + node.Height \ 2)
-                         SendMouse(reports.tvReports, (&H201, at), (&H202, at))
+                         GridClicks.SendMouse(reports.tvReports, (&H201, at), (&H202, at))
                          reports.btn_ShowReport.PerformClick()
                          Assert.True(RibbonItems(main, "RibbonGroupStrip").Single(Function(i) i.Tag Is reports.btn_CrystalView).Visible)
                      End Sub)
@@ -533,7 +521,7 @@ Public Class JanusFormTests
             schedule.VerticalScrollPosition = CInt(nine.TimeOfDay.TotalMinutes / schedule.MinuteInterval)
             Dim dayWidth As Integer = (schedule.ClientSize.Width - schedule.Controls.OfType(Of VScrollBar).First().Width - 50) \ schedule.DayColumns
             Dim today As New Drawing.Point(50 + dayWidth \ 2, 22 + 10), tomorrow As New Drawing.Point(today.X + dayWidth, today.Y)
-            SendMouse(schedule, (&H201, today), (&H200, tomorrow), (&H202, tomorrow))
+            GridClicks.SendMouse(schedule, (&H201, today), (&H200, tomorrow), (&H202, tomorrow))
         End Using
         Assert.Equal(nine.AddDays(1), CDate(Dac.ExecuteFirstDataRow("SELECT DeadlineDate FROM Deadlines WHERE Refno = 5", Nothing)(0)))
     End Sub

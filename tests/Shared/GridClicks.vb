@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Test helper: the left mouse button on a cell of a grid (the DataGridView it shows its rows in), as the mouse sends
-''' it to the window.
+''' Test helper: the left mouse button on a control, or on a cell of a grid (the DataGridView it shows its rows in), as
+''' the mouse sends it to the window.
 ''' </summary>
 Public NotInheritable Class GridClicks
 
@@ -16,11 +16,19 @@ Public NotInheritable Class GridClicks
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).First()
         Dim cell As Drawing.Rectangle = view.GetCellDisplayRectangle(column, row, False)
         Dim x As Integer = If(fromRight > 0, cell.Right - fromRight, cell.X + cell.Width \ 2)
-        Dim at As New IntPtr((cell.Y + cell.Height \ 2) << 16 Or x)
-        Cursor.Position = view.PointToScreen(New Drawing.Point(x, cell.Y + cell.Height \ 2))
+        Dim at As New Drawing.Point(x, cell.Y + cell.Height \ 2)
+        Cursor.Position = view.PointToScreen(at)
+        SendMouse(view, messages.Select(Function(msg) (msg, at)).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Mouse messages at points of a control, as the mouse sends them: the left button down (0x201), a move with it down
+    ''' (0x200), the button up (0x202).
+    ''' </summary>
+    Public Shared Sub SendMouse(target As Control, ParamArray steps As (Msg As Integer, At As Drawing.Point)())
         Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each msg As Integer In messages
-            wndProc.Invoke(view, {Message.Create(view.Handle, msg, If(msg = &H202, IntPtr.Zero, New IntPtr(1)), at)})
+        For Each s In steps
+            wndProc.Invoke(target, {Message.Create(target.Handle, s.Msg, If(s.Msg = &H202, IntPtr.Zero, New IntPtr(1)), New IntPtr(s.At.Y << 16 Or s.At.X))})
         Next
         Application.DoEvents()
     End Sub
